@@ -1,0 +1,4 @@
+Imports CalreVo.Kernel
+Imports System
+Namespace Global.Collections
+End Namespace

@@ -1,0 +1,3 @@
+Imports CalreVo.Kernel
+Namespace Global.Message
+End Namespace

@@ -1,0 +1,3 @@
+Imports CalreVo.Kernel
+Namespace Global.Type699
+End Namespace

@@ -1,0 +1,56 @@
+Partial Class frmAdminProfilSaisie
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ongr_DetailProfil As System.Windows.Forms.TabControl
+    Friend WithEvents ong_HabChamps As System.Windows.Forms.TabPage
+    Friend WithEvents btn_Valider As System.Windows.Forms.Button
+    Friend WithEvents btn_Annuler As System.Windows.Forms.Button
+    Friend WithEvents ong_General As System.Windows.Forms.TabPage
+    Friend WithEvents grp_Actions As System.Windows.Forms.GroupBox
+    Friend WithEvents PictureBox16 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel59 As System.Windows.Forms.Panel
+    Friend WithEvents Panel60 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Partenaire_Concurrent As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel61 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Partenaire_Fournisseur As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel62 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Partenaire_Client As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel63 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Partenaire_Prospect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel64 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Partenaire_Suspect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel65 As System.Windows.Forms.Panel
+    Friend WithEvents chk_erp_Partenaire As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel66 As System.Windows.Forms.Panel
+    Friend WithEvents chk_crea_Partenaire As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel51 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Concurrent_Partenaire As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel52 As System.Windows.Forms.Panel
+    Friend WithEvents Panel53 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Concurrent_Fournisseur As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel54 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Concurrent_Client As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel55 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Concurrent_Prospect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel56 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Concurrent_Suspect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel57 As System.Windows.Forms.Panel
+    Friend WithEvents chk_erp_Concurrent As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel58 As System.Windows.Forms.Panel
+    Friend WithEvents chk_crea_Concurrent As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel43 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Fournisseur_Partenaire As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel44 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Fournisseur_Concurrent As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel45 As System.Windows.Forms.Panel
+    Friend WithEvents Panel46 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Fournisseur_Client As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel47 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Fournisseur_Prospect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel48 As System.Windows.Forms.Panel
+    Friend WithEvents chk_Fournisseur_Suspect As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel49 As System.Windows.Forms.Panel
+    Friend WithEvents chk_erp_Fournisseur As CalreVo.Controls.VSCheckBox
+    Friend WithEvents Panel50 As System.Windows.Forms.Panel
+    Friend WithEvents chk_crea_Fournisseur As CalreVo.Controls.VSCheckBox
+End Class

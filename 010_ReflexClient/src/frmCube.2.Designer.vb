@@ -1,0 +1,65 @@
+Imports CalreVo.Controls
+Partial Class frmCube
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbo_SortOrder_R2 As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_SortOrder_C0 As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_SortOrder_C1 As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_SortOrder_C2 As CalreVo.Controls.VSComboBox
+    Friend WithEvents lbl_SortName_C0 As System.Windows.Forms.Label
+    Friend WithEvents lbl_SortName_C1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_SortName_C2 As System.Windows.Forms.Label
+    Friend WithEvents Chk_Sum_C1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_Sum_C0 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_Sum_R1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_Sum_R0 As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_Construction_Calculer As System.Windows.Forms.Button
+    Friend WithEvents pan_Selection1 As System.Windows.Forms.Panel
+    Friend WithEvents pan_Graphic As System.Windows.Forms.Panel
+    Friend WithEvents btn_Graphic As System.Windows.Forms.Button
+    Friend WithEvents pan_Zedgraph As System.Windows.Forms.Panel
+    Friend WithEvents chk_HistoInverser As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_HistoTotal As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_FiltreAnneeDeb As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_FiltreAnneeFin As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_FiltreTrimestreFin As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_FiltreTrimestreDeb As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_FiltreMoisFin As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_FiltreMoisDeb As CalreVo.Controls.VSTextBox
+    Friend WithEvents chk_AnneeACeJour As System.Windows.Forms.CheckBox
+    Friend WithEvents dat_AnneeACeJour As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents mnut_Fichier As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Affichage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_PanGraphique As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ConfigImpression As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Tableau As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Graphique As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_TableauCalculer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_TableauRAZ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_GraphiqueActualiser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents tvw_Graphic As System.Windows.Forms.TreeView
+    Friend WithEvents iml_Treeview As System.Windows.Forms.ImageList
+    Friend WithEvents grp_GraphicOptionshisto As System.Windows.Forms.GroupBox
+    Friend WithEvents grp_GraphicOptionsCam As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_CamInverser As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_FiltreDates As System.Windows.Forms.GroupBox
+    Friend WithEvents grp_FiltreRestriction As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_FiltreCommerciauxAcheteurs As CalreVo.Controls.VSTextBox
+    Friend WithEvents chk_Score_R1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Score_R0 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Score_R2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Score_R_Report As System.Windows.Forms.CheckBox
+    Friend WithEvents iml_Scorecards As System.Windows.Forms.ImageList
+    Friend WithEvents lbl_Message_Cube As System.Windows.Forms.Label
+    Friend WithEvents mnu_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Sep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Sep6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Sep4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pan_Selection2 As System.Windows.Forms.Panel
+    Friend WithEvents ts_ChoixPanelTableau As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_ts_ChoixPanel_Construction As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_ChoixPanel_Selection As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,6 @@
+Imports VB = Microsoft.VisualBasic
+
+Partial Public Class frmCube
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,19 @@
+Option Explicit On
+Option Strict On
+Imports System.Collections
+
+Public Class frmCubeMesures_NodeSorter_Select
+    Implements IComparer
+
+    Const _cIndex_Mesure_Std As Integer = 4
+
+
+    Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Dim TreeNode_X As TreeNode = CType(x, TreeNode)
+        Dim TreeNode_Y As TreeNode = CType(y, TreeNode)
+
+        ' Only the Tag rank matters here; unlike the Dispo sorter, image index is ignored.
+        Return CInt(IIf(Val(TreeNode_X.Tag) < Val(TreeNode_Y.Tag), -1, 1))
+    End Function
+
+End Class

@@ -1,0 +1,2226 @@
+Partial Public Class frmDetailEtablis
+    Inherits System.Windows.Forms.Form
+
+#Region "Code généré par le Concepteur Windows Form "
+
+    'REMARQUE : la procédure suivante est requise pour le Concepteur Windows Form
+    'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDetailEtablis))
+        Me.bar_Statut = New System.Windows.Forms.StatusBar
+        Me.bar_Statut_PanelUser = New System.Windows.Forms.StatusBarPanel
+        Me.bar_Statut_PanelListe = New System.Windows.Forms.StatusBarPanel
+        Me.bar_Statut_PanelMsg = New System.Windows.Forms.StatusBarPanel
+        Me.ima_Outlook = New System.Windows.Forms.ImageList(Me.components)
+        Me.ongr_Etablis = New System.Windows.Forms.TabControl
+        Me.ong_General = New System.Windows.Forms.TabPage
+        Me.cbo_Echeance = New CalreVo.Controls.VSComboBox
+        Me.cbo_Mode_Reglement = New CalreVo.Controls.VSComboBox
+        Me.pic_google_maps_Recherches = New System.Windows.Forms.PictureBox
+        Me.lnk_google_maps_entreprise = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_adresse = New System.Windows.Forms.LinkLabel
+        Me.lnk_carto2 = New System.Windows.Forms.LinkLabel
+        Me.lnk_carto1 = New System.Windows.Forms.LinkLabel
+        Me.txt_Cod_fin_siret = New CalreVo.Controls.VSTextBox
+        Me.txt_Cod_Etablis_ERP = New CalreVo.Controls.VSTextBox
+        Me.txt_Cod_siren = New CalreVo.Controls.VSTextBox
+        Me.txt_Cod_societe_erp = New CalreVo.Controls.VSTextBox
+        Me.txt_Contact_Principal_Etablis = New CalreVo.Controls.VSTextBox
+        Me.txt_Lib_Etablis = New CalreVo.Controls.VSTextBox
+        Me.txt_Effectif = New CalreVo.Controls.VSTextBox
+        Me.txt_Departement = New CalreVo.Controls.VSTextBox
+        Me.lin_General_2 = New CalreVo.Controls.VSLine
+        Me.lin_General_1 = New CalreVo.Controls.VSLine
+        Me.cbo_Sect_geo = New CalreVo.Controls.VSComboBox
+        Me.txt_Contact_Principal_Societe = New CalreVo.Controls.VSTextBox
+        Me.cbo_Pays = New CalreVo.Controls.VSComboBox
+        Me.txt_Adresse_3 = New CalreVo.Controls.VSTextBox
+        Me.txt_Adresse_1 = New CalreVo.Controls.VSTextBox
+        Me.txt_Adresse_2 = New CalreVo.Controls.VSTextBox
+        Me.txt_Ville = New CalreVo.Controls.VSTextBox
+        Me.txt_Code_postal = New CalreVo.Controls.VSTextBox
+        Me.cbo_Ambiance = New CalreVo.Controls.VSComboBox
+        Me.txt_Teleph_princip = New CalreVo.Controls.VSPhoneTextBox
+        Me.txt_Teleph_second = New CalreVo.Controls.VSPhoneTextBox
+        Me.txt_FAx = New CalreVo.Controls.VSPhoneTextBox
+        Me.cbo_Type_Etablis = New CalreVo.Controls.VSComboBox
+        Me.txt_email = New CalreVo.Controls.VSEmailTextBox
+        Me.txt_Lib_Societe = New CalreVo.Controls.VSTextBox
+        Me.txt_Region = New CalreVo.Controls.VSTextBox
+        Me.txt_Etat_Province = New CalreVo.Controls.VSTextBox
+        Me.lis_Commune = New System.Windows.Forms.ListBox
+        Me.pan_google_maps_recherches = New System.Windows.Forms.Panel
+        Me.lnk_google_maps_satellite_ville = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_satellite = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_location_voitures_ville = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_restaurants_ville = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_hotels_ville = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_location_voitures = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_restaurants = New System.Windows.Forms.LinkLabel
+        Me.lbl_google_maps = New System.Windows.Forms.Label
+        Me.lnk_google_maps_hotels = New System.Windows.Forms.LinkLabel
+        Me.lnk_google_maps_ville = New System.Windows.Forms.LinkLabel
+        Me.ong_Notes = New System.Windows.Forms.TabPage
+        Me.pan_ListeMemo_Bas = New System.Windows.Forms.Panel
+        Me.txt_VisuMemo = New System.Windows.Forms.RichTextBox
+        Me.popr_ts_ListeMemo = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.pop_ts_nouveauMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_ModifierMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_SupprimerMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.lvw_PJ = New System.Windows.Forms.ListView
+        Me.Split_Memo = New System.Windows.Forms.Splitter
+        Me.pan_ListeMemo_Haut = New System.Windows.Forms.Panel
+        Me.gri_ListeMemo = New CalreVo.Controls.VSDataGrid
+        Me.pan_ListeMemo_Entete = New System.Windows.Forms.Panel
+        Me.cbo_UserCreationMemo = New CalreVo.Controls.VSComboBox
+        Me.cbo_CategorieMemo = New CalreVo.Controls.VSComboBox
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
+        Me.btn_ts_Memo_Supprimer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Memo_Modifier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Memo_Nouveau = New System.Windows.Forms.ToolStripButton
+        Me.ong_ListeOpportunites = New System.Windows.Forms.TabPage
+        Me.gri_ListeOpport = New CalreVo.Controls.VSDataGrid
+        Me.popr_ts_ListeOpport = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.pop_ts_NouveauOpport = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_ModifierOpport = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_SupprimerOpport = New System.Windows.Forms.ToolStripMenuItem
+        Me.ts_Opport = New System.Windows.Forms.ToolStrip
+        Me.btn_ts_Opport_Supprimer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Opport_Modifier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Opport_Nouveau = New System.Windows.Forms.ToolStripButton
+        Me.lbl_ts_Opport_Titre = New System.Windows.Forms.ToolStripLabel
+        Me.pan_ListeOpport_1 = New System.Windows.Forms.Panel
+        Me.cbo_VoirOpport = New CalreVo.Controls.VSComboBox
+        Me.chk_FiltreOpport_Cloture = New System.Windows.Forms.CheckBox
+        Me.ong_ListeContacts = New System.Windows.Forms.TabPage
+        Me.gri_ListeContact = New CalreVo.Controls.VSDataGrid
+        Me.popr_ts_ListeContact = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.pop_ts_NouveauContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_ModifierContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_SupprimerContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_sep_ListeContact_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.pop_ts_AjouterFavorisContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_RetirerFavorisContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.ts_Contacts = New System.Windows.Forms.ToolStrip
+        Me.btn_ts_Contact_Favoris_Retirer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Contact_Favoris_Ajouter = New System.Windows.Forms.ToolStripButton
+        Me.sep_ts_Contact_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Contact_Supprimer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Contact_Modifier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Contact_Nouveau = New System.Windows.Forms.ToolStripButton
+        Me.lbl_ts_Contact_Titre = New System.Windows.Forms.ToolStripLabel
+        Me.ong_ListeActions = New System.Windows.Forms.TabPage
+        Me.gri_ListeAction = New CalreVo.Controls.VSDataGrid
+        Me.ts_Action = New System.Windows.Forms.ToolStrip
+        Me.btn_ts_Action_Supprimer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Action_Modifier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Action_Nouveau = New System.Windows.Forms.ToolStripButton
+        Me.lbl_ts_Action_Titre = New System.Windows.Forms.ToolStripLabel
+        Me.Panel3 = New System.Windows.Forms.Panel
+        Me.PictureBox10 = New System.Windows.Forms.PictureBox
+        Me.PictureBox9 = New System.Windows.Forms.PictureBox
+        Me.PictureBox8 = New System.Windows.Forms.PictureBox
+        Me.PictureBox7 = New System.Windows.Forms.PictureBox
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.chk_FiltreAction_Etat3 = New System.Windows.Forms.CheckBox
+        Me.chk_FiltreAction_Etat2 = New System.Windows.Forms.CheckBox
+        Me.chk_FiltreAction_Etat1 = New System.Windows.Forms.CheckBox
+        Me.chk_FiltreAction_Etat0 = New System.Windows.Forms.CheckBox
+        Me.PictureBox6 = New System.Windows.Forms.PictureBox
+        Me.PictureBox5 = New System.Windows.Forms.PictureBox
+        Me.PictureBox4 = New System.Windows.Forms.PictureBox
+        Me.chk_FiltreAction_Famille4 = New System.Windows.Forms.CheckBox
+        Me.chk_FiltreAction_Famille5 = New System.Windows.Forms.CheckBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.chk_FiltreAction_Famille6 = New System.Windows.Forms.CheckBox
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox
+        Me.PictureBox3 = New System.Windows.Forms.PictureBox
+        Me.chk_FiltreAction_Famille3 = New System.Windows.Forms.CheckBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.chk_FiltreAction_Famille2 = New System.Windows.Forms.CheckBox
+        Me.chk_FiltreAction_Retard = New System.Windows.Forms.CheckBox
+        Me.btn_InitRechercherAction = New System.Windows.Forms.Button
+        Me.btn_RechercherAction = New System.Windows.Forms.Button
+        Me.txt_RechercherAction = New CalreVo.Controls.VSTextBox
+        Me.dat_DateAction = New CalreVo.Controls.VSDateTimeBox
+        Me.cbo_VoirAction = New CalreVo.Controls.VSComboBox
+        Me.dat_DateEcheanceAction = New CalreVo.Controls.VSDateTimeBox
+        Me.chk_FiltreAction_Famille1 = New System.Windows.Forms.CheckBox
+        Me.mnur_Principal = New System.Windows.Forms.MenuStrip
+        Me.mnut_Fichier = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Enregistrer_Fermer = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Enregistrer = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Enregistrer_Nouveau = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Fichier_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_Supprimer = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Reactiver = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Fichier_2 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_Configurer_Impression = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Apercu = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Imprimer = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Fichier_3 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_Quitter = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Edition = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Couper = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Copier = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Coller = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Edition_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_SelectionnerTout = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Affichage = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_AllerA = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_AllerGeneral = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_AllerContacts = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_AllerOpportunites = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_AllerActions = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Affichage_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_Precedent = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Element_Precedent = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Element_Premier = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Suivant = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Element_Suivant = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_Element_Dernier = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Affichage_2 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_BarreOutlook = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_BarreOutils = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_BarreStatut = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Contacts = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_NouveauContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_ModifierContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_SupprimerContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_sep_Contacts_1 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnu_AjouterFavorisContacts = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_RetirerFavorisContact = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Opportunites = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_NouveauOpportunite = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_ModifierOpportunite = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_SupprimerOpportunite = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Actions = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_NouveauAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_ModifierAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_SupprimerAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnut_Memo = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_NouveauMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_ModifierMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnu_SupprimerMemo = New System.Windows.Forms.ToolStripMenuItem
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument
+        Me.popr_ts_ListeAction = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.pop_ts_EtatAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_EtatAction_0 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_EtatAction_1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_EtatAction_2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_EtatAction_3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_ActionAfaire = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_PrioriteAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_PrioriteAction_0 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_PrioriteAction_1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_PrioriteAction_2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_sep_action_2 = New System.Windows.Forms.ToolStripSeparator
+        Me.pop_ts_NouveauAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_ModifierAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.pop_ts_SupprimerAction = New System.Windows.Forms.ToolStripMenuItem
+        Me.ts_Outils = New System.Windows.Forms.ToolStrip
+        Me.btn_ts_Outils_Enregistrer_Fermer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Enregistrer = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Enregistrer_Nouveau = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep2 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_Supprimer = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep3 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_Apercu = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Imprimer = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep1 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_Couper = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Copier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Coller = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep5 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_LivreBord_Precedent = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_LivreBord_Suivant = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep6 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_Element_Premier = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Element_Precedent = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Element_Suivant = New System.Windows.Forms.ToolStripButton
+        Me.btn_ts_Outils_Element_Dernier = New System.Windows.Forms.ToolStripButton
+        Me.ts_Outils_Sep4 = New System.Windows.Forms.ToolStripSeparator
+        Me.btn_ts_Outils_Action_Nouveau_Rapide = New System.Windows.Forms.ToolStripButton
+        Me.lbl_ts_Annule = New System.Windows.Forms.ToolStripLabel
+        Me.Pan_bar_Outlook = New System.Windows.Forms.Panel
+        Me.ts_bar_Outlook = New Calrevo.Controls.VSTabControl
+        Me.ts_cat_Donnees = New System.Windows.Forms.TabPage
+        Me.ts_Donnees = New System.Windows.Forms.ToolStrip
+        Me.ts_btn_General = New System.Windows.Forms.ToolStripButton
+        Me.ts_btn_ListeContact = New System.Windows.Forms.ToolStripButton
+        Me.ts_btn_ListeOpportunites = New System.Windows.Forms.ToolStripButton
+        Me.ts_btn_ListeActions = New System.Windows.Forms.ToolStripButton
+        CType(Me.bar_Statut_PanelUser, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.bar_Statut_PanelListe, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.bar_Statut_PanelMsg, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ongr_Etablis.SuspendLayout()
+        Me.ong_General.SuspendLayout()
+        CType(Me.pic_google_maps_Recherches, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pan_google_maps_recherches.SuspendLayout()
+        Me.ong_Notes.SuspendLayout()
+        Me.pan_ListeMemo_Bas.SuspendLayout()
+        Me.popr_ts_ListeMemo.SuspendLayout()
+        Me.pan_ListeMemo_Haut.SuspendLayout()
+        CType(Me.gri_ListeMemo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pan_ListeMemo_Entete.SuspendLayout()
+        Me.ToolStrip1.SuspendLayout()
+        Me.ong_ListeOpportunites.SuspendLayout()
+        CType(Me.gri_ListeOpport, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.popr_ts_ListeOpport.SuspendLayout()
+        Me.ts_Opport.SuspendLayout()
+        Me.pan_ListeOpport_1.SuspendLayout()
+        Me.ong_ListeContacts.SuspendLayout()
+        CType(Me.gri_ListeContact, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.popr_ts_ListeContact.SuspendLayout()
+        Me.ts_Contacts.SuspendLayout()
+        Me.ong_ListeActions.SuspendLayout()
+        CType(Me.gri_ListeAction, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ts_Action.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        CType(Me.PictureBox10, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox9, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.mnur_Principal.SuspendLayout()
+        Me.popr_ts_ListeAction.SuspendLayout()
+        Me.ts_Outils.SuspendLayout()
+        Me.Pan_bar_Outlook.SuspendLayout()
+        Me.ts_bar_Outlook.SuspendLayout()
+        Me.ts_cat_Donnees.SuspendLayout()
+        Me.ts_Donnees.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'bar_Statut
+        '
+        resources.ApplyResources(Me.bar_Statut, "bar_Statut")
+        Me.bar_Statut.Name = "bar_Statut"
+        Me.bar_Statut.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.bar_Statut_PanelUser, Me.bar_Statut_PanelListe, Me.bar_Statut_PanelMsg})
+        Me.bar_Statut.ShowPanels = True
+        Me.bar_Statut.SizingGrip = False
+        '
+        'bar_Statut_PanelUser
+        '
+        resources.ApplyResources(Me.bar_Statut_PanelUser, "bar_Statut_PanelUser")
+        '
+        'bar_Statut_PanelListe
+        '
+        resources.ApplyResources(Me.bar_Statut_PanelListe, "bar_Statut_PanelListe")
+        '
+        'bar_Statut_PanelMsg
+        '
+        Me.bar_Statut_PanelMsg.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+        resources.ApplyResources(Me.bar_Statut_PanelMsg, "bar_Statut_PanelMsg")
+        '
+        'ima_Outlook
+        '
+        Me.ima_Outlook.ImageStream = CType(resources.GetObject("ima_Outlook.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ima_Outlook.TransparentColor = System.Drawing.Color.Transparent
+        Me.ima_Outlook.Images.SetKeyName(0, "")
+        Me.ima_Outlook.Images.SetKeyName(1, "")
+        Me.ima_Outlook.Images.SetKeyName(2, "")
+        Me.ima_Outlook.Images.SetKeyName(3, "")
+        '
+        'ongr_Etablis
+        '
+        Me.ongr_Etablis.Controls.Add(Me.ong_General)
+        Me.ongr_Etablis.Controls.Add(Me.ong_Notes)
+        Me.ongr_Etablis.Controls.Add(Me.ong_ListeOpportunites)
+        Me.ongr_Etablis.Controls.Add(Me.ong_ListeContacts)
+        Me.ongr_Etablis.Controls.Add(Me.ong_ListeActions)
+        resources.ApplyResources(Me.ongr_Etablis, "ongr_Etablis")
+        Me.ongr_Etablis.Name = "ongr_Etablis"
+        Me.ongr_Etablis.SelectedIndex = 0
+        '
+        'ong_General
+        '
+        Me.ong_General.Controls.Add(Me.pan_google_maps_recherches)
+        Me.ong_General.Controls.Add(Me.cbo_Echeance)
+        Me.ong_General.Controls.Add(Me.cbo_Mode_Reglement)
+        Me.ong_General.Controls.Add(Me.pic_google_maps_Recherches)
+        Me.ong_General.Controls.Add(Me.lnk_google_maps_entreprise)
+        Me.ong_General.Controls.Add(Me.lnk_google_maps_adresse)
+        Me.ong_General.Controls.Add(Me.lnk_carto2)
+        Me.ong_General.Controls.Add(Me.lnk_carto1)
+        Me.ong_General.Controls.Add(Me.txt_Cod_fin_siret)
+        Me.ong_General.Controls.Add(Me.txt_Cod_Etablis_ERP)
+        Me.ong_General.Controls.Add(Me.txt_Cod_siren)
+        Me.ong_General.Controls.Add(Me.txt_Cod_societe_erp)
+        Me.ong_General.Controls.Add(Me.txt_Contact_Principal_Etablis)
+        Me.ong_General.Controls.Add(Me.txt_Lib_Etablis)
+        Me.ong_General.Controls.Add(Me.txt_Effectif)
+        Me.ong_General.Controls.Add(Me.txt_Departement)
+        Me.ong_General.Controls.Add(Me.lin_General_2)
+        Me.ong_General.Controls.Add(Me.lin_General_1)
+        Me.ong_General.Controls.Add(Me.cbo_Sect_geo)
+        Me.ong_General.Controls.Add(Me.txt_Contact_Principal_Societe)
+        Me.ong_General.Controls.Add(Me.cbo_Pays)
+        Me.ong_General.Controls.Add(Me.txt_Adresse_3)
+        Me.ong_General.Controls.Add(Me.txt_Adresse_1)
+        Me.ong_General.Controls.Add(Me.txt_Adresse_2)
+        Me.ong_General.Controls.Add(Me.txt_Ville)
+        Me.ong_General.Controls.Add(Me.txt_Code_postal)
+        Me.ong_General.Controls.Add(Me.cbo_Ambiance)
+        Me.ong_General.Controls.Add(Me.txt_Teleph_princip)
+        Me.ong_General.Controls.Add(Me.txt_Teleph_second)
+        Me.ong_General.Controls.Add(Me.txt_FAx)
+        Me.ong_General.Controls.Add(Me.cbo_Type_Etablis)
+        Me.ong_General.Controls.Add(Me.txt_email)
+        Me.ong_General.Controls.Add(Me.txt_Lib_Societe)
+        Me.ong_General.Controls.Add(Me.txt_Region)
+        Me.ong_General.Controls.Add(Me.txt_Etat_Province)
+        Me.ong_General.Controls.Add(Me.lis_Commune)
+        resources.ApplyResources(Me.ong_General, "ong_General")
+        Me.ong_General.Name = "ong_General"
+        '
+        'cbo_Echeance
+        '
+        Me.cbo_Echeance.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Echeance, "cbo_Echeance")
+        Me.cbo_Echeance.ImageList = Nothing
+        Me.cbo_Echeance.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Echeance.LbtnButtonEnabled = False
+        Me.cbo_Echeance.Name = "cbo_Echeance"
+        Me.cbo_Echeance.RbtnButtonEnabled = False
+        '
+        'cbo_Mode_Reglement
+        '
+        Me.cbo_Mode_Reglement.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Mode_Reglement, "cbo_Mode_Reglement")
+        Me.cbo_Mode_Reglement.ImageList = Nothing
+        Me.cbo_Mode_Reglement.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Mode_Reglement.LbtnButtonEnabled = False
+        Me.cbo_Mode_Reglement.Name = "cbo_Mode_Reglement"
+        Me.cbo_Mode_Reglement.RbtnButtonEnabled = False
+        '
+        'pic_google_maps_Recherches
+        '
+        resources.ApplyResources(Me.pic_google_maps_Recherches, "pic_google_maps_Recherches")
+        Me.pic_google_maps_Recherches.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pic_google_maps_Recherches.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.pic_google_maps_Recherches.Image = resImages.flecheEtape
+        Me.pic_google_maps_Recherches.Name = "pic_google_maps_Recherches"
+        Me.pic_google_maps_Recherches.TabStop = False
+        '
+        'lnk_google_maps_entreprise
+        '
+        Me.lnk_google_maps_entreprise.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_entreprise, "lnk_google_maps_entreprise")
+        Me.lnk_google_maps_entreprise.Name = "lnk_google_maps_entreprise"
+        Me.lnk_google_maps_entreprise.TabStop = True
+        Me.lnk_google_maps_entreprise.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_adresse
+        '
+        Me.lnk_google_maps_adresse.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_adresse, "lnk_google_maps_adresse")
+        Me.lnk_google_maps_adresse.Name = "lnk_google_maps_adresse"
+        Me.lnk_google_maps_adresse.TabStop = True
+        Me.lnk_google_maps_adresse.UseCompatibleTextRendering = True
+        '
+        'lnk_carto2
+        '
+        Me.lnk_carto2.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_carto2, "lnk_carto2")
+        Me.lnk_carto2.Name = "lnk_carto2"
+        Me.lnk_carto2.TabStop = True
+        Me.lnk_carto2.UseCompatibleTextRendering = True
+        '
+        'lnk_carto1
+        '
+        Me.lnk_carto1.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_carto1, "lnk_carto1")
+        Me.lnk_carto1.Name = "lnk_carto1"
+        Me.lnk_carto1.TabStop = True
+        '
+        'txt_Cod_fin_siret
+        '
+        Me.txt_Cod_fin_siret.Autoscaling = True
+        Me.txt_Cod_fin_siret.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Cod_fin_siret, "txt_Cod_fin_siret")
+        Me.txt_Cod_fin_siret.MaxLength = 5
+        Me.txt_Cod_fin_siret.MinValue = -2147483648
+        Me.txt_Cod_fin_siret.Name = "txt_Cod_fin_siret"
+        '
+        'txt_Cod_Etablis_ERP
+        '
+        Me.txt_Cod_Etablis_ERP.Autoscaling = True
+        Me.txt_Cod_Etablis_ERP.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Cod_Etablis_ERP, "txt_Cod_Etablis_ERP")
+        Me.txt_Cod_Etablis_ERP.MaxLength = 3
+        Me.txt_Cod_Etablis_ERP.MinValue = -2147483648
+        Me.txt_Cod_Etablis_ERP.Name = "txt_Cod_Etablis_ERP"
+        Me.txt_Cod_Etablis_ERP.ReadOnly = True
+        '
+        'txt_Cod_siren
+        '
+        Me.txt_Cod_siren.Autoscaling = True
+        Me.txt_Cod_siren.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Cod_siren, "txt_Cod_siren")
+        Me.txt_Cod_siren.MinValue = -2147483648
+        Me.txt_Cod_siren.Name = "txt_Cod_siren"
+        Me.txt_Cod_siren.ReadOnly = True
+        '
+        'txt_Cod_societe_erp
+        '
+        Me.txt_Cod_societe_erp.Autoscaling = True
+        Me.txt_Cod_societe_erp.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Cod_societe_erp, "txt_Cod_societe_erp")
+        Me.txt_Cod_societe_erp.MinValue = -2147483648
+        Me.txt_Cod_societe_erp.Name = "txt_Cod_societe_erp"
+        Me.txt_Cod_societe_erp.ReadOnly = True
+        '
+        'txt_Contact_Principal_Etablis
+        '
+        Me.txt_Contact_Principal_Etablis.Autoscaling = True
+        Me.txt_Contact_Principal_Etablis.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Contact_Principal_Etablis, "txt_Contact_Principal_Etablis")
+        Me.txt_Contact_Principal_Etablis.CausesValidation = False
+        Me.txt_Contact_Principal_Etablis.LbtnImage = CType(resources.GetObject("txt_Contact_Principal_Etablis.LbtnImage"), System.Drawing.Image)
+        Me.txt_Contact_Principal_Etablis.LbtnVisible = True
+        Me.txt_Contact_Principal_Etablis.MinValue = -2147483648
+        Me.txt_Contact_Principal_Etablis.Name = "txt_Contact_Principal_Etablis"
+        Me.txt_Contact_Principal_Etablis.ReadOnly = True
+        '
+        'txt_Lib_Etablis
+        '
+        Me.txt_Lib_Etablis.Autoscaling = True
+        Me.txt_Lib_Etablis.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Lib_Etablis, "txt_Lib_Etablis")
+        Me.txt_Lib_Etablis.MinValue = -2147483648
+        Me.txt_Lib_Etablis.Name = "txt_Lib_Etablis"
+        '
+        'txt_Effectif
+        '
+        Me.txt_Effectif.Autoscaling = True
+        Me.txt_Effectif.BackColor = System.Drawing.Color.Transparent
+        Me.txt_Effectif.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNombreEntier
+        resources.ApplyResources(Me.txt_Effectif, "txt_Effectif")
+        Me.txt_Effectif.MaxLength = 6
+        Me.txt_Effectif.MaxValue = 100000
+        Me.txt_Effectif.Name = "txt_Effectif"
+        Me.txt_Effectif.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txt_Effectif.ThousandsVisible = True
+        '
+        'txt_Departement
+        '
+        Me.txt_Departement.Autoscaling = True
+        Me.txt_Departement.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Departement, "txt_Departement")
+        Me.txt_Departement.LbtnImage = CType(resources.GetObject("txt_Departement.LbtnImage"), System.Drawing.Image)
+        Me.txt_Departement.LbtnVisible = True
+        Me.txt_Departement.MinValue = -2147483648
+        Me.txt_Departement.Name = "txt_Departement"
+        Me.txt_Departement.ReadOnly = True
+        '
+        'lin_General_2
+        '
+        Me.lin_General_2.BackColor = System.Drawing.Color.Transparent
+        Me.lin_General_2.Epaisseur = 3
+        Me.lin_General_2.ForeColor = System.Drawing.SystemColors.Window
+        resources.ApplyResources(Me.lin_General_2, "lin_General_2")
+        Me.lin_General_2.Name = "lin_General_2"
+        Me.lin_General_2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.NORMAL
+        Me.lin_General_2.TabStop = False
+        '
+        'lin_General_1
+        '
+        Me.lin_General_1.BackColor = System.Drawing.Color.Transparent
+        Me.lin_General_1.Epaisseur = 3
+        Me.lin_General_1.ForeColor = System.Drawing.SystemColors.Window
+        resources.ApplyResources(Me.lin_General_1, "lin_General_1")
+        Me.lin_General_1.Name = "lin_General_1"
+        Me.lin_General_1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.NORMAL
+        Me.lin_General_1.TabStop = False
+        '
+        'cbo_Sect_geo
+        '
+        Me.cbo_Sect_geo.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Sect_geo, "cbo_Sect_geo")
+        Me.cbo_Sect_geo.ImageList = Nothing
+        Me.cbo_Sect_geo.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Sect_geo.LbtnButtonVisible = True
+        Me.cbo_Sect_geo.LbtnImage = CType(resources.GetObject("cbo_Sect_geo.LbtnImage"), System.Drawing.Image)
+        Me.cbo_Sect_geo.Name = "cbo_Sect_geo"
+        Me.cbo_Sect_geo.RbtnButtonEnabled = False
+        '
+        'txt_Contact_Principal_Societe
+        '
+        Me.txt_Contact_Principal_Societe.Autoscaling = True
+        Me.txt_Contact_Principal_Societe.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Contact_Principal_Societe, "txt_Contact_Principal_Societe")
+        Me.txt_Contact_Principal_Societe.CausesValidation = False
+        Me.txt_Contact_Principal_Societe.LbtnImage = CType(resources.GetObject("txt_Contact_Principal_Societe.LbtnImage"), System.Drawing.Image)
+        Me.txt_Contact_Principal_Societe.LbtnVisible = True
+        Me.txt_Contact_Principal_Societe.MinValue = -2147483648
+        Me.txt_Contact_Principal_Societe.Name = "txt_Contact_Principal_Societe"
+        Me.txt_Contact_Principal_Societe.ReadOnly = True
+        '
+        'cbo_Pays
+        '
+        Me.cbo_Pays.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Pays, "cbo_Pays")
+        Me.cbo_Pays.ImageList = Nothing
+        Me.cbo_Pays.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Pays.LbtnButtonEnabled = False
+        Me.cbo_Pays.Name = "cbo_Pays"
+        Me.cbo_Pays.RbtnButtonEnabled = False
+        '
+        'txt_Adresse_3
+        '
+        Me.txt_Adresse_3.Autoscaling = True
+        Me.txt_Adresse_3.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Adresse_3, "txt_Adresse_3")
+        Me.txt_Adresse_3.MinValue = -2147483648
+        Me.txt_Adresse_3.Name = "txt_Adresse_3"
+        '
+        'txt_Adresse_1
+        '
+        Me.txt_Adresse_1.Autoscaling = True
+        Me.txt_Adresse_1.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Adresse_1, "txt_Adresse_1")
+        Me.txt_Adresse_1.LabelUnderLine = False
+        Me.txt_Adresse_1.MinValue = -2147483648
+        Me.txt_Adresse_1.Name = "txt_Adresse_1"
+        '
+        'txt_Adresse_2
+        '
+        Me.txt_Adresse_2.Autoscaling = True
+        Me.txt_Adresse_2.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Adresse_2, "txt_Adresse_2")
+        Me.txt_Adresse_2.LabelUnderLine = False
+        Me.txt_Adresse_2.MinValue = -2147483648
+        Me.txt_Adresse_2.Name = "txt_Adresse_2"
+        '
+        'txt_Ville
+        '
+        Me.txt_Ville.Autoscaling = True
+        Me.txt_Ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Ville, "txt_Ville")
+        Me.txt_Ville.LabelUnderLine = False
+        Me.txt_Ville.MinValue = -2147483648
+        Me.txt_Ville.Name = "txt_Ville"
+        '
+        'txt_Code_postal
+        '
+        Me.txt_Code_postal.Autoscaling = True
+        Me.txt_Code_postal.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Code_postal, "txt_Code_postal")
+        Me.txt_Code_postal.MinValue = -2147483648
+        Me.txt_Code_postal.Name = "txt_Code_postal"
+        '
+        'cbo_Ambiance
+        '
+        Me.cbo_Ambiance.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Ambiance, "cbo_Ambiance")
+        Me.cbo_Ambiance.ImageList = Nothing
+        Me.cbo_Ambiance.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Ambiance.LbtnButtonEnabled = False
+        Me.cbo_Ambiance.Name = "cbo_Ambiance"
+        Me.cbo_Ambiance.RbtnButtonEnabled = False
+        '
+        'txt_Teleph_princip
+        '
+        Me.txt_Teleph_princip.Autoscaling = True
+        Me.txt_Teleph_princip.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Teleph_princip, "txt_Teleph_princip")
+        Me.txt_Teleph_princip.MaxLength = 25
+        Me.txt_Teleph_princip.MinValue = -2147483648
+        Me.txt_Teleph_princip.Name = "txt_Teleph_princip"
+        Me.txt_Teleph_princip.RbtnEnabled = False
+        Me.txt_Teleph_princip.RbtnImage = CType(resources.GetObject("txt_Teleph_princip.RbtnImage"), System.Drawing.Image)
+        Me.txt_Teleph_princip.RbtnVisible = True
+        '
+        'txt_Teleph_second
+        '
+        Me.txt_Teleph_second.Autoscaling = True
+        Me.txt_Teleph_second.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Teleph_second, "txt_Teleph_second")
+        Me.txt_Teleph_second.MaxLength = 25
+        Me.txt_Teleph_second.MinValue = -2147483648
+        Me.txt_Teleph_second.Name = "txt_Teleph_second"
+        Me.txt_Teleph_second.RbtnEnabled = False
+        Me.txt_Teleph_second.RbtnImage = CType(resources.GetObject("txt_Teleph_second.RbtnImage"), System.Drawing.Image)
+        Me.txt_Teleph_second.RbtnVisible = True
+        '
+        'txt_FAx
+        '
+        Me.txt_FAx.Autoscaling = True
+        Me.txt_FAx.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_FAx, "txt_FAx")
+        Me.txt_FAx.MaxLength = 25
+        Me.txt_FAx.MinValue = -2147483648
+        Me.txt_FAx.Name = "txt_FAx"
+        Me.txt_FAx.RbtnEnabled = False
+        Me.txt_FAx.RbtnImage = CType(resources.GetObject("txt_FAx.RbtnImage"), System.Drawing.Image)
+        Me.txt_FAx.RbtnVisible = True
+        '
+        'cbo_Type_Etablis
+        '
+        Me.cbo_Type_Etablis.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.cbo_Type_Etablis, "cbo_Type_Etablis")
+        Me.cbo_Type_Etablis.ImageList = Nothing
+        Me.cbo_Type_Etablis.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_Type_Etablis.LbtnButtonEnabled = False
+        Me.cbo_Type_Etablis.Name = "cbo_Type_Etablis"
+        Me.cbo_Type_Etablis.RbtnButtonEnabled = False
+        '
+        'txt_email
+        '
+        Me.txt_email.Autoscaling = True
+        Me.txt_email.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_email, "txt_email")
+        Me.txt_email.LbtnImage = CType(resources.GetObject("txt_email.LbtnImage"), System.Drawing.Image)
+        Me.txt_email.LbtnVisible = True
+        Me.txt_email.MinValue = -2147483648
+        Me.txt_email.Name = "txt_email"
+        '
+        'txt_Lib_Societe
+        '
+        Me.txt_Lib_Societe.Autoscaling = True
+        Me.txt_Lib_Societe.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Lib_Societe, "txt_Lib_Societe")
+        Me.txt_Lib_Societe.MinValue = -2147483648
+        Me.txt_Lib_Societe.Name = "txt_Lib_Societe"
+        Me.txt_Lib_Societe.ReadOnly = True
+        '
+        'txt_Region
+        '
+        Me.txt_Region.Autoscaling = True
+        Me.txt_Region.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Region, "txt_Region")
+        Me.txt_Region.LbtnImage = CType(resources.GetObject("txt_Region.LbtnImage"), System.Drawing.Image)
+        Me.txt_Region.LbtnVisible = True
+        Me.txt_Region.MinValue = -2147483648
+        Me.txt_Region.Name = "txt_Region"
+        Me.txt_Region.ReadOnly = True
+        '
+        'txt_Etat_Province
+        '
+        Me.txt_Etat_Province.Autoscaling = True
+        Me.txt_Etat_Province.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.txt_Etat_Province, "txt_Etat_Province")
+        Me.txt_Etat_Province.CausesValidation = False
+        Me.txt_Etat_Province.MinValue = -2147483648
+        Me.txt_Etat_Province.Name = "txt_Etat_Province"
+        '
+        'lis_Commune
+        '
+        Me.lis_Commune.BackColor = System.Drawing.Color.Cyan
+        Me.lis_Commune.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        resources.ApplyResources(Me.lis_Commune, "lis_Commune")
+        Me.lis_Commune.Name = "lis_Commune"
+        '
+        'pan_google_maps_recherches
+        '
+        Me.pan_google_maps_recherches.BackgroundImage = resImages.fond_jaune
+        resources.ApplyResources(Me.pan_google_maps_recherches, "pan_google_maps_recherches")
+        Me.pan_google_maps_recherches.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_satellite_ville)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_satellite)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_location_voitures_ville)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_restaurants_ville)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_hotels_ville)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_location_voitures)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_restaurants)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lbl_google_maps)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_hotels)
+        Me.pan_google_maps_recherches.Controls.Add(Me.lnk_google_maps_ville)
+        Me.pan_google_maps_recherches.Name = "pan_google_maps_recherches"
+        '
+        'lnk_google_maps_satellite_ville
+        '
+        Me.lnk_google_maps_satellite_ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_satellite_ville, "lnk_google_maps_satellite_ville")
+        Me.lnk_google_maps_satellite_ville.Name = "lnk_google_maps_satellite_ville"
+        Me.lnk_google_maps_satellite_ville.TabStop = True
+        Me.lnk_google_maps_satellite_ville.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_satellite
+        '
+        Me.lnk_google_maps_satellite.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_satellite, "lnk_google_maps_satellite")
+        Me.lnk_google_maps_satellite.Name = "lnk_google_maps_satellite"
+        Me.lnk_google_maps_satellite.TabStop = True
+        Me.lnk_google_maps_satellite.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_location_voitures_ville
+        '
+        Me.lnk_google_maps_location_voitures_ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_location_voitures_ville, "lnk_google_maps_location_voitures_ville")
+        Me.lnk_google_maps_location_voitures_ville.Name = "lnk_google_maps_location_voitures_ville"
+        Me.lnk_google_maps_location_voitures_ville.TabStop = True
+        Me.lnk_google_maps_location_voitures_ville.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_restaurants_ville
+        '
+        Me.lnk_google_maps_restaurants_ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_restaurants_ville, "lnk_google_maps_restaurants_ville")
+        Me.lnk_google_maps_restaurants_ville.Name = "lnk_google_maps_restaurants_ville"
+        Me.lnk_google_maps_restaurants_ville.TabStop = True
+        Me.lnk_google_maps_restaurants_ville.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_hotels_ville
+        '
+        Me.lnk_google_maps_hotels_ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_hotels_ville, "lnk_google_maps_hotels_ville")
+        Me.lnk_google_maps_hotels_ville.Name = "lnk_google_maps_hotels_ville"
+        Me.lnk_google_maps_hotels_ville.TabStop = True
+        Me.lnk_google_maps_hotels_ville.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_location_voitures
+        '
+        Me.lnk_google_maps_location_voitures.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_location_voitures, "lnk_google_maps_location_voitures")
+        Me.lnk_google_maps_location_voitures.Name = "lnk_google_maps_location_voitures"
+        Me.lnk_google_maps_location_voitures.TabStop = True
+        Me.lnk_google_maps_location_voitures.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_restaurants
+        '
+        Me.lnk_google_maps_restaurants.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_restaurants, "lnk_google_maps_restaurants")
+        Me.lnk_google_maps_restaurants.Name = "lnk_google_maps_restaurants"
+        Me.lnk_google_maps_restaurants.TabStop = True
+        Me.lnk_google_maps_restaurants.UseCompatibleTextRendering = True
+        '
+        'lbl_google_maps
+        '
+        resources.ApplyResources(Me.lbl_google_maps, "lbl_google_maps")
+        Me.lbl_google_maps.BackColor = System.Drawing.Color.Transparent
+        Me.lbl_google_maps.Name = "lbl_google_maps"
+        '
+        'lnk_google_maps_hotels
+        '
+        Me.lnk_google_maps_hotels.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_hotels, "lnk_google_maps_hotels")
+        Me.lnk_google_maps_hotels.Name = "lnk_google_maps_hotels"
+        Me.lnk_google_maps_hotels.TabStop = True
+        Me.lnk_google_maps_hotels.UseCompatibleTextRendering = True
+        '
+        'lnk_google_maps_ville
+        '
+        Me.lnk_google_maps_ville.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.lnk_google_maps_ville, "lnk_google_maps_ville")
+        Me.lnk_google_maps_ville.Name = "lnk_google_maps_ville"
+        Me.lnk_google_maps_ville.TabStop = True
+        Me.lnk_google_maps_ville.UseCompatibleTextRendering = True
+        '
+        'ong_Notes
+        '
+        Me.ong_Notes.Controls.Add(Me.pan_ListeMemo_Bas)
+        Me.ong_Notes.Controls.Add(Me.Split_Memo)
+        Me.ong_Notes.Controls.Add(Me.pan_ListeMemo_Haut)
+        resources.ApplyResources(Me.ong_Notes, "ong_Notes")
+        Me.ong_Notes.Name = "ong_Notes"
+        '
+        'pan_ListeMemo_Bas
+        '
+        Me.pan_ListeMemo_Bas.BackColor = System.Drawing.Color.Transparent
+        Me.pan_ListeMemo_Bas.Controls.Add(Me.txt_VisuMemo)
+        Me.pan_ListeMemo_Bas.Controls.Add(Me.lvw_PJ)
+        resources.ApplyResources(Me.pan_ListeMemo_Bas, "pan_ListeMemo_Bas")
+        Me.pan_ListeMemo_Bas.Name = "pan_ListeMemo_Bas"
+        '
+        'txt_VisuMemo
+        '
+        Me.txt_VisuMemo.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txt_VisuMemo.ContextMenuStrip = Me.popr_ts_ListeMemo
+        resources.ApplyResources(Me.txt_VisuMemo, "txt_VisuMemo")
+        Me.txt_VisuMemo.Name = "txt_VisuMemo"
+        Me.txt_VisuMemo.ReadOnly = True
+        '
+        'popr_ts_ListeMemo
+        '
+        Me.popr_ts_ListeMemo.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_nouveauMemo, Me.pop_ts_ModifierMemo, Me.pop_ts_SupprimerMemo})
+        Me.popr_ts_ListeMemo.Name = "popr_ts_ListeMemo"
+        resources.ApplyResources(Me.popr_ts_ListeMemo, "popr_ts_ListeMemo")
+        '
+        'pop_ts_nouveauMemo
+        '
+        Me.pop_ts_nouveauMemo.MergeIndex = 0
+        Me.pop_ts_nouveauMemo.Name = "pop_ts_nouveauMemo"
+        resources.ApplyResources(Me.pop_ts_nouveauMemo, "pop_ts_nouveauMemo")
+        '
+        'pop_ts_ModifierMemo
+        '
+        Me.pop_ts_ModifierMemo.MergeIndex = 1
+        Me.pop_ts_ModifierMemo.Name = "pop_ts_ModifierMemo"
+        resources.ApplyResources(Me.pop_ts_ModifierMemo, "pop_ts_ModifierMemo")
+        '
+        'pop_ts_SupprimerMemo
+        '
+        Me.pop_ts_SupprimerMemo.MergeIndex = 2
+        Me.pop_ts_SupprimerMemo.Name = "pop_ts_SupprimerMemo"
+        resources.ApplyResources(Me.pop_ts_SupprimerMemo, "pop_ts_SupprimerMemo")
+        '
+        'lvw_PJ
+        '
+        resources.ApplyResources(Me.lvw_PJ, "lvw_PJ")
+        Me.lvw_PJ.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.lvw_PJ.MultiSelect = False
+        Me.lvw_PJ.Name = "lvw_PJ"
+        Me.lvw_PJ.ShowGroups = False
+        Me.lvw_PJ.UseCompatibleStateImageBehavior = False
+        '
+        'Split_Memo
+        '
+        resources.ApplyResources(Me.Split_Memo, "Split_Memo")
+        Me.Split_Memo.Name = "Split_Memo"
+        Me.Split_Memo.TabStop = False
+        '
+        'pan_ListeMemo_Haut
+        '
+        Me.pan_ListeMemo_Haut.BackColor = System.Drawing.Color.Transparent
+        Me.pan_ListeMemo_Haut.Controls.Add(Me.gri_ListeMemo)
+        Me.pan_ListeMemo_Haut.Controls.Add(Me.pan_ListeMemo_Entete)
+        Me.pan_ListeMemo_Haut.Controls.Add(Me.ToolStrip1)
+        resources.ApplyResources(Me.pan_ListeMemo_Haut, "pan_ListeMemo_Haut")
+        Me.pan_ListeMemo_Haut.Name = "pan_ListeMemo_Haut"
+        '
+        'gri_ListeMemo
+        '
+        Me.gri_ListeMemo.AlternatingBackColor = System.Drawing.Color.Lavender
+        Me.gri_ListeMemo.BackColor = System.Drawing.Color.White
+        Me.gri_ListeMemo.BackgroundColor = System.Drawing.Color.White
+        Me.gri_ListeMemo.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.gri_ListeMemo.CaptionBackColor = System.Drawing.Color.Gold
+        resources.ApplyResources(Me.gri_ListeMemo, "gri_ListeMemo")
+        Me.gri_ListeMemo.CaptionForeColor = System.Drawing.SystemColors.WindowText
+        Me.gri_ListeMemo.CaptionVisible = False
+        Me.gri_ListeMemo.ContextMenuStrip = Me.popr_ts_ListeMemo
+        Me.gri_ListeMemo.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeMemo.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
+        Me.gri_ListeMemo.ExportStartStepMessage = "Ouverture du tableur"
+        Me.gri_ListeMemo.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
+        Me.gri_ListeMemo.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.gri_ListeMemo.Name = "gri_ListeMemo"
+        Me.gri_ListeMemo.PreferredColumnWidth = 50
+        Me.gri_ListeMemo.PreferredRowHeight = 15
+        Me.gri_ListeMemo.ReadOnly = True
+        Me.gri_ListeMemo.RowHeaderWidth = 30
+        Me.gri_ListeMemo.RowSelectionBackColor = System.Drawing.Color.LightBlue
+        Me.gri_ListeMemo.RowSelectionEnabled = False
+        Me.gri_ListeMemo.RowSelectionForeColor = System.Drawing.Color.Black
+        Me.gri_ListeMemo.SelectionBackColor = System.Drawing.Color.SteelBlue
+        Me.gri_ListeMemo.SelectionForeColor = System.Drawing.Color.White
+        '
+        'pan_ListeMemo_Entete
+        '
+        Me.pan_ListeMemo_Entete.Controls.Add(Me.cbo_UserCreationMemo)
+        Me.pan_ListeMemo_Entete.Controls.Add(Me.cbo_CategorieMemo)
+        resources.ApplyResources(Me.pan_ListeMemo_Entete, "pan_ListeMemo_Entete")
+        Me.pan_ListeMemo_Entete.Name = "pan_ListeMemo_Entete"
+        '
+        'cbo_UserCreationMemo
+        '
+        resources.ApplyResources(Me.cbo_UserCreationMemo, "cbo_UserCreationMemo")
+        Me.cbo_UserCreationMemo.ImageList = Nothing
+        Me.cbo_UserCreationMemo.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_UserCreationMemo.LabelUnderLine = False
+        Me.cbo_UserCreationMemo.LbtnButtonEnabled = False
+        Me.cbo_UserCreationMemo.Name = "cbo_UserCreationMemo"
+        Me.cbo_UserCreationMemo.RbtnButtonEnabled = False
+        '
+        'cbo_CategorieMemo
+        '
+        resources.ApplyResources(Me.cbo_CategorieMemo, "cbo_CategorieMemo")
+        Me.cbo_CategorieMemo.ImageList = Nothing
+        Me.cbo_CategorieMemo.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_CategorieMemo.LabelUnderLine = False
+        Me.cbo_CategorieMemo.LbtnButtonEnabled = False
+        Me.cbo_CategorieMemo.Name = "cbo_CategorieMemo"
+        Me.cbo_CategorieMemo.RbtnButtonEnabled = False
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_ts_Memo_Supprimer, Me.btn_ts_Memo_Modifier, Me.btn_ts_Memo_Nouveau})
+        resources.ApplyResources(Me.ToolStrip1, "ToolStrip1")
+        Me.ToolStrip1.Name = "ToolStrip1"
+        '
+        'btn_ts_Memo_Supprimer
+        '
+        Me.btn_ts_Memo_Supprimer.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Memo_Supprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Memo_Supprimer.Image = resImages.supprimer
+        resources.ApplyResources(Me.btn_ts_Memo_Supprimer, "btn_ts_Memo_Supprimer")
+        Me.btn_ts_Memo_Supprimer.Margin = New System.Windows.Forms.Padding(0, 1, 12, 2)
+        Me.btn_ts_Memo_Supprimer.Name = "btn_ts_Memo_Supprimer"
+        '
+        'btn_ts_Memo_Modifier
+        '
+        Me.btn_ts_Memo_Modifier.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Memo_Modifier.Image = resImages.modifier
+        resources.ApplyResources(Me.btn_ts_Memo_Modifier, "btn_ts_Memo_Modifier")
+        Me.btn_ts_Memo_Modifier.Name = "btn_ts_Memo_Modifier"
+        '
+        'btn_ts_Memo_Nouveau
+        '
+        Me.btn_ts_Memo_Nouveau.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Memo_Nouveau.Image = resImages.creer
+        resources.ApplyResources(Me.btn_ts_Memo_Nouveau, "btn_ts_Memo_Nouveau")
+        Me.btn_ts_Memo_Nouveau.Name = "btn_ts_Memo_Nouveau"
+        '
+        'ong_ListeOpportunites
+        '
+        Me.ong_ListeOpportunites.BackColor = System.Drawing.Color.Transparent
+        Me.ong_ListeOpportunites.Controls.Add(Me.gri_ListeOpport)
+        Me.ong_ListeOpportunites.Controls.Add(Me.ts_Opport)
+        Me.ong_ListeOpportunites.Controls.Add(Me.pan_ListeOpport_1)
+        resources.ApplyResources(Me.ong_ListeOpportunites, "ong_ListeOpportunites")
+        Me.ong_ListeOpportunites.Name = "ong_ListeOpportunites"
+        '
+        'gri_ListeOpport
+        '
+        Me.gri_ListeOpport.AlternatingBackColor = System.Drawing.Color.Lavender
+        Me.gri_ListeOpport.BackColor = System.Drawing.Color.White
+        Me.gri_ListeOpport.BackgroundColor = System.Drawing.Color.White
+        Me.gri_ListeOpport.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.gri_ListeOpport.CaptionBackColor = System.Drawing.Color.LemonChiffon
+        resources.ApplyResources(Me.gri_ListeOpport, "gri_ListeOpport")
+        Me.gri_ListeOpport.CaptionForeColor = System.Drawing.SystemColors.WindowText
+        Me.gri_ListeOpport.CaptionVisible = False
+        Me.gri_ListeOpport.ContextMenuStrip = Me.popr_ts_ListeOpport
+        Me.gri_ListeOpport.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeOpport.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
+        Me.gri_ListeOpport.ExportStartStepMessage = "Ouverture du tableur"
+        Me.gri_ListeOpport.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
+        Me.gri_ListeOpport.GridLineStyle = System.Windows.Forms.DataGridLineStyle.None
+        Me.gri_ListeOpport.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.gri_ListeOpport.Name = "gri_ListeOpport"
+        Me.gri_ListeOpport.PreferredColumnWidth = 50
+        Me.gri_ListeOpport.PreferredRowHeight = 15
+        Me.gri_ListeOpport.ReadOnly = True
+        Me.gri_ListeOpport.RowHeaderWidth = 30
+        Me.gri_ListeOpport.RowSelectionBackColor = System.Drawing.Color.LightBlue
+        Me.gri_ListeOpport.RowSelectionForeColor = System.Drawing.Color.Black
+        Me.gri_ListeOpport.SelectionBackColor = System.Drawing.Color.SteelBlue
+        Me.gri_ListeOpport.SelectionForeColor = System.Drawing.Color.White
+        '
+        'popr_ts_ListeOpport
+        '
+        Me.popr_ts_ListeOpport.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_NouveauOpport, Me.pop_ts_ModifierOpport, Me.pop_ts_SupprimerOpport})
+        Me.popr_ts_ListeOpport.Name = "popr_ts_ListeOpport"
+        resources.ApplyResources(Me.popr_ts_ListeOpport, "popr_ts_ListeOpport")
+        '
+        'pop_ts_NouveauOpport
+        '
+        Me.pop_ts_NouveauOpport.MergeIndex = 0
+        Me.pop_ts_NouveauOpport.Name = "pop_ts_NouveauOpport"
+        resources.ApplyResources(Me.pop_ts_NouveauOpport, "pop_ts_NouveauOpport")
+        '
+        'pop_ts_ModifierOpport
+        '
+        Me.pop_ts_ModifierOpport.MergeIndex = 1
+        Me.pop_ts_ModifierOpport.Name = "pop_ts_ModifierOpport"
+        resources.ApplyResources(Me.pop_ts_ModifierOpport, "pop_ts_ModifierOpport")
+        '
+        'pop_ts_SupprimerOpport
+        '
+        Me.pop_ts_SupprimerOpport.MergeIndex = 2
+        Me.pop_ts_SupprimerOpport.Name = "pop_ts_SupprimerOpport"
+        resources.ApplyResources(Me.pop_ts_SupprimerOpport, "pop_ts_SupprimerOpport")
+        '
+        'ts_Opport
+        '
+        Me.ts_Opport.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ts_Opport.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_ts_Opport_Supprimer, Me.btn_ts_Opport_Modifier, Me.btn_ts_Opport_Nouveau, Me.lbl_ts_Opport_Titre})
+        resources.ApplyResources(Me.ts_Opport, "ts_Opport")
+        Me.ts_Opport.Name = "ts_Opport"
+        '
+        'btn_ts_Opport_Supprimer
+        '
+        Me.btn_ts_Opport_Supprimer.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Opport_Supprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Opport_Supprimer.Image = resImages.supprimer
+        resources.ApplyResources(Me.btn_ts_Opport_Supprimer, "btn_ts_Opport_Supprimer")
+        Me.btn_ts_Opport_Supprimer.Margin = New System.Windows.Forms.Padding(0, 1, 12, 2)
+        Me.btn_ts_Opport_Supprimer.Name = "btn_ts_Opport_Supprimer"
+        '
+        'btn_ts_Opport_Modifier
+        '
+        Me.btn_ts_Opport_Modifier.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Opport_Modifier.Image = resImages.modifier
+        resources.ApplyResources(Me.btn_ts_Opport_Modifier, "btn_ts_Opport_Modifier")
+        Me.btn_ts_Opport_Modifier.Name = "btn_ts_Opport_Modifier"
+        '
+        'btn_ts_Opport_Nouveau
+        '
+        Me.btn_ts_Opport_Nouveau.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Opport_Nouveau.Image = resImages.creer
+        resources.ApplyResources(Me.btn_ts_Opport_Nouveau, "btn_ts_Opport_Nouveau")
+        Me.btn_ts_Opport_Nouveau.Name = "btn_ts_Opport_Nouveau"
+        '
+        'lbl_ts_Opport_Titre
+        '
+        Me.lbl_ts_Opport_Titre.Name = "lbl_ts_Opport_Titre"
+        resources.ApplyResources(Me.lbl_ts_Opport_Titre, "lbl_ts_Opport_Titre")
+        '
+        'pan_ListeOpport_1
+        '
+        Me.pan_ListeOpport_1.BackColor = System.Drawing.Color.Transparent
+        Me.pan_ListeOpport_1.Controls.Add(Me.cbo_VoirOpport)
+        Me.pan_ListeOpport_1.Controls.Add(Me.chk_FiltreOpport_Cloture)
+        resources.ApplyResources(Me.pan_ListeOpport_1, "pan_ListeOpport_1")
+        Me.pan_ListeOpport_1.Name = "pan_ListeOpport_1"
+        '
+        'cbo_VoirOpport
+        '
+        resources.ApplyResources(Me.cbo_VoirOpport, "cbo_VoirOpport")
+        Me.cbo_VoirOpport.ImageList = Nothing
+        Me.cbo_VoirOpport.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_VoirOpport.LbtnButtonEnabled = False
+        Me.cbo_VoirOpport.Name = "cbo_VoirOpport"
+        Me.cbo_VoirOpport.RbtnButtonEnabled = False
+        '
+        'chk_FiltreOpport_Cloture
+        '
+        resources.ApplyResources(Me.chk_FiltreOpport_Cloture, "chk_FiltreOpport_Cloture")
+        Me.chk_FiltreOpport_Cloture.Name = "chk_FiltreOpport_Cloture"
+        '
+        'ong_ListeContacts
+        '
+        Me.ong_ListeContacts.Controls.Add(Me.gri_ListeContact)
+        Me.ong_ListeContacts.Controls.Add(Me.ts_Contacts)
+        resources.ApplyResources(Me.ong_ListeContacts, "ong_ListeContacts")
+        Me.ong_ListeContacts.Name = "ong_ListeContacts"
+        '
+        'gri_ListeContact
+        '
+        Me.gri_ListeContact.AllowDrop = True
+        Me.gri_ListeContact.AlternatingBackColor = System.Drawing.Color.Lavender
+        Me.gri_ListeContact.BackColor = System.Drawing.Color.White
+        Me.gri_ListeContact.BackgroundColor = System.Drawing.Color.White
+        Me.gri_ListeContact.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.gri_ListeContact.CaptionBackColor = System.Drawing.Color.LemonChiffon
+        resources.ApplyResources(Me.gri_ListeContact, "gri_ListeContact")
+        Me.gri_ListeContact.CaptionForeColor = System.Drawing.SystemColors.WindowText
+        Me.gri_ListeContact.CaptionVisible = False
+        Me.gri_ListeContact.ContextMenuStrip = Me.popr_ts_ListeContact
+        Me.gri_ListeContact.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeContact.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
+        Me.gri_ListeContact.ExportStartStepMessage = "Ouverture du tableur"
+        Me.gri_ListeContact.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
+        Me.gri_ListeContact.GridLineStyle = System.Windows.Forms.DataGridLineStyle.None
+        Me.gri_ListeContact.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.gri_ListeContact.Name = "gri_ListeContact"
+        Me.gri_ListeContact.PreferredColumnWidth = 50
+        Me.gri_ListeContact.PreferredRowHeight = 15
+        Me.gri_ListeContact.ReadOnly = True
+        Me.gri_ListeContact.RowHeadersVisible = False
+        Me.gri_ListeContact.RowHeaderWidth = 30
+        Me.gri_ListeContact.RowSelectionBackColor = System.Drawing.Color.LightBlue
+        Me.gri_ListeContact.RowSelectionForeColor = System.Drawing.Color.Black
+        Me.gri_ListeContact.SelectionBackColor = System.Drawing.Color.SteelBlue
+        Me.gri_ListeContact.SelectionForeColor = System.Drawing.Color.White
+        '
+        'popr_ts_ListeContact
+        '
+        Me.popr_ts_ListeContact.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_NouveauContact, Me.pop_ts_ModifierContact, Me.pop_ts_SupprimerContact, Me.pop_ts_sep_ListeContact_1, Me.pop_ts_AjouterFavorisContact, Me.pop_ts_RetirerFavorisContact})
+        Me.popr_ts_ListeContact.Name = "popr_ts_ListeContact"
+        resources.ApplyResources(Me.popr_ts_ListeContact, "popr_ts_ListeContact")
+        '
+        'pop_ts_NouveauContact
+        '
+        Me.pop_ts_NouveauContact.MergeIndex = 0
+        Me.pop_ts_NouveauContact.Name = "pop_ts_NouveauContact"
+        resources.ApplyResources(Me.pop_ts_NouveauContact, "pop_ts_NouveauContact")
+        '
+        'pop_ts_ModifierContact
+        '
+        Me.pop_ts_ModifierContact.MergeIndex = 1
+        Me.pop_ts_ModifierContact.Name = "pop_ts_ModifierContact"
+        resources.ApplyResources(Me.pop_ts_ModifierContact, "pop_ts_ModifierContact")
+        '
+        'pop_ts_SupprimerContact
+        '
+        Me.pop_ts_SupprimerContact.MergeIndex = 2
+        Me.pop_ts_SupprimerContact.Name = "pop_ts_SupprimerContact"
+        resources.ApplyResources(Me.pop_ts_SupprimerContact, "pop_ts_SupprimerContact")
+        '
+        'pop_ts_sep_ListeContact_1
+        '
+        Me.pop_ts_sep_ListeContact_1.MergeIndex = 3
+        Me.pop_ts_sep_ListeContact_1.Name = "pop_ts_sep_ListeContact_1"
+        resources.ApplyResources(Me.pop_ts_sep_ListeContact_1, "pop_ts_sep_ListeContact_1")
+        '
+        'pop_ts_AjouterFavorisContact
+        '
+        Me.pop_ts_AjouterFavorisContact.MergeIndex = 4
+        Me.pop_ts_AjouterFavorisContact.Name = "pop_ts_AjouterFavorisContact"
+        resources.ApplyResources(Me.pop_ts_AjouterFavorisContact, "pop_ts_AjouterFavorisContact")
+        '
+        'pop_ts_RetirerFavorisContact
+        '
+        Me.pop_ts_RetirerFavorisContact.MergeIndex = 5
+        Me.pop_ts_RetirerFavorisContact.Name = "pop_ts_RetirerFavorisContact"
+        resources.ApplyResources(Me.pop_ts_RetirerFavorisContact, "pop_ts_RetirerFavorisContact")
+        '
+        'ts_Contacts
+        '
+        Me.ts_Contacts.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ts_Contacts.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_ts_Contact_Favoris_Retirer, Me.btn_ts_Contact_Favoris_Ajouter, Me.sep_ts_Contact_1, Me.btn_ts_Contact_Supprimer, Me.btn_ts_Contact_Modifier, Me.btn_ts_Contact_Nouveau, Me.lbl_ts_Contact_Titre})
+        resources.ApplyResources(Me.ts_Contacts, "ts_Contacts")
+        Me.ts_Contacts.Name = "ts_Contacts"
+        '
+        'btn_ts_Contact_Favoris_Retirer
+        '
+        Me.btn_ts_Contact_Favoris_Retirer.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Contact_Favoris_Retirer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Contact_Favoris_Retirer.Image = resImages.supprimerFavori
+        resources.ApplyResources(Me.btn_ts_Contact_Favoris_Retirer, "btn_ts_Contact_Favoris_Retirer")
+        Me.btn_ts_Contact_Favoris_Retirer.Margin = New System.Windows.Forms.Padding(0, 1, 12, 2)
+        Me.btn_ts_Contact_Favoris_Retirer.Name = "btn_ts_Contact_Favoris_Retirer"
+        '
+        'btn_ts_Contact_Favoris_Ajouter
+        '
+        Me.btn_ts_Contact_Favoris_Ajouter.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Contact_Favoris_Ajouter.Image = resImages.ajouterFavori
+        resources.ApplyResources(Me.btn_ts_Contact_Favoris_Ajouter, "btn_ts_Contact_Favoris_Ajouter")
+        Me.btn_ts_Contact_Favoris_Ajouter.Name = "btn_ts_Contact_Favoris_Ajouter"
+        '
+        'sep_ts_Contact_1
+        '
+        Me.sep_ts_Contact_1.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.sep_ts_Contact_1.Name = "sep_ts_Contact_1"
+        resources.ApplyResources(Me.sep_ts_Contact_1, "sep_ts_Contact_1")
+        '
+        'btn_ts_Contact_Supprimer
+        '
+        Me.btn_ts_Contact_Supprimer.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Contact_Supprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Contact_Supprimer.Image = resImages.supprimer
+        resources.ApplyResources(Me.btn_ts_Contact_Supprimer, "btn_ts_Contact_Supprimer")
+        Me.btn_ts_Contact_Supprimer.Margin = New System.Windows.Forms.Padding(0)
+        Me.btn_ts_Contact_Supprimer.Name = "btn_ts_Contact_Supprimer"
+        '
+        'btn_ts_Contact_Modifier
+        '
+        Me.btn_ts_Contact_Modifier.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Contact_Modifier.Image = resImages.modifier
+        resources.ApplyResources(Me.btn_ts_Contact_Modifier, "btn_ts_Contact_Modifier")
+        Me.btn_ts_Contact_Modifier.Name = "btn_ts_Contact_Modifier"
+        '
+        'btn_ts_Contact_Nouveau
+        '
+        Me.btn_ts_Contact_Nouveau.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Contact_Nouveau.Image = resImages.creer
+        resources.ApplyResources(Me.btn_ts_Contact_Nouveau, "btn_ts_Contact_Nouveau")
+        Me.btn_ts_Contact_Nouveau.Name = "btn_ts_Contact_Nouveau"
+        '
+        'lbl_ts_Contact_Titre
+        '
+        Me.lbl_ts_Contact_Titre.Name = "lbl_ts_Contact_Titre"
+        resources.ApplyResources(Me.lbl_ts_Contact_Titre, "lbl_ts_Contact_Titre")
+        '
+        'ong_ListeActions
+        '
+        Me.ong_ListeActions.Controls.Add(Me.gri_ListeAction)
+        Me.ong_ListeActions.Controls.Add(Me.ts_Action)
+        Me.ong_ListeActions.Controls.Add(Me.Panel3)
+        resources.ApplyResources(Me.ong_ListeActions, "ong_ListeActions")
+        Me.ong_ListeActions.Name = "ong_ListeActions"
+        '
+        'gri_ListeAction
+        '
+        Me.gri_ListeAction.AlternatingBackColor = System.Drawing.Color.Lavender
+        Me.gri_ListeAction.BackColor = System.Drawing.Color.White
+        Me.gri_ListeAction.BackgroundColor = System.Drawing.Color.White
+        Me.gri_ListeAction.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.gri_ListeAction.CaptionBackColor = System.Drawing.Color.LemonChiffon
+        resources.ApplyResources(Me.gri_ListeAction, "gri_ListeAction")
+        Me.gri_ListeAction.CaptionForeColor = System.Drawing.SystemColors.WindowText
+        Me.gri_ListeAction.CaptionVisible = False
+        Me.gri_ListeAction.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeAction.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
+        Me.gri_ListeAction.ExportStartStepMessage = "Ouverture du tableur"
+        Me.gri_ListeAction.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
+        Me.gri_ListeAction.GridLineStyle = System.Windows.Forms.DataGridLineStyle.None
+        Me.gri_ListeAction.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.gri_ListeAction.Name = "gri_ListeAction"
+        Me.gri_ListeAction.PreferredColumnWidth = 50
+        Me.gri_ListeAction.PreferredRowHeight = 15
+        Me.gri_ListeAction.ReadOnly = True
+        Me.gri_ListeAction.RowHeaderWidth = 30
+        Me.gri_ListeAction.RowSelectionBackColor = System.Drawing.Color.LightBlue
+        Me.gri_ListeAction.RowSelectionForeColor = System.Drawing.Color.Black
+        Me.gri_ListeAction.SelectionBackColor = System.Drawing.Color.SteelBlue
+        Me.gri_ListeAction.SelectionForeColor = System.Drawing.Color.White
+        '
+        'ts_Action
+        '
+        Me.ts_Action.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ts_Action.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_ts_Action_Supprimer, Me.btn_ts_Action_Modifier, Me.btn_ts_Action_Nouveau, Me.lbl_ts_Action_Titre})
+        resources.ApplyResources(Me.ts_Action, "ts_Action")
+        Me.ts_Action.Name = "ts_Action"
+        '
+        'btn_ts_Action_Supprimer
+        '
+        Me.btn_ts_Action_Supprimer.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Action_Supprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Action_Supprimer.Image = resImages.supprimer
+        resources.ApplyResources(Me.btn_ts_Action_Supprimer, "btn_ts_Action_Supprimer")
+        Me.btn_ts_Action_Supprimer.Margin = New System.Windows.Forms.Padding(0, 1, 12, 2)
+        Me.btn_ts_Action_Supprimer.Name = "btn_ts_Action_Supprimer"
+        '
+        'btn_ts_Action_Modifier
+        '
+        Me.btn_ts_Action_Modifier.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Action_Modifier.Image = resImages.modifier
+        resources.ApplyResources(Me.btn_ts_Action_Modifier, "btn_ts_Action_Modifier")
+        Me.btn_ts_Action_Modifier.Name = "btn_ts_Action_Modifier"
+        '
+        'btn_ts_Action_Nouveau
+        '
+        Me.btn_ts_Action_Nouveau.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btn_ts_Action_Nouveau.Image = resImages.creer
+        resources.ApplyResources(Me.btn_ts_Action_Nouveau, "btn_ts_Action_Nouveau")
+        Me.btn_ts_Action_Nouveau.Name = "btn_ts_Action_Nouveau"
+        '
+        'lbl_ts_Action_Titre
+        '
+        Me.lbl_ts_Action_Titre.Name = "lbl_ts_Action_Titre"
+        resources.ApplyResources(Me.lbl_ts_Action_Titre, "lbl_ts_Action_Titre")
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.Transparent
+        Me.Panel3.Controls.Add(Me.PictureBox10)
+        Me.Panel3.Controls.Add(Me.PictureBox9)
+        Me.Panel3.Controls.Add(Me.PictureBox8)
+        Me.Panel3.Controls.Add(Me.PictureBox7)
+        Me.Panel3.Controls.Add(Me.PictureBox1)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Etat3)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Etat2)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Etat1)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Etat0)
+        Me.Panel3.Controls.Add(Me.PictureBox6)
+        Me.Panel3.Controls.Add(Me.PictureBox5)
+        Me.Panel3.Controls.Add(Me.PictureBox4)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille4)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille5)
+        Me.Panel3.Controls.Add(Me.Label2)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille6)
+        Me.Panel3.Controls.Add(Me.PictureBox2)
+        Me.Panel3.Controls.Add(Me.PictureBox3)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille3)
+        Me.Panel3.Controls.Add(Me.Label4)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille2)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Retard)
+        Me.Panel3.Controls.Add(Me.btn_InitRechercherAction)
+        Me.Panel3.Controls.Add(Me.btn_RechercherAction)
+        Me.Panel3.Controls.Add(Me.txt_RechercherAction)
+        Me.Panel3.Controls.Add(Me.dat_DateAction)
+        Me.Panel3.Controls.Add(Me.cbo_VoirAction)
+        Me.Panel3.Controls.Add(Me.dat_DateEcheanceAction)
+        Me.Panel3.Controls.Add(Me.chk_FiltreAction_Famille1)
+        resources.ApplyResources(Me.Panel3, "Panel3")
+        Me.Panel3.Name = "Panel3"
+        '
+        'PictureBox10
+        '
+        resources.ApplyResources(Me.PictureBox10, "PictureBox10")
+        Me.PictureBox10.Name = "PictureBox10"
+        Me.PictureBox10.TabStop = False
+        '
+        'PictureBox9
+        '
+        resources.ApplyResources(Me.PictureBox9, "PictureBox9")
+        Me.PictureBox9.Name = "PictureBox9"
+        Me.PictureBox9.TabStop = False
+        '
+        'PictureBox8
+        '
+        resources.ApplyResources(Me.PictureBox8, "PictureBox8")
+        Me.PictureBox8.Name = "PictureBox8"
+        Me.PictureBox8.TabStop = False
+        '
+        'PictureBox7
+        '
+        resources.ApplyResources(Me.PictureBox7, "PictureBox7")
+        Me.PictureBox7.Name = "PictureBox7"
+        Me.PictureBox7.TabStop = False
+        '
+        'PictureBox1
+        '
+        resources.ApplyResources(Me.PictureBox1, "PictureBox1")
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.TabStop = False
+        '
+        'chk_FiltreAction_Etat3
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Etat3, "chk_FiltreAction_Etat3")
+        Me.chk_FiltreAction_Etat3.Name = "chk_FiltreAction_Etat3"
+        '
+        'chk_FiltreAction_Etat2
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Etat2, "chk_FiltreAction_Etat2")
+        Me.chk_FiltreAction_Etat2.Name = "chk_FiltreAction_Etat2"
+        '
+        'chk_FiltreAction_Etat1
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Etat1, "chk_FiltreAction_Etat1")
+        Me.chk_FiltreAction_Etat1.Name = "chk_FiltreAction_Etat1"
+        '
+        'chk_FiltreAction_Etat0
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Etat0, "chk_FiltreAction_Etat0")
+        Me.chk_FiltreAction_Etat0.Name = "chk_FiltreAction_Etat0"
+        '
+        'PictureBox6
+        '
+        resources.ApplyResources(Me.PictureBox6, "PictureBox6")
+        Me.PictureBox6.Name = "PictureBox6"
+        Me.PictureBox6.TabStop = False
+        '
+        'PictureBox5
+        '
+        resources.ApplyResources(Me.PictureBox5, "PictureBox5")
+        Me.PictureBox5.Name = "PictureBox5"
+        Me.PictureBox5.TabStop = False
+        '
+        'PictureBox4
+        '
+        resources.ApplyResources(Me.PictureBox4, "PictureBox4")
+        Me.PictureBox4.Name = "PictureBox4"
+        Me.PictureBox4.TabStop = False
+        '
+        'chk_FiltreAction_Famille4
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille4, "chk_FiltreAction_Famille4")
+        Me.chk_FiltreAction_Famille4.Name = "chk_FiltreAction_Famille4"
+        '
+        'chk_FiltreAction_Famille5
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille5, "chk_FiltreAction_Famille5")
+        Me.chk_FiltreAction_Famille5.Name = "chk_FiltreAction_Famille5"
+        '
+        'Label2
+        '
+        resources.ApplyResources(Me.Label2, "Label2")
+        Me.Label2.Name = "Label2"
+        '
+        'chk_FiltreAction_Famille6
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille6, "chk_FiltreAction_Famille6")
+        Me.chk_FiltreAction_Famille6.Name = "chk_FiltreAction_Famille6"
+        '
+        'PictureBox2
+        '
+        resources.ApplyResources(Me.PictureBox2, "PictureBox2")
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.TabStop = False
+        '
+        'PictureBox3
+        '
+        resources.ApplyResources(Me.PictureBox3, "PictureBox3")
+        Me.PictureBox3.Name = "PictureBox3"
+        Me.PictureBox3.TabStop = False
+        '
+        'chk_FiltreAction_Famille3
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille3, "chk_FiltreAction_Famille3")
+        Me.chk_FiltreAction_Famille3.Name = "chk_FiltreAction_Famille3"
+        '
+        'Label4
+        '
+        resources.ApplyResources(Me.Label4, "Label4")
+        Me.Label4.Name = "Label4"
+        '
+        'chk_FiltreAction_Famille2
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille2, "chk_FiltreAction_Famille2")
+        Me.chk_FiltreAction_Famille2.Name = "chk_FiltreAction_Famille2"
+        '
+        'chk_FiltreAction_Retard
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Retard, "chk_FiltreAction_Retard")
+        Me.chk_FiltreAction_Retard.Name = "chk_FiltreAction_Retard"
+        '
+        'btn_InitRechercherAction
+        '
+        resources.ApplyResources(Me.btn_InitRechercherAction, "btn_InitRechercherAction")
+        Me.btn_InitRechercherAction.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btn_InitRechercherAction.Name = "btn_InitRechercherAction"
+        '
+        'btn_RechercherAction
+        '
+        resources.ApplyResources(Me.btn_RechercherAction, "btn_RechercherAction")
+        Me.btn_RechercherAction.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btn_RechercherAction.Name = "btn_RechercherAction"
+        '
+        'txt_RechercherAction
+        '
+        Me.txt_RechercherAction.Autoscaling = True
+        resources.ApplyResources(Me.txt_RechercherAction, "txt_RechercherAction")
+        Me.txt_RechercherAction.MinValue = -2147483648
+        Me.txt_RechercherAction.Name = "txt_RechercherAction"
+        '
+        'dat_DateAction
+        '
+        resources.ApplyResources(Me.dat_DateAction, "dat_DateAction")
+        Me.dat_DateAction.Name = "dat_DateAction"
+        '
+        'cbo_VoirAction
+        '
+        resources.ApplyResources(Me.cbo_VoirAction, "cbo_VoirAction")
+        Me.cbo_VoirAction.ImageList = Nothing
+        Me.cbo_VoirAction.Item0ForeColor = System.Drawing.Color.Blue
+        Me.cbo_VoirAction.LbtnButtonEnabled = False
+        Me.cbo_VoirAction.Name = "cbo_VoirAction"
+        Me.cbo_VoirAction.RbtnButtonEnabled = False
+        '
+        'dat_DateEcheanceAction
+        '
+        resources.ApplyResources(Me.dat_DateEcheanceAction, "dat_DateEcheanceAction")
+        Me.dat_DateEcheanceAction.Name = "dat_DateEcheanceAction"
+        '
+        'chk_FiltreAction_Famille1
+        '
+        resources.ApplyResources(Me.chk_FiltreAction_Famille1, "chk_FiltreAction_Famille1")
+        Me.chk_FiltreAction_Famille1.Name = "chk_FiltreAction_Famille1"
+        '
+        'mnur_Principal
+        '
+        Me.mnur_Principal.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnut_Fichier, Me.mnut_Edition, Me.mnut_Affichage, Me.mnut_Contacts, Me.mnut_Opportunites, Me.mnut_Actions, Me.mnut_Memo})
+        resources.ApplyResources(Me.mnur_Principal, "mnur_Principal")
+        Me.mnur_Principal.Name = "mnur_Principal"
+        '
+        'mnut_Fichier
+        '
+        Me.mnut_Fichier.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_Enregistrer_Fermer, Me.mnu_Enregistrer, Me.mnu_Enregistrer_Nouveau, Me.mnu_sep_Fichier_1, Me.mnu_Supprimer, Me.mnu_Reactiver, Me.mnu_sep_Fichier_2, Me.mnu_Configurer_Impression, Me.mnu_Apercu, Me.mnu_Imprimer, Me.mnu_sep_Fichier_3, Me.mnu_Quitter})
+        Me.mnut_Fichier.MergeIndex = 0
+        Me.mnut_Fichier.Name = "mnut_Fichier"
+        resources.ApplyResources(Me.mnut_Fichier, "mnut_Fichier")
+        '
+        'mnu_Enregistrer_Fermer
+        '
+        Me.mnu_Enregistrer_Fermer.MergeIndex = 0
+        Me.mnu_Enregistrer_Fermer.Name = "mnu_Enregistrer_Fermer"
+        resources.ApplyResources(Me.mnu_Enregistrer_Fermer, "mnu_Enregistrer_Fermer")
+        '
+        'mnu_Enregistrer
+        '
+        Me.mnu_Enregistrer.MergeIndex = 1
+        Me.mnu_Enregistrer.Name = "mnu_Enregistrer"
+        resources.ApplyResources(Me.mnu_Enregistrer, "mnu_Enregistrer")
+        '
+        'mnu_Enregistrer_Nouveau
+        '
+        Me.mnu_Enregistrer_Nouveau.MergeIndex = 2
+        Me.mnu_Enregistrer_Nouveau.Name = "mnu_Enregistrer_Nouveau"
+        resources.ApplyResources(Me.mnu_Enregistrer_Nouveau, "mnu_Enregistrer_Nouveau")
+        '
+        'mnu_sep_Fichier_1
+        '
+        Me.mnu_sep_Fichier_1.MergeIndex = 3
+        Me.mnu_sep_Fichier_1.Name = "mnu_sep_Fichier_1"
+        resources.ApplyResources(Me.mnu_sep_Fichier_1, "mnu_sep_Fichier_1")
+        '
+        'mnu_Supprimer
+        '
+        Me.mnu_Supprimer.MergeIndex = 4
+        Me.mnu_Supprimer.Name = "mnu_Supprimer"
+        resources.ApplyResources(Me.mnu_Supprimer, "mnu_Supprimer")
+        '
+        'mnu_Reactiver
+        '
+        Me.mnu_Reactiver.MergeIndex = 5
+        Me.mnu_Reactiver.Name = "mnu_Reactiver"
+        resources.ApplyResources(Me.mnu_Reactiver, "mnu_Reactiver")
+        '
+        'mnu_sep_Fichier_2
+        '
+        Me.mnu_sep_Fichier_2.MergeIndex = 6
+        Me.mnu_sep_Fichier_2.Name = "mnu_sep_Fichier_2"
+        resources.ApplyResources(Me.mnu_sep_Fichier_2, "mnu_sep_Fichier_2")
+        '
+        'mnu_Configurer_Impression
+        '
+        Me.mnu_Configurer_Impression.MergeIndex = 7
+        Me.mnu_Configurer_Impression.Name = "mnu_Configurer_Impression"
+        resources.ApplyResources(Me.mnu_Configurer_Impression, "mnu_Configurer_Impression")
+        '
+        'mnu_Apercu
+        '
+        Me.mnu_Apercu.MergeIndex = 8
+        Me.mnu_Apercu.Name = "mnu_Apercu"
+        resources.ApplyResources(Me.mnu_Apercu, "mnu_Apercu")
+        '
+        'mnu_Imprimer
+        '
+        Me.mnu_Imprimer.MergeIndex = 9
+        Me.mnu_Imprimer.Name = "mnu_Imprimer"
+        resources.ApplyResources(Me.mnu_Imprimer, "mnu_Imprimer")
+        '
+        'mnu_sep_Fichier_3
+        '
+        Me.mnu_sep_Fichier_3.MergeIndex = 10
+        Me.mnu_sep_Fichier_3.Name = "mnu_sep_Fichier_3"
+        resources.ApplyResources(Me.mnu_sep_Fichier_3, "mnu_sep_Fichier_3")
+        '
+        'mnu_Quitter
+        '
+        Me.mnu_Quitter.MergeIndex = 11
+        Me.mnu_Quitter.Name = "mnu_Quitter"
+        resources.ApplyResources(Me.mnu_Quitter, "mnu_Quitter")
+        '
+        'mnut_Edition
+        '
+        Me.mnut_Edition.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_Couper, Me.mnu_Copier, Me.mnu_Coller, Me.mnu_sep_Edition_1, Me.mnu_SelectionnerTout})
+        Me.mnut_Edition.MergeIndex = 1
+        Me.mnut_Edition.Name = "mnut_Edition"
+        resources.ApplyResources(Me.mnut_Edition, "mnut_Edition")
+        '
+        'mnu_Couper
+        '
+        Me.mnu_Couper.MergeIndex = 0
+        Me.mnu_Couper.Name = "mnu_Couper"
+        resources.ApplyResources(Me.mnu_Couper, "mnu_Couper")
+        '
+        'mnu_Copier
+        '
+        Me.mnu_Copier.MergeIndex = 1
+        Me.mnu_Copier.Name = "mnu_Copier"
+        resources.ApplyResources(Me.mnu_Copier, "mnu_Copier")
+        '
+        'mnu_Coller
+        '
+        Me.mnu_Coller.MergeIndex = 2
+        Me.mnu_Coller.Name = "mnu_Coller"
+        resources.ApplyResources(Me.mnu_Coller, "mnu_Coller")
+        '
+        'mnu_sep_Edition_1
+        '
+        Me.mnu_sep_Edition_1.MergeIndex = 3
+        Me.mnu_sep_Edition_1.Name = "mnu_sep_Edition_1"
+        resources.ApplyResources(Me.mnu_sep_Edition_1, "mnu_sep_Edition_1")
+        '
+        'mnu_SelectionnerTout
+        '
+        Me.mnu_SelectionnerTout.MergeIndex = 4
+        Me.mnu_SelectionnerTout.Name = "mnu_SelectionnerTout"
+        resources.ApplyResources(Me.mnu_SelectionnerTout, "mnu_SelectionnerTout")
+        '
+        'mnut_Affichage
+        '
+        Me.mnut_Affichage.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_AllerA, Me.mnu_sep_Affichage_1, Me.mnu_Precedent, Me.mnu_Suivant, Me.mnu_sep_Affichage_2, Me.mnu_BarreOutlook, Me.mnu_BarreOutils, Me.mnu_BarreStatut})
+        Me.mnut_Affichage.MergeIndex = 2
+        Me.mnut_Affichage.Name = "mnut_Affichage"
+        resources.ApplyResources(Me.mnut_Affichage, "mnut_Affichage")
+        '
+        'mnu_AllerA
+        '
+        Me.mnu_AllerA.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_AllerGeneral, Me.mnu_AllerContacts, Me.mnu_AllerOpportunites, Me.mnu_AllerActions})
+        Me.mnu_AllerA.MergeIndex = 0
+        Me.mnu_AllerA.Name = "mnu_AllerA"
+        resources.ApplyResources(Me.mnu_AllerA, "mnu_AllerA")
+        '
+        'mnu_AllerGeneral
+        '
+        Me.mnu_AllerGeneral.MergeIndex = 0
+        Me.mnu_AllerGeneral.Name = "mnu_AllerGeneral"
+        resources.ApplyResources(Me.mnu_AllerGeneral, "mnu_AllerGeneral")
+        '
+        'mnu_AllerContacts
+        '
+        Me.mnu_AllerContacts.MergeIndex = 1
+        Me.mnu_AllerContacts.Name = "mnu_AllerContacts"
+        resources.ApplyResources(Me.mnu_AllerContacts, "mnu_AllerContacts")
+        '
+        'mnu_AllerOpportunites
+        '
+        Me.mnu_AllerOpportunites.MergeIndex = 2
+        Me.mnu_AllerOpportunites.Name = "mnu_AllerOpportunites"
+        resources.ApplyResources(Me.mnu_AllerOpportunites, "mnu_AllerOpportunites")
+        '
+        'mnu_AllerActions
+        '
+        Me.mnu_AllerActions.MergeIndex = 3
+        Me.mnu_AllerActions.Name = "mnu_AllerActions"
+        resources.ApplyResources(Me.mnu_AllerActions, "mnu_AllerActions")
+        '
+        'mnu_sep_Affichage_1
+        '
+        Me.mnu_sep_Affichage_1.MergeIndex = 1
+        Me.mnu_sep_Affichage_1.Name = "mnu_sep_Affichage_1"
+        resources.ApplyResources(Me.mnu_sep_Affichage_1, "mnu_sep_Affichage_1")
+        '
+        'mnu_Precedent
+        '
+        Me.mnu_Precedent.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_Element_Precedent, Me.mnu_Element_Premier})
+        Me.mnu_Precedent.MergeIndex = 2
+        Me.mnu_Precedent.Name = "mnu_Precedent"
+        resources.ApplyResources(Me.mnu_Precedent, "mnu_Precedent")
+        '
+        'mnu_Element_Precedent
+        '
+        Me.mnu_Element_Precedent.MergeIndex = 0
+        Me.mnu_Element_Precedent.Name = "mnu_Element_Precedent"
+        resources.ApplyResources(Me.mnu_Element_Precedent, "mnu_Element_Precedent")
+        '
+        'mnu_Element_Premier
+        '
+        Me.mnu_Element_Premier.MergeIndex = 1
+        Me.mnu_Element_Premier.Name = "mnu_Element_Premier"
+        resources.ApplyResources(Me.mnu_Element_Premier, "mnu_Element_Premier")
+        '
+        'mnu_Suivant
+        '
+        Me.mnu_Suivant.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_Element_Suivant, Me.mnu_Element_Dernier})
+        Me.mnu_Suivant.MergeIndex = 3
+        Me.mnu_Suivant.Name = "mnu_Suivant"
+        resources.ApplyResources(Me.mnu_Suivant, "mnu_Suivant")
+        '
+        'mnu_Element_Suivant
+        '
+        Me.mnu_Element_Suivant.MergeIndex = 0
+        Me.mnu_Element_Suivant.Name = "mnu_Element_Suivant"
+        resources.ApplyResources(Me.mnu_Element_Suivant, "mnu_Element_Suivant")
+        '
+        'mnu_Element_Dernier
+        '
+        Me.mnu_Element_Dernier.MergeIndex = 1
+        Me.mnu_Element_Dernier.Name = "mnu_Element_Dernier"
+        resources.ApplyResources(Me.mnu_Element_Dernier, "mnu_Element_Dernier")
+        '
+        'mnu_sep_Affichage_2
+        '
+        Me.mnu_sep_Affichage_2.MergeIndex = 4
+        Me.mnu_sep_Affichage_2.Name = "mnu_sep_Affichage_2"
+        resources.ApplyResources(Me.mnu_sep_Affichage_2, "mnu_sep_Affichage_2")
+        '
+        'mnu_BarreOutlook
+        '
+        Me.mnu_BarreOutlook.MergeIndex = 5
+        Me.mnu_BarreOutlook.Name = "mnu_BarreOutlook"
+        resources.ApplyResources(Me.mnu_BarreOutlook, "mnu_BarreOutlook")
+        '
+        'mnu_BarreOutils
+        '
+        Me.mnu_BarreOutils.MergeIndex = 6
+        Me.mnu_BarreOutils.Name = "mnu_BarreOutils"
+        resources.ApplyResources(Me.mnu_BarreOutils, "mnu_BarreOutils")
+        '
+        'mnu_BarreStatut
+        '
+        Me.mnu_BarreStatut.MergeIndex = 7
+        Me.mnu_BarreStatut.Name = "mnu_BarreStatut"
+        resources.ApplyResources(Me.mnu_BarreStatut, "mnu_BarreStatut")
+        '
+        'mnut_Contacts
+        '
+        Me.mnut_Contacts.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_NouveauContact, Me.mnu_ModifierContact, Me.mnu_SupprimerContact, Me.mnu_sep_Contacts_1, Me.mnu_AjouterFavorisContacts, Me.mnu_RetirerFavorisContact})
+        Me.mnut_Contacts.MergeIndex = 3
+        Me.mnut_Contacts.Name = "mnut_Contacts"
+        resources.ApplyResources(Me.mnut_Contacts, "mnut_Contacts")
+        '
+        'mnu_NouveauContact
+        '
+        Me.mnu_NouveauContact.MergeIndex = 0
+        Me.mnu_NouveauContact.Name = "mnu_NouveauContact"
+        resources.ApplyResources(Me.mnu_NouveauContact, "mnu_NouveauContact")
+        '
+        'mnu_ModifierContact
+        '
+        Me.mnu_ModifierContact.MergeIndex = 1
+        Me.mnu_ModifierContact.Name = "mnu_ModifierContact"
+        resources.ApplyResources(Me.mnu_ModifierContact, "mnu_ModifierContact")
+        '
+        'mnu_SupprimerContact
+        '
+        Me.mnu_SupprimerContact.MergeIndex = 2
+        Me.mnu_SupprimerContact.Name = "mnu_SupprimerContact"
+        resources.ApplyResources(Me.mnu_SupprimerContact, "mnu_SupprimerContact")
+        '
+        'mnu_sep_Contacts_1
+        '
+        Me.mnu_sep_Contacts_1.MergeIndex = 3
+        Me.mnu_sep_Contacts_1.Name = "mnu_sep_Contacts_1"
+        resources.ApplyResources(Me.mnu_sep_Contacts_1, "mnu_sep_Contacts_1")
+        '
+        'mnu_AjouterFavorisContacts
+        '
+        Me.mnu_AjouterFavorisContacts.MergeIndex = 4
+        Me.mnu_AjouterFavorisContacts.Name = "mnu_AjouterFavorisContacts"
+        resources.ApplyResources(Me.mnu_AjouterFavorisContacts, "mnu_AjouterFavorisContacts")
+        '
+        'mnu_RetirerFavorisContact
+        '
+        Me.mnu_RetirerFavorisContact.MergeIndex = 5
+        Me.mnu_RetirerFavorisContact.Name = "mnu_RetirerFavorisContact"
+        resources.ApplyResources(Me.mnu_RetirerFavorisContact, "mnu_RetirerFavorisContact")
+        '
+        'mnut_Opportunites
+        '
+        Me.mnut_Opportunites.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_NouveauOpportunite, Me.mnu_ModifierOpportunite, Me.mnu_SupprimerOpportunite})
+        Me.mnut_Opportunites.MergeIndex = 4
+        Me.mnut_Opportunites.Name = "mnut_Opportunites"
+        resources.ApplyResources(Me.mnut_Opportunites, "mnut_Opportunites")
+        '
+        'mnu_NouveauOpportunite
+        '
+        Me.mnu_NouveauOpportunite.MergeIndex = 0
+        Me.mnu_NouveauOpportunite.Name = "mnu_NouveauOpportunite"
+        resources.ApplyResources(Me.mnu_NouveauOpportunite, "mnu_NouveauOpportunite")
+        '
+        'mnu_ModifierOpportunite
+        '
+        Me.mnu_ModifierOpportunite.MergeIndex = 1
+        Me.mnu_ModifierOpportunite.Name = "mnu_ModifierOpportunite"
+        resources.ApplyResources(Me.mnu_ModifierOpportunite, "mnu_ModifierOpportunite")
+        '
+        'mnu_SupprimerOpportunite
+        '
+        Me.mnu_SupprimerOpportunite.MergeIndex = 2
+        Me.mnu_SupprimerOpportunite.Name = "mnu_SupprimerOpportunite"
+        resources.ApplyResources(Me.mnu_SupprimerOpportunite, "mnu_SupprimerOpportunite")
+        '
+        'mnut_Actions
+        '
+        Me.mnut_Actions.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_NouveauAction, Me.mnu_ModifierAction, Me.mnu_SupprimerAction})
+        Me.mnut_Actions.MergeIndex = 5
+        Me.mnut_Actions.Name = "mnut_Actions"
+        resources.ApplyResources(Me.mnut_Actions, "mnut_Actions")
+        '
+        'mnu_NouveauAction
+        '
+        Me.mnu_NouveauAction.MergeIndex = 0
+        Me.mnu_NouveauAction.Name = "mnu_NouveauAction"
+        resources.ApplyResources(Me.mnu_NouveauAction, "mnu_NouveauAction")
+        '
+        'mnu_ModifierAction
+        '
+        Me.mnu_ModifierAction.MergeIndex = 1
+        Me.mnu_ModifierAction.Name = "mnu_ModifierAction"
+        resources.ApplyResources(Me.mnu_ModifierAction, "mnu_ModifierAction")
+        '
+        'mnu_SupprimerAction
+        '
+        Me.mnu_SupprimerAction.MergeIndex = 2
+        Me.mnu_SupprimerAction.Name = "mnu_SupprimerAction"
+        resources.ApplyResources(Me.mnu_SupprimerAction, "mnu_SupprimerAction")
+        '
+        'mnut_Memo
+        '
+        Me.mnut_Memo.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnu_NouveauMemo, Me.mnu_ModifierMemo, Me.mnu_SupprimerMemo})
+        Me.mnut_Memo.MergeIndex = 6
+        Me.mnut_Memo.Name = "mnut_Memo"
+        resources.ApplyResources(Me.mnut_Memo, "mnut_Memo")
+        '
+        'mnu_NouveauMemo
+        '
+        Me.mnu_NouveauMemo.MergeIndex = 0
+        Me.mnu_NouveauMemo.Name = "mnu_NouveauMemo"
+        resources.ApplyResources(Me.mnu_NouveauMemo, "mnu_NouveauMemo")
+        '
+        'mnu_ModifierMemo
+        '
+        Me.mnu_ModifierMemo.MergeIndex = 1
+        Me.mnu_ModifierMemo.Name = "mnu_ModifierMemo"
+        resources.ApplyResources(Me.mnu_ModifierMemo, "mnu_ModifierMemo")
+        '
+        'mnu_SupprimerMemo
+        '
+        Me.mnu_SupprimerMemo.MergeIndex = 2
+        Me.mnu_SupprimerMemo.Name = "mnu_SupprimerMemo"
+        resources.ApplyResources(Me.mnu_SupprimerMemo, "mnu_SupprimerMemo")
+        '
+        'popr_ts_ListeAction
+        '
+        Me.popr_ts_ListeAction.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_EtatAction, Me.pop_ts_ActionAfaire, Me.pop_ts_PrioriteAction, Me.pop_ts_sep_action_2, Me.pop_ts_NouveauAction, Me.pop_ts_ModifierAction, Me.pop_ts_SupprimerAction})
+        Me.popr_ts_ListeAction.Name = "popr_ts_ListeAction"
+        resources.ApplyResources(Me.popr_ts_ListeAction, "popr_ts_ListeAction")
+        '
+        'pop_ts_EtatAction
+        '
+        Me.pop_ts_EtatAction.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_EtatAction_0, Me.pop_ts_EtatAction_1, Me.pop_ts_EtatAction_2, Me.pop_ts_EtatAction_3})
+        Me.pop_ts_EtatAction.MergeIndex = 0
+        Me.pop_ts_EtatAction.Name = "pop_ts_EtatAction"
+        resources.ApplyResources(Me.pop_ts_EtatAction, "pop_ts_EtatAction")
+        '
+        'pop_ts_EtatAction_0
+        '
+        Me.pop_ts_EtatAction_0.MergeIndex = 0
+        Me.pop_ts_EtatAction_0.Name = "pop_ts_EtatAction_0"
+        resources.ApplyResources(Me.pop_ts_EtatAction_0, "pop_ts_EtatAction_0")
+        '
+        'pop_ts_EtatAction_1
+        '
+        Me.pop_ts_EtatAction_1.MergeIndex = 1
+        Me.pop_ts_EtatAction_1.Name = "pop_ts_EtatAction_1"
+        resources.ApplyResources(Me.pop_ts_EtatAction_1, "pop_ts_EtatAction_1")
+        '
+        'pop_ts_EtatAction_2
+        '
+        Me.pop_ts_EtatAction_2.MergeIndex = 2
+        Me.pop_ts_EtatAction_2.Name = "pop_ts_EtatAction_2"
+        resources.ApplyResources(Me.pop_ts_EtatAction_2, "pop_ts_EtatAction_2")
+        '
+        'pop_ts_EtatAction_3
+        '
+        Me.pop_ts_EtatAction_3.MergeIndex = 3
+        Me.pop_ts_EtatAction_3.Name = "pop_ts_EtatAction_3"
+        resources.ApplyResources(Me.pop_ts_EtatAction_3, "pop_ts_EtatAction_3")
+        '
+        'pop_ts_ActionAfaire
+        '
+        Me.pop_ts_ActionAfaire.MergeIndex = 1
+        Me.pop_ts_ActionAfaire.Name = "pop_ts_ActionAfaire"
+        resources.ApplyResources(Me.pop_ts_ActionAfaire, "pop_ts_ActionAfaire")
+        '
+        'pop_ts_PrioriteAction
+        '
+        Me.pop_ts_PrioriteAction.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_PrioriteAction_0, Me.pop_ts_PrioriteAction_1, Me.pop_ts_PrioriteAction_2})
+        Me.pop_ts_PrioriteAction.MergeIndex = 2
+        Me.pop_ts_PrioriteAction.Name = "pop_ts_PrioriteAction"
+        resources.ApplyResources(Me.pop_ts_PrioriteAction, "pop_ts_PrioriteAction")
+        '
+        'pop_ts_PrioriteAction_0
+        '
+        Me.pop_ts_PrioriteAction_0.MergeIndex = 0
+        Me.pop_ts_PrioriteAction_0.Name = "pop_ts_PrioriteAction_0"
+        resources.ApplyResources(Me.pop_ts_PrioriteAction_0, "pop_ts_PrioriteAction_0")
+        '
+        'pop_ts_PrioriteAction_1
+        '
+        Me.pop_ts_PrioriteAction_1.MergeIndex = 1
+        Me.pop_ts_PrioriteAction_1.Name = "pop_ts_PrioriteAction_1"
+        resources.ApplyResources(Me.pop_ts_PrioriteAction_1, "pop_ts_PrioriteAction_1")
+        '
+        'pop_ts_PrioriteAction_2
+        '
+        Me.pop_ts_PrioriteAction_2.MergeIndex = 2
+        Me.pop_ts_PrioriteAction_2.Name = "pop_ts_PrioriteAction_2"
+        resources.ApplyResources(Me.pop_ts_PrioriteAction_2, "pop_ts_PrioriteAction_2")
+        '
+        'pop_ts_sep_action_2
+        '
+        Me.pop_ts_sep_action_2.MergeIndex = 3
+        Me.pop_ts_sep_action_2.Name = "pop_ts_sep_action_2"
+        resources.ApplyResources(Me.pop_ts_sep_action_2, "pop_ts_sep_action_2")
+        '
+        'pop_ts_NouveauAction
+        '
+        Me.pop_ts_NouveauAction.MergeIndex = 4
+        Me.pop_ts_NouveauAction.Name = "pop_ts_NouveauAction"
+        resources.ApplyResources(Me.pop_ts_NouveauAction, "pop_ts_NouveauAction")
+        '
+        'pop_ts_ModifierAction
+        '
+        Me.pop_ts_ModifierAction.MergeIndex = 5
+        Me.pop_ts_ModifierAction.Name = "pop_ts_ModifierAction"
+        resources.ApplyResources(Me.pop_ts_ModifierAction, "pop_ts_ModifierAction")
+        '
+        'pop_ts_SupprimerAction
+        '
+        Me.pop_ts_SupprimerAction.MergeIndex = 6
+        Me.pop_ts_SupprimerAction.Name = "pop_ts_SupprimerAction"
+        resources.ApplyResources(Me.pop_ts_SupprimerAction, "pop_ts_SupprimerAction")
+        '
+        'ts_Outils
+        '
+        Me.ts_Outils.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_ts_Outils_Enregistrer_Fermer, Me.btn_ts_Outils_Enregistrer, Me.btn_ts_Outils_Enregistrer_Nouveau, Me.ts_Outils_Sep2, Me.btn_ts_Outils_Supprimer, Me.ts_Outils_Sep3, Me.btn_ts_Outils_Apercu, Me.btn_ts_Outils_Imprimer, Me.ts_Outils_Sep1, Me.btn_ts_Outils_Couper, Me.btn_ts_Outils_Copier, Me.btn_ts_Outils_Coller, Me.ts_Outils_Sep5, Me.btn_ts_Outils_LivreBord_Precedent, Me.btn_ts_Outils_LivreBord_Suivant, Me.ts_Outils_Sep6, Me.btn_ts_Outils_Element_Premier, Me.btn_ts_Outils_Element_Precedent, Me.btn_ts_Outils_Element_Suivant, Me.btn_ts_Outils_Element_Dernier, Me.ts_Outils_Sep4, Me.btn_ts_Outils_Action_Nouveau_Rapide, Me.lbl_ts_Annule})
+        resources.ApplyResources(Me.ts_Outils, "ts_Outils")
+        Me.ts_Outils.Name = "ts_Outils"
+        '
+        'btn_ts_Outils_Enregistrer_Fermer
+        '
+        Me.btn_ts_Outils_Enregistrer_Fermer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Enregistrer_Fermer.Image = resImages.enregistrerQuitter
+        resources.ApplyResources(Me.btn_ts_Outils_Enregistrer_Fermer, "btn_ts_Outils_Enregistrer_Fermer")
+        Me.btn_ts_Outils_Enregistrer_Fermer.Name = "btn_ts_Outils_Enregistrer_Fermer"
+        '
+        'btn_ts_Outils_Enregistrer
+        '
+        Me.btn_ts_Outils_Enregistrer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Enregistrer.Image = resImages.enregistrer
+        resources.ApplyResources(Me.btn_ts_Outils_Enregistrer, "btn_ts_Outils_Enregistrer")
+        Me.btn_ts_Outils_Enregistrer.Name = "btn_ts_Outils_Enregistrer"
+        '
+        'btn_ts_Outils_Enregistrer_Nouveau
+        '
+        Me.btn_ts_Outils_Enregistrer_Nouveau.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Enregistrer_Nouveau.Image = resImages.enregistrerNouveau
+        resources.ApplyResources(Me.btn_ts_Outils_Enregistrer_Nouveau, "btn_ts_Outils_Enregistrer_Nouveau")
+        Me.btn_ts_Outils_Enregistrer_Nouveau.Name = "btn_ts_Outils_Enregistrer_Nouveau"
+        '
+        'ts_Outils_Sep2
+        '
+        Me.ts_Outils_Sep2.Name = "ts_Outils_Sep2"
+        resources.ApplyResources(Me.ts_Outils_Sep2, "ts_Outils_Sep2")
+        '
+        'btn_ts_Outils_Supprimer
+        '
+        Me.btn_ts_Outils_Supprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Supprimer.Image = resImages.supprimer
+        resources.ApplyResources(Me.btn_ts_Outils_Supprimer, "btn_ts_Outils_Supprimer")
+        Me.btn_ts_Outils_Supprimer.Name = "btn_ts_Outils_Supprimer"
+        '
+        'ts_Outils_Sep3
+        '
+        Me.ts_Outils_Sep3.Name = "ts_Outils_Sep3"
+        resources.ApplyResources(Me.ts_Outils_Sep3, "ts_Outils_Sep3")
+        '
+        'btn_ts_Outils_Apercu
+        '
+        Me.btn_ts_Outils_Apercu.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Apercu.Image = resImages.apercu
+        resources.ApplyResources(Me.btn_ts_Outils_Apercu, "btn_ts_Outils_Apercu")
+        Me.btn_ts_Outils_Apercu.Name = "btn_ts_Outils_Apercu"
+        '
+        'btn_ts_Outils_Imprimer
+        '
+        Me.btn_ts_Outils_Imprimer.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Imprimer.Image = resImages.imprimer
+        resources.ApplyResources(Me.btn_ts_Outils_Imprimer, "btn_ts_Outils_Imprimer")
+        Me.btn_ts_Outils_Imprimer.Name = "btn_ts_Outils_Imprimer"
+        '
+        'ts_Outils_Sep1
+        '
+        Me.ts_Outils_Sep1.Name = "ts_Outils_Sep1"
+        resources.ApplyResources(Me.ts_Outils_Sep1, "ts_Outils_Sep1")
+        '
+        'btn_ts_Outils_Couper
+        '
+        Me.btn_ts_Outils_Couper.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Couper.Image = resImages.couper
+        resources.ApplyResources(Me.btn_ts_Outils_Couper, "btn_ts_Outils_Couper")
+        Me.btn_ts_Outils_Couper.Name = "btn_ts_Outils_Couper"
+        '
+        'btn_ts_Outils_Copier
+        '
+        Me.btn_ts_Outils_Copier.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Copier.Image = resImages.copier
+        resources.ApplyResources(Me.btn_ts_Outils_Copier, "btn_ts_Outils_Copier")
+        Me.btn_ts_Outils_Copier.Name = "btn_ts_Outils_Copier"
+        '
+        'btn_ts_Outils_Coller
+        '
+        Me.btn_ts_Outils_Coller.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Coller.Image = resImages.coller
+        resources.ApplyResources(Me.btn_ts_Outils_Coller, "btn_ts_Outils_Coller")
+        Me.btn_ts_Outils_Coller.Name = "btn_ts_Outils_Coller"
+        '
+        'ts_Outils_Sep5
+        '
+        Me.ts_Outils_Sep5.Name = "ts_Outils_Sep5"
+        resources.ApplyResources(Me.ts_Outils_Sep5, "ts_Outils_Sep5")
+        '
+        'btn_ts_Outils_LivreBord_Precedent
+        '
+        Me.btn_ts_Outils_LivreBord_Precedent.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_LivreBord_Precedent.Image = resImages.flecheGauche
+        resources.ApplyResources(Me.btn_ts_Outils_LivreBord_Precedent, "btn_ts_Outils_LivreBord_Precedent")
+        Me.btn_ts_Outils_LivreBord_Precedent.Name = "btn_ts_Outils_LivreBord_Precedent"
+        '
+        'btn_ts_Outils_LivreBord_Suivant
+        '
+        Me.btn_ts_Outils_LivreBord_Suivant.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_LivreBord_Suivant.Image = resImages.flecheDroite
+        resources.ApplyResources(Me.btn_ts_Outils_LivreBord_Suivant, "btn_ts_Outils_LivreBord_Suivant")
+        Me.btn_ts_Outils_LivreBord_Suivant.Name = "btn_ts_Outils_LivreBord_Suivant"
+        '
+        'ts_Outils_Sep6
+        '
+        Me.ts_Outils_Sep6.Name = "ts_Outils_Sep6"
+        resources.ApplyResources(Me.ts_Outils_Sep6, "ts_Outils_Sep6")
+        '
+        'btn_ts_Outils_Element_Premier
+        '
+        Me.btn_ts_Outils_Element_Premier.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Element_Premier.Image = resImages.flechePremier
+        resources.ApplyResources(Me.btn_ts_Outils_Element_Premier, "btn_ts_Outils_Element_Premier")
+        Me.btn_ts_Outils_Element_Premier.Name = "btn_ts_Outils_Element_Premier"
+        '
+        'btn_ts_Outils_Element_Precedent
+        '
+        Me.btn_ts_Outils_Element_Precedent.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Element_Precedent.Image = resImages.flechePrec
+        resources.ApplyResources(Me.btn_ts_Outils_Element_Precedent, "btn_ts_Outils_Element_Precedent")
+        Me.btn_ts_Outils_Element_Precedent.Name = "btn_ts_Outils_Element_Precedent"
+        '
+        'btn_ts_Outils_Element_Suivant
+        '
+        Me.btn_ts_Outils_Element_Suivant.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Element_Suivant.Image = resImages.flecheSuiv
+        resources.ApplyResources(Me.btn_ts_Outils_Element_Suivant, "btn_ts_Outils_Element_Suivant")
+        Me.btn_ts_Outils_Element_Suivant.Name = "btn_ts_Outils_Element_Suivant"
+        '
+        'btn_ts_Outils_Element_Dernier
+        '
+        Me.btn_ts_Outils_Element_Dernier.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Element_Dernier.Image = resImages.flecheDernier
+        resources.ApplyResources(Me.btn_ts_Outils_Element_Dernier, "btn_ts_Outils_Element_Dernier")
+        Me.btn_ts_Outils_Element_Dernier.Name = "btn_ts_Outils_Element_Dernier"
+        '
+        'ts_Outils_Sep4
+        '
+        Me.ts_Outils_Sep4.Name = "ts_Outils_Sep4"
+        resources.ApplyResources(Me.ts_Outils_Sep4, "ts_Outils_Sep4")
+        '
+        'btn_ts_Outils_Action_Nouveau_Rapide
+        '
+        Me.btn_ts_Outils_Action_Nouveau_Rapide.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btn_ts_Outils_Action_Nouveau_Rapide.Image = resImages.action6
+        resources.ApplyResources(Me.btn_ts_Outils_Action_Nouveau_Rapide, "btn_ts_Outils_Action_Nouveau_Rapide")
+        Me.btn_ts_Outils_Action_Nouveau_Rapide.Name = "btn_ts_Outils_Action_Nouveau_Rapide"
+        '
+        'lbl_ts_Annule
+        '
+        Me.lbl_ts_Annule.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        resources.ApplyResources(Me.lbl_ts_Annule, "lbl_ts_Annule")
+        Me.lbl_ts_Annule.ForeColor = System.Drawing.Color.Red
+        Me.lbl_ts_Annule.Margin = New System.Windows.Forms.Padding(0, 3, 0, 0)
+        Me.lbl_ts_Annule.Name = "lbl_ts_Annule"
+        '
+        'Pan_bar_Outlook
+        '
+        Me.Pan_bar_Outlook.Controls.Add(Me.ts_bar_Outlook)
+        resources.ApplyResources(Me.Pan_bar_Outlook, "Pan_bar_Outlook")
+        Me.Pan_bar_Outlook.Name = "Pan_bar_Outlook"
+        '
+        'ts_bar_Outlook
+        '
+        Me.ts_bar_Outlook.Controls.Add(Me.ts_cat_Donnees)
+        resources.ApplyResources(Me.ts_bar_Outlook, "ts_bar_Outlook")
+        Me.ts_bar_Outlook.HotTrack = True
+        Me.ts_bar_Outlook.Multiline = True
+        Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
+        Me.ts_bar_Outlook.SelectedIndex = 0
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.TOOLSTRIP
+        '
+        'ts_cat_Donnees
+        '
+        Me.ts_cat_Donnees.BackColor = System.Drawing.SystemColors.Control
+        Me.ts_cat_Donnees.BackgroundImage = resImages.fond_jaune
+        Me.ts_cat_Donnees.Controls.Add(Me.ts_Donnees)
+        resources.ApplyResources(Me.ts_cat_Donnees, "ts_cat_Donnees")
+        Me.ts_cat_Donnees.Name = "ts_cat_Donnees"
+        '
+        'ts_Donnees
+        '
+        Me.ts_Donnees.BackColor = System.Drawing.Color.Transparent
+        resources.ApplyResources(Me.ts_Donnees, "ts_Donnees")
+        Me.ts_Donnees.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ts_Donnees.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ts_btn_General, Me.ts_btn_ListeContact, Me.ts_btn_ListeOpportunites, Me.ts_btn_ListeActions})
+        Me.ts_Donnees.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.VerticalStackWithOverflow
+        Me.ts_Donnees.Name = "ts_Donnees"
+        '
+        'ts_btn_General
+        '
+        Me.ts_btn_General.CheckOnClick = True
+        Me.ts_btn_General.Image = resImages.crm_accueil
+        resources.ApplyResources(Me.ts_btn_General, "ts_btn_General")
+        Me.ts_btn_General.Name = "ts_btn_General"
+        '
+        'ts_btn_ListeContact
+        '
+        Me.ts_btn_ListeContact.CheckOnClick = True
+        Me.ts_btn_ListeContact.Image = resImages.crm_contact
+        resources.ApplyResources(Me.ts_btn_ListeContact, "ts_btn_ListeContact")
+        Me.ts_btn_ListeContact.Name = "ts_btn_ListeContact"
+        '
+        'ts_btn_ListeOpportunites
+        '
+        Me.ts_btn_ListeOpportunites.CheckOnClick = True
+        Me.ts_btn_ListeOpportunites.Image = resImages.crm_opportunite
+        resources.ApplyResources(Me.ts_btn_ListeOpportunites, "ts_btn_ListeOpportunites")
+        Me.ts_btn_ListeOpportunites.Name = "ts_btn_ListeOpportunites"
+        '
+        'ts_btn_ListeActions
+        '
+        Me.ts_btn_ListeActions.CheckOnClick = True
+        Me.ts_btn_ListeActions.Image = resImages.crm_action
+        resources.ApplyResources(Me.ts_btn_ListeActions, "ts_btn_ListeActions")
+        Me.ts_btn_ListeActions.Name = "ts_btn_ListeActions"
+        '
+        'frmDetailEtablis
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ContextMenuStrip = Me.popr_ts_ListeAction
+        Me.Controls.Add(Me.ongr_Etablis)
+        Me.Controls.Add(Me.Pan_bar_Outlook)
+        Me.Controls.Add(Me.ts_Outils)
+        Me.Controls.Add(Me.bar_Statut)
+        Me.Controls.Add(Me.mnur_Principal)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.KeyPreview = True
+        Me.MainMenuStrip = Me.mnur_Principal
+        Me.MaximizeBox = False
+        Me.Name = "frmDetailEtablis"
+        CType(Me.bar_Statut_PanelUser, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.bar_Statut_PanelListe, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.bar_Statut_PanelMsg, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ongr_Etablis.ResumeLayout(False)
+        Me.ong_General.ResumeLayout(False)
+        CType(Me.pic_google_maps_Recherches, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pan_google_maps_recherches.ResumeLayout(False)
+        Me.pan_google_maps_recherches.PerformLayout()
+        Me.ong_Notes.ResumeLayout(False)
+        Me.pan_ListeMemo_Bas.ResumeLayout(False)
+        Me.popr_ts_ListeMemo.ResumeLayout(False)
+        Me.pan_ListeMemo_Haut.ResumeLayout(False)
+        Me.pan_ListeMemo_Haut.PerformLayout()
+        CType(Me.gri_ListeMemo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pan_ListeMemo_Entete.ResumeLayout(False)
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.ong_ListeOpportunites.ResumeLayout(False)
+        Me.ong_ListeOpportunites.PerformLayout()
+        CType(Me.gri_ListeOpport, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.popr_ts_ListeOpport.ResumeLayout(False)
+        Me.ts_Opport.ResumeLayout(False)
+        Me.ts_Opport.PerformLayout()
+        Me.pan_ListeOpport_1.ResumeLayout(False)
+        Me.ong_ListeContacts.ResumeLayout(False)
+        Me.ong_ListeContacts.PerformLayout()
+        CType(Me.gri_ListeContact, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.popr_ts_ListeContact.ResumeLayout(False)
+        Me.ts_Contacts.ResumeLayout(False)
+        Me.ts_Contacts.PerformLayout()
+        Me.ong_ListeActions.ResumeLayout(False)
+        Me.ong_ListeActions.PerformLayout()
+        CType(Me.gri_ListeAction, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ts_Action.ResumeLayout(False)
+        Me.ts_Action.PerformLayout()
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel3.PerformLayout()
+        CType(Me.PictureBox10, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox9, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox8, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox7, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox6, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox5, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox4, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.mnur_Principal.ResumeLayout(False)
+        Me.mnur_Principal.PerformLayout()
+        Me.popr_ts_ListeAction.ResumeLayout(False)
+        Me.ts_Outils.ResumeLayout(False)
+        Me.ts_Outils.PerformLayout()
+        Me.Pan_bar_Outlook.ResumeLayout(False)
+        Me.ts_bar_Outlook.ResumeLayout(False)
+        Me.ts_cat_Donnees.ResumeLayout(False)
+        Me.ts_cat_Donnees.PerformLayout()
+        Me.ts_Donnees.ResumeLayout(False)
+        Me.ts_Donnees.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+#End Region
+
+End Class

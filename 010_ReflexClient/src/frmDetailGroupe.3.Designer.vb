@@ -1,0 +1,55 @@
+Partial Class frmDetailGroupe
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_RetirerFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AjouterFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AjouterFavorisContact As ToolStripMenuItem
+    Friend WithEvents mnu_RetirerFavorisContact As ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeSocietes As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_sep_ListeSocietes_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_AjouterFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_RetirerFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Contacts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Societes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AllerOpportunites As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AllerPartenaires As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AllerConcurrents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierOpportunite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerOpportunite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierPartenaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ong_ListePartenaires As System.Windows.Forms.TabPage
+    Friend WithEvents ong_ListeConcurrents As System.Windows.Forms.TabPage
+    Friend WithEvents ong_ListeOpportunites As System.Windows.Forms.TabPage
+    Friend WithEvents mnut_Opportunites As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Partenaires As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Concurrents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents pop_ts_NouveauSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_InclureSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ExclureSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_InclureSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ExclureSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_sep_ListeSocietes_3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_BarreOutlook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_BarreStatut As ToolStripMenuItem
+    Friend WithEvents gri_ListeOpport As CalreVo.Controls.VSDataGrid
+    Friend WithEvents pan_ListeOpport_1 As Panel
+    Friend WithEvents chk_FiltreOpport_Cloture As CheckBox
+    Friend WithEvents popr_ts_ListeOpport As ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierOpport As ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerOpport As ToolStripMenuItem
+    Friend WithEvents gri_ListeConc As CalreVo.Controls.VSDataGrid
+    Friend WithEvents gri_ListePart As CalreVo.Controls.VSDataGrid
+    Friend WithEvents popr_ts_ListeConcurrent As ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierConcurrent As ToolStripMenuItem
+    Friend WithEvents popr_ts_ListePartenaire As ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierPartenaire As ToolStripMenuItem
+    Friend WithEvents gri_ListeAction As CalreVo.Controls.VSDataGrid
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents btn_InitRechercherAction As Button
+    Friend WithEvents btn_RechercherAction As Button
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmDetailGroupe
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_RechercherAction As CalreVo.Controls.VSTextBox
+    Friend WithEvents dat_DateAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents cbo_VoirAction As CalreVo.Controls.VSComboBox
+    Friend WithEvents dat_DateEcheanceAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents popr_ts_ListeAction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chk_FiltreAction_Retard As System.Windows.Forms.CheckBox
+    Friend WithEvents bar_Statut_PanelMsg As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents pop_ts_sep_action_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_PrioriteAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ActionAfaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Reactiver As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeMemo As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_nouveauMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Memo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pan_ListeMemo_Haut As System.Windows.Forms.Panel
+    Friend WithEvents gri_ListeMemo As CalreVo.Controls.VSDataGrid
+    Friend WithEvents pan_ListeMemo_Entete As System.Windows.Forms.Panel
+    Friend WithEvents cbo_CategorieMemo As CalreVo.Controls.VSComboBox
+    Friend WithEvents Split_Memo As System.Windows.Forms.Splitter
+    Friend WithEvents pan_ListeMemo_Bas As System.Windows.Forms.Panel
+    Friend WithEvents txt_VisuMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents cbo_VoirOpport As CalreVo.Controls.VSComboBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FiltreAction_Etat3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat0 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FiltreAction_Famille4 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille5 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents chk_FiltreAction_Famille6 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FiltreAction_Famille3 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmDetailGroupe
+    Inherits System.Windows.Forms.Form
+
+End Class

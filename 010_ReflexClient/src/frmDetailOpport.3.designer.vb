@@ -1,0 +1,55 @@
+Partial Class frmDetailOpport
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_NouveauPartenaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Concurrents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents cbo_Commercial As CalreVo.Controls.VSComboBox
+    Friend WithEvents txt_Lib_Etablis As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_Lib_Societe As CalreVo.Controls.VSTextBox
+    Friend WithEvents cbo_Priorite As CalreVo.Controls.VSComboBox
+    Friend WithEvents ong_Detail As System.Windows.Forms.TabPage
+    Friend WithEvents gri_ListeOpportProd As CalreVo.Controls.VSDataGrid
+    Friend WithEvents gri_ListeOpportEtape As CalreVo.Controls.VSDataGrid
+    Friend WithEvents txt_Lib_Groupe As CalreVo.Controls.VSTextBox
+    Friend WithEvents cbo_scenario_vente As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_origine As CalreVo.Controls.VSComboBox
+    Friend WithEvents dat_date_creation As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents dat_date_cloture As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents txt_Etat_Opport As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_Objet As CalreVo.Controls.VSTextBox
+    Friend WithEvents mnut_Etape As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_ProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeProduitService As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauProduitService As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txt_Etape_courante As CalreVo.Controls.VSTextBox
+    Friend WithEvents mnu_ModifierEtape As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerEtape As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_EtapeCourante As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeEtape As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierEtape As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerEtape As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_sep_ListeEtape_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_EtapeCourante As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ongr_Opport As System.Windows.Forms.TabControl
+    Friend WithEvents txt_Memo_origine As CalreVo.Controls.VSTextBox
+    Friend WithEvents txt_Motif_cloture As CalreVo.Controls.VSTextBox
+    Friend WithEvents gri_ListeOpportConc As CalreVo.Controls.VSDataGrid
+    Friend WithEvents popr_ts_ListeConcurrent As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents txt_Lib_Contact As CalreVo.Controls.VSTextBox
+    Friend WithEvents popr_ts_ListePartenaire As System.Windows.Forms.ContextMenuStrip
+End Class

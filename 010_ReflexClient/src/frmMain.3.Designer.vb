@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents popr_ts_ListeOpport As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chk_FiltreOpport_Cloture As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreOpport_Bas As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreOpport_Haut As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreOpport_Normal As System.Windows.Forms.CheckBox
+
+    Friend WithEvents gri_ListeAction As CalreVo.Controls.VSDataGrid
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents vstextbox1 As CalreVo.Controls.VSTextBox
+    Friend WithEvents popr_ts_ListeAction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn_InitRechercherAction As System.Windows.Forms.Button
+    Friend WithEvents btn_RechercherAction As System.Windows.Forms.Button
+    Friend WithEvents txt_RechercherAction As CalreVo.Controls.VSTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chk_FiltreAction_Etat0 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Etat3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille1 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FiltreAction_Famille6 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille5 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille4 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreAction_Famille3 As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents dat_DateAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents dat_DateEcheanceAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_FiltreAction_Retard As System.Windows.Forms.CheckBox
+    Friend WithEvents bar_Statut_PanelMsg As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents pop_ts_sep_action_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_PrioriteAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_0 As System.Windows.Forms.ToolStripMenuItem
+End Class

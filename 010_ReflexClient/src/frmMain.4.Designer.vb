@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pop_ts_PrioriteAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ActionAfaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_VoirNote As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_VoirObjet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeNotes As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cbo_VoirAction As CalreVo.Controls.VSComboBox
+    Friend WithEvents ong_Notes As System.Windows.Forms.TabPage
+    Friend WithEvents pan_ListeMemo_Haut As System.Windows.Forms.Panel
+    Friend WithEvents gri_ListeMemo As CalreVo.Controls.VSDataGrid
+    Friend WithEvents pan_ListeMemo_Entete As System.Windows.Forms.Panel
+    Friend WithEvents _cbo_CategorieMemo As CalreVo.Controls.VSComboBox
+    Friend WithEvents Split_Memo As System.Windows.Forms.Splitter
+    Friend WithEvents pan_ListeMemo_Bas As System.Windows.Forms.Panel
+    Friend WithEvents txt_VisuMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents popr_ts_ListeMemo As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_nouveauMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Memo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbo_Opport_Commercial As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_Societe_Commercial As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_Societe_Dernier_Etat As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_Societe_Suivi_affaire As CalreVo.Controls.VSComboBox
+    Friend WithEvents cbo_Societe_Categorie As CalreVo.Controls.VSComboBox
+    Friend WithEvents bar_Statut_PanelMode As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents cbo_Action_User As CalreVo.Controls.VSComboBox
+    Friend WithEvents gri_ListeAction_EnCours As CalreVo.Controls.VSDataGrid
+    Friend WithEvents gri_ListeAction_AFaire As CalreVo.Controls.VSDataGrid
+    Friend WithEvents mnu_SiteWeb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dat_Opport_Signature_Du As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents mnu_sep_Impression As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Fichier_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Edition_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Edition_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Affichage_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Contacts_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Societes_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Groupes_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Partenaires_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_sep_Concurrents_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_Sep_Fournisseurs_1 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_sep_Aide_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ts_Contacts As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Contacts_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Contacts_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Contacts_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Contacts_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Contacts_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Contacts_Favoris_Ajouter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Contacts_Favoris_Retirer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Groupes As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Groupes_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Groupes_Favoris_Retirer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Groupes_Favoris_Ajouter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Groupes_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Groupes_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Groupes_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Groupes_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_AccueilActionsEnCours As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_AccueilActionsEnCours_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_AccueilActionsEnCours_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_AccueilActionsEnCours_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_AccueilActionsEnCours_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_AccueilActionsAFaire As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_AccueilActionsAFaire_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_AccueilActionsAFaire_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_AccueilActionsAFaire_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_AccueilActionsAFaire_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Actions As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Actions_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Actions_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Actions_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Actions_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Opport As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Opport_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Opport_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Opport_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Opport_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Societes As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Societes_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Societes_Favoris_Retirer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Societes_Favoris_Ajouter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Societes_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Societes_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Societes_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Societes_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Memo As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Memo_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Memo_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Memo_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Memo_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Outils As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_ts_Outils_Apercu As System.Windows.Forms.ToolStripButton
+End Class

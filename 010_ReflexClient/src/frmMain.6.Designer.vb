@@ -1,0 +1,63 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_ts_Outils_Imprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Outils_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Outils_Couper As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Outils_Copier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Outils_Coller As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Outils_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Outils_Synchroniser As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Outils_SynchroniserCube As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txt_ts_Outils_Environnement As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txt_ts_Outils_EquipeEncadree As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txt_ts_Outils_Utilisateur As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ts_Outils_Sep5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ts_Outils_Sep4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ts_Outils_Sep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ong_Cubes As System.Windows.Forms.TabPage
+    Friend WithEvents SplitContainer_Devis As System.Windows.Forms.SplitContainer
+    Friend WithEvents lst_Cubes As System.Windows.Forms.ListBox
+    Friend WithEvents ts_Cubes As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_Cubes_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_Cubes_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Cubes_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_Cubes_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_Cubes_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_Cubes_Voir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_ListesCube As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_ListesCube_Titre As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents btn_ts_ListesCube_Supprimer As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_ListesCube_Modifier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_ts_ListesCube_Nouveau As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_ListesCube_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btn_ts_ListesCube_Voir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SplitContainer_Accueil As System.Windows.Forms.SplitContainer
+    Friend WithEvents mnut_Cube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_VoirCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Devis_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_VoirListesCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauListesCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierListesCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerListesCube As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Pan_bar_Outlook As System.Windows.Forms.Panel
+    Friend WithEvents ts_bar_Outlook As Calrevo.Controls.VSTabControl
+    Friend WithEvents ts_cat_Donnees As System.Windows.Forms.TabPage
+    Friend WithEvents ts_Donnees As System.Windows.Forms.ToolStrip
+    Friend WithEvents ts_btn_Accueil As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeContact As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeSocietes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeGroupes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeOpportunites As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeActions As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListePartenaires As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeConcurrents As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_btn_ListeFournisseurs As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ts_sep1_Donnees As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ts_cat_Administration As System.Windows.Forms.TabPage
+    Friend WithEvents ts_Administration As System.Windows.Forms.ToolStrip
+
+End Class

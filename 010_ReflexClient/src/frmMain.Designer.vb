@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_SupprimerPartenaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnut_Concurrents As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ModifierConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_SupprimerConcurrent As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gri_ListeContact As CalreVo.Controls.VSDataGrid
+    Friend WithEvents bar_Statut As System.Windows.Forms.StatusBar
+    Friend WithEvents bar_Statut_PanelListe As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents mnu_BarreOutlook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_BarreStatut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbo_VoirContact As CalreVo.Controls.VSComboBox
+    Friend WithEvents txt_RechercherContact As CalreVo.Controls.VSTextBox
+    Friend WithEvents btn_RechercherContact As System.Windows.Forms.Button
+    Friend WithEvents btn_RechercherSociete As System.Windows.Forms.Button
+    Friend WithEvents txt_RechercherSociete As CalreVo.Controls.VSTextBox
+    Friend WithEvents cbo_VoirSociete As CalreVo.Controls.VSComboBox
+    Friend WithEvents pan_ListeContact_1 As System.Windows.Forms.Panel
+    Friend WithEvents chk_FiltreContact_Clients As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreContact_Fournisseurs As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreContact_Partenaires As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreContact_Suspects As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreContact_Concurrents As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Suspects As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Concurrents As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Partenaires As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Fournisseurs As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Clients As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreSociete_Prospects As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreContact_Prospects As System.Windows.Forms.CheckBox
+    Friend WithEvents popr_ts_ListeSocietes As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents popr_ts_ListeContact As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_NouveauSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_RetirerFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_sep_ListeSocietes_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_sep_ListeContact_1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_AjouterFavorisContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_AjouterFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_RetirerFavorisContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AjouterFavorisContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_RetirerFavorisContact As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AjouterFavorisSociete As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmDetailContact
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Lib_Etablis As CalreVo.Controls.VSTextBox
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents mnu_BarreOutlook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_BarreStatut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bar_statut_PanelUser As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents bar_statut_PanelListe As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents gri_ListeOpport As CalreVo.Controls.VSDataGrid
+    Friend WithEvents pan_ListeOpport_1 As System.Windows.Forms.Panel
+    Friend WithEvents chk_FiltreOpport_Cloture As System.Windows.Forms.CheckBox
+    Friend WithEvents popr_ts_ListeOpport As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_ModifierOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chk_FiltreOpport_Societe As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents chk_FiltreOpport_Conc As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_FiltreOpport_Part As System.Windows.Forms.CheckBox
+    Friend WithEvents pop_ts_NouveauOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_NouveauOpport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gri_ListeAction As CalreVo.Controls.VSDataGrid
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents btn_InitRechercherAction As System.Windows.Forms.Button
+    Friend WithEvents btn_RechercherAction As System.Windows.Forms.Button
+    Friend WithEvents txt_RechercherAction As CalreVo.Controls.VSTextBox
+    Friend WithEvents dat_DateAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents cbo_VoirAction As CalreVo.Controls.VSComboBox
+    Friend WithEvents dat_DateEcheanceAction As CalreVo.Controls.VSDateTimeBox
+    Friend WithEvents popr_ts_ListeAction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_NouveauAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_SupprimerAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chk_FiltreAction_Retard As System.Windows.Forms.CheckBox
+    Friend WithEvents bar_Statut_PanelMsg As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents pop_ts_sep_action_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pop_ts_PrioriteAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_PrioriteAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ActionAfaire As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_EtatAction_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_Reactiver As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ong_General As System.Windows.Forms.TabPage
+    Friend WithEvents popr_ts_ListeMemo As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents pop_ts_nouveauMemo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pop_ts_ModifierMemo As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,2 @@
+Partial Class dsScenarioVent0
+End Class

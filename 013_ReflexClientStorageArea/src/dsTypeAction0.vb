@@ -1,0 +1,3 @@
+Partial Class dsTypeAction0
+
+End Class
