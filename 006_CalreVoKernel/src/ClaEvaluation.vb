@@ -360,7 +360,8 @@ Public Class ClaEvaluation
 
         ' The plain text is split before l_Retour is looked at. The match checks below decide the
         ' result first.
-        l_Retour = l_Cryptage.DecrypteChaine(l_Clair, l_Cle_DL)
+        l_Retour = l_Cryptage.DecrypteChaine(l_Cle_DL)
+        l_Clair = l_Cryptage.ChaineDecryptee
         l_cpc1 = l_Clair.Substring(0, 9)
         l_cpc2 = l_Clair.Substring(9, 9)
         l_Date_String = l_Clair.Substring(18, 10)

@@ -131,6 +131,25 @@ Partial Public Class ClaTemporaire
 
     End Function
 
+    Private Function f_Decrypter_DDUT() As Boolean
+        ' Lecture inverse de f_Crypter_DDUT : CPC2 & date "yyyy-MM-dd" & LIC_CLV & CPC1.
+        Dim l_Clair As String
+        Dim l_CPC1 As String = Me._oCA.ClePoste.CPC1
+        Dim l_CPC2 As String = Me._oCA.ClePoste.CPC2
+        Dim l_objBasicCryptography As New ClaCryptographie(Me._oCA.LIC_IL & CLE_CRYPTO22 & Me._oCA.LIC_VL, CLE_VECTEUR_DDUT)
+
+        If l_objBasicCryptography.DecrypteChaine(Me._Cle_DDUT) = False Then Return False
+        l_Clair = l_objBasicCryptography.ChaineDecryptee
+
+        ' La DDUT d'un autre poste ou d'une autre licence est refusée.
+        If l_Clair.Length <> l_CPC2.Length + 10 + Me._oCA.LIC_CLV.Length + l_CPC1.Length _
+           OrElse Not l_Clair.StartsWith(l_CPC2) OrElse Not l_Clair.EndsWith(l_CPC1) _
+           OrElse l_Clair.Substring(l_CPC2.Length + 10, Me._oCA.LIC_CLV.Length) <> Me._oCA.LIC_CLV Then Return False
+        If Not Date.TryParseExact(l_Clair.Substring(l_CPC2.Length, 10), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Me._DDUT) Then Return False
+
+        Return True
+    End Function
+
 #Region " DDUT : Sous-fonctions de manipulation de la base de registre "
 
     Private Function f_Lire_DDUT_Registre() As Boolean

@@ -641,6 +641,12 @@ Partial Public Class ClaCleActivation
         End If
     End Function
 
+    Private Sub f_Decomposer_DL()
+        ' DL : nombre de mois (2 chiffres hexa) depuis janvier 2000 ; la clé temporaire
+        ' vaut jusqu'au dernier jour de ce mois.
+        _DL_Date = New Date(2000, 1, 1).AddMonths(NumerationTools.Convert_Hexa_To_Integer(_DL) + 1).AddDays(-1)
+    End Sub
+
     Private Sub f_Decomposer_TC()
         Dim pTC As Integer = NumerationTools.Convert_Base32_To_Integer(_TC)
 

@@ -460,11 +460,11 @@ Public MustInherit Class ClaLicenceManagerRoot
 #Region " Clés produit / licence CA "
 
     Public Shared Function Construire_Cle_Produit(ByVal p_IL As Byte, ByVal p_VL As Byte) As String
-        Return NumerationTools.Convert_Integer_To_Base32(CLng(p_IL), 1) & NumerationTools.Convert_Integer_To_Base32(CLng(p_VL), 1)
+        Return NumerationTools.Convert_Integer_To_Base32(CUInt(p_IL), 1) & NumerationTools.Convert_Integer_To_Base32(CUInt(p_VL), 1)
     End Function
 
     Public Shared Function Construire_Cle_Licence(ByVal p_IL As Byte, ByVal p_VL As Byte, ByVal p_CRCE As String) As String
-        Return NumerationTools.Convert_Integer_To_Base32(CLng(p_IL), 1) & NumerationTools.Convert_Integer_To_Base32(CLng(p_VL), 1) & p_CRCE
+        Return NumerationTools.Convert_Integer_To_Base32(CUInt(p_IL), 1) & NumerationTools.Convert_Integer_To_Base32(CUInt(p_VL), 1) & p_CRCE
     End Function
 
 

@@ -9,7 +9,7 @@ Public Class frmPrintPreview
     ' *** Jeu de propriétés *********************************************
     Public Property PageCount() As Integer = 0
 
-    Public Property PrintAdjustment() As ePrintAdjustment = ePrintAdjustment.None
+    Public Property PrintAdjustment() As ePrintAdjustment = ePrintAdjustment.Pas_d_ajustement
 
     Public Property AdjustmentVisible() As Boolean = False
 
@@ -207,7 +207,7 @@ Public Class frmPrintPreview
             btn_AjusterPage.Visible = False
             bar_sepAjuster.Visible = False
 
-            _PrintAdjustment = ePrintAdjustment.None
+            _PrintAdjustment = ePrintAdjustment.Pas_d_ajustement
         End If
     End Sub
 
@@ -345,11 +345,11 @@ Public Class frmPrintPreview
         Formulaire_Creer_Controle_Preview()
         ' Ajuster le paramètre
         If p_PageAdjustment Then
-            _PrintAdjustment = ePrintAdjustment.Page
+            _PrintAdjustment = ePrintAdjustment.Page_unique
         ElseIf p_WidthAdjustment Then
-            _PrintAdjustment = ePrintAdjustment.Width
+            _PrintAdjustment = ePrintAdjustment.Largeur_de_la_page
         Else
-            _PrintAdjustment = ePrintAdjustment.None
+            _PrintAdjustment = ePrintAdjustment.Pas_d_ajustement
         End If
         ' Déclencher la réinit du document
 
@@ -368,11 +368,11 @@ Public Class frmPrintPreview
     End Sub
 
     Private Sub Preview_Configurer_Ajustement()
-        If _PrintAdjustment = ePrintAdjustment.Page Then
+        If _PrintAdjustment = ePrintAdjustment.Page_unique Then
             btn_AjusterAucun.Pushed = False
             btn_AjusterPage.Pushed = True
             btn_AjusterLargeur.Pushed = False
-        ElseIf _PrintAdjustment = ePrintAdjustment.Width Then
+        ElseIf _PrintAdjustment = ePrintAdjustment.Largeur_de_la_page Then
             btn_AjusterAucun.Pushed = False
             btn_AjusterPage.Pushed = False
             btn_AjusterLargeur.Pushed = True

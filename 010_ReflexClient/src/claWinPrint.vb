@@ -283,11 +283,11 @@ Public Class claWinPrint
         Annuler_Echelle_impression(e)
 
         ' Any other adjustment mode leaves the scale at the 1 set by the reset above.
-        If _PrintAdjustment = ePrintAdjustment.VertAndHoriz Then
+        If _PrintAdjustment = ePrintAdjustment.Page_unique Then
             ' The smaller ratio keeps both sides inside the margins. For example, margins of 650 x
             ' 900 and an object of 1300 x 900 give min(0.5, 1) = 0.5.
             _PrintScale = Math.Min(e.MarginBounds.Width / p_ObjectWidth, e.MarginBounds.Height / p_ObjectHeight)
-        ElseIf _PrintAdjustment = ePrintAdjustment.Horiz Then
+        ElseIf _PrintAdjustment = ePrintAdjustment.Largeur_de_la_page Then
             _PrintScale = e.MarginBounds.Width / p_ObjectWidth
         End If
 

@@ -522,7 +522,7 @@ Partial Public Class frmCube
             Me._Win_Print.Imprimer_haut_page(e, _Win_Cube._Nom_Tableau, "")
             ' The last argument is True only for prAdjustCoupe. Print's result decides whether
             ' another page event follows.
-            e.HasMorePages = vs_Cube.Print(e.Graphics, PrintDocument1.DefaultPageSettings, _Win_Print.PageNum, _Win_Print.PrintScale, (_Win_Print.PrintAdjustment = ePrintAdjustment.prAdjustCoupe))
+            e.HasMorePages = vs_Cube.Print(e.Graphics, PrintDocument1.DefaultPageSettings, _Win_Print.PageNum, _Win_Print.PrintScale, (_Win_Print.PrintAdjustment = ePrintAdjustment.Pas_d_ajustement))
 
         ElseIf tab_Principal.SelectedTab Is Me.ong_Graphique Then
             ' HasMorePages stays False, so a chart always prints on one page; with no chart the

@@ -404,7 +404,7 @@ Partial Public Class frmCube
             ' answer cancels the build.
             MBoxResp = frmMsgBox.ShowMsg(MsgText, "", "", btn_ts_Actions_ExportTableur.Text, g_Local.GetText("_#0426", "Annuler"), eMsgBoxIcon.Question, Titre)
             Select Case MBoxResp
-                Case eMsgBoxResult.eMBR_Button1
+                Case eMsgBoxResult.Button3
                     ' The build goes on without drawing the table, since it is too large to
                     ' display. Only the spreadsheet transfer uses the result.
                     e.NoDrawing = True
@@ -419,7 +419,7 @@ Partial Public Class frmCube
             Titre = g_Local.GetText("_#0653", "Construction du cube")
             MBoxResp = frmMsgBox.ShowMsg(MsgText, "", "", g_Local.GetText("_#1397", "Continuer"), g_Local.GetText("_#0426", "Annuler"), eMsgBoxIcon.Question, Titre)
             Select Case MBoxResp
-                Case eMsgBoxResult.eMBR_Button1
+                Case eMsgBoxResult.Button3
                     ' Despite its name, ConfirmerTransfertTableur also means "continue building"
                     ' on this path. It restarts the chrono and the wait window.
                     ConfirmerTransfertTableur = True

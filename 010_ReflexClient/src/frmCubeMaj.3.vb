@@ -613,12 +613,12 @@ Partial Public Class frmCubeMaj
                                                        CalreVo.Kernel.eMsgBoxIcon.Question, _
                                                        MsgTitre)
           Select Case MsgResult
-            Case CalreVo.Kernel.eMsgBoxResult.BoutonAutre1
+            Case CalreVo.Kernel.eMsgBoxResult.Button1
               Question_OK = True
               Question_Cube = True
-            Case CalreVo.Kernel.eMsgBoxResult.BoutonOui
+            Case CalreVo.Kernel.eMsgBoxResult.Button2
               Question_Cube = True
-            Case CalreVo.Kernel.eMsgBoxResult.BoutonNon
+            Case CalreVo.Kernel.eMsgBoxResult.Button3
               Question_Cube = False
             Case Else
               Question_Annuler = True

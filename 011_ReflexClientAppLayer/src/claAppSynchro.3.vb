@@ -918,12 +918,12 @@ traitement_suivant:
                 _MessageErreur_Session = _MessageErreur_Session & vbCr & "Do you want to ignore this error ?"
 
                 Select Case frmMsgBox.ShowMsg(_MessageErreur_Session, "", "Yes", "Yes to All", "No", eMsgBoxIcon.Question, "Error [Super User Mode]")
-                    Case eMsgBoxResult.Yes
+                    Case eMsgBoxResult.Button2
                         Return (True)
 
                     ' Other is handled as "Yes to All", and setting the ByRef flag writes into
                     ' the caller's Static array.
-                    Case eMsgBoxResult.Other
+                    Case eMsgBoxResult.Button3
                         p_OuiPourTous = True
                         Return (True)
 
