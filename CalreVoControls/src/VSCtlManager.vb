@@ -1,0 +1,71 @@
+''' <summary>Works on all the boxes of a form: checks the entries, prints the boxes.</summary>
+Public Class VSCtlManager
+
+    ''' <summary>
+    ''' Checks each visible, editable VSTextBox of the controls (and of their children): a
+    ''' numeric box holds a number between its MinValue and MaxValue, an e-mail box an address.
+    ''' The first wrong box is told to the user and gets the focus; the result is then False.
+    ''' </summary>
+    Public Function Valider_Saisie_VSTextBox(ByVal p_Controls As Control.ControlCollection) As Boolean
+        For Each c As Control In p_Controls
+            Dim t As VSTextBox = TryCast(c, VSTextBox)
+            If t IsNot Nothing Then
+                If t.Visible AndAlso t.Enabled AndAlso Not t.ReadOnly Then
+                    Dim l_Msg As String = Nothing
+                    If t.IsIncorrectValue() Then
+                        l_Msg = VSTextBox.Msg_IncorrectValue
+                    ElseIf Not t.IsValueInRange() Then
+                        l_Msg = VSTextBox.Msg_MinMax.Replace("%1", t.MinValue.ToString).Replace("%2", t.MaxValue.ToString)
+                    ElseIf TypeOf t Is VSEmailTextBox AndAlso Not CType(t, VSEmailTextBox).IsEmailValid() Then
+                        l_Msg = VSEmailTextBox.Msg_IncorrectEmail
+                    End If
+                    If l_Msg IsNot Nothing Then
+                        MsgBox(If(t.LabelText.Length > 0, t.LabelText & " : ", "") & l_Msg, MsgBoxStyle.Exclamation)
+                        t.Focus()
+                        Return False
+                    End If
+                End If
+            ElseIf c.HasChildren Then
+                If Not Valider_Saisie_VSTextBox(c.Controls) Then Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Prints the label and the text of each visible box of the controls (and of their
+    ''' children) at its place on the form, moved by p_Offset.
+    ''' </summary>
+    Public Sub Imprimer_Controles_DataBox(ByVal e As Printing.PrintPageEventArgs, ByVal p_Controls As Control.ControlCollection, ByVal p_Offset As Point)
+        Dim f As Font = New Font("Arial", 8)
+        For Each c As Control In p_Controls
+            If Not c.Visible Then Continue For
+            Dim x As Integer = c.Left + p_Offset.X
+            Dim y As Integer = c.Top + p_Offset.Y
+            Dim l_Label As String = Nothing, l_Value As String = Nothing, l_BoxWidth As Integer = c.Width
+            If TypeOf c Is VSBox Then
+                Dim b As VSBox = CType(c, VSBox)
+                l_Label = b.LabelText
+                l_BoxWidth = b.BoxWidth
+                If TypeOf c Is VSComboBox Then
+                    l_Value = CType(c, VSComboBox).SelectedDisplayMember
+                Else
+                    l_Value = c.Text
+                End If
+            ElseIf TypeOf c Is VSCheckBox Then
+                l_Label = c.Text
+                l_Value = If(CType(c, VSCheckBox).Checked, "[X]", "[ ]")
+                l_BoxWidth = 20
+            ElseIf c.HasChildren AndAlso Not TypeOf c Is UserControl Then
+                Imprimer_Controles_DataBox(e, c.Controls, New Point(x, y))
+                Continue For
+            Else
+                Continue For
+            End If
+            Dim boxLeft As Integer = x + c.Width - l_BoxWidth
+            e.Graphics.DrawString(l_Label, f, Brushes.Black, New RectangleF(x, y, Math.Max(0, boxLeft - x), c.Height))
+            e.Graphics.DrawString(l_Value, f, Brushes.Black, New RectangleF(boxLeft, y, l_BoxWidth, c.Height))
+        Next
+    End Sub
+
+End Class
