@@ -239,7 +239,7 @@ Public Class ClaTcpClient
                         BytesReaded = New Byte(ctReceiveBufferSize - 1) {}
                         ' Blocks for up to Timeout seconds. A timeout or reset throws, and the
                         ' next try starts after a pause, keeping any text already appended.
-                        bytesReadedCount = _NetworkStream.Read(BytesReaded, 0, _TcpClient.ReceiveBufferSize)
+                        bytesReadedCount = _NetworkStream.Read(BytesReaded, 0, BytesReaded.Length)
 
                         ' 0 means the server closed the connection, which is reported as an empty
                         ' reply.
