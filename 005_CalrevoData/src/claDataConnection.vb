@@ -267,7 +267,7 @@ Public Class claDataConnection
       MyBase.New()
       ' Id_Base starts at -1, not 0, so code testing for an unset id must compare with -1.
       _Id_Base = -1
-      _DataContext = eDataContext.None
+      _DataContext = eDataContext.UserMode
    End Sub
 
 #End Region

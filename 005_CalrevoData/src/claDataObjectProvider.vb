@@ -35,20 +35,20 @@ Public Class claDataObjectProvider
     Public Function NewDataConnection(ByVal p_DataProvider As eDataProvider, ByVal p_DataEngine As eDataEngine) As claDataConnection
 
         Select Case p_DataProvider
-            Case eDataProvider.SQLServer
+            Case eDataProvider.SqlClient
                 _DataConnection = New claSQLConnection
             Case eDataProvider.ODBC
                 _DataConnection = New claODBCConnection(p_DataEngine)
             Case eDataProvider.OLEdb
                 _DataConnection = New claOLEdbConnection(p_DataEngine)
-            Case eDataProvider.Oracle
+            Case eDataProvider.OracleClient
                 _DataConnection = New claOraConnection
-            Case eDataProvider.Informix
+            Case eDataProvider.InformixClient
                 ' A plug-in class that does not derive from claDataConnection fails the
                 ' DirectCast. A failed creation returns Nothing, which the cast passes
                 ' through.
                 _DataConnection = DirectCast(f_ProviderAssembly_NewObject("ifx", "Connection", Nothing), claDataConnection)
-            Case eDataProvider.MySQL
+            Case eDataProvider.MySqlClient
                 _DataConnection = DirectCast(f_ProviderAssembly_NewObject("mysql", "Connection", Nothing), claDataConnection)
             Case eDataProvider.Firebird
                 _DataConnection = DirectCast(f_ProviderAssembly_NewObject("fb", "Connection", Nothing), claDataConnection)
@@ -65,15 +65,15 @@ Public Class claDataObjectProvider
         ' Requires a stored connection: with none, reading DataProvider throws. OLEdb has no
         ' case here and falls to Nothing.
         Select Case _DataConnection.DataProvider
-            Case eDataProvider.SQLServer
+            Case eDataProvider.SqlClient
                 Return New claSQLReader(DirectCast(_DataConnection, claSQLConnection))
             Case eDataProvider.ODBC
                 Return New claODBCReader(DirectCast(_DataConnection, claODBCConnection))
-            Case eDataProvider.Oracle
+            Case eDataProvider.OracleClient
                 Return New claOraReader(DirectCast(_DataConnection, claOraConnection))
-            Case eDataProvider.Informix
+            Case eDataProvider.InformixClient
                 Return DirectCast(f_ProviderAssembly_NewObject("ifx", "Reader", _DataConnection), claDataReader)
-            Case eDataProvider.MySQL
+            Case eDataProvider.MySqlClient
                 Return DirectCast(f_ProviderAssembly_NewObject("mysql", "Reader", _DataConnection), claDataReader)
             Case eDataProvider.Firebird
                 Return DirectCast(f_ProviderAssembly_NewObject("fb", "Reader", _DataConnection), claDataReader)
@@ -86,17 +86,17 @@ Public Class claDataObjectProvider
     Public Function NewDataCommand() As claDataCommand
 
         Select Case _DataConnection.DataProvider
-            Case eDataProvider.SQLServer
+            Case eDataProvider.SqlClient
                 Return New claSQLCommand(DirectCast(_DataConnection, claSQLConnection))
             Case eDataProvider.ODBC
                 Return New claODBCCommand(DirectCast(_DataConnection, claODBCConnection))
             Case eDataProvider.OLEdb
                 Return New claOLEdbCommand(DirectCast(_DataConnection, claOLEdbConnection))
-            Case eDataProvider.Oracle
+            Case eDataProvider.OracleClient
                 Return New claOraCommand(DirectCast(_DataConnection, claOraConnection))
-            Case eDataProvider.Informix
+            Case eDataProvider.InformixClient
                 Return DirectCast(f_ProviderAssembly_NewObject("ifx", "Command", _DataConnection), claDataCommand)
-            Case eDataProvider.MySQL
+            Case eDataProvider.MySqlClient
                 Return DirectCast(f_ProviderAssembly_NewObject("mysql", "Command", _DataConnection), claDataCommand)
             Case eDataProvider.Firebird
                 Return DirectCast(f_ProviderAssembly_NewObject("fb", "Command", _DataConnection), claDataCommand)
@@ -109,17 +109,17 @@ Public Class claDataObjectProvider
     Public Function NewDataAdapter() As claDataAdapter
 
         Select Case _DataConnection.DataProvider
-            Case eDataProvider.SQLServer
+            Case eDataProvider.SqlClient
                 Return New claSQLAdapter(DirectCast(_DataConnection, claSQLConnection))
             Case eDataProvider.ODBC
                 Return New claODBCAdapter(DirectCast(_DataConnection, claODBCConnection))
             Case eDataProvider.OLEdb
                 Return New claOLEdbAdapter(DirectCast(_DataConnection, claOLEdbConnection))
-            Case eDataProvider.Oracle
+            Case eDataProvider.OracleClient
                 Return New claOraAdapter(DirectCast(_DataConnection, claOraConnection))
-            Case eDataProvider.Informix
+            Case eDataProvider.InformixClient
                 Return DirectCast(f_ProviderAssembly_NewObject("ifx", "Adapter", _DataConnection), claDataAdapter)
-            Case eDataProvider.MySQL
+            Case eDataProvider.MySqlClient
                 Return DirectCast(f_ProviderAssembly_NewObject("mysql", "Adapter", _DataConnection), claDataAdapter)
             Case eDataProvider.Firebird
                 Return DirectCast(f_ProviderAssembly_NewObject("fb", "Adapter", _DataConnection), claDataAdapter)
@@ -136,13 +136,13 @@ Public Class claDataObjectProvider
     Public Function NewFillAdapter() As claDataAdapter
 
         Select Case _DataConnection.DataProvider
-            Case eDataProvider.SQLServer
+            Case eDataProvider.SqlClient
                 Return New claSQLFillAdapter(DirectCast(_DataConnection, claSQLConnection))
-            Case eDataProvider.Oracle
+            Case eDataProvider.OracleClient
                 Return New claOraAdapter(DirectCast(_DataConnection, claOraConnection))
-            Case eDataProvider.Informix
+            Case eDataProvider.InformixClient
                 Return DirectCast(f_ProviderAssembly_NewObject("ifx", "Adapter", _DataConnection), claDataAdapter)
-            Case eDataProvider.MySQL
+            Case eDataProvider.MySqlClient
                 Return DirectCast(f_ProviderAssembly_NewObject("mysql", "Adapter", _DataConnection), claDataAdapter)
             Case eDataProvider.Firebird
                 Return DirectCast(f_ProviderAssembly_NewObject("fb", "FillAdapter", _DataConnection), claDataAdapter)

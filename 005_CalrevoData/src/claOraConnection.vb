@@ -46,7 +46,7 @@ Public Class claOraConnection
     ''' </summary>
     ''' -----------------------------------------------------------------------------
     Public Sub New()
-        _DataProvider = eDataProvider.Oracle
+        _DataProvider = eDataProvider.OracleClient
         _DataEngine = eDataEngine.Oracle
         _UserId = "sa"
         _UserPassword = ""

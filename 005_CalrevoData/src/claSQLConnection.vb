@@ -34,7 +34,7 @@ Public Class claSQLConnection
 
     Public Sub New()
 
-        _DataProvider = eDataProvider.SQLServer
+        _DataProvider = eDataProvider.SqlClient
         _DataEngine = eDataEngine.SQLServer
 
         _UserId = "sa"

@@ -1,7 +1,7 @@
 ''' <summary>
-''' None is 0, the default of an unset field.
+''' UserMode is 0, the default of an unset field.
 ''' </summary>
 Public Enum eDataContext
-    None = 0
+    UserMode = 0
     PrileZa = 1
 End Enum

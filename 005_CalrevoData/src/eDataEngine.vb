@@ -5,7 +5,9 @@ Public Enum eDataEngine
     SQLServer
     Access
     Oracle
-    Informix
+    InformixServer
     MySQL
     Firebird
+    OracleODP11
+    Generic
 End Enum

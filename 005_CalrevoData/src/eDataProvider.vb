@@ -2,11 +2,11 @@
 ''' Implicitly numbered 0 to 6, so member order fixes the values.
 ''' </summary>
 Public Enum eDataProvider
-    SQLServer
+    SqlClient
     OLEdb
     ODBC
-    Oracle
-    Informix
-    MySQL
+    OracleClient
+    InformixClient
+    MySqlClient
     Firebird
 End Enum

@@ -20,7 +20,7 @@ Partial Class dsListeConfig
 
         End Function
 
-        Public Function FieldChecked(ByVal p_FieldName() As String) As Boolean
+        Public Function FieldChecked(ByVal ParamArray p_FieldName() As String) As Boolean
 
             ' True if any name is checked; an empty array returns False.
             For i As Integer = 0 To p_FieldName.Length - 1

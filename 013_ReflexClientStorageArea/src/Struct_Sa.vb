@@ -200,26 +200,26 @@ Public Class claUserPrivilege
     ''' </summary>
     Public Sub Initialiser()
 
-        _VoirComboSocietesToutes = [Get](ePrivilege.OptionVoirToutesLesSocietes)
+        _VoirComboSocietesToutes = [Get](ePrivilege.Visibilité_des_sociétés_toutes)
         ' Team scope needs both the privilege bit and a managed team; the bit alone grants
         ' nothing.
-        _VoirComboSocietesEquipeCom = ([Get](ePrivilege.OptionVoirSocietesEquipeCom) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
+        _VoirComboSocietesEquipeCom = ([Get](ePrivilege.Visibilité_des_sociétés_de_mon_équipe) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
         ' The "my" scopes come from the profile alone; no privilege bit is checked.
         _VoirComboSocietesMes = (_oUserProfile.CommercialDefini OrElse _oUserProfile.SuiviAffaireDefini)
-        _VoirComboOpportunitesToutes = [Get](ePrivilege.OptionVoirToutesLesOpportunites)
-        _VoirComboOpportunitesEquipeCom = ([Get](ePrivilege.OptionVoirOpportunitesEquipeCom) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
+        _VoirComboOpportunitesToutes = [Get](ePrivilege.Visibilité_des_opportunités_toutes)
+        _VoirComboOpportunitesEquipeCom = ([Get](ePrivilege.Visibilité_des_opportunités_de_mon_équipe) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
         _VoirComboOpportunitesMesSocietes = (_oUserProfile.CommercialDefini OrElse _oUserProfile.SuiviAffaireDefini)
         _VoirComboOpportunitesMes = _oUserProfile.CommercialDefini
         ' The opportunity list opens either with the see-all right or for a user who is a sales
         ' rep.
-        _VoirListeOpportunites = ([Get](ePrivilege.OptionVoirToutesLesOpportunites) OrElse _oUserProfile.CommercialDefini)
-        _VoirComboActionsToutes = [Get](ePrivilege.OptionVoirToutesLesActions)
-        _VoirComboActionsEquipeCom = ([Get](ePrivilege.OptionVoirActionsEquipeCom) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
+        _VoirListeOpportunites = ([Get](ePrivilege.Visibilité_des_opportunités_toutes) OrElse _oUserProfile.CommercialDefini)
+        _VoirComboActionsToutes = [Get](ePrivilege.Visibilité_des_actions_toutes)
+        _VoirComboActionsEquipeCom = ([Get](ePrivilege.Visibilité_des_actions_de_mon_équipe) AndAlso _oUserProfile.EquipeComEncadreeDefinie)
         _VoirComboActionsMesSocietes = (_oUserProfile.CommercialDefini OrElse _oUserProfile.SuiviAffaireDefini)
         ' Every user sees their own actions whatever the roles.
         _VoirComboActionsMes = True
-        _VoirComboEnrAnnules = [Get](ePrivilege.OptionVoirEnrAnnules)
-        _ModificationAutorisee = [Get](ePrivilege.OptionModifierEnr)
+        _VoirComboEnrAnnules = [Get](ePrivilege.Option_voir_client_annulé)
+        _ModificationAutorisee = [Get](ePrivilege.Option_modifier_un_element)
 
     End Sub
 

@@ -365,22 +365,22 @@ Public Class claTables
         Select Case p_eSchematable
             ' NB : on ne gere que les cas astucieux ou strange
             '      et non pas tout
-            Case eSchemaTable.societe : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.contact : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.etablissement : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.groupe : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.filiale : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.modif : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.opport_info : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.opport_etape : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.opport_part : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.opport_prod : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.opport_conc : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.action : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.memo : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.meta_data : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.doc_header : Get_eTypeCle = eTypeCle.CleIDBase
-            Case eSchemaTable.projet : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_societe : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_contact : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_etablissement : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_groupe : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_filiale : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crms_modif : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_opport_info : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_opport_etape : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_opport_part : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_opport_prod : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_opport_conc : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_action : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_memo : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_meta_data : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_doc_header : Get_eTypeCle = eTypeCle.CleIDBase
+            Case eSchemaTable.crmd_projet : Get_eTypeCle = eTypeCle.CleIDBase
             Case Else : Get_eTypeCle = eTypeCle.CleSimple
         End Select
     End Function
@@ -394,76 +394,76 @@ Public Class claTables
         'NB : si la table n'est pas connue alors le systeme retourne eSchemaTable.general
         Select Case p_nom_table
             ' Matching is on the exact string, so spelling must match the table name.
-            Case "crmd_societe" : Get_eSchemaTable = eSchemaTable.societe
-            Case "crmd_contact" : Get_eSchemaTable = eSchemaTable.contact
-            Case "crmd_etablissement" : Get_eSchemaTable = eSchemaTable.etablissement
-            Case "crmd_groupe" : Get_eSchemaTable = eSchemaTable.groupe
-            Case "crmd_filiale" : Get_eSchemaTable = eSchemaTable.filiale
-            Case "crms_modif" : Get_eSchemaTable = eSchemaTable.modif
-            Case "crmd_opport_info" : Get_eSchemaTable = eSchemaTable.opport_info
-            Case "crmd_opport_etape" : Get_eSchemaTable = eSchemaTable.opport_etape
-            Case "crmd_opport_prod" : Get_eSchemaTable = eSchemaTable.opport_prod
-            Case "crmd_opport_part" : Get_eSchemaTable = eSchemaTable.opport_part
-            Case "crmd_opport_conc" : Get_eSchemaTable = eSchemaTable.opport_conc
-            Case "crmd_memo" : Get_eSchemaTable = eSchemaTable.memo
-            Case "crmp_forme_juridi" : Get_eSchemaTable = eSchemaTable.forme_juridi
-            Case "crmp_dern_etat" : Get_eSchemaTable = eSchemaTable.dern_etat
-            Case "crmp_categorie" : Get_eSchemaTable = eSchemaTable.categorie
-            Case "crmp_origine" : Get_eSchemaTable = eSchemaTable.origine
-            Case "crmp_sect_activite" : Get_eSchemaTable = eSchemaTable.sect_activite
-            Case "crmp_score" : Get_eSchemaTable = eSchemaTable.score
-            Case "crmp_naf" : Get_eSchemaTable = eSchemaTable.naf
-            Case "crmp_naf_division" : Get_eSchemaTable = eSchemaTable.naf_division
-            Case "crmp_ambiance" : Get_eSchemaTable = eSchemaTable.ambiance
-            Case "crmp_civilite" : Get_eSchemaTable = eSchemaTable.civilite
-            Case "crmp_titre" : Get_eSchemaTable = eSchemaTable.titre
-            Case "crmp_service" : Get_eSchemaTable = eSchemaTable.service
-            Case "crmp_nationalite" : Get_eSchemaTable = eSchemaTable.nationalite
-            Case "crmp_suivi_affaire" : Get_eSchemaTable = eSchemaTable.suivi_affaire
-            Case "crmp_commercial" : Get_eSchemaTable = eSchemaTable.commercial
-            Case "crmp_type_etablis" : Get_eSchemaTable = eSchemaTable.type_etablis
-            Case "crmp_motif_cloture" : Get_eSchemaTable = eSchemaTable.motif_cloture
-            Case "crmp_scenario_vent" : Get_eSchemaTable = eSchemaTable.scenario_vent
-            Case "crmp_produit_serv" : Get_eSchemaTable = eSchemaTable.produit_serv
-            Case "crmd_action" : Get_eSchemaTable = eSchemaTable.action
-            Case "crmp_type_action" : Get_eSchemaTable = eSchemaTable.type_action
-            Case "crmp_niv_interet" : Get_eSchemaTable = eSchemaTable.niv_interet
-            Case "crmp_niv_concur" : Get_eSchemaTable = eSchemaTable.niv_concur
+            Case "crmd_societe" : Get_eSchemaTable = eSchemaTable.crmd_societe
+            Case "crmd_contact" : Get_eSchemaTable = eSchemaTable.crmd_contact
+            Case "crmd_etablissement" : Get_eSchemaTable = eSchemaTable.crmd_etablissement
+            Case "crmd_groupe" : Get_eSchemaTable = eSchemaTable.crmd_groupe
+            Case "crmd_filiale" : Get_eSchemaTable = eSchemaTable.crmd_filiale
+            Case "crms_modif" : Get_eSchemaTable = eSchemaTable.crms_modif
+            Case "crmd_opport_info" : Get_eSchemaTable = eSchemaTable.crmd_opport_info
+            Case "crmd_opport_etape" : Get_eSchemaTable = eSchemaTable.crmd_opport_etape
+            Case "crmd_opport_prod" : Get_eSchemaTable = eSchemaTable.crmd_opport_prod
+            Case "crmd_opport_part" : Get_eSchemaTable = eSchemaTable.crmd_opport_part
+            Case "crmd_opport_conc" : Get_eSchemaTable = eSchemaTable.crmd_opport_conc
+            Case "crmd_memo" : Get_eSchemaTable = eSchemaTable.crmd_memo
+            Case "crmp_forme_juridi" : Get_eSchemaTable = eSchemaTable.crmp_forme_juridi
+            Case "crmp_dern_etat" : Get_eSchemaTable = eSchemaTable.crmp_dern_etat
+            Case "crmp_categorie" : Get_eSchemaTable = eSchemaTable.crmp_categorie
+            Case "crmp_origine" : Get_eSchemaTable = eSchemaTable.crmp_origine
+            Case "crmp_sect_activite" : Get_eSchemaTable = eSchemaTable.crmp_sect_activite
+            Case "crmp_score" : Get_eSchemaTable = eSchemaTable.crmp_score
+            Case "crmp_naf" : Get_eSchemaTable = eSchemaTable.crmp_naf
+            Case "crmp_naf_division" : Get_eSchemaTable = eSchemaTable.crmp_naf_division
+            Case "crmp_ambiance" : Get_eSchemaTable = eSchemaTable.crmp_ambiance
+            Case "crmp_civilite" : Get_eSchemaTable = eSchemaTable.crmp_civilite
+            Case "crmp_titre" : Get_eSchemaTable = eSchemaTable.crmp_titre
+            Case "crmp_service" : Get_eSchemaTable = eSchemaTable.crmp_service
+            Case "crmp_nationalite" : Get_eSchemaTable = eSchemaTable.crmp_nationalite
+            Case "crmp_suivi_affaire" : Get_eSchemaTable = eSchemaTable.crmp_suivi_affaire
+            Case "crmp_commercial" : Get_eSchemaTable = eSchemaTable.crmp_commercial
+            Case "crmp_type_etablis" : Get_eSchemaTable = eSchemaTable.crmp_type_etablis
+            Case "crmp_motif_cloture" : Get_eSchemaTable = eSchemaTable.crmp_motif_cloture
+            Case "crmp_scenario_vent" : Get_eSchemaTable = eSchemaTable.crmp_scenario_vent
+            Case "crmp_produit_serv" : Get_eSchemaTable = eSchemaTable.crmp_produit_serv
+            Case "crmd_action" : Get_eSchemaTable = eSchemaTable.crmd_action
+            Case "crmp_type_action" : Get_eSchemaTable = eSchemaTable.crmp_type_action
+            Case "crmp_niv_interet" : Get_eSchemaTable = eSchemaTable.crmp_niv_interet
+            Case "crmp_niv_concur" : Get_eSchemaTable = eSchemaTable.crmp_niv_concur
 
-            Case "crmp_etape_vente" : Get_eSchemaTable = eSchemaTable.etape_vente
-            Case "crmp_pays" : Get_eSchemaTable = eSchemaTable.pays
+            Case "crmp_etape_vente" : Get_eSchemaTable = eSchemaTable.crmp_etape_vente
+            Case "crmp_pays" : Get_eSchemaTable = eSchemaTable.crmp_pays
 
-            Case "crmp_commune_fr" : Get_eSchemaTable = eSchemaTable.commune_fr
+            Case "crmp_commune_fr" : Get_eSchemaTable = eSchemaTable.crmp_commune_fr
 
-            Case "crmp_region_fr" : Get_eSchemaTable = eSchemaTable.region_fr
-            Case "crmp_lnk_depart_fr" : Get_eSchemaTable = eSchemaTable.lnk_depart_fr
-            Case "crmp_env" : Get_eSchemaTable = eSchemaTable.env
+            Case "crmp_region_fr" : Get_eSchemaTable = eSchemaTable.crmp_region_fr
+            Case "crmp_lnk_depart_fr" : Get_eSchemaTable = eSchemaTable.crmp_lnk_depart_fr
+            Case "crmp_env" : Get_eSchemaTable = eSchemaTable.crmp_env
 
-            Case "crmp_sect_geo" : Get_eSchemaTable = eSchemaTable.sect_geo
-            Case "crmp_scenario_det" : Get_eSchemaTable = eSchemaTable.scenario_det
+            Case "crmp_sect_geo" : Get_eSchemaTable = eSchemaTable.crmp_sect_geo
+            Case "crmp_scenario_det" : Get_eSchemaTable = eSchemaTable.crmp_scenario_det
 
-            Case "crmp_departem_fr" : Get_eSchemaTable = eSchemaTable.departem_fr
-            Case "crmp_user" : Get_eSchemaTable = eSchemaTable.user
+            Case "crmp_departem_fr" : Get_eSchemaTable = eSchemaTable.crmp_departem_fr
+            Case "crmp_user" : Get_eSchemaTable = eSchemaTable.crmp_user
 
-            Case "crmp_categorie_mem" : Get_eSchemaTable = eSchemaTable.categorie_mem
+            Case "crmp_categorie_mem" : Get_eSchemaTable = eSchemaTable.crmp_categorie_mem
 
-            Case "crmp_meta_champ" : Get_eSchemaTable = eSchemaTable.meta_champ
-            Case "crmp_meta_list" : Get_eSchemaTable = eSchemaTable.meta_list
-            Case "crmp_meta_list_elt" : Get_eSchemaTable = eSchemaTable.meta_list_elt
-            Case "crmd_meta_data" : Get_eSchemaTable = eSchemaTable.meta_data
+            Case "crmp_meta_champ" : Get_eSchemaTable = eSchemaTable.crmp_meta_champ
+            Case "crmp_meta_list" : Get_eSchemaTable = eSchemaTable.crmp_meta_list
+            Case "crmp_meta_list_elt" : Get_eSchemaTable = eSchemaTable.crmp_meta_list_elt
+            Case "crmd_meta_data" : Get_eSchemaTable = eSchemaTable.crmd_meta_data
 
-            Case "crmp_equipecom" : Get_eSchemaTable = eSchemaTable.equipecom
-            Case "crmp_relation" : Get_eSchemaTable = eSchemaTable.relation
-            Case "crmd_doc_header" : Get_eSchemaTable = eSchemaTable.doc_header
+            Case "crmp_equipecom" : Get_eSchemaTable = eSchemaTable.crmp_equipecom
+            Case "crmp_relation" : Get_eSchemaTable = eSchemaTable.crmp_relation
+            Case "crmd_doc_header" : Get_eSchemaTable = eSchemaTable.crmd_doc_header
 
-            Case "crmp_mode_reglem" : Get_eSchemaTable = eSchemaTable.mode_reglem
-            Case "crmp_echeance" : Get_eSchemaTable = eSchemaTable.echeance
-            Case "crmp_validite" : Get_eSchemaTable = eSchemaTable.validite
-            Case "crmp_profil" : Get_eSchemaTable = eSchemaTable.profil
-            Case "crmp_profil_regis" : Get_eSchemaTable = eSchemaTable.profil_regis
-            Case "crmp_profil_champ" : Get_eSchemaTable = eSchemaTable.profil_champ
-            Case "crmd_projet" : Get_eSchemaTable = eSchemaTable.projet
-            Case "crmp_fam_opport" : Get_eSchemaTable = eSchemaTable.fam_opport
+            Case "crmp_mode_reglem" : Get_eSchemaTable = eSchemaTable.crmp_mode_reglem
+            Case "crmp_echeance" : Get_eSchemaTable = eSchemaTable.crmp_echeance
+            Case "crmp_validite" : Get_eSchemaTable = eSchemaTable.crmp_validite
+            Case "crmp_profil" : Get_eSchemaTable = eSchemaTable.crmp_profil
+            Case "crmp_profil_regis" : Get_eSchemaTable = eSchemaTable.crmp_profil_regis
+            Case "crmp_profil_champ" : Get_eSchemaTable = eSchemaTable.crmp_profil_champ
+            Case "crmd_projet" : Get_eSchemaTable = eSchemaTable.crmd_projet
+            Case "crmp_fam_opport" : Get_eSchemaTable = eSchemaTable.crmp_fam_opport
             Case Else
                 ' The message box is modal and blocks until dismissed. Then the function returns
                 ' general rather than failing, and Get_NomTable turns general into an empty
@@ -482,76 +482,76 @@ Public Class claTables
             ' No table is behind general. Callers building SQL from this result get an empty name
             ' rather than Nothing.
             Case eSchemaTable.general : Get_NomTable = "" 'pas de table associee
-            Case eSchemaTable.societe : Get_NomTable = "crmd_societe"
-            Case eSchemaTable.contact : Get_NomTable = "crmd_contact"
-            Case eSchemaTable.etablissement : Get_NomTable = "crmd_etablissement"
-            Case eSchemaTable.groupe : Get_NomTable = "crmd_groupe"
-            Case eSchemaTable.filiale : Get_NomTable = "crmd_filiale"
-            Case eSchemaTable.modif : Get_NomTable = "crms_modif"
+            Case eSchemaTable.crmd_societe : Get_NomTable = "crmd_societe"
+            Case eSchemaTable.crmd_contact : Get_NomTable = "crmd_contact"
+            Case eSchemaTable.crmd_etablissement : Get_NomTable = "crmd_etablissement"
+            Case eSchemaTable.crmd_groupe : Get_NomTable = "crmd_groupe"
+            Case eSchemaTable.crmd_filiale : Get_NomTable = "crmd_filiale"
+            Case eSchemaTable.crms_modif : Get_NomTable = "crms_modif"
             'suite...
-            Case eSchemaTable.opport_info : Get_NomTable = "crmd_opport_info"
-            Case eSchemaTable.opport_etape : Get_NomTable = "crmd_opport_etape"
-            Case eSchemaTable.opport_part : Get_NomTable = "crmd_opport_part"
-            Case eSchemaTable.opport_prod : Get_NomTable = "crmd_opport_prod"
-            Case eSchemaTable.opport_conc : Get_NomTable = "crmd_opport_conc"
-            Case eSchemaTable.memo : Get_NomTable = "crmd_memo"
+            Case eSchemaTable.crmd_opport_info : Get_NomTable = "crmd_opport_info"
+            Case eSchemaTable.crmd_opport_etape : Get_NomTable = "crmd_opport_etape"
+            Case eSchemaTable.crmd_opport_part : Get_NomTable = "crmd_opport_part"
+            Case eSchemaTable.crmd_opport_prod : Get_NomTable = "crmd_opport_prod"
+            Case eSchemaTable.crmd_opport_conc : Get_NomTable = "crmd_opport_conc"
+            Case eSchemaTable.crmd_memo : Get_NomTable = "crmd_memo"
 
-            Case eSchemaTable.forme_juridi : Get_NomTable = "crmp_forme_juridi"
-            Case eSchemaTable.dern_etat : Get_NomTable = "crmp_dern_etat"
-            Case eSchemaTable.categorie : Get_NomTable = "crmp_categorie"
-            Case eSchemaTable.origine : Get_NomTable = "crmp_origine"
-            Case eSchemaTable.sect_activite : Get_NomTable = "crmp_sect_activite"
-            Case eSchemaTable.score : Get_NomTable = "crmp_score"
-            Case eSchemaTable.naf : Get_NomTable = "crmp_naf"
-            Case eSchemaTable.naf_division : Get_NomTable = "crmp_naf_division"
-            Case eSchemaTable.ambiance : Get_NomTable = "crmp_ambiance"
-            Case eSchemaTable.civilite : Get_NomTable = "crmp_civilite"
-            Case eSchemaTable.titre : Get_NomTable = "crmp_titre"
-            Case eSchemaTable.service : Get_NomTable = "crmp_service"
-            Case eSchemaTable.nationalite : Get_NomTable = "crmp_nationalite"
-            Case eSchemaTable.suivi_affaire : Get_NomTable = "crmp_suivi_affaire"
-            Case eSchemaTable.commercial : Get_NomTable = "crmp_commercial"
-            Case eSchemaTable.action : Get_NomTable = "crmd_action"
-            Case eSchemaTable.type_action : Get_NomTable = "crmp_type_action"
+            Case eSchemaTable.crmp_forme_juridi : Get_NomTable = "crmp_forme_juridi"
+            Case eSchemaTable.crmp_dern_etat : Get_NomTable = "crmp_dern_etat"
+            Case eSchemaTable.crmp_categorie : Get_NomTable = "crmp_categorie"
+            Case eSchemaTable.crmp_origine : Get_NomTable = "crmp_origine"
+            Case eSchemaTable.crmp_sect_activite : Get_NomTable = "crmp_sect_activite"
+            Case eSchemaTable.crmp_score : Get_NomTable = "crmp_score"
+            Case eSchemaTable.crmp_naf : Get_NomTable = "crmp_naf"
+            Case eSchemaTable.crmp_naf_division : Get_NomTable = "crmp_naf_division"
+            Case eSchemaTable.crmp_ambiance : Get_NomTable = "crmp_ambiance"
+            Case eSchemaTable.crmp_civilite : Get_NomTable = "crmp_civilite"
+            Case eSchemaTable.crmp_titre : Get_NomTable = "crmp_titre"
+            Case eSchemaTable.crmp_service : Get_NomTable = "crmp_service"
+            Case eSchemaTable.crmp_nationalite : Get_NomTable = "crmp_nationalite"
+            Case eSchemaTable.crmp_suivi_affaire : Get_NomTable = "crmp_suivi_affaire"
+            Case eSchemaTable.crmp_commercial : Get_NomTable = "crmp_commercial"
+            Case eSchemaTable.crmd_action : Get_NomTable = "crmd_action"
+            Case eSchemaTable.crmp_type_action : Get_NomTable = "crmp_type_action"
 
-            Case eSchemaTable.type_etablis : Get_NomTable = "crmp_type_etablis"
-            Case eSchemaTable.motif_cloture : Get_NomTable = "crmp_motif_cloture"
-            Case eSchemaTable.scenario_vent : Get_NomTable = "crmp_scenario_vent"
-            Case eSchemaTable.produit_serv : Get_NomTable = "crmp_produit_serv"
+            Case eSchemaTable.crmp_type_etablis : Get_NomTable = "crmp_type_etablis"
+            Case eSchemaTable.crmp_motif_cloture : Get_NomTable = "crmp_motif_cloture"
+            Case eSchemaTable.crmp_scenario_vent : Get_NomTable = "crmp_scenario_vent"
+            Case eSchemaTable.crmp_produit_serv : Get_NomTable = "crmp_produit_serv"
 
-            Case eSchemaTable.niv_interet : Get_NomTable = "crmp_niv_interet"
-            Case eSchemaTable.niv_concur : Get_NomTable = "crmp_niv_concur"
-            Case eSchemaTable.etape_vente : Get_NomTable = "crmp_etape_vente"
+            Case eSchemaTable.crmp_niv_interet : Get_NomTable = "crmp_niv_interet"
+            Case eSchemaTable.crmp_niv_concur : Get_NomTable = "crmp_niv_concur"
+            Case eSchemaTable.crmp_etape_vente : Get_NomTable = "crmp_etape_vente"
 
-            Case eSchemaTable.pays : Get_NomTable = "crmp_pays"
-            Case eSchemaTable.commune_fr : Get_NomTable = "crmp_commune_fr"
+            Case eSchemaTable.crmp_pays : Get_NomTable = "crmp_pays"
+            Case eSchemaTable.crmp_commune_fr : Get_NomTable = "crmp_commune_fr"
 
-            Case eSchemaTable.region_fr : Get_NomTable = "crmp_region_fr"
-            Case eSchemaTable.lnk_depart_fr : Get_NomTable = "crmp_lnk_depart_fr"
-            Case eSchemaTable.env : Get_NomTable = "crmp_env"
+            Case eSchemaTable.crmp_region_fr : Get_NomTable = "crmp_region_fr"
+            Case eSchemaTable.crmp_lnk_depart_fr : Get_NomTable = "crmp_lnk_depart_fr"
+            Case eSchemaTable.crmp_env : Get_NomTable = "crmp_env"
 
-            Case eSchemaTable.sect_geo : Get_NomTable = "crmp_sect_geo"
-            Case eSchemaTable.scenario_det : Get_NomTable = "crmp_scenario_det"
+            Case eSchemaTable.crmp_sect_geo : Get_NomTable = "crmp_sect_geo"
+            Case eSchemaTable.crmp_scenario_det : Get_NomTable = "crmp_scenario_det"
 
-            Case eSchemaTable.departem_fr : Get_NomTable = "crmp_departem_fr"
-            Case eSchemaTable.user : Get_NomTable = "crmp_user"
+            Case eSchemaTable.crmp_departem_fr : Get_NomTable = "crmp_departem_fr"
+            Case eSchemaTable.crmp_user : Get_NomTable = "crmp_user"
 
-            Case eSchemaTable.categorie_mem : Get_NomTable = "crmp_categorie_mem"
+            Case eSchemaTable.crmp_categorie_mem : Get_NomTable = "crmp_categorie_mem"
 
-            Case eSchemaTable.meta_champ : Get_NomTable = "crmp_meta_champ"
-            Case eSchemaTable.meta_list : Get_NomTable = "crmp_meta_list"
-            Case eSchemaTable.meta_list_elt : Get_NomTable = "crmp_meta_list_elt"
-            Case eSchemaTable.meta_data : Get_NomTable = "crmd_meta_data"
+            Case eSchemaTable.crmp_meta_champ : Get_NomTable = "crmp_meta_champ"
+            Case eSchemaTable.crmp_meta_list : Get_NomTable = "crmp_meta_list"
+            Case eSchemaTable.crmp_meta_list_elt : Get_NomTable = "crmp_meta_list_elt"
+            Case eSchemaTable.crmd_meta_data : Get_NomTable = "crmd_meta_data"
 
-            Case eSchemaTable.equipecom : Get_NomTable = "crmp_equipecom"
-            Case eSchemaTable.relation : Get_NomTable = "crmp_relation"
+            Case eSchemaTable.crmp_equipecom : Get_NomTable = "crmp_equipecom"
+            Case eSchemaTable.crmp_relation : Get_NomTable = "crmp_relation"
 
             ' The enum names for the main cube tables drop the crmk_ prefix, and achat stands for
             ' crmk_commande_ach.
-            Case eSchemaTable.commande : Get_NomTable = "crmk_commande"
-            Case eSchemaTable.devis : Get_NomTable = "crmk_devis"
-            Case eSchemaTable.facture : Get_NomTable = "crmk_facture"
-            Case eSchemaTable.achat : Get_NomTable = "crmk_commande_ach"
+            Case eSchemaTable.crmk_commande : Get_NomTable = "crmk_commande"
+            Case eSchemaTable.crmk_devis : Get_NomTable = "crmk_devis"
+            Case eSchemaTable.crmk_facture : Get_NomTable = "crmk_facture"
+            Case eSchemaTable.crmk_commande_ach : Get_NomTable = "crmk_commande_ach"
 
             Case eSchemaTable.crmk_societe : Get_NomTable = "crmk_societe"
             Case eSchemaTable.crmk_famille : Get_NomTable = "crmk_famille"
@@ -600,17 +600,17 @@ Public Class claTables
             Case eSchemaTable.crmk_fam_qual : Get_NomTable = "crmk_fam_qual"
             Case eSchemaTable.crmk_sous_fam_qual : Get_NomTable = "crmk_sous_fam_qual"
             Case eSchemaTable.crmk_societe_adr : Get_NomTable = "crmk_societe_adr"
-            Case eSchemaTable.doc_header : Get_NomTable = "crmd_doc_header"
-            Case eSchemaTable.mode_reglem : Get_NomTable = "crmp_mode_reglem"
-            Case eSchemaTable.echeance : Get_NomTable = "crmp_echeance"
-            Case eSchemaTable.validite : Get_NomTable = "crmp_validite"
-            Case eSchemaTable.profil : Get_NomTable = "crmp_profil"
-            Case eSchemaTable.profil_regis : Get_NomTable = "crmp_profil_regis"
-            Case eSchemaTable.profil_champ : Get_NomTable = "crmp_profil_champ"
+            Case eSchemaTable.crmd_doc_header : Get_NomTable = "crmd_doc_header"
+            Case eSchemaTable.crmp_mode_reglem : Get_NomTable = "crmp_mode_reglem"
+            Case eSchemaTable.crmp_echeance : Get_NomTable = "crmp_echeance"
+            Case eSchemaTable.crmp_validite : Get_NomTable = "crmp_validite"
+            Case eSchemaTable.crmp_profil : Get_NomTable = "crmp_profil"
+            Case eSchemaTable.crmp_profil_regis : Get_NomTable = "crmp_profil_regis"
+            Case eSchemaTable.crmp_profil_champ : Get_NomTable = "crmp_profil_champ"
             ' crmd_doc_body is reachable only through this direction. Get_eSchemaTable and
             ' Get_PrimaryKeyTable have no case for it.
-            Case eSchemaTable.doc_body : Get_NomTable = "crmd_doc_body"
-            Case eSchemaTable.sta_com_fac : Get_NomTable = "crmk_sta_com_fac"
+            Case eSchemaTable.crmd_doc_body : Get_NomTable = "crmd_doc_body"
+            Case eSchemaTable.crmk_sta_com_fac : Get_NomTable = "crmk_sta_com_fac"
             Case eSchemaTable.crmk_generique : Get_NomTable = "crmk_generique"
             Case eSchemaTable.crmk_site : Get_NomTable = "crmk_site"
             Case eSchemaTable.crmk_statut_rep : Get_NomTable = "crmk_statut_rep"
@@ -625,8 +625,8 @@ Public Class claTables
             Case eSchemaTable.crmk_fam_tech : Get_NomTable = "crmk_fam_tech"
             Case eSchemaTable.crmk_sous_fam_tech : Get_NomTable = "crmk_sous_fam_tech"
             Case eSchemaTable.crmk_cannelure : Get_NomTable = "crmk_cannelure"
-            Case eSchemaTable.projet : Get_NomTable = "crmd_projet"
-            Case eSchemaTable.fam_opport : Get_NomTable = "crmp_fam_opport"
+            Case eSchemaTable.crmd_projet : Get_NomTable = "crmd_projet"
+            Case eSchemaTable.crmp_fam_opport : Get_NomTable = "crmp_fam_opport"
             Case Else
                 MsgBox("[Internal error in Get_NomTable] Unknown eSchemaTable : " & p_eSchemaTable)
                 ' Nothing here, as opposed to the empty string for general, lets callers tell an
@@ -643,9 +643,9 @@ Public Class claTables
         'chaque entree renvoie toujours le nom de la meme table (il s'agit de fusion de tables)
         Select Case p_eSchemaTableLibFix
             Case eSchemaTableLibFix.typerelation : Get_NomTable_Libfix = "libfix_typerelation"
-            Case eSchemaTableLibFix.etatopport : Get_NomTable_Libfix = "libfix_etatopport"
+            Case eSchemaTableLibFix.Etat_Opport : Get_NomTable_Libfix = "libfix_etatopport"
             Case eSchemaTableLibFix.potentiel : Get_NomTable_Libfix = "libfix_potentiel"
-            Case eSchemaTableLibFix.priorite : Get_NomTable_Libfix = "libfix_priorite"
+            Case eSchemaTableLibFix.Priorite_Fiche_Action : Get_NomTable_Libfix = "libfix_priorite"
             Case Else
                 MsgBox("[Internal error in Get_NomTable_LibFix] Unknown eSchemaTableLibFix : " & p_eSchemaTableLibFix)
                 Return Nothing
