@@ -184,10 +184,11 @@ Public Enum ePrivilege As Short
 End Enum
 
 ''' <summary>
-''' Cube types. Every value above 0 is a cube that claAppCubeProvider loads from
+''' Cube types. Each value from 1 to 7 is a cube that claAppCubeProvider loads from
 ''' cube\ReflexCube&lt;Name&gt;.dll as class claAppCube&lt;Name&gt; (CRMOpport excepted, held by the
 ''' application layer). The value is also the bit of the cube in the user's cube roles and gives its
-''' licence token (3 + 2 x value). 0 is no cube (plain lists, generic measures), 999 every cube.
+''' licence token (3 + 2 x value). 0 is no cube (plain lists, generic measures), 999 every cube (its file is never found, so
+''' the loader passes it over).
 ''' </summary>
 Public Enum eTypeCube As Short
     NULL = 0
