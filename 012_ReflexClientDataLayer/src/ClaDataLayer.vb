@@ -419,9 +419,9 @@ Public Class ClaDataLayer
                 ' Databases named "reflexclient..." count as initialised when crmp_user has
                 ' rows; any other database is checked on crmx_base.
                 If p_rowBase.databasename.StartsWith("reflexclient") Then
-                    _Base_Initialisee = Me.DetermineBaseInitialisee(eConnexion.Client)
+                    _Base_Initialisee = Me.DetermineBaseInitialisee(eConnexion.cnxCliente)
                 Else
-                    _Base_Initialisee = Me.DetermineBaseInitialisee(eConnexion.Serveur)
+                    _Base_Initialisee = Me.DetermineBaseInitialisee(eConnexion.cnxServeur)
                 End If
             End With
         End If
@@ -666,7 +666,7 @@ Public Class ClaDataLayer
         myReader = _DataObjectProvider.NewDataReader()
 
         Dim x_reflexclient_name As String
-        If p_connexion = eConnexion.Client Then
+        If p_connexion = eConnexion.cnxCliente Then
             x_reflexclient_name = "reflexclient"
         Else
             x_reflexclient_name = "srv_reflexclient"
@@ -708,7 +708,7 @@ Public Class ClaDataLayer
             .Close()
         End With
 
-        If p_connexion = eConnexion.Client Then
+        If p_connexion = eConnexion.cnxCliente Then
             ' With no suffixed base found, the maximum stays 0, so the first name built is
             ' "reflexclient1" or "srv_reflexclient1".
             _MaxIndiceBase_Client = MaxIndiceBaseTmp
@@ -726,7 +726,7 @@ Public Class ClaDataLayer
 
         Dim x_reflexclient_name As String
 
-        If p_connexion = eConnexion.Client Then
+        If p_connexion = eConnexion.cnxCliente Then
             x_reflexclient_name = "reflexclient"
 
             ' -1 means the server has not been scanned yet. Later calls only increment the
@@ -991,13 +991,13 @@ Public Class ClaDataLayer
         ' Loading the maxima before the drop keeps the dropped base's number counted, so
         ' DetermineNomBase will not hand the same name out again.
         If _MaxIndiceBase_Client = -1 Then
-            If Not Me.DetermineIndiceBase(eConnexion.Client) Then
+            If Not Me.DetermineIndiceBase(eConnexion.cnxCliente) Then
                 Return False
             End If
         End If
 
         If _MaxIndiceBase_Serveur = -1 Then
-            If Not Me.DetermineIndiceBase(eConnexion.Serveur) Then
+            If Not Me.DetermineIndiceBase(eConnexion.cnxServeur) Then
                 Return False
             End If
         End If
@@ -1120,7 +1120,7 @@ Public Class ClaDataLayer
         myCommand = _DataObjectProvider.NewDataCommand()
 
         With myCommand
-            If w_type_base = eConnexion.Client Then
+            If w_type_base = eConnexion.cnxCliente Then
                 .CommandText = "SELECT COUNT(*) FROM crmp_user "
             Else
                 .CommandText = "SELECT COUNT(*) FROM crmx_base "
@@ -1247,7 +1247,7 @@ Public Class ClaDataLayer
             ' For BaseObjectId keys, the maximum is taken only over keys whose remainder
             ' modulo 1000 equals Id_Base, so each base counts its own keys. The bases stay
             ' apart only while Id_Base is between 0 and 999.
-            If l_testVariable = eTypeCle.BaseObjectId Then
+            If l_testVariable = eTypeCle.CleIDBase Then
                 With myCommand
                     Select Case g_Cnx1.DataEngine
                         ' Informix takes the ODBC escape {fn MOD(...)} and Oracle takes
@@ -1275,7 +1275,7 @@ Public Class ClaDataLayer
             If IsDBNull(.Result) Then
                 l_Max_Valeur = 0
             Else
-                If l_testVariable = eTypeCle.BaseObjectId Then
+                If l_testVariable = eTypeCle.CleIDBase Then
                     ' Integer division drops the base number and keeps only the counter part
                     ' of the key.
                     l_Max_Valeur = CLng(.Result \ 1000)
@@ -1285,7 +1285,7 @@ Public Class ClaDataLayer
             End If
         End With
 
-        If l_testVariable = eTypeCle.BaseObjectId Then
+        If l_testVariable = eTypeCle.CleIDBase Then
             ' Keys of type BaseObjectId carry the base number in their last three digits: key
             ' = (counter * 1000) + Id_Base. With Id_Base 7 and a current maximum of 42007, the
             ' counter is 42007 \ 1000 = 42, so the next key is 43 * 1000 + 7 = 43007.
@@ -1307,29 +1307,29 @@ Public Class ClaDataLayer
 
         With _DataCommand_Registre_Select
             .CommandText = "SELECT valeur FROM crms_registre WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_Update
             .CommandText = "UPDATE crms_registre SET valeur = @valeur WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
-            .AddParameter("@valeur", "valeur", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_Insert
             .CommandText = "INSERT INTO crms_registre (cle,valeur) VALUES (@cle,@valeur)"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
-            .AddParameter("@valeur", "valeur", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_Delete
             .CommandText = "DELETE FROM crms_registre WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_DeleteLike
             .CommandText = "DELETE FROM crms_registre WHERE  cle LIKE @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         '- Creer les objets pour lire une ligne dans le registre_text
@@ -1341,30 +1341,30 @@ Public Class ClaDataLayer
 
         With _DataCommand_Registre_Text_Select
             .CommandText = "SELECT valeur FROM crms_registre_text WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_Text_Update
             .CommandText = "UPDATE crms_registre_text SET valeur = @valeur WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
             ' Unlike crms_registre, the value here is bound as Text.
             .AddParameter("@valeur", "valeur", eDataType.Text, False)
         End With
 
         With _DataCommand_Registre_Text_Insert
             .CommandText = "INSERT INTO crms_registre_text (cle,valeur) VALUES (@cle,@valeur)"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
             .AddParameter("@valeur", "valeur", eDataType.Text, False)
         End With
 
         With _DataCommand_Registre_Text_Delete
             .CommandText = "DELETE FROM crms_registre_text WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         With _DataCommand_Registre_Text_DeleteLike
             .CommandText = "DELETE FROM crms_registre_text WHERE  cle LIKE @cle"
-            .AddParameter("@cle", "cle", eDataType.NaturalKey, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
     End Sub
 

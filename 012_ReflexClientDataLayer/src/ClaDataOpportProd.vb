@@ -128,7 +128,7 @@ Public Class claDataOpportProd
             .SelectText &= " WHERE op.id_opport = @id_opport"
             .SelectText &= " AND op.annule = 0"
 
-            .AddSelectParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddSelectParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.Integer, False)
 
             .AddTableMappings("crmd_opport_prod")
 
@@ -148,8 +148,8 @@ Public Class claDataOpportProd
             .CommandText = "UPDATE crmd_opport_prod SET ordre_interet = @ordre_interet" &
                            " WHERE id_opport_prod = @id_opport_prod"
 
-            .AddParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddParameter("@ordre_interet", "ordre_interet", Calrevo.Data.eDataType.dt_byte, False)
+            .AddParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.Integer, False)
+            .AddParameter("@ordre_interet", "ordre_interet", Calrevo.Data.eDataType.Tinyint, False)
 
         End With
 
@@ -164,23 +164,23 @@ Public Class claDataOpportProd
         _DataAdapter_Detail.AddTableMappings("crmd_opport_prod")
 
         With _DataAdapter_Detail
-            .AddSelectParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddSelectParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.Integer, False)
 
             .SelectText = "SELECT * FROM crmd_opport_prod WHERE id_opport_prod = @id_opport_prod "
 
             ' --- specifier les colonnes modifiables  ( where a defaut = primary key )
             '     remarque : les primary keys sont automatiquement considerees comme 'where'   
-            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.dt_logical, False)
-            .AddWriteParameter("@ordre_interet", "ordre_interet", Calrevo.Data.eDataType.dt_byte, False)
-            .AddWriteParameter("@id_produit_serv", "id_produit_serv", Calrevo.Data.eDataType.dt_short, False)
-            .AddWriteParameter("@id_niv_interet", "id_niv_interet", Calrevo.Data.eDataType.dt_byte, False)
-            .AddWriteParameter("@memo_prod", "memo_prod", Calrevo.Data.eDataType.dt_memo, False)
+            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Boolean, False)
+            .AddWriteParameter("@ordre_interet", "ordre_interet", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWriteParameter("@id_produit_serv", "id_produit_serv", Calrevo.Data.eDataType.Smallint, False)
+            .AddWriteParameter("@id_niv_interet", "id_niv_interet", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWriteParameter("@memo_prod", "memo_prod", Calrevo.Data.eDataType.Text, False)
 
             ' --- Specifier la clef primaire
-            .AddInsertParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddInsertParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.dt_byte, False)
-            .AddWhereParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddInsertParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.Integer, False)
+            .AddInsertParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.Integer, False)
+            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWhereParameter("@id_opport_prod", "id_opport_prod", Calrevo.Data.eDataType.Integer, False)
             ' 
             .BuildWriteCommands()
         End With

@@ -164,37 +164,37 @@ Public Class claDataAction
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString
                     .SelectText &= "AND (ac.id_etat_action < 2"
                     .SelectText &= " OR  ac.date_cloture > @date_cloture))"
-                    .AddSelectParameter("@id_cle", "", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.groupe
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0 AND so.id_groupe = @id_cle)"
-                    .AddSelectParameter("@id_cle", "id_groupe", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "id_groupe", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.societe
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0 AND ac.id_societe = @id_cle)"
-                    .AddSelectParameter("@id_cle", "id_societe", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "id_societe", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.etablissement
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0 AND ac.id_etablissement = @id_cle)"
-                    .AddSelectParameter("@id_cle", "id_etablissement", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "id_etablissement", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.contact
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0 AND ac.id_contact = @id_cle)"
-                    .AddSelectParameter("@id_cle", "id_contact", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "id_contact", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.opportunite
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0 AND ac.id_opport = @id_cle)"
-                    .AddSelectParameter("@id_cle", "id_opport", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "id_opport", eDataType.Integer, False)
 
                 Case eSchemaContexteAction.utilisateur
                     .SelectText &= "(ac.id_env = " & _Id_env.ToString & " AND ac.annule = 0"
                     .SelectText &= " AND (ac.id_user_creation = @id_cle "
                     .SelectText &= "  OR  ac.id_user_action = @id_cle "
                     .SelectText &= "  OR  ac.id_user_cloture = @id_cle))"
-                    .AddSelectParameter("@id_cle", "", eDataType.dtInteger, False)
+                    .AddSelectParameter("@id_cle", "", eDataType.Integer, False)
             End Select
 
-            .AddSelectParameter("@date_cloture", "date_cloture", eDataType.dtDateTime, False)
+            .AddSelectParameter("@date_cloture", "date_cloture", eDataType.Date, False)
 
             ' Génération du code de mapping de la Grid
             .AddTableMappings("crmd_action")                                    ' Définition des noms de colonnes de la BDD
@@ -211,37 +211,37 @@ Public Class claDataAction
         _DataAdapter_Detail.AddTableMappings("crmd_action")                                    ' Définition des noms de colonnes de la BDD
 
         With _DataAdapter_Detail
-            .AddSelectParameter("@id_action", "id_action", eDataType.dtInteger, False)
+            .AddSelectParameter("@id_action", "id_action", eDataType.Integer, False)
             .SelectText = "SELECT * FROM crmd_action WHERE id_action = @id_action "
 
-            .AddWriteParameter("@annule", "annule", eDataType.dtBoolean, False)
-            .AddWriteParameter("@id_famille_action", "id_famille_action", eDataType.dtByte, False)
-            .AddWriteParameter("@id_type_action", "id_type_action", eDataType.dtInteger, False)
-            .AddWriteParameter("@id_etat_action", "id_etat_action", eDataType.dtByte, False)
-            .AddWriteParameter("@recu", "recu", eDataType.dtBoolean, False)
-            .AddWriteParameter("@id_priorite", "id_priorite", eDataType.dtByte, False)
-            .AddWriteParameter("@id_societe", "id_societe", eDataType.dtInteger, False)
-            .AddWriteParameter("@id_etablissement", "id_etablissement", eDataType.dtInteger, False)
-            .AddWriteParameter("@id_contact", "id_contact", eDataType.dtInteger, False)
-            .AddWriteParameter("@id_opport", "id_opport", eDataType.dtInteger, False)
-            .AddWriteParameter("@objet", "objet", eDataType.dtString, False)
-            .AddWriteParameter("@memo_objet", "memo_objet", eDataType.dtText, False)
-            .AddWriteParameter("@memo_compte_rendu", "memo_compte_rendu", eDataType.dtText, False)
-            .AddWriteParameter("@categorie", "categorie", eDataType.dtString, False)
-            .AddWriteParameter("@sous_categorie", "sous_categorie", eDataType.dtString, False)
-            .AddWriteParameter("@date_action", "date_action", eDataType.dtDateTime, False)
-            .AddWriteParameter("@date_debut_encours", "date_debut_encours", eDataType.dtDateTime, False)
-            .AddWriteParameter("@date_cloture", "date_cloture", eDataType.dtDateTime, False)
-            .AddWriteParameter("@date_echeance", "date_echeance", eDataType.dtDateTime, False)
-            .AddWriteParameter("@id_user_action", "id_user_action", eDataType.dtShort, False)
-            .AddWriteParameter("@id_user_cloture", "id_user_cloture", eDataType.dtShort, False)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
+            .AddWriteParameter("@id_famille_action", "id_famille_action", eDataType.Tinyint, False)
+            .AddWriteParameter("@id_type_action", "id_type_action", eDataType.Integer, False)
+            .AddWriteParameter("@id_etat_action", "id_etat_action", eDataType.Tinyint, False)
+            .AddWriteParameter("@recu", "recu", eDataType.Boolean, False)
+            .AddWriteParameter("@id_priorite", "id_priorite", eDataType.Tinyint, False)
+            .AddWriteParameter("@id_societe", "id_societe", eDataType.Integer, False)
+            .AddWriteParameter("@id_etablissement", "id_etablissement", eDataType.Integer, False)
+            .AddWriteParameter("@id_contact", "id_contact", eDataType.Integer, False)
+            .AddWriteParameter("@id_opport", "id_opport", eDataType.Integer, False)
+            .AddWriteParameter("@objet", "objet", eDataType.String, False)
+            .AddWriteParameter("@memo_objet", "memo_objet", eDataType.Text, False)
+            .AddWriteParameter("@memo_compte_rendu", "memo_compte_rendu", eDataType.Text, False)
+            .AddWriteParameter("@categorie", "categorie", eDataType.String, False)
+            .AddWriteParameter("@sous_categorie", "sous_categorie", eDataType.String, False)
+            .AddWriteParameter("@date_action", "date_action", eDataType.Date, False)
+            .AddWriteParameter("@date_debut_encours", "date_debut_encours", eDataType.Date, False)
+            .AddWriteParameter("@date_cloture", "date_cloture", eDataType.Date, False)
+            .AddWriteParameter("@date_echeance", "date_echeance", eDataType.Date, False)
+            .AddWriteParameter("@id_user_action", "id_user_action", eDataType.Smallint, False)
+            .AddWriteParameter("@id_user_cloture", "id_user_cloture", eDataType.Smallint, False)
 
-            .AddInsertParameter("@id_env", "id_env", eDataType.dtByte, False)
-            .AddInsertParameter("@id_action", "id_action", eDataType.dtInteger, False)
-            .AddInsertParameter("@date_creation", "date_creation", eDataType.dtDateTime, False)
-            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.dtShort, False)
+            .AddInsertParameter("@id_env", "id_env", eDataType.Tinyint, False)
+            .AddInsertParameter("@id_action", "id_action", eDataType.Integer, False)
+            .AddInsertParameter("@date_creation", "date_creation", eDataType.Date, False)
+            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.Smallint, False)
 
-            .AddWhereParameter("@id_action", "id_action", eDataType.dtInteger, False)
+            .AddWhereParameter("@id_action", "id_action", eDataType.Integer, False)
 
             .BuildWriteCommands()
         End With
@@ -613,7 +613,7 @@ Public Class claDataAction
 
         f_Raz_Result()
 
-        If p_Demande_Requete = eDemandeRequeteSQL.selectCount Then
+        If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Count Then
             DC = _DataObjectProvider.NewDataCommand()
             With DC
                 .CommandText = "SELECT count(*) FROM crmd_action ac "
@@ -644,7 +644,7 @@ Public Class claDataAction
 
                 _Result_Request = .SelectText
 
-                If p_Demande_Requete = eDemandeRequeteSQL.selectOnly Then
+                If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then
                     If .Fill(ds) = False Then
                         f_Catch_Error(.ErrorMsg, "Fill_Liste_Parametrable_Actions")
                         Return False

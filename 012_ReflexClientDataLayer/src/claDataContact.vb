@@ -124,43 +124,43 @@ Public Class claDataContact
 
             ' Fill
             .SelectText = "SELECT * FROM crmd_contact WHERE id_contact = @id_contact "
-            .AddSelectParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.mt_Int32)
+            .AddSelectParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.Integer)
 
             ' Update & Append 
-            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.mt_Boolean)
-            .AddWriteParameter("@nom", "nom", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@prenom ", "prenom", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@soundex", "soundex", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.mt_Int32)
-            .AddWriteParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.mt_Int32)
-            .AddWriteParameter("@id_civilite", "id_civilite", Calrevo.Data.eDataType.mt_Int32)
-            .AddWriteParameter("@id_titre", "id_titre", Calrevo.Data.eDataType.mt_Int32)
-            .AddWriteParameter("@id_service", "id_service", Calrevo.Data.eDataType.mt_Int32)
-            .AddWriteParameter("@telephone_1", "telephone_1", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@telephone_2", "telephone_2", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@telephone_perso", "telephone_perso", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@portable_pro", "portable_pro", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@portable_perso", "portable_perso", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@fax", "fax", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@email_pro", "email_pro", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@email_perso", "email_perso", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@pager", "pager", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@date_naissance", "date_naissance", Calrevo.Data.eDataType.mt_Date)
-            .AddWriteParameter("@id_nationalite", "id_nationalite", Calrevo.Data.eDataType.mt_Int16)
-            .AddWriteParameter("@nom_assistant", "nom_assistant", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@prenom_assistant", "prenom_assistant", Calrevo.Data.eDataType.mt_String)
-            .AddWriteParameter("@principal", "principal", Calrevo.Data.eDataType.mt_Boolean)
-            .AddWriteParameter("@principal_etablis", "principal_etablis", Calrevo.Data.eDataType.mt_Boolean)
-            .AddWriteParameter("@decideur", "decideur", Calrevo.Data.eDataType.mt_Boolean)
-            .AddWriteParameter("@signataire", "signataire", Calrevo.Data.eDataType.mt_Boolean)
-            .AddWriteParameter("@memo_titre", "memo_titre", Calrevo.Data.eDataType.mt_MemoString)
+            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Boolean)
+            .AddWriteParameter("@nom", "nom", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@prenom ", "prenom", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@soundex", "soundex", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Integer)
+            .AddWriteParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Integer)
+            .AddWriteParameter("@id_civilite", "id_civilite", Calrevo.Data.eDataType.Integer)
+            .AddWriteParameter("@id_titre", "id_titre", Calrevo.Data.eDataType.Integer)
+            .AddWriteParameter("@id_service", "id_service", Calrevo.Data.eDataType.Integer)
+            .AddWriteParameter("@telephone_1", "telephone_1", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@telephone_2", "telephone_2", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@telephone_perso", "telephone_perso", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@portable_pro", "portable_pro", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@portable_perso", "portable_perso", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@fax", "fax", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@email_pro", "email_pro", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@email_perso", "email_perso", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@pager", "pager", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@date_naissance", "date_naissance", Calrevo.Data.eDataType.Date)
+            .AddWriteParameter("@id_nationalite", "id_nationalite", Calrevo.Data.eDataType.Smallint)
+            .AddWriteParameter("@nom_assistant", "nom_assistant", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@prenom_assistant", "prenom_assistant", Calrevo.Data.eDataType.String)
+            .AddWriteParameter("@principal", "principal", Calrevo.Data.eDataType.Boolean)
+            .AddWriteParameter("@principal_etablis", "principal_etablis", Calrevo.Data.eDataType.Boolean)
+            .AddWriteParameter("@decideur", "decideur", Calrevo.Data.eDataType.Boolean)
+            .AddWriteParameter("@signataire", "signataire", Calrevo.Data.eDataType.Boolean)
+            .AddWriteParameter("@memo_titre", "memo_titre", Calrevo.Data.eDataType.Text)
 
             ' Append only
-            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.mt_Byte)
-            .AddInsertParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.mt_Int32)
+            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.Tinyint)
+            .AddInsertParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.Integer)
 
             ' Update only
-            .AddWhereParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.mt_Int32)
+            .AddWhereParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.Integer)
 
             ' Build 
             .BuildWriteCommands()
@@ -826,7 +826,7 @@ Public Class claDataContact
 
         Me.f_Raz_Result()
 
-        If p_Demande_Requete = StorageArea.eDemandeRequeteSQL.Count Then
+        If p_Demande_Requete = StorageArea.eDemandeRequeteSQL.renvoyer_Count Then
             ' Requêter le Count, et seulement celui-ci
             cmd = Me._DataObjectProvider.NewDataCommand()
 
@@ -860,7 +860,7 @@ Public Class claDataContact
                 Me._Result_Request = .SelectText
 
 
-                If p_Demande_Requete = StorageArea.eDemandeRequeteSQL.Fill Then
+                If p_Demande_Requete = StorageArea.eDemandeRequeteSQL.renvoyer_Enregistrements Then
                     If Not .Fill(ds) Then
                         f_Catch_Error(.ErrorMsg, "Fill_Liste_Parametrable_Contacts")
                         Return False

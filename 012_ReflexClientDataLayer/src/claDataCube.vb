@@ -661,7 +661,7 @@ Public Class claDataCube
             If p_demande = eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete Then
                 Return True
             End If
-            If p_demande = eDemandeRequeteSQL.RequeteCube_Count Then
+            If p_demande = eDemandeRequeteSQL.renvoyer_Count Then
                 .CommandText &= " AND 1=2"
             End If
 
@@ -1665,7 +1665,7 @@ Public Class claDataCube
 
 
                 Select Case CInt(_rowCubeChamp.Cube_CatStyle)
-                    Case eCubeCatStyle.Catergorie_Table_Libelle
+                    Case eCubeCatStyle.Categorie_Table_Libelle
 
                         If _rowCubeChamp.DisplayTableId = eSchemaTable.crmk_generique Then
                             'find the join to use
@@ -1947,7 +1947,7 @@ Public Class claDataCube
                 _NbEnrResult = CInt(.Result)
             End With
 
-        ElseIf p_Demande_Requete = eDemandeRequeteSQL.RequeteCube_Count Then
+        ElseIf p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Count Then
 
             _DataRequest = _DataObjectProvider.NewDataCommand()
 
@@ -1980,7 +1980,7 @@ Public Class claDataCube
 
                 _Result_Request = .SelectText
 
-                If p_Demande_Requete = eDemandeRequeteSQL.RequetePure AndAlso Not .Fill(ds) Then
+                If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Enregistrements AndAlso Not .Fill(ds) Then
                     f_Catch_Error(.ErrorMsg, "Fill_Cube")
                     Exit Sub
                 End If
@@ -2081,7 +2081,7 @@ Public Class claDataCube
 
                 Select Case CShort(_rowCubeChamp.List_Id_Style)
 
-                    Case eListCatStyle.Categorie_Table_Libelle
+                    Case eCubeCatStyle.Categorie_Table_Libelle
                         If CBool(_rowCubeChamp.BoolFieldName.Trim.Length) Then
                             If String.IsNullOrEmpty(_rowCubeChamp.TextTrue) Then
                                 f_Catch_Error("Internal Error - SCHEMA/Field " & _rowCubeChamp.FieldName & " - TextTrue is empty", "Fill_Cube")
@@ -2234,7 +2234,7 @@ Public Class claDataCube
                             End If
                         End If
 
-                    Case eListCatStyle.Categorie_Nombre
+                    Case eCubeCatStyle.Categorie_Nombre
 
                         If Not String.IsNullOrEmpty(_rowCubeChamp.List_SQLSelect.Trim) Then
                             _routine_SQL = f_Remplacer_CodesGeneriques_SQL(_rowCubeChamp.List_SQLSelect, NomChampAxeTemporel_Defaut, Me._rowCubeInfo.Def_Measure_FieldName)
@@ -2290,7 +2290,7 @@ Public Class claDataCube
 
         f_Raz_Result()
 
-        If p_Demande_Requete = eDemandeRequeteSQL.RequeteCube_Count Then
+        If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Count Then
 
             _DataRequest = _DataObjectProvider.NewDataCommand()
 
@@ -2323,7 +2323,7 @@ Public Class claDataCube
 
                 _Result_Request = .SelectText
 
-                If p_Demande_Requete = eDemandeRequeteSQL.RequetePure AndAlso Not .Fill(ds) Then
+                If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Enregistrements AndAlso Not .Fill(ds) Then
                     f_Catch_Error(.ErrorMsg, "ListParam_Fill_Cube")
                     Exit Sub
                 End If

@@ -153,34 +153,34 @@ Public Class claDataDoc
 
             '-------------------------------------------------------------------------------
             ' Definition de la selection de données
-            .AddSelectParameter("@id_doc", "id_doc", eDataType.Identity, False)
+            .AddSelectParameter("@id_doc", "id_doc", eDataType.Integer, False)
             ' The SELECT matches at most the single row carrying this id_doc.
             .SelectText = "SELECT * FROM crmd_doc_Header WHERE id_doc = @id_doc "
 
             '------------------------------------------------------------------------------
             ' Définition des commandes de mise à jour
-            .AddWriteParameter("@annule", "annule", eDataType.BooleanType, False)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
 
             ' id_doc is among the insert parameters, so the caller supplies the key of a new
             ' header.
             .AddInsertParameter("@id_env", "id_env", eDataType.SmallInt, False)
-            .AddInsertParameter("@id_doc", "id_doc", eDataType.Identity, False)
-            .AddInsertParameter("@id_memo", "id_memo", eDataType.Identity, False)
-            .AddInsertParameter("@id_table", "id_table", eDataType.Identity, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Identity, False)
-            .AddInsertParameter("@extension_doc", "extension_doc", eDataType.VariableCharacter, False)
-            .AddInsertParameter("@nom_fichier", "nom_fichier", eDataType.VariableCharacter, False)
-            .AddInsertParameter("@taille_ori", "taille_ori", eDataType.Identity, False)
-            .AddInsertParameter("@date_creation", "date_creation", eDataType.DateNoTime, False)
-            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.Identity, False)
-            .AddInsertParameter("@date_consultation", "date_consultation", eDataType.DateNoTime, False)
-            .AddInsertParameter("@body_epure", "body_epure", eDataType.BooleanType, False)
+            .AddInsertParameter("@id_doc", "id_doc", eDataType.Integer, False)
+            .AddInsertParameter("@id_memo", "id_memo", eDataType.Integer, False)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Tinyint, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddInsertParameter("@extension_doc", "extension_doc", eDataType.String, False)
+            .AddInsertParameter("@nom_fichier", "nom_fichier", eDataType.String, False)
+            .AddInsertParameter("@taille_ori", "taille_ori", eDataType.Integer, False)
+            .AddInsertParameter("@date_creation", "date_creation", eDataType.Date, False)
+            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.Smallint, False)
+            .AddInsertParameter("@date_consultation", "date_consultation", eDataType.Date, False)
+            .AddInsertParameter("@body_epure", "body_epure", eDataType.Boolean, False)
             ' Si l'adaptateur calcule la commande Insert comme d'habitude, il va considérer que le champ ID_Doc
             ' est un auto incrément et ne prendra pas sa valeur en compte dans le Insert 
             ' Par contre, si l'Id_Doc a déjà une valeur, il fera un Update en se fiant sur l'Id_Doc du where
             ' Dans ce cas, l'id_Doc du Select et Update sont identiques
             ' Mais attention, cela veut dire que si on change l'Id_Doc, l'update ne se fera pas correctement !
-            .AddWhereParameter("@id_doc", "id_doc", eDataType.Identity, False)
+            .AddWhereParameter("@id_doc", "id_doc", eDataType.Integer, False)
 
             .BuildWriteCommands()
         End With
@@ -205,19 +205,19 @@ Public Class claDataDoc
 
             '-------------------------------------------------------------------------------
             ' Definition de la selection de données
-            .AddSelectParameter("@id_doc", "id_doc", eDataType.Identity, False)
+            .AddSelectParameter("@id_doc", "id_doc", eDataType.Integer, False)
             ' crmd_doc_body is unqualified here, so it resolves in the database of the chosen
             ' connection. The list queries qualify it with _BaseDOC_Name instead.
             .SelectText = "SELECT * FROM crmd_doc_body WHERE id_doc = @id_doc "
 
             '------------------------------------------------------------------------------
             ' Définition des commandes de mise à jour
-            .AddInsertParameter("@id_doc", "id_doc", eDataType.Identity, False)
-            .AddInsertParameter("@data_bin", "data_bin", eDataType.LongBinary, False)
-            .AddInsertParameter("@crc_ori", "crc_ori", eDataType.VariableCharacter, False)
-            .AddInsertParameter("@crc_zip", "crc_zip", eDataType.VariableCharacter, False)
-            .AddInsertParameter("@taille_ori", "taille_ori", eDataType.Identity, False)
-            .AddInsertParameter("@taille_zip", "taille_zip", eDataType.Identity, False)
+            .AddInsertParameter("@id_doc", "id_doc", eDataType.Integer, False)
+            .AddInsertParameter("@data_bin", "data_bin", eDataType.Binary, False)
+            .AddInsertParameter("@crc_ori", "crc_ori", eDataType.String, False)
+            .AddInsertParameter("@crc_zip", "crc_zip", eDataType.String, False)
+            .AddInsertParameter("@taille_ori", "taille_ori", eDataType.Integer, False)
+            .AddInsertParameter("@taille_zip", "taille_zip", eDataType.Integer, False)
 
             .BuildWriteCommands()
         End With
@@ -259,7 +259,7 @@ Public Class claDataDoc
 
         _DataAdapter_Liste_Header_ByCleTable.SelectText &= " ORDER BY hd.date_creation"
 
-        _DataAdapter_Liste_Header_ByCleTable.AddSelectParameter("@id_cle", "id_cle_table", eDataType.Identity, False)
+        _DataAdapter_Liste_Header_ByCleTable.AddSelectParameter("@id_cle", "id_cle_table", eDataType.Integer, False)
         _DataAdapter_Liste_Header_ByCleTable.AddTableMappings("crmd_doc_header")
 
         '--------------------------------------------------------------------------------------------------------
@@ -297,7 +297,7 @@ Public Class claDataDoc
 
         _DataAdapter_Liste_Header_ByIdMemo.SelectText &= " ORDER BY hd.date_creation"
 
-        _DataAdapter_Liste_Header_ByIdMemo.AddSelectParameter("@id_memo", "id_memo", eDataType.Identity, False)
+        _DataAdapter_Liste_Header_ByIdMemo.AddSelectParameter("@id_memo", "id_memo", eDataType.Integer, False)
         _DataAdapter_Liste_Header_ByIdMemo.AddTableMappings("crmd_doc_header")
 
     End Sub
@@ -624,14 +624,14 @@ Public Class claDataDoc
 
             Select Case p_Id_Table
 
-                Case eSchemaTable.Groupe_Contact
+                Case eSchemaTable.general
 
                     ' No parent join here, so only the header's own columns are returned.
                     SelectParent_Text = _
                     "SELECT hd.id_doc, hd.id_user_creation, hd.id_cle_table " & _
                     " FROM crmd_doc_header hd "
 
-                Case eSchemaTable.Groupe
+                Case eSchemaTable.crmd_groupe
 
                     ' LEFT OUTER JOIN keeps every document. With no société the owner columns
                     ' become 0; a group with several sociétés gives one row per société, so an
@@ -645,7 +645,7 @@ Public Class claDataDoc
                    " FROM crmd_doc_header hd " & _
                    " LEFT OUTER JOIN crmd_societe so ON hd.id_cle_table = so.id_groupe "
 
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
 
                     ' The inner JOIN drops documents whose société no longer exists.
                     SelectParent_Text = _
@@ -654,7 +654,7 @@ Public Class claDataDoc
                     " FROM crmd_doc_header hd " & _
                     " JOIN crmd_societe so ON hd.id_cle_table = so.id_societe "
 
-                Case eSchemaTable.Etablissement
+                Case eSchemaTable.crmd_etablissement
 
                     ' Both inner JOINs must match, so the document needs an établissement and its
                     ' société.
@@ -665,7 +665,7 @@ Public Class claDataDoc
                     " JOIN crmd_etablissement et ON hd.id_cle_table = et.id_etablissement " & _
                     " JOIN crmd_societe       so ON et.id_societe   = so.id_societe "
 
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
 
                     ' The contact must exist. Its société is optional: id_societe falls back to 0,
                     ' while the other société columns stay NULL.
@@ -676,7 +676,7 @@ Public Class claDataDoc
                     " JOIN crmd_contact co ON hd.id_cle_table = co.id_contact " & _
                     " LEFT OUTER JOIN crmd_societe so ON co.id_societe   = so.id_societe "
 
-                Case eSchemaTable.Affaire
+                Case eSchemaTable.crmd_opport_info
 
                     ' id_commercial_table is the commercial on the opportunity, kept apart from
                     ' the société's own commercial columns.
@@ -687,7 +687,7 @@ Public Class claDataDoc
                     " JOIN crmd_opport_info op ON hd.id_cle_table = op.id_opport " & _
                     " JOIN crmd_societe     so ON op.id_societe   = so.id_societe "
 
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     'INC nr 20765
                     SelectParent_Text = "SELECT hd.id_doc, hd.id_user_creation, hd.id_cle_table, ISNULL(so.id_societe,0) AS id_societe, " & _
                                                                                                   " so.id_commercial, so.id_commercial_2, so.id_commercial_3, so.id_suivi_affaire," & _

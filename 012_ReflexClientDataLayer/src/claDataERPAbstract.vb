@@ -155,7 +155,7 @@ Public Class claDataERPAbstract
         Select Case p_InfoBase.Type_Moteur
 
             Case "sql"
-                _Cnx = _DataObjectProvider.NewDataConnection(Data.eDataProvider.dotNET, Data.eDataEngine.SQLSERVER)
+                _Cnx = _DataObjectProvider.NewDataConnection(Data.eDataProvider.SqlClient, Data.eDataEngine.SQLSERVER)
                 If _Cnx Is Nothing Then Return False
                 With _Cnx
                     .DataSourceName = p_InfoBase.DataSourceName
@@ -168,10 +168,10 @@ Public Class claDataERPAbstract
                 End With
 
             Case "ifx"
-                _Cnx = _DataObjectProvider.NewDataConnection(Data.eDataProvider.oleDB, Data.eDataEngine.INFORMIX)
+                _Cnx = _DataObjectProvider.NewDataConnection(Data.eDataProvider.oleDB, Data.eDataEngine.InformixServer)
                 If _Cnx Is Nothing Then Return False
                 With _Cnx
-                    .DataContext = Data.eDataContext.SERVER
+                    .DataContext = Data.eDataContext.PrileZa
                     .HostName = p_InfoBase.HostName
                     .ServerName = p_InfoBase.ServerName
                     .DataBaseName = p_InfoBase.DataBaseName
@@ -187,7 +187,7 @@ Public Class claDataERPAbstract
                 _Cnx = _DataObjectProvider.NewDataConnection(Data.eDataProvider.OracleClient, Data.eDataEngine.Oracle)
                 If _Cnx Is Nothing Then Return False
                 With _Cnx
-                    .DataContext = Data.eDataContext.SERVER
+                    .DataContext = Data.eDataContext.PrileZa
                     .DataSourceName = p_InfoBase.DataSourceName
                     .UserId = p_InfoBase.Login
                     .UserPassword = p_InfoBase.Password
@@ -526,7 +526,7 @@ Public Class claDataERPAbstract
             _Result_Request = .SelectText
             ' With Calcul_Requete only the SQL text is built. It is available in Result_Request,
             ' and nothing is run.
-            If p_Demande_Requete = eDemandeRequeteSQL.Calcul_Requete Then Return True
+            If p_Demande_Requete = eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete Then Return True
             If Not .Fill(ds) Then
                 _ErrorMsg = .ErrorMsg
                 Return False
@@ -593,7 +593,7 @@ Public Class claDataERPAbstract
             ' of the block is returned.
             If Not p_DateMin = CType(Nothing, Date) Then
                 Select Case _Cnx.DataEngine
-                    Case Data.eDataEngine.INFORMIX
+                    Case Data.eDataEngine.InformixServer
                         ' The filter is strictly greater than, so rows stamped exactly at
                         ' p_DateMin are excluded. The text format keeps whole seconds only, so
                         ' 10:00:00.300 is sent as 10:00:00.
@@ -669,7 +669,7 @@ Public Class claDataERPAbstract
             ' SQL Server raise.
             If Not p_DateMin = CType(Nothing, Date) Then
                 Select Case _Cnx.DataEngine
-                    Case Data.eDataEngine.INFORMIX
+                    Case Data.eDataEngine.InformixServer
                         .SelectText &= " and date_maj_record > '" & p_DateMin.ToString("yyyy-MM-dd HH:mm:ss") & "' "
                     Case Data.eDataEngine.Oracle
                         .SelectText &= " and date_maj_record > to_date('" & p_DateMin.ToString("yyyy-MM-dd HH:mm:ss") & "', 'YYYY-MM-DD HH24:MI:SS' ) "
@@ -790,17 +790,17 @@ Public Class claDataERPAbstract
 
         With _DataCommand_Registre_Select
             .CommandText = "SELECT valeur FROM crms_registre WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", Data.eDataType.Auto, False)
+            .AddParameter("@cle", "cle", Data.eDataType.String, False)
         End With
         With _DataCommand_Registre_Update
             .CommandText = "UPDATE crms_registre SET valeur = @valeur WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", Data.eDataType.Auto, False)
-            .AddParameter("@valeur", "valeur", Data.eDataType.Auto, False)
+            .AddParameter("@cle", "cle", Data.eDataType.String, False)
+            .AddParameter("@valeur", "valeur", Data.eDataType.String, False)
         End With
         With _DataCommand_Registre_Insert
             .CommandText = "INSERT INTO crms_registre (cle,valeur) VALUES (@cle,@valeur)"
-            .AddParameter("@cle", "cle", Data.eDataType.Auto, False)
-            .AddParameter("@valeur", "valeur", Data.eDataType.Auto, False)
+            .AddParameter("@cle", "cle", Data.eDataType.String, False)
+            .AddParameter("@valeur", "valeur", Data.eDataType.String, False)
 
         End With
     End Sub

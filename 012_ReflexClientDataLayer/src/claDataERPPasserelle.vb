@@ -20,47 +20,47 @@ Public Class claDataERPPasserelle
         _ParametreActif = False
         _ParametreLibelle = ""
         Select Case p_ParametreERP
-            Case eParametreERP.Device
+            Case eParametreERP.Devise
                 ' The currency has no active flag, so _ParametreActif stays False.
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "Devise", "")
-            Case eParametreERP.FamStat1
+            Case eParametreERP.FamilleStatistique1
                 ' CBool on the stored text throws if it is neither a boolean nor a number.
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreFamilleStat1Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreFamilleStat1Libelle", "")
-            Case eParametreERP.FamStat2
+            Case eParametreERP.FamilleStatistique2
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreFamilleStat2Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreFamilleStat2Libelle", "")
-            Case eParametreERP.FamStat3
+            Case eParametreERP.FamilleStatistique3
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreFamilleStat3Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreFamilleStat3Libelle", "")
-            Case eParametreERP.FamStat4
+            Case eParametreERP.FamilleStatistique4
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreFamilleStat4Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreFamilleStat4Libelle", "")
-            Case eParametreERP.EnteteCommande
+            Case eParametreERP.ParamEnteteCommande
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreEnteteCommandeActif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreEnteteCommandeLibelle", "")
-            Case eParametreERP.EnteteCommandeAchat
+            Case eParametreERP.ParamEnteteCommandeAch
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreEnteteCommandeAchActif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreEnteteCommandeAchLibelle", "")
-            Case eParametreERP.DonneLibre1
+            Case eParametreERP.ParamFactureEntete1
                 ' DonneLibre1, 5 and 6 read the ClientNum1, 2 and 3 keys; the enum numbering
                 ' differs from the key numbering.
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreClientNum1Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreClientNum1Libelle", "")
-            Case eParametreERP.DonneLibre5
+            Case eParametreERP.ParamFactureEntete2
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreClientNum2Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreClientNum2Libelle", "")
-            Case eParametreERP.DonneLibre6
+            Case eParametreERP.ParamFactureEntete3
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreClientNum3Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreClientNum3Libelle", "")
             ' DonneeConv1 to 3 read the DevisNum1 to 3 keys.
-            Case eParametreERP.DonneeConv1
+            Case eParametreERP.ParamDevisEntete1
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreDevisNum1Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreDevisNum1Libelle", "")
-            Case eParametreERP.DonneeConv2
+            Case eParametreERP.ParamDevisEntete2
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreDevisNum2Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreDevisNum2Libelle", "")
-            Case eParametreERP.DonneeConv3
+            Case eParametreERP.ParamDevisEntete3
                 _ParametreActif = CBool(ReadRegistry(_Racine_Cle + "ParametreDevisNum3Actif", "False"))
                 _ParametreLibelle = ReadRegistry(_Racine_Cle + "ParametreDevisNum3Libelle", "")
             Case Else

@@ -69,9 +69,9 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
 
         Select Case p_Id_Table
 
-            Case eSchemaTable.Paiement, eSchemaTable.Article, eSchemaTable.UniteVente, eSchemaTable.CodeTVA, eSchemaTable.CodeAction _
-               , eSchemaTable.CodeTauxComm _
-               , eSchemaTable.CodeProfession, eSchemaTable.Client_ProfilAdmin, eSchemaTable.Client_ProfilCommercial
+            Case eSchemaTable.crmp_mode_reglem, eSchemaTable.crmp_categorie, eSchemaTable.crmp_origine, eSchemaTable.crmp_sect_activite, eSchemaTable.crmp_commercial _
+               , eSchemaTable.crmp_suivi_affaire _
+               , eSchemaTable.crmp_sect_geo, eSchemaTable.crmp_echeance, eSchemaTable.crmp_validite
                 Return True
             Case Else
                 Return False
@@ -84,7 +84,7 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
 
         Select Case p_Id_Table
 
-            Case eSchemaTable.Domaine, eSchemaTable.ParamUtilisateur, eSchemaTable.TypeDomaine, eSchemaTable.ParamAlias
+            Case eSchemaTable.crmp_forme_juridi, eSchemaTable.crmp_ambiance, eSchemaTable.crmp_dern_etat, eSchemaTable.crmp_score
                 Return True
 
             Case Else
@@ -203,43 +203,43 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
 
             ' --- Etablissement des Adresses
             Select Case p_ParametreERP
-                Case eParametreERP.txt_adr_1
+                Case eParametreERP.FamilleStatistique1
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = 'CS1' "
-                Case eParametreERP.txt_adr_2
+                Case eParametreERP.FamilleStatistique2
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = 'CS2' "
-                Case eParametreERP.txt_adr_3
+                Case eParametreERP.FamilleStatistique3
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = 'CS3' "
-                Case eParametreERP.txt_adr_4
+                Case eParametreERP.FamilleStatistique4
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = 'CS4' "
-                Case eParametreERP.txt_CodSF_Client
+                Case eParametreERP.ParamEnteteCommande
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = ( select substr(p2_alph,1,3) from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CDE' ) "
                     _TypeCS_V52OrMore = "SELECT p1_lib from par01 WHERE p1_type = ( select p2_alph[1,3] from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CDE' ) "
-                Case eParametreERP.txt_CodSF_Fournisseur
+                Case eParametreERP.ParamEnteteCommandeAch
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = ( select substr(p2_alph,1,3) from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CDF' ) "
                     _TypeCS_V52OrMore = "SELECT p1_lib from par01 WHERE p1_type = ( select p2_alph[1,3] from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CDF' ) "
-                Case eParametreERP.txt_CodSF_Livre
+                Case eParametreERP.ParamFactureEntete1
                     .CommandText = "SELECT p1_lib from par01 WHERE p1_type = ( select substr(p2_alph,31,3) from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CLI' ) "
                     _TypeCS_V52OrMore = "SELECT p1_lib from par01 WHERE p1_type = ( select p2_alph[31,33] from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CLI' ) "
-                Case eParametreERP.txt_Champ_Libre_RFX_Client_A
+                Case eParametreERP.ParamFactureEntete2
                     .CommandText = "SELECT substr(p2_alph3,1,15) from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CLI' "
                     _TypeCS_V52OrMore = "SELECT p2_alph3[1,15] from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CLI' "
-                Case eParametreERP.txt_Champ_Libre_RFX_Client_B
+                Case eParametreERP.ParamFactureEntete3
                     .CommandText = "SELECT substr(p2_alph3,19,15) from par02 " & _
                                    " where p2_soc = '" & _Cod_ERP_Env & _
                                    "' and p2_type = '#CF' and p2_code = 'CLI' "
@@ -248,7 +248,7 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
                                    "' and p2_type = '#CF' and p2_code = 'CLI' "
 
                 ' --- Devise de l'ERP
-                Case eParametreERP.txt_Devise
+                Case eParametreERP.Devise
                     .CommandText = "SELECT so_devise from soc WHERE so_code = '" & _Cod_ERP_Env & "' "
                 Case Else
                     _ParametreActif = False
@@ -289,8 +289,8 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
 
     Private Sub f_Init_Version_Mini_Maxi()
 
-        _Version_Minimale_ERP(eTypeCube.Prospect) = claDataBaseScripts.VersionBasePrilezaMinimale_dev
-        _Version_Maximale_ERP(eTypeCube.Prospect) = claDataBaseScripts.VersionBasePrilezaMaximale
+        _Version_Minimale_ERP(eTypeCube.Devis) = claDataBaseScripts.VersionBasePrilezaMinimale_dev
+        _Version_Maximale_ERP(eTypeCube.Devis) = claDataBaseScripts.VersionBasePrilezaMaximale
 
         _Version_Minimale_ERP(eTypeCube.Commande) = claDataBaseScripts.VersionBasePrilezaMinimale_cde
         _Version_Maximale_ERP(eTypeCube.Commande) = claDataBaseScripts.VersionBasePrilezaMaximale
@@ -301,8 +301,8 @@ Public Class claDataERPPrileza : Inherits claDataERPAbstract
         _Version_Minimale_ERP(eTypeCube.Achat) = claDataBaseScripts.VersionBasePrilezaMinimale_ach
         _Version_Maximale_ERP(eTypeCube.Achat) = claDataBaseScripts.VersionBasePrilezaMaximale
 
-        _Version_Minimale_ERP(eTypeCube.Sensation) = claDataBaseScripts.VersionBasePrilezaMinimale_scf
-        _Version_Maximale_ERP(eTypeCube.Sensation) = claDataBaseScripts.VersionBasePrilezaMaximale
+        _Version_Minimale_ERP(eTypeCube.Prixrevient) = claDataBaseScripts.VersionBasePrilezaMinimale_scf
+        _Version_Maximale_ERP(eTypeCube.Prixrevient) = claDataBaseScripts.VersionBasePrilezaMaximale
 
     End Sub
 

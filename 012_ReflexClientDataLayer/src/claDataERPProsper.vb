@@ -20,7 +20,7 @@ Public Class claDataERPProsper
         Call f_Raz_Result()
 
         'Connexion à la base PROSPER par ODBCGENERIC INSTR
-        _CnxProsper = _DataObjectProviderProsper.NewDataConnection(eDataProvider.InstantRunTime, eDataEngine.Generic)
+        _CnxProsper = _DataObjectProviderProsper.NewDataConnection(eDataProvider.ODBC, eDataEngine.Generic)
 
         ' No connection object means failure, with the error state left as f_Raz_Result reset
         ' it.
@@ -71,13 +71,13 @@ Public Class claDataERPProsper
         Dim l_Cmd As claDataCommand = _DataObjectProviderProsper.NewDataCommand
         With l_Cmd
             Select Case p_ParametreERP
-                Case eParametreERP.FamStat1
+                Case eParametreERP.FamilleStatistique1
                     ' Only the row with an empty code_de_regroupement is read; its libelle
                     ' becomes the criterion label.
                     .CommandText = "SELECT libelle FROM cgrcli WHERE num_critere = '1' AND code_de_regroupement = ''"
-                Case eParametreERP.FamStat2
+                Case eParametreERP.FamilleStatistique2
                     .CommandText = "SELECT libelle FROM cgrcli WHERE num_critere = '2' AND code_de_regroupement = ''"
-                Case eParametreERP.FamStat3
+                Case eParametreERP.FamilleStatistique3
                     .CommandText = "SELECT libelle FROM cgrcli WHERE num_critere = '3' AND code_de_regroupement = ''"
                 Case Else
                     Call f_Catch_Error("Internal Error : unknown parameter", "f_Prosper_Get_Libelle_Parametre : " & l_Cmd.CommandText)
@@ -119,7 +119,7 @@ Public Class claDataERPProsper
     ''' </summary>
     Public Overrides Function Test_Table_Importable(ByVal p_Id_Table As eSchemaTable) As Boolean
         Select Case p_Id_Table
-            Case eSchemaTable.repres
+            Case eSchemaTable.crmp_commercial
                 Return True
             Case Else
                 Return False
@@ -161,10 +161,10 @@ Public Class claDataERPProsper
         ' Only FamStat1 to 3 need the database; FamStat4 gets a fixed label and everything
         ' else is inactive with no connection opened.
         Select Case p_ParametreERP
-            Case eParametreERP.FamStat1, eParametreERP.FamStat2, eParametreERP.FamStat3
+            Case eParametreERP.FamilleStatistique1, eParametreERP.FamilleStatistique2, eParametreERP.FamilleStatistique3
                 'Recherche directe dans la table cgrcli
                 l_Param_Get_Libelle_Parametre = True
-            Case eParametreERP.FamStat4
+            Case eParametreERP.FamilleStatistique4
                 _ParametreActif = True
                 _ParametreLibelle = "Code de regroupement"
             Case Else

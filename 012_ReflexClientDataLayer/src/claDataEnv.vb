@@ -81,8 +81,8 @@ Public Class claDataEnv
          .AddInsertParameter("@id_env", "id_env", eDataType.SmallInt, False)
 
          ' lib_env and cod_erp_soc are the columns written by this adapter.
-         .AddWriteParameter("@lib_env", "lib_env", eDataType.VariableCharacter, False)
-         .AddWriteParameter("@cod_erp_soc", "cod_erp_soc", eDataType.VariableCharacter, False)
+         .AddWriteParameter("@lib_env", "lib_env", eDataType.String, False)
+         .AddWriteParameter("@cod_erp_soc", "cod_erp_soc", eDataType.String, False)
 
          .AddWhereParameter("@id_env", "id_env", eDataType.SmallInt, False)
          .BuildWriteCommands()

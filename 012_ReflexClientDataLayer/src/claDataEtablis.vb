@@ -99,7 +99,7 @@ Public Class claDataEtablis
             .SelectText &= " WHERE et.id_etablissement = 0 "
             .SelectText &= " OR (et.id_societe = @id_societe)"
             .AddTableMappings("crmd_etablissement")
-            .AddSelectParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Int, False)
+            .AddSelectParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Integer, False)
         End With
 
     End Sub
@@ -111,38 +111,38 @@ Public Class claDataEtablis
 
         With _DataAdapter_Detail
             .AddTableMappings("crmd_etablissement")
-            .AddSelectParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Int, False)
+            .AddSelectParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Integer, False)
             .SelectText = "SELECT * FROM crmd_etablissement WHERE id_etablissement = @id_etablissement "
 
-            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Bit, False)
-            .AddWriteParameter("@cod_etablis_erp", "cod_etablis_erp", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@lib_etablis", "lib_etablis", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@id_type_etablis", "id_type_etablis", Calrevo.Data.eDataType.Tint, False)
-            .AddWriteParameter("@adresse_1", "adresse_1", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@adresse_2", "adresse_2", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@adresse_3", "adresse_3", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@code_postal", "code_postal", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@code_departem_fr", "code_departem_fr", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@code_region_fr", "code_region_fr", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@ville", "ville", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@etat_province", "etat_province", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@cod_pays", "cod_pays", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@teleph_princip", "teleph_princip", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@teleph_second", "teleph_second", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@fax", "fax", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@email", "email", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@id_ambiance", "id_ambiance", Calrevo.Data.eDataType.Tint, False)
-            .AddWriteParameter("@id_sect_geo", "id_sect_geo", Calrevo.Data.eDataType.Int, False)
-            .AddWriteParameter("@cod_fin_siret", "cod_fin_siret", Calrevo.Data.eDataType.Str, False)
-            .AddWriteParameter("@effectif", "effectif", Calrevo.Data.eDataType.Int, False)
-            .AddWriteParameter("@id_mode_reglem", "id_mode_reglem", Calrevo.Data.eDataType.Int, False)
-            .AddWriteParameter("@id_echeance", "id_echeance", Calrevo.Data.eDataType.Int, False)
+            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Boolean, False)
+            .AddWriteParameter("@cod_etablis_erp", "cod_etablis_erp", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@lib_etablis", "lib_etablis", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@id_type_etablis", "id_type_etablis", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWriteParameter("@adresse_1", "adresse_1", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@adresse_2", "adresse_2", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@adresse_3", "adresse_3", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@code_postal", "code_postal", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@code_departem_fr", "code_departem_fr", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@code_region_fr", "code_region_fr", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@ville", "ville", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@etat_province", "etat_province", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@cod_pays", "cod_pays", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@teleph_princip", "teleph_princip", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@teleph_second", "teleph_second", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@fax", "fax", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@email", "email", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@id_ambiance", "id_ambiance", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWriteParameter("@id_sect_geo", "id_sect_geo", Calrevo.Data.eDataType.Integer, False)
+            .AddWriteParameter("@cod_fin_siret", "cod_fin_siret", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@effectif", "effectif", Calrevo.Data.eDataType.Integer, False)
+            .AddWriteParameter("@id_mode_reglem", "id_mode_reglem", Calrevo.Data.eDataType.Integer, False)
+            .AddWriteParameter("@id_echeance", "id_echeance", Calrevo.Data.eDataType.Integer, False)
 
-            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.Tint, False)
-            .AddInsertParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Int, False)
-            .AddInsertParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Int, False)
+            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.Tinyint, False)
+            .AddInsertParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Integer, False)
+            .AddInsertParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Integer, False)
 
-            .AddWhereParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Int, False)
+            .AddWhereParameter("@id_etablissement", "id_etablissement", Calrevo.Data.eDataType.Integer, False)
             .BuildWriteCommands()
 
         End With

@@ -113,8 +113,8 @@ Public Class claDataGeo
 			' numeric order.
 			.CommandText &= "   AND dep.code_postal_debut <= @code_postal "
 			.CommandText &= "   AND dep.code_postal_fin >= @code_postal_bis "
-			.AddParameter("@code_postal", "code_postal", eDataType.Str, False)
-			.AddParameter("@code_postal_bis", "code_postal_bis", eDataType.Str, False)
+			.AddParameter("@code_postal", "code_postal", eDataType.String, False)
+			.AddParameter("@code_postal_bis", "code_postal_bis", eDataType.String, False)
 
 		End With
 
@@ -137,8 +137,8 @@ Public Class claDataGeo
 			.CommandText &= " FROM crmp_lnk_depart_fr "
 
 			.CommandText &= " WHERE code_departement_b = @code_departement_bis "
-			.AddParameter("@code_departement", "", eDataType.Str, False)
-			.AddParameter("@code_departement_bis", "", eDataType.Str, False)
+			.AddParameter("@code_departement", "", eDataType.String, False)
+			.AddParameter("@code_departement_bis", "", eDataType.String, False)
 
 		End With
 
@@ -167,7 +167,7 @@ Public Class claDataGeo
 			' Prefix match, so "13" returns every town whose postal code starts with 13.
 			.SelectText = _Select & " WHERE code_postal LIKE @code_postal + '%'"
 			.AddTableMappings("crmp_commune_fr")
-			.AddSelectParameter("@code_postal", "code_postal", eDataType.str, False)
+			.AddSelectParameter("@code_postal", "code_postal", eDataType.String, False)
 		End With
 
 		'VILLE
@@ -179,8 +179,8 @@ Public Class claDataGeo
 			' it after a space. A word after a hyphen is not matched.
 			.SelectText = _Select & " WHERE ( ville LIKE @ville + '%' OR ville LIKE '% ' + @ville_bis + '%' ) "
 			.AddTableMappings("crmp_commune_fr")
-			.AddSelectParameter("@ville", "ville", eDataType.str, False)
-			.AddSelectParameter("@ville_bis", "ville", eDataType.str, False)
+			.AddSelectParameter("@ville", "ville", eDataType.String, False)
+			.AddSelectParameter("@ville_bis", "ville", eDataType.String, False)
 		End With
 
 		'CODE POSTAL VILLE
@@ -191,9 +191,9 @@ Public Class claDataGeo
 			.SelectText = _Select & " WHERE code_postal LIKE @code_postal + '%' " & _
 				" AND ( ville LIKE @ville + '%' OR ville LIKE '% ' + @ville_bis + '%' ) "
 			.AddTableMappings("crmp_commune_fr")
-			.AddSelectParameter("@code_postal", "code_postal", eDataType.Str, False)
-			.AddSelectParameter("@ville", "ville", eDataType.Str, False)
-			.AddSelectParameter("@ville_bis", "ville", eDataType.str, False)
+			.AddSelectParameter("@code_postal", "code_postal", eDataType.String, False)
+			.AddSelectParameter("@ville", "ville", eDataType.String, False)
+			.AddSelectParameter("@ville_bis", "ville", eDataType.String, False)
 
 		End With
 
@@ -417,7 +417,7 @@ Public Class claDataGeo
 		With _DataObjectProvider.NewDataCommand
 			.CommandText = "SELECT lib_pays FROM crmp_pays WHERE cod_pays = @code_pays "
             .CommandText &= " AND annule = 0"
-			.AddParameter("@code_pays", "", eDataType.Str)
+			.AddParameter("@code_pays", "", eDataType.String)
 			.Parameters("@code_pays") = code_pays
 
 			If Not .ExecuteScalar Then

@@ -92,22 +92,22 @@ Public Class claDataGroupe
 		With _DataAdapter_Detail
 			.SelectText = "SELECT * FROM crmd_groupe " & _
 					"WHERE id_groupe = @id_groupe "
-			.AddSelectParameter("@id_groupe", "id_groupe", eDataType.I4, False)
+			.AddSelectParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
 
 			' Write parameters are shared by insert and update. id_env and id_groupe are set only
 			' on insert, and updates select the row by id_groupe.
-			.AddWriteParameter("@annule", "annule", eDataType.Boo, False)
-			.AddWriteParameter("@lib_groupe", "lib_groupe", eDataType.Str, False)
-			.AddWriteParameter("@soundex", "soundex", eDataType.Str, False)
-			.AddWriteParameter("@site_web", "site_web", eDataType.Str, False)
-			.AddWriteParameter("@nb_sites", "nb_sites", eDataType.I4, False)
-			.AddWriteParameter("@nb_salaries", "nb_salaries", eDataType.I4, False)
-			.AddWriteParameter("@id_nationalite", "id_nationalite", eDataType.I2, False)
+			.AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
+			.AddWriteParameter("@lib_groupe", "lib_groupe", eDataType.String, False)
+			.AddWriteParameter("@soundex", "soundex", eDataType.String, False)
+			.AddWriteParameter("@site_web", "site_web", eDataType.String, False)
+			.AddWriteParameter("@nb_sites", "nb_sites", eDataType.Integer, False)
+			.AddWriteParameter("@nb_salaries", "nb_salaries", eDataType.Integer, False)
+			.AddWriteParameter("@id_nationalite", "id_nationalite", eDataType.Smallint, False)
 
-			.AddInsertParameter("@id_env", "id_env", eDataType.I1, False)
-			.AddInsertParameter("@id_groupe", "id_groupe", eDataType.I4, False)
+			.AddInsertParameter("@id_env", "id_env", eDataType.Tinyint, False)
+			.AddInsertParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
 
-			.AddWhereParameter("@id_groupe", "id_groupe", eDataType.I4, False)
+			.AddWhereParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
 
 			' Called only after every parameter above has been declared.
 			.BuildWriteCommands()

@@ -111,8 +111,8 @@ Public Class claDataMemo
             .SelectText &= " AND mo.id_table = " & CInt(_Id_Table) & " AND mo.id_cle_table = @id_cle"
             ' Strict bound: a note created exactly at @date_creation is not returned.
             .SelectText &= " AND mo.date_creation < @date_creation"
-            .AddSelectParameter("@id_cle", "id_cle_table", eDataType.Int, False)
-            .AddSelectParameter("@date_creation", "date_creation", eDataType.DateTime, False)
+            .AddSelectParameter("@id_cle", "id_cle_table", eDataType.Integer, False)
+            .AddSelectParameter("@date_creation", "date_creation", eDataType.Date, False)
             .AddTableMappings("crmd_memo")
         End With
 
@@ -182,27 +182,27 @@ Public Class claDataMemo
 
             'declaration des parametres pour les ordres sql
 
-            .AddSelectParameter("@id_memo", "id_memo", eDataType.Int, False)
+            .AddSelectParameter("@id_memo", "id_memo", eDataType.Integer, False)
             .SelectText = "SELECT * FROM crmd_memo WHERE id_memo = @id_memo "
 
             ' Write parameters include annule, so an update from the detail dataset can also
             ' cancel or restore a note.
-            .AddWriteParameter("@annule", "annule", eDataType.Bit, False)
-            .AddWriteParameter("@id_categorie_memo", "id_categorie_memo", eDataType.Int, False)
-            .AddWriteParameter("@code_couleur", "code_couleur", eDataType.Int, False)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
+            .AddWriteParameter("@id_categorie_memo", "id_categorie_memo", eDataType.Integer, False)
+            .AddWriteParameter("@code_couleur", "code_couleur", eDataType.Integer, False)
             .AddWriteParameter("@memo", "memo", eDataType.Text, False)
-            .AddWriteParameter("@date_modif", "date_modif", eDataType.DateTime, False)
-            .AddWriteParameter("@id_user_modif", "id_user_modif", eDataType.Long, False)
+            .AddWriteParameter("@date_modif", "date_modif", eDataType.Date, False)
+            .AddWriteParameter("@id_user_modif", "id_user_modif", eDataType.Bigint, False)
 
             .AddInsertParameter("@id_env", "id_env", eDataType.SmallInt, False)
             ' id_memo is an insert parameter, so a new row must already carry its id when saved.
-            .AddInsertParameter("@id_memo", "id_memo", eDataType.Int, False)
+            .AddInsertParameter("@id_memo", "id_memo", eDataType.Integer, False)
             .AddInsertParameter("@id_table", "id_table", eDataType.SmallInt, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Int, False)
-            .AddInsertParameter("@date_creation", "date_creation", eDataType.DateTime, False)
-            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.Long, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddInsertParameter("@date_creation", "date_creation", eDataType.Date, False)
+            .AddInsertParameter("@id_user_creation", "id_user_creation", eDataType.Bigint, False)
 
-            .AddWhereParameter("@id_memo", "id_memo", eDataType.Int, False)
+            .AddWhereParameter("@id_memo", "id_memo", eDataType.Integer, False)
 
             .BuildWriteCommands()
 

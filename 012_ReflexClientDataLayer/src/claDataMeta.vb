@@ -39,7 +39,7 @@ Public Class claDataMeta
 
 #Region "Interface"
   Public Sub New(ByVal p_Id_env As Integer)
-    MyClass.New(p_Id_env, eSchemaTable.Personnes, 1)
+    MyClass.New(p_Id_env, eSchemaTable.crmd_contact, 1)
   End Sub
 
   Public Sub New(ByVal p_Id_env As Integer, ByVal p_Id_Table As eSchemaTable)
@@ -178,7 +178,7 @@ Public Class claDataMeta
     _DataAdapter_Detail_Data_ById.AddTableMappings("crmd_meta_data")
     With _DataAdapter_Detail_Data_ById
 
-      .AddSelectParameter("@id_meta_data", "id_meta_data", eDataType.Number, False)
+      .AddSelectParameter("@id_meta_data", "id_meta_data", eDataType.Integer, False)
       .SelectText = "SELECT * FROM crmd_meta_data WHERE id_meta_data = @id_meta_data"
       .AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
 
@@ -186,11 +186,11 @@ Public Class claDataMeta
         .AddWriteParameter("@val_champ_" & i.ToString, "val_champ_" & i.ToString, eDataType.String, False)
       Next
 
-      .AddInsertParameter("@id_meta_data", "id_meta_data", eDataType.Number, False)
-      .AddInsertParameter("@id_table", "id_table", eDataType.Long, False)
-      .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Number, False)
+      .AddInsertParameter("@id_meta_data", "id_meta_data", eDataType.Integer, False)
+      .AddInsertParameter("@id_table", "id_table", eDataType.Bigint, False)
+      .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
 
-      .AddWhereParameter("@id_meta_data", "id_meta_data", eDataType.Number, False)
+      .AddWhereParameter("@id_meta_data", "id_meta_data", eDataType.Integer, False)
       .BuildWriteCommands()
 
     End With
@@ -205,8 +205,8 @@ Public Class claDataMeta
     _DataAdapter_Detail_Data_ByCle = _DataObjectProvider.NewDataAdapter
     _DataAdapter_Detail_Data_ByCle.AddTableMappings("crmd_meta_data")
     With _DataAdapter_Detail_Data_ByCle
-      .AddSelectParameter("@id_table", "id_table", eDataType.Long, False)
-      .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.Number, False)
+      .AddSelectParameter("@id_table", "id_table", eDataType.Bigint, False)
+      .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
       .SelectText = "SELECT * FROM crmd_meta_data WHERE id_table = @id_table  AND id_cle_table = @id_cle_table "
     End With
 
@@ -219,23 +219,23 @@ Public Class claDataMeta
 
     With _DataAdapter_Detail_Champ
 
-      .AddSelectParameter("@id_meta_champ", "id_meta_champ", eDataType.Number, False)
+      .AddSelectParameter("@id_meta_champ", "id_meta_champ", eDataType.Integer, False)
 
       .SelectText = "SELECT * FROM crmp_meta_champ WHERE id_meta_champ = @id_meta_champ "
 
       .AddWriteParameter("@lib_champ", "lib_champ", eDataType.String, False)
       .AddWriteParameter("@actif", "actif", eDataType.Boolean, False)
-      .AddWriteParameter("@type_champ", "type_champ", eDataType.Long, False)
+      .AddWriteParameter("@type_champ", "type_champ", eDataType.Bigint, False)
       .AddWriteParameter("@id_meta_list", "id_meta_list", CType(4, eDataType), False)
-      .AddWriteParameter("@nb_decimale", "nb_decimale", eDataType.Long, False)
-      .AddWriteParameter("@ecran_num_colonne", "ecran_num_colonne", eDataType.Long, False)
-      .AddWriteParameter("@ecran_num_ligne", "ecran_num_ligne", eDataType.Long, False)
+      .AddWriteParameter("@nb_decimale", "nb_decimale", eDataType.Bigint, False)
+      .AddWriteParameter("@ecran_num_colonne", "ecran_num_colonne", eDataType.Bigint, False)
+      .AddWriteParameter("@ecran_num_ligne", "ecran_num_ligne", eDataType.Bigint, False)
 
-      .AddInsertParameter("@id_meta_champ", "id_meta_champ", eDataType.Number, False)
-      .AddInsertParameter("@id_table", "id_table", eDataType.Long, False)
-      .AddInsertParameter("@num_champ", "num_champ", eDataType.Long, False)
+      .AddInsertParameter("@id_meta_champ", "id_meta_champ", eDataType.Integer, False)
+      .AddInsertParameter("@id_table", "id_table", eDataType.Bigint, False)
+      .AddInsertParameter("@num_champ", "num_champ", eDataType.Bigint, False)
 
-      .AddWhereParameter("@id_meta_champ", "id_meta_champ", eDataType.Number, False)
+      .AddWhereParameter("@id_meta_champ", "id_meta_champ", eDataType.Integer, False)
 
       .BuildWriteCommands()
 
@@ -697,13 +697,13 @@ Public Class claDataMeta
         Else
           ' Values are stored as text and cast here, with NULL turned into 0 for number, decimal
           ' and boolean styles. Grouping uses the raw column.
-          If infoColonne.id_Style = eThesaurusTableStyle.LibelleNumero Then
+          If infoColonne.id_Style = eStyleColonne.cNombreEntier Then
             p_sql_select &= "CAST(ISNULL(" & colonneSql & ",0) AS INT) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
-          ElseIf infoColonne.id_Style = eThesaurusTableStyle.Decimal Then
+          ElseIf infoColonne.id_Style = eStyleColonne.cNombrePersoDec Then
             p_sql_select &= "CAST(ISNULL(" & colonneSql & ",0) AS DECIMAL(15," & infoColonne.DecimalDigits & ")) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
-          ElseIf infoColonne.id_Style = eThesaurusTableStyle.Boolean Then
+          ElseIf infoColonne.id_Style = eStyleColonne.cBoolean Then
             p_sql_select &= "ISNULL(" & colonneSql & ",0) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
           Else

@@ -64,17 +64,17 @@ Public Class claDataModif
 
             ' Only insert parameters are declared, and id_modif is taken from the dataset row
             ' rather than generated here.
-            .AddInsertParameter("@id_modif", "id_modif", eDataType.DWORD, False)
+            .AddInsertParameter("@id_modif", "id_modif", eDataType.Integer, False)
 
 
-            .AddInsertParameter("@id_table", "id_table", eDataType.BYTEUNSIGNED, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.WORD, False)
-            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.BYTEUNSIGNED, False)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Tinyint, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Smallint, False)
+            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.Tinyint, False)
 
-            .AddInsertParameter("@val_entiere", "val_entiere", eDataType.WORD, False)
+            .AddInsertParameter("@val_entiere", "val_entiere", eDataType.Smallint, False)
             .AddInsertParameter("@val_text", "val_text", eDataType.STRING, False)
-            .AddInsertParameter("@val_datetime", "val_datetime", eDataType.DATETIME, False)
-            .AddInsertParameter("@date_modif", "date_modif", eDataType.DATETIME, False)
+            .AddInsertParameter("@val_datetime", "val_datetime", eDataType.Date, False)
+            .AddInsertParameter("@date_modif", "date_modif", eDataType.Date, False)
 
             .BuildWriteCommands()
         End With
@@ -94,9 +94,9 @@ Public Class claDataModif
                            "AND (id_colonne = @id_colonne " & _
                            "or id_colonne = 250)"
 
-            .AddParameter("@id_table", "id_table", eDataType.BYTEUNSIGNED, False)
-            .AddParameter("@id_cle_table", "id_cle_table", eDataType.WORD, False)
-            .AddParameter("@id_colonne", "id_colonne", eDataType.BYTEUNSIGNED, False)
+            .AddParameter("@id_table", "id_table", eDataType.Tinyint, False)
+            .AddParameter("@id_cle_table", "id_cle_table", eDataType.Smallint, False)
+            .AddParameter("@id_colonne", "id_colonne", eDataType.Tinyint, False)
 
 
         End With

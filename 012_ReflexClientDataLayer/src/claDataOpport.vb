@@ -122,28 +122,28 @@ Public Class claDataOpport
         Me._DataAdapter_Detail = Me._DataObjectProvider.NewDataAdapter
         Me._DataAdapter_Detail.AddTableMappings("crmd_opport_info")
         With Me._DataAdapter_Detail
-            .AddSelectParameter("@id_opport", "id_opport", eDataType.Int32)
+            .AddSelectParameter("@id_opport", "id_opport", eDataType.Integer)
             .SelectText = "SELECT * FROM crmd_opport_info WHERE id_opport = @id_opport "
-            .AddWriteParameter("@annule", "annule", eDataType.Bool)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean)
             .AddWriteParameter("@objet", "objet", eDataType.Text)
-            .AddWriteParameter("@id_commercial", "id_commercial", eDataType.Int32)
-            .AddWriteParameter("@id_scenario_vente", "id_scenario_vente", eDataType.Int32)
-            .AddWriteParameter("@id_etablissement", "id_etablissement", eDataType.Int32)
-            .AddWriteParameter("@id_contact", "id_contact", eDataType.Int32)
-            .AddWriteParameter("@id_etat_opport", "id_etat_opport", eDataType.Int16)
-            .AddWriteParameter("@id_priorite", "id_priorite", eDataType.Int16)
-            .AddWriteParameter("@id_etape_courante", "id_etape_courante", eDataType.Int32)
-            .AddWriteParameter("@id_origine", "id_origine", eDataType.Int32)
-            .AddWriteParameter("@memo_origine", "memo_origine", eDataType.Memo)
+            .AddWriteParameter("@id_commercial", "id_commercial", eDataType.Integer)
+            .AddWriteParameter("@id_scenario_vente", "id_scenario_vente", eDataType.Integer)
+            .AddWriteParameter("@id_etablissement", "id_etablissement", eDataType.Integer)
+            .AddWriteParameter("@id_contact", "id_contact", eDataType.Integer)
+            .AddWriteParameter("@id_etat_opport", "id_etat_opport", eDataType.Smallint)
+            .AddWriteParameter("@id_priorite", "id_priorite", eDataType.Smallint)
+            .AddWriteParameter("@id_etape_courante", "id_etape_courante", eDataType.Integer)
+            .AddWriteParameter("@id_origine", "id_origine", eDataType.Integer)
+            .AddWriteParameter("@memo_origine", "memo_origine", eDataType.Text)
             .AddWriteParameter("@date_cloture", "date_cloture", eDataType.Date)
-            .AddWriteParameter("@id_motif_cloture", "id_motif_cloture", eDataType.Int16)
-            .AddWriteParameter("@id_projet", "id_projet", eDataType.Int32)
-            .AddWriteParameter("@id_fam_opport", "id_fam_opport", eDataType.Int32)
-            .AddInsertParameter("@id_env", "id_env", eDataType.Int16)
-            .AddInsertParameter("@id_opport", "id_opport", eDataType.Int32)
-            .AddInsertParameter("@id_societe", "id_societe", eDataType.Int32)
+            .AddWriteParameter("@id_motif_cloture", "id_motif_cloture", eDataType.Smallint)
+            .AddWriteParameter("@id_projet", "id_projet", eDataType.Integer)
+            .AddWriteParameter("@id_fam_opport", "id_fam_opport", eDataType.Integer)
+            .AddInsertParameter("@id_env", "id_env", eDataType.Smallint)
+            .AddInsertParameter("@id_opport", "id_opport", eDataType.Integer)
+            .AddInsertParameter("@id_societe", "id_societe", eDataType.Integer)
             .AddInsertParameter("@date_creation", "date_creation", eDataType.Date)
-            .AddWhereParameter("@id_opport", "id_opport", eDataType.Int32)
+            .AddWhereParameter("@id_opport", "id_opport", eDataType.Integer)
             .BuildWriteCommands()
         End With
 
@@ -192,7 +192,7 @@ Public Class claDataOpport
             .SelectText += "                           AND ev.id_etape_vente = et.id_etape_vente)"
             .SelectText += " WHERE co.id_societe = @id_societe and co.annule = 0 and op.annule = 0"
             .AddTableMappings("crmd_opport_info")
-            .AddSelectParameter("@id_societe", "id_societe", eDataType.Int32)
+            .AddSelectParameter("@id_societe", "id_societe", eDataType.Integer)
         End With
     End Sub
     Private Sub f_Initialiser_Adapter_Xref_Contact()
@@ -248,7 +248,7 @@ Public Class claDataOpport
             .SelectText += " LEFT OUTER JOIN crmp_fam_opport fo ON op.id_fam_opport = fo.id_fam_opport"
             .SelectText += " WHERE co.id_contact = @id_contact and co.annule = 0 and op.annule = 0"
             .AddTableMappings("crmd_opport_info")
-            .AddSelectParameter("@id_contact", "id_contact", eDataType.Int32)
+            .AddSelectParameter("@id_contact", "id_contact", eDataType.Integer)
         End With
     End Sub
 
@@ -935,7 +935,7 @@ Public Class claDataOpport
 
             '--- Requete count
             .f_Raz_Result()
-            If p_Demande_Requete = eDemandeRequeteSQL.Count Then
+            If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Count Then
                 vo_Com = Me._DataObjectProvider.NewDataCommand
                 With vo_Com
                     .CommandText = "SELECT count(*) FROM crmd_opport_info op "
@@ -963,7 +963,7 @@ Public Class claDataOpport
                 .AddTableMappings("dt_liste")
                 Me._Result_Request = .SelectText
                 Select Case p_Demande_Requete
-                    Case eDemandeRequeteSQL.SelectTout
+                    Case eDemandeRequeteSQL.renvoyer_Enregistrements
                         If Not .Fill(ds) Then
                             Me.f_Catch_Error(.ErrorMsg, "Fill_Liste_Parametrable_Opportunites")
                             Return False

@@ -116,7 +116,7 @@ Public Class claDataOpportConc
             .SelectText &= " WHERE co.id_opport = @id_opport"
             .SelectText &= " AND co.annule = 0"
             ' parametres
-            .AddSelectParameter("@id_opport", "id_opport", eDataType.Int32Type)
+            .AddSelectParameter("@id_opport", "id_opport", eDataType.Integer)
             'mapper la table 
             .AddTableMappings("crmd_opport_conc")
         End With
@@ -130,32 +130,32 @@ Public Class claDataOpportConc
 
         With _DataAdapter_Detail
             ' spécification de la clé ( param)
-            .AddSelectParameter("@id_opport_conc", "id_opport_conc", eDataType.Int32Type)
+            .AddSelectParameter("@id_opport_conc", "id_opport_conc", eDataType.Integer)
             ' spécification du select
             .SelectText = "SELECT * FROM crmd_opport_conc WHERE id_opport_conc = @id_opport_conc "
 
             ' spécification de colonnes variables 
             ' paramètres de modification éventuelle
-            .AddWriteParameter("@annule", "annule", eDataType.BooleanType)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean)
             ' Every update writes all of these columns back from the row, so they must hold
             ' current values, not only the changed ones.
-            .AddWriteParameter("@objet_conc", "objet_conc", eDataType.StringType)
-            .AddWriteParameter("@id_contact", "id_contact", eDataType.Int32Type)
-            .AddWriteParameter("@memo_conc", "memo_conc", eDataType.TextType)
-            .AddWriteParameter("@id_niv_concur", "id_niv_concur", eDataType.Int16Type)
-            .AddWriteParameter("@montant_eval", "montant_eval", eDataType.Int32Type)
-            .AddWriteParameter("@id_societe", "id_societe", eDataType.Int32Type)
+            .AddWriteParameter("@objet_conc", "objet_conc", eDataType.String)
+            .AddWriteParameter("@id_contact", "id_contact", eDataType.Integer)
+            .AddWriteParameter("@memo_conc", "memo_conc", eDataType.Text)
+            .AddWriteParameter("@id_niv_concur", "id_niv_concur", eDataType.Smallint)
+            .AddWriteParameter("@montant_eval", "montant_eval", eDataType.Integer)
+            .AddWriteParameter("@id_societe", "id_societe", eDataType.Integer)
 
 
             ' paramètre de création
-            .AddInsertParameter("@id_opport_conc", "id_opport_conc", eDataType.Int32Type)
+            .AddInsertParameter("@id_opport_conc", "id_opport_conc", eDataType.Integer)
             ' id_opport and id_env are insert-only, so an update never moves an entry to another
             ' opportunity or environment.
-            .AddInsertParameter("@id_opport", "id_opport", eDataType.Int32Type)
-            .AddInsertParameter("@id_env", "id_env", eDataType.Int16Type)
+            .AddInsertParameter("@id_opport", "id_opport", eDataType.Integer)
+            .AddInsertParameter("@id_env", "id_env", eDataType.Smallint)
 
             ' gestion simplifiee avec where et update/insert complets
-            .AddWhereParameter("@id_opport_conc", "id_opport_conc", eDataType.Int32Type)
+            .AddWhereParameter("@id_opport_conc", "id_opport_conc", eDataType.Integer)
             .BuildWriteCommands()
         End With
 

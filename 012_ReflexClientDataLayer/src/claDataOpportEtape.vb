@@ -147,13 +147,13 @@ Public Class claDataOpportEtape
             ' parameters only, so an existing row cannot be moved to another opportunity or stage
             ' through Update_Detail_opport_etape.
             .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Boolean, False)
-            .AddWriteParameter("@date_deb_etape", "date_deb_etape", Calrevo.Data.eDataType.DateTime, False)
-            .AddWriteParameter("@date_echean_etape", "date_echean_etape", Calrevo.Data.eDataType.DateTime, False)
+            .AddWriteParameter("@date_deb_etape", "date_deb_etape", Calrevo.Data.eDataType.Date, False)
+            .AddWriteParameter("@date_echean_etape", "date_echean_etape", Calrevo.Data.eDataType.Date, False)
             .AddWriteParameter("@montant", "montant", Calrevo.Data.eDataType.Integer, False)
             .AddWriteParameter("@probabilite", "probabilite", Calrevo.Data.eDataType.SmallInt, False)
             .AddWriteParameter("@montant_pondere", "montant_pondere", Calrevo.Data.eDataType.Integer, False)
-            .AddWriteParameter("@date_sign_prevue", "date_sign_prevue", Calrevo.Data.eDataType.DateTime, False)
-            .AddWriteParameter("@memo_etape", "memo_etape", Calrevo.Data.eDataType.VarChar, False)
+            .AddWriteParameter("@date_sign_prevue", "date_sign_prevue", Calrevo.Data.eDataType.Date, False)
+            .AddWriteParameter("@memo_etape", "memo_etape", Calrevo.Data.eDataType.String, False)
             .AddWriteParameter("@indicateur", "indicateur", Calrevo.Data.eDataType.Integer, False)
             .AddWriteParameter("@indicateur_pondere", "indicateur_pondere", Calrevo.Data.eDataType.Integer, False)
 

@@ -127,7 +127,7 @@ Public Class claDataOpportPart
             .SelectText &= " WHERE pa.id_opport = @id_opport"
             .SelectText &= " AND pa.annule = 0"
 
-            .AddSelectParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddSelectParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.Integer, False)
 
             .AddTableMappings("crmd_opport_part")
 
@@ -143,23 +143,23 @@ Public Class claDataOpportPart
         _DataAdapter_Detail.AddTableMappings("crmd_opport_part")
 
         With _DataAdapter_Detail
-            .AddSelectParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddSelectParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.Integer, False)
 
             .SelectText = "SELECT * FROM crmd_opport_part WHERE id_opport_part = @id_opport_part "
 
             ' --- specifier les colonnes modifiables  ( where a defaut = primary key )
             '     remarque : les primary keys sont automatiquement considerees comme 'where'   
-            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.dt_logical, False)
-            .AddWriteParameter("@objet_part", "objet_part", Calrevo.Data.eDataType.dt_string, False)
-            .AddWriteParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddWriteParameter("@memo_part", "memo_part", Calrevo.Data.eDataType.dt_memo, False)
-            .AddWriteParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddWriteParameter("@annule", "annule", Calrevo.Data.eDataType.Boolean, False)
+            .AddWriteParameter("@objet_part", "objet_part", Calrevo.Data.eDataType.String, False)
+            .AddWriteParameter("@id_contact", "id_contact", Calrevo.Data.eDataType.Integer, False)
+            .AddWriteParameter("@memo_part", "memo_part", Calrevo.Data.eDataType.Text, False)
+            .AddWriteParameter("@id_societe", "id_societe", Calrevo.Data.eDataType.Integer, False)
 
             ' --- Specifier la clef primaire
-            .AddInsertParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddInsertParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.dt_numeric, False)
-            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.dt_byte, False)
-            .AddWhereParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.dt_numeric, False)
+            .AddInsertParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.Integer, False)
+            .AddInsertParameter("@id_opport", "id_opport", Calrevo.Data.eDataType.Integer, False)
+            .AddInsertParameter("@id_env", "id_env", Calrevo.Data.eDataType.Tinyint, False)
+            .AddWhereParameter("@id_opport_part", "id_opport_part", Calrevo.Data.eDataType.Integer, False)
             ' 
             .BuildWriteCommands()
         End With

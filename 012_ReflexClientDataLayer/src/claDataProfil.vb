@@ -52,12 +52,12 @@ Public Class claDataProfil
             .AddTableMappings("crmp_Profil")
             .SelectText = "SELECT * FROM crmp_Profil "
             .SelectText += " WHERE Id_profil = @Id_profil "
-            .AddSelectParameter("@Id_profil", "Id_profil", eDataType.CharNotNull)
-            .AddInsertParameter("@id_profil", "id_profil", eDataType.NumRead)
-            .AddWriteParameter("@lib_profil", "lib_profil", eDataType.CharNotNull)
-            .AddWriteParameter("@actif", "actif", eDataType.BoolNotNull)
+            .AddSelectParameter("@Id_profil", "Id_profil", eDataType.Integer)
+            .AddInsertParameter("@id_profil", "id_profil", eDataType.Integer)
+            .AddWriteParameter("@lib_profil", "lib_profil", eDataType.String)
+            .AddWriteParameter("@actif", "actif", eDataType.Boolean)
 
-            .AddWhereParameter("@id_profil", "id_profil", eDataType.NumRead)
+            .AddWhereParameter("@id_profil", "id_profil", eDataType.Integer)
             .BuildWriteCommands()
 
         End With
@@ -71,14 +71,14 @@ Public Class claDataProfil
             .AddTableMappings("crmp_profil_champ")
             .SelectText = "SELECT * FROM crmp_Profil_champ "
             .SelectText += " WHERE id_profil_champ = @id_profil_champ "
-            .AddSelectParameter("@id_profil_champ", "id_profil_champ", eDataType.CharNotNull)
-            .AddInsertParameter("@id_profil_champ", "id_profil_champ", eDataType.NumRead)
-            .AddWriteParameter("@id_profil", "id_profil", eDataType.NumRead)
-            .AddWriteParameter("@id_table", "id_table", eDataType.NumRead)
-            .AddWriteParameter("@num_champ", "num_champ", eDataType.NumShort)
-            .AddWriteParameter("@habilitation", "habilitation", eDataType.NumShort)
-            .AddWriteParameter("@id_type_relation", "id_type_relation", eDataType.NumShort)
-            .AddWhereParameter("@id_profil_champ", "id_profil_champ", eDataType.NumRead)
+            .AddSelectParameter("@id_profil_champ", "id_profil_champ", eDataType.Integer)
+            .AddInsertParameter("@id_profil_champ", "id_profil_champ", eDataType.Integer)
+            .AddWriteParameter("@id_profil", "id_profil", eDataType.Integer)
+            .AddWriteParameter("@id_table", "id_table", eDataType.Tinyint)
+            .AddWriteParameter("@num_champ", "num_champ", eDataType.Smallint)
+            .AddWriteParameter("@habilitation", "habilitation", eDataType.Smallint)
+            .AddWriteParameter("@id_type_relation", "id_type_relation", eDataType.Smallint)
+            .AddWhereParameter("@id_profil_champ", "id_profil_champ", eDataType.Integer)
             .BuildWriteCommands()
             .BuildDeleteCommand()
         End With
@@ -93,12 +93,12 @@ Public Class claDataProfil
             .AddTableMappings("crmp_profil_regis")
             .SelectText = "SELECT * FROM crmp_profil_regis "
             .SelectText += " WHERE id_profil_regis = @id_profil_regis "
-            .AddSelectParameter("@id_profil_regis", "id_profil_regis", eDataType.CharNotNull)
-            .AddInsertParameter("@id_profil_regis", "id_profil_regis", eDataType.NumRead)
-            .AddWriteParameter("@id_profil", "id_profil", eDataType.NumRead)
-            .AddWriteParameter("@cle", "cle", eDataType.CharNotNull)
-            .AddWriteParameter("@valeur", "valeur", eDataType.CharNotNull)
-            .AddWhereParameter("@id_profil_regis", "id_profil_regis", eDataType.NumRead)
+            .AddSelectParameter("@id_profil_regis", "id_profil_regis", eDataType.Integer)
+            .AddInsertParameter("@id_profil_regis", "id_profil_regis", eDataType.Integer)
+            .AddWriteParameter("@id_profil", "id_profil", eDataType.Integer)
+            .AddWriteParameter("@cle", "cle", eDataType.String)
+            .AddWriteParameter("@valeur", "valeur", eDataType.String)
+            .AddWhereParameter("@id_profil_regis", "id_profil_regis", eDataType.Integer)
             .BuildWriteCommands()
         End With
 

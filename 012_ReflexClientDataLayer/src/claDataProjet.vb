@@ -87,15 +87,15 @@ Public Class claDataProjet
         _DataAdapter_Detail.AddTableMappings("crmd_projet")
 
         With _DataAdapter_Detail
-            .AddSelectParameter("@id_projet", "id_projet", eDataType.NumRead)
+            .AddSelectParameter("@id_projet", "id_projet", eDataType.Integer)
             .SelectText = ("SELECT * FROM crmd_projet WHERE id_projet = @id_projet ")
 
-            .AddWriteParameter("@annule", "annule", eDataType.BoolNotNull)
-            .AddWriteParameter("@lib_projet", "lib_projet", eDataType.CharNotNull)
-            .AddInsertParameter("@id_env", "id_env", eDataType.NumLong)
-            .AddInsertParameter("@id_projet", "id_projet", eDataType.NumRead)
-            .AddInsertParameter("@date_creation", "date_creation", eDataType.DateTime)
-            .AddWhereParameter("@id_projet", "id_projet", eDataType.NumRead)
+            .AddWriteParameter("@annule", "annule", eDataType.Boolean)
+            .AddWriteParameter("@lib_projet", "lib_projet", eDataType.String)
+            .AddInsertParameter("@id_env", "id_env", eDataType.Integer)
+            .AddInsertParameter("@id_projet", "id_projet", eDataType.Integer)
+            .AddInsertParameter("@date_creation", "date_creation", eDataType.Date)
+            .AddWhereParameter("@id_projet", "id_projet", eDataType.Integer)
 
             .BuildWriteCommands()
         End With

@@ -50,25 +50,25 @@ Public Class claDataRecents
             .InsertText += "(id_user,id_table,id_recent,date_consultation) "
             .InsertText += "VALUES ("
             .InsertText += _Id_User & ",@id_table,@id_recent,@date_consultation)"
-            .AddInsertParameter("@date_consultation", "date_consultation", eDataType.DateTime)
-            .AddInsertParameter("@id_table", "id_table", eDataType.NumRead)
-            .AddInsertParameter("@id_recent", "id_recent", eDataType.NumRead)
+            .AddInsertParameter("@date_consultation", "date_consultation", eDataType.Date)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Tinyint)
+            .AddInsertParameter("@id_recent", "id_recent", eDataType.Integer)
             'UPDATE
             .UpdateText = "UPDATE crmc_Recents "
             .UpdateText += " SET date_consultation = @date_consultation"
             .UpdateText += " WHERE id_user = " & _Id_User
             .UpdateText += " AND id_table = @id_table"
             .UpdateText += " AND id_Recent = @id_Recent"
-            .AddUpdateParameter("@date_consultation", "date_consultation", eDataType.DateTime)
-            .AddUpdateParameter("@id_table", "id_table", eDataType.NumRead)
-            .AddUpdateParameter("@id_recent", "id_recent", eDataType.NumRead)
+            .AddUpdateParameter("@date_consultation", "date_consultation", eDataType.Date)
+            .AddUpdateParameter("@id_table", "id_table", eDataType.Tinyint)
+            .AddUpdateParameter("@id_recent", "id_recent", eDataType.Integer)
             'DELETE
             .DeleteText = "DELETE FROM crmc_Recents "
             .DeleteText += " WHERE id_user = " & _Id_User
             .DeleteText += " AND id_table = @id_table"
             .DeleteText += " AND id_Recent = @id_Recent"
-            .AddDeleteParameter("@id_table", "id_table", eDataType.NumRead)
-            .AddDeleteParameter("@id_recent", "id_recent", eDataType.NumRead)
+            .AddDeleteParameter("@id_table", "id_table", eDataType.Tinyint)
+            .AddDeleteParameter("@id_recent", "id_recent", eDataType.Integer)
         End With
 
     End Sub

@@ -574,20 +574,20 @@ Public Class claDataServeur
             .CommandText = "SELECT valeur" _
                 & " FROM crms_registre " _
                 & " WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
         With _DataCommand_Registre_Update(p_connexion)
             .CommandText = "UPDATE crms_registre " _
                 & " SET valeur = @valeur" _
                 & " WHERE  cle = @cle"
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
-            .AddParameter("@valeur", "valeur", eDataType.DT_String, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
         With _DataCommand_Registre_Insert(p_connexion)
             .CommandText = "INSERT INTO crms_registre (cle,valeur)" _
                 & " VALUES (@cle,@valeur)"
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
-            .AddParameter("@valeur", "valeur", eDataType.DT_String, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
 
     End Sub
@@ -692,8 +692,8 @@ Public Class claDataServeur
                 & " FROM crmx_base_registre " _
                 & " WHERE id_base = @id_base " _
                 & "  AND cle = @cle "
-            .AddParameter("@id_base", "id_base", eDataType.DT_Int32, False)
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
+            .AddParameter("@id_base", "id_base", eDataType.Integer, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
         End With
 
         With _DataCommand_Base_Registre_Update
@@ -701,17 +701,17 @@ Public Class claDataServeur
                 & " SET valeur = @valeur " _
                 & " WHERE id_base = @id_base " _
                 & "  AND cle = @cle "
-            .AddParameter("@id_base", "id_base", eDataType.DT_Int32, False)
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
-            .AddParameter("@valeur", "valeur", eDataType.DT_String, False)
+            .AddParameter("@id_base", "id_base", eDataType.Integer, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
 
         With _DataCommand_Base_Registre_Insert
             .CommandText = "INSERT INTO crmx_base_registre (id_base,cle,valeur)" _
                 & " VALUES (@id_base,@cle,@valeur)"
-            .AddParameter("@id_base", "id_base", eDataType.DT_Int32, False)
-            .AddParameter("@cle", "cle", eDataType.DT_String, False)
-            .AddParameter("@valeur", "valeur", eDataType.DT_String, False)
+            .AddParameter("@id_base", "id_base", eDataType.Integer, False)
+            .AddParameter("@cle", "cle", eDataType.String, False)
+            .AddParameter("@valeur", "valeur", eDataType.String, False)
         End With
     End Sub
 
@@ -801,20 +801,20 @@ Public Class claDataServeur
                 & " FROM crmx_lock, crmx_base " _
                 & " WHERE type_lock = @type_lock " _
                 & "  AND crmx_base.id_base = crmx_lock.id_base "
-            .AddParameter("@type_lock", "type_lock", eDataType.DT_String, False)
+            .AddParameter("@type_lock", "type_lock", eDataType.String, False)
         End With
 
         With _DataCommand_Lock_Insert
             .CommandText = "INSERT INTO crmx_lock (type_lock, id_base, date_lock)" _
                 & " VALUES (@type_lock, @id_base , getdate())"
-            .AddParameter("@type_lock", "type_lock", eDataType.DT_String, False)
-            .AddParameter("@id_base", "id_base", eDataType.DT_Int16, False)
+            .AddParameter("@type_lock", "type_lock", eDataType.String, False)
+            .AddParameter("@id_base", "id_base", eDataType.Smallint, False)
         End With
 
         With _DataCommand_Lock_delete
             .CommandText = "DELETE FROM crmx_lock " _
                 & " WHERE type_lock = @type_lock "
-            .AddParameter("@type_lock", "type_lock", eDataType.DT_String, False)
+            .AddParameter("@type_lock", "type_lock", eDataType.String, False)
         End With
 
     End Sub
@@ -927,38 +927,38 @@ Public Class claDataServeur
 
         With _DataAdapter_Detail_Session
             .AddSelectParameter("@id_session", "id_session", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .SelectText = "SELECT * FROM crmx_session " _
                 & " WHERE id_session = @id_session "
 
             .AddWriteParameter("@session_terminee", "session_terminee", _
-                eDataType.DT_Boolean, False)
+                eDataType.Boolean, False)
             .AddWriteParameter("@date_fin", "date_fin", _
-                eDataType.DT_DateTime, False)
+                eDataType.Date, False)
             .AddWriteParameter("@duree", "duree", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddWriteParameter("@nb_modifs_in", "nb_modifs_in", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddWriteParameter("@nb_modifs_out", "nb_modifs_out", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddWriteParameter("@message", "message", _
-                eDataType.DT_String, False)
+                eDataType.String, False)
             .AddWriteParameter("@nb_erreurs", "nb_erreurs", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddWriteParameter("@message_erreur", "message_erreur", _
-                eDataType.DT_String, False)
+                eDataType.String, False)
 
             .AddInsertParameter("@id_session", "id_session", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@id_base", "id_base", _
-                eDataType.DT_Int16, False)
+                eDataType.Smallint, False)
             .AddInsertParameter("@type_session", "type_session", _
-                eDataType.DT_String, False)
+                eDataType.String, False)
             .AddInsertParameter("@date_debut", "date_debut", _
-                eDataType.DT_DateTime, False)
+                eDataType.Date, False)
 
             .AddWhereParameter("@id_session", "id_session", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
 
             .BuildWriteCommands()
         End With
@@ -973,7 +973,7 @@ Public Class claDataServeur
                 & " FROM crmx_session " _
                 & " WHERE id_base = @id_base " _
                 & " AND ( type_session = 'SYNC' or type_session = 'CLBU') "
-            .AddParameter("@id_base", "id_base", eDataType.DT_Int16, False)
+            .AddParameter("@id_base", "id_base", eDataType.Smallint, False)
         End With
 
         _DataCommand_Session_Select = _DataObjectProviderServeur.NewDataCommand
@@ -1137,35 +1137,35 @@ Public Class claDataServeur
 
         With _DataAdapter_Detail_Base
             .AddTableMappings("crmx_base")
-            .AddSelectParameter("@id_base", "id_base", eDataType.DT_Int32, False)
+            .AddSelectParameter("@id_base", "id_base", eDataType.Integer, False)
             .SelectText = "SELECT * FROM crmx_base " _
             & " WHERE id_base = @id_base "
 
-            .AddWriteParameter("@nom_base", "nom_base", eDataType.DT_String, False)
-            .AddWriteParameter("@nom_machine", "nom_machine", eDataType.DT_String, False)
-            .AddWriteParameter("@nom_proprietaire", "nom_proprietaire", eDataType.DT_String, False)
-            .AddWriteParameter("@actif", "actif", eDataType.DT_Boolean, False)
-            .AddWriteParameter("@id_session_sync", "id_session_sync", eDataType.DT_Int32, False)
-            .AddWriteParameter("@date_session_sync", "date_session_sync", eDataType.DT_DateTime, False)
-            .AddWriteParameter("@sync_a_distance", "sync_a_distance", eDataType.DT_Boolean, False)
-            .AddWriteParameter("@type_client", "type_client", eDataType.DT_String, False)
-            .AddWriteParameter("@type_moteur", "type_moteur", eDataType.DT_String, False)
-            .AddWriteParameter("@datasourcename", "datasourcename", eDataType.DT_String, False)
-            .AddWriteParameter("@databasename", "databasename", eDataType.DT_String, False)
-            .AddWriteParameter("@login", "login", eDataType.DT_String, False)
-            .AddWriteParameter("@password", "password", eDataType.DT_String, False)
-            .AddWriteParameter("@hostname", "hostname", eDataType.DT_String, False)
-            .AddWriteParameter("@servername", "servername", eDataType.DT_String, False)
-            .AddWriteParameter("@servicename", "servicename", eDataType.DT_String, False)
-            .AddWriteParameter("@drivername", "drivername", eDataType.DT_String, False)
-            .AddWriteParameter("@protocolname", "protocolname", eDataType.DT_String, False)
-            .AddWriteParameter("@clientlocale", "clientlocale", eDataType.DT_String, False)
-            .AddWriteParameter("@databaselocale", "databaselocale", eDataType.DT_String, False)
+            .AddWriteParameter("@nom_base", "nom_base", eDataType.String, False)
+            .AddWriteParameter("@nom_machine", "nom_machine", eDataType.String, False)
+            .AddWriteParameter("@nom_proprietaire", "nom_proprietaire", eDataType.String, False)
+            .AddWriteParameter("@actif", "actif", eDataType.Boolean, False)
+            .AddWriteParameter("@id_session_sync", "id_session_sync", eDataType.Integer, False)
+            .AddWriteParameter("@date_session_sync", "date_session_sync", eDataType.Date, False)
+            .AddWriteParameter("@sync_a_distance", "sync_a_distance", eDataType.Boolean, False)
+            .AddWriteParameter("@type_client", "type_client", eDataType.String, False)
+            .AddWriteParameter("@type_moteur", "type_moteur", eDataType.String, False)
+            .AddWriteParameter("@datasourcename", "datasourcename", eDataType.String, False)
+            .AddWriteParameter("@databasename", "databasename", eDataType.String, False)
+            .AddWriteParameter("@login", "login", eDataType.String, False)
+            .AddWriteParameter("@password", "password", eDataType.String, False)
+            .AddWriteParameter("@hostname", "hostname", eDataType.String, False)
+            .AddWriteParameter("@servername", "servername", eDataType.String, False)
+            .AddWriteParameter("@servicename", "servicename", eDataType.String, False)
+            .AddWriteParameter("@drivername", "drivername", eDataType.String, False)
+            .AddWriteParameter("@protocolname", "protocolname", eDataType.String, False)
+            .AddWriteParameter("@clientlocale", "clientlocale", eDataType.String, False)
+            .AddWriteParameter("@databaselocale", "databaselocale", eDataType.String, False)
 
             .AddInsertParameter("@id_base", "id_base", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
 
-            .AddWhereParameter("@id_base", "id_base", eDataType.DT_Int32, False)
+            .AddWhereParameter("@id_base", "id_base", eDataType.Integer, False)
 
             .BuildWriteCommands()
         End With
@@ -1437,11 +1437,11 @@ Public Class claDataServeur
             .SelectText = "SELECT * FROM crms_modif " _
             & " WHERE id_table = @id_table " _
             & " ORDER BY id_cle_table, id_colonne "
-            .AddSelectParameter("@id_table", "id_table", eDataType.DT_Int16, False)
+            .AddSelectParameter("@id_table", "id_table", eDataType.Smallint, False)
 
             .DeleteText = "DELETE FROM crms_modif " _
             & " WHERE id_modif = @id_modif "
-            .AddDeleteParameter("@id_modif", "id_modif", eDataType.DT_Int64, False)
+            .AddDeleteParameter("@id_modif", "id_modif", eDataType.Bigint, False)
 
             .BuildWriteCommands()
         End With
@@ -1490,20 +1490,20 @@ Public Class claDataServeur
             & " WHERE id_table = @id_table " _
             & " AND id_cle_table = @id_cle_table " _
             & " AND id_colonne = @id_colonne "
-            .AddSelectParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddSelectParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddSelectParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddSelectParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
-            .AddInsertParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
-            .AddWriteParameter("@id_session", "id_session", eDataType.DT_Int32, False)
-            .AddWriteParameter("@id_modif", "id_modif", eDataType.DT_Int64, False)
+            .AddWriteParameter("@id_session", "id_session", eDataType.Integer, False)
+            .AddWriteParameter("@id_modif", "id_modif", eDataType.Bigint, False)
 
-            .AddWhereParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddWhereParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddWhereParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddWhereParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddWhereParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddWhereParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
             .BuildWriteCommands()
         End With
@@ -1683,7 +1683,7 @@ Public Class claDataServeur
             .CommandText = "SELECT count(*)" _
                 & " FROM " + w_NomTable _
                 & " WHERE " + w_PrimaryKey + " = @id_cle "
-            .AddParameter("@id_cle", w_PrimaryKey, eDataType.DT_String, False)
+            .AddParameter("@id_cle", w_PrimaryKey, eDataType.String, False)
         End With
     End Sub
 
@@ -1753,7 +1753,7 @@ Public Class claDataServeur
             .CommandText = "SELECT count(*)" _
                 & " FROM " + w_NomTable _
                 & " WHERE " + w_PrimaryKey + " = @id_cle "
-            .AddParameter("@id_cle", w_PrimaryKey, eDataType.DT_String, False)
+            .AddParameter("@id_cle", w_PrimaryKey, eDataType.String, False)
         End With
     End Sub
 
@@ -1807,41 +1807,41 @@ Public Class claDataServeur
             .AddTableMappings("crmx_modif_histo")
 
             .AddSelectParameter("@id_modif_histo", "id_modif_histo", _
-                eDataType.DT_Int64, False)
+                eDataType.Bigint, False)
             .SelectText = "SELECT * FROM crmx_modif_histo " _
                 & " WHERE id_modif_histo = @id_modif_histo "
 
             .AddInsertParameter("@id_modif_histo", "id_modif_histo", _
-                eDataType.DT_Int64, False)
+                eDataType.Bigint, False)
             .AddInsertParameter("@id_session", "id_session", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@num_modif_session", "num_modif_session", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@id_modif", "id_modif", _
-                eDataType.DT_Int64, False)
+                eDataType.Bigint, False)
             .AddInsertParameter("@id_table", "id_table", _
-                eDataType.DT_Int16, False)
+                eDataType.Smallint, False)
             .AddInsertParameter("@id_cle_table", "id_cle_table", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@id_colonne", "id_colonne", _
-                eDataType.DT_Int16, False)
+                eDataType.Smallint, False)
             .AddInsertParameter("@val_entiere_avant", "val_entiere_avant", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@val_entiere_apres", "val_entiere_apres", _
-                eDataType.DT_Int32, False)
+                eDataType.Integer, False)
             .AddInsertParameter("@val_text_avant", "val_text_avant", _
-                eDataType.DT_Text, False)
+                eDataType.Text, False)
             .AddInsertParameter("@val_text_apres", "val_text_apres", _
-                eDataType.DT_Text, False)
+                eDataType.Text, False)
             .AddInsertParameter("@val_datetime_avant", "val_datetime_avant", _
-                eDataType.DT_DateTime, False)
+                eDataType.Date, False)
             .AddInsertParameter("@val_datetime_apres", "val_datetime_apres", _
-                eDataType.DT_DateTime, False)
+                eDataType.Date, False)
             .AddInsertParameter("@date_modif", "date_modif", _
-                eDataType.DT_DateTime, False)
+                eDataType.Date, False)
 
             .AddWhereParameter("@id_modif_histo", "id_modif_histo", _
-                eDataType.DT_Int64, False)
+                eDataType.Bigint, False)
 
             .BuildWriteCommands()
         End With
@@ -2118,20 +2118,20 @@ Public Class claDataServeur
             & " WHERE id_table = @id_table " _
             & " AND id_cle_table = @id_cle_table " _
             & " AND id_colonne = @id_colonne "
-            .AddSelectParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddSelectParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddSelectParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddSelectParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddSelectParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
-            .AddInsertParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddInsertParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
-            .AddWriteParameter("@id_session", "id_session", eDataType.DT_Int32, False)
-            .AddWriteParameter("@id_modif", "id_modif", eDataType.DT_Int64, False)
+            .AddWriteParameter("@id_session", "id_session", eDataType.Integer, False)
+            .AddWriteParameter("@id_modif", "id_modif", eDataType.Bigint, False)
 
-            .AddWhereParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddWhereParameter("@id_cle_table", "id_cle_table", eDataType.DT_Int32, False)
-            .AddWhereParameter("@id_colonne", "id_colonne", eDataType.DT_Int16, False)
+            .AddWhereParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddWhereParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
+            .AddWhereParameter("@id_colonne", "id_colonne", eDataType.Smallint, False)
 
             .BuildWriteCommands()
         End With
@@ -2153,9 +2153,9 @@ Public Class claDataServeur
             & " AND id_session > @id_session_precedente " _
             & " AND id_session < @id_session_courante " _
             & " ORDER BY id_cle_table, id_session, id_modif "
-            .AddSelectParameter("@id_table", "id_table", eDataType.DT_Int16, False)
-            .AddSelectParameter("@id_session_precedente", "id_session", eDataType.DT_Int32, False)
-            .AddSelectParameter("@id_session_courante", "id_session", eDataType.DT_Int32, False)
+            .AddSelectParameter("@id_table", "id_table", eDataType.Smallint, False)
+            .AddSelectParameter("@id_session_precedente", "id_session", eDataType.Integer, False)
+            .AddSelectParameter("@id_session_courante", "id_session", eDataType.Integer, False)
         End With
 
     End Sub
@@ -2247,14 +2247,14 @@ Public Class claDataServeur
         With _DataAdapter_Detail_Traitement
             .SelectText = "SELECT * FROM crmx_traitement " _
             & " WHERE code_traitement = @code_traitement "
-            .AddSelectParameter("@code_traitement", "code_traitement", eDataType.DT_String, False)
+            .AddSelectParameter("@code_traitement", "code_traitement", eDataType.String, False)
 
-            .AddInsertParameter("@code_traitement", "code_traitement", eDataType.DT_String, False)
+            .AddInsertParameter("@code_traitement", "code_traitement", eDataType.String, False)
 
-            .AddWriteParameter("@id_session", "id_session", eDataType.DT_Int32, False)
-            .AddWriteParameter("@requete_sql", "requete_sql", eDataType.DT_String, False)
+            .AddWriteParameter("@id_session", "id_session", eDataType.Integer, False)
+            .AddWriteParameter("@requete_sql", "requete_sql", eDataType.String, False)
 
-            .AddWhereParameter("@code_traitement", "code_traitement", eDataType.DT_String, False)
+            .AddWhereParameter("@code_traitement", "code_traitement", eDataType.String, False)
 
             .BuildWriteCommands()
         End With
@@ -2271,8 +2271,8 @@ Public Class claDataServeur
             & " WHERE id_session > @id_session_precedente " _
             & " AND id_session < @id_session_courante " _
             & " ORDER BY id_session, code_traitement "
-            .AddSelectParameter("@id_session_precedente", "id_session", eDataType.DT_Int32, False)
-            .AddSelectParameter("@id_session_courante", "id_session", eDataType.DT_Int32, False)
+            .AddSelectParameter("@id_session_precedente", "id_session", eDataType.Integer, False)
+            .AddSelectParameter("@id_session_courante", "id_session", eDataType.Integer, False)
         End With
 
     End Sub

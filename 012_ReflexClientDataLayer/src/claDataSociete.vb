@@ -121,66 +121,66 @@ Public Class claDataSociete
         _DataAdapter_Detail = Me._DataObjectProvider.NewDataAdapter
         Dim ad As claDataAdapter = Me._DataAdapter_Detail
         ad.AddTableMappings("crmd_societe")
-        ad.AddSelectParameter("@id_societe", "id_societe", eDataType.Int, False)
+        ad.AddSelectParameter("@id_societe", "id_societe", eDataType.Integer, False)
         ad.SelectText = "SELECT * FROM crmd_societe WHERE id_societe = @id_societe "
-        ad.AddWriteParameter("@annule", "annule", eDataType.Bool, False)
-        ad.AddWriteParameter("@cod_societe_erp", "cod_societe_erp", eDataType.Str, False)
-        ad.AddWriteParameter("@lib_societe", "lib_societe", eDataType.Str, False)
-        ad.AddWriteParameter("@soundex", "soundex", eDataType.Str, False)
-        ad.AddWriteParameter("@adresse_1", "adresse_1", eDataType.Str, False)
-        ad.AddWriteParameter("@adresse_2", "adresse_2", eDataType.Str, False)
-        ad.AddWriteParameter("@adresse_3", "adresse_3", eDataType.Str, False)
-        ad.AddWriteParameter("@code_postal", "code_postal", eDataType.Str, False)
-        ad.AddWriteParameter("@code_departem_fr", "code_departem_fr", eDataType.Str, False)
-        ad.AddWriteParameter("@code_region_fr", "code_region_fr", eDataType.Str, False)
-        ad.AddWriteParameter("@ville", "ville", eDataType.Str, False)
-        ad.AddWriteParameter("@etat_province", "etat_province", eDataType.Str, False)
-        ad.AddWriteParameter("@cod_pays", "cod_pays", eDataType.Str, False)
-        ad.AddWriteParameter("@teleph_princip", "teleph_princip", eDataType.Str, False)
-        ad.AddWriteParameter("@teleph_second", "teleph_second", eDataType.Str, False)
-        ad.AddWriteParameter("@fax", "fax", eDataType.Str, False)
-        ad.AddWriteParameter("@email", "email", eDataType.Str, False)
-        ad.AddWriteParameter("@site_web", "site_web", eDataType.Str, False)
-        ad.AddWriteParameter("@id_groupe", "id_groupe", eDataType.Int, False)
+        ad.AddWriteParameter("@annule", "annule", eDataType.Boolean, False)
+        ad.AddWriteParameter("@cod_societe_erp", "cod_societe_erp", eDataType.String, False)
+        ad.AddWriteParameter("@lib_societe", "lib_societe", eDataType.String, False)
+        ad.AddWriteParameter("@soundex", "soundex", eDataType.String, False)
+        ad.AddWriteParameter("@adresse_1", "adresse_1", eDataType.String, False)
+        ad.AddWriteParameter("@adresse_2", "adresse_2", eDataType.String, False)
+        ad.AddWriteParameter("@adresse_3", "adresse_3", eDataType.String, False)
+        ad.AddWriteParameter("@code_postal", "code_postal", eDataType.String, False)
+        ad.AddWriteParameter("@code_departem_fr", "code_departem_fr", eDataType.String, False)
+        ad.AddWriteParameter("@code_region_fr", "code_region_fr", eDataType.String, False)
+        ad.AddWriteParameter("@ville", "ville", eDataType.String, False)
+        ad.AddWriteParameter("@etat_province", "etat_province", eDataType.String, False)
+        ad.AddWriteParameter("@cod_pays", "cod_pays", eDataType.String, False)
+        ad.AddWriteParameter("@teleph_princip", "teleph_princip", eDataType.String, False)
+        ad.AddWriteParameter("@teleph_second", "teleph_second", eDataType.String, False)
+        ad.AddWriteParameter("@fax", "fax", eDataType.String, False)
+        ad.AddWriteParameter("@email", "email", eDataType.String, False)
+        ad.AddWriteParameter("@site_web", "site_web", eDataType.String, False)
+        ad.AddWriteParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
         ad.AddWriteParameter("@memo_groupe", "memo_groupe", eDataType.Text, False)
-        ad.AddWriteParameter("@id_type_relation", "id_type_relation", eDataType.Tint, False)
-        ad.AddWriteParameter("@id_forme_juridique", "id_forme_juridique", eDataType.Int, False)
-        ad.AddWriteParameter("@id_ambiance", "id_ambiance", eDataType.Tint, False)
-        ad.AddWriteParameter("@id_potentiel", "id_potentiel", eDataType.Tint, False)
-        ad.AddWriteParameter("@id_dern_etat", "id_dern_etat", eDataType.Int, False)
-        ad.AddWriteParameter("@id_sect_geo", "id_sect_geo", eDataType.Int, False)
-        ad.AddWriteParameter("@id_categorie", "id_categorie", eDataType.Int, False)
-        ad.AddWriteParameter("@id_origine", "id_origine", eDataType.Int, False)
+        ad.AddWriteParameter("@id_type_relation", "id_type_relation", eDataType.Tinyint, False)
+        ad.AddWriteParameter("@id_forme_juridique", "id_forme_juridique", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_ambiance", "id_ambiance", eDataType.Tinyint, False)
+        ad.AddWriteParameter("@id_potentiel", "id_potentiel", eDataType.Tinyint, False)
+        ad.AddWriteParameter("@id_dern_etat", "id_dern_etat", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_sect_geo", "id_sect_geo", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_categorie", "id_categorie", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_origine", "id_origine", eDataType.Integer, False)
         ad.AddWriteParameter("@mem_origin_contact", "mem_origin_contact", eDataType.Text, False)
-        ad.AddWriteParameter("@id_sect_activite", "id_sect_activite", eDataType.Int, False)
-        ad.AddWriteParameter("@id_sect_activite_2", "id_sect_activite_2", eDataType.Int, False)
-        ad.AddWriteParameter("@id_sect_activite_3", "id_sect_activite_3", eDataType.Int, False)
+        ad.AddWriteParameter("@id_sect_activite", "id_sect_activite", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_sect_activite_2", "id_sect_activite_2", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_sect_activite_3", "id_sect_activite_3", eDataType.Integer, False)
         ad.AddWriteParameter("@mem_sect_activite", "mem_sect_activite", eDataType.Text, False)
         ad.AddWriteParameter("@id_naf", "id_naf", eDataType.SmallInt, False)
-        ad.AddWriteParameter("@cod_siren", "cod_siren", eDataType.Str, False)
-        ad.AddWriteParameter("@id_suivi_affaire", "id_suivi_affaire", eDataType.Int, False)
-        ad.AddWriteParameter("@id_commercial", "id_commercial", eDataType.Int, False)
-        ad.AddWriteParameter("@effectif", "effectif", eDataType.Int, False)
-        ad.AddWriteParameter("@dern_ca_connu", "dern_ca_connu", eDataType.Int, False)
+        ad.AddWriteParameter("@cod_siren", "cod_siren", eDataType.String, False)
+        ad.AddWriteParameter("@id_suivi_affaire", "id_suivi_affaire", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_commercial", "id_commercial", eDataType.Integer, False)
+        ad.AddWriteParameter("@effectif", "effectif", eDataType.Integer, False)
+        ad.AddWriteParameter("@dern_ca_connu", "dern_ca_connu", eDataType.Integer, False)
         ad.AddWriteParameter("@annee_dern_ca", "annee_dern_ca", eDataType.SmallInt, False)
-        ad.AddWriteParameter("@dern_res_net_connu", "dern_res_net_connu", eDataType.Int, False)
+        ad.AddWriteParameter("@dern_res_net_connu", "dern_res_net_connu", eDataType.Integer, False)
         ad.AddWriteParameter("@annee_dern_res", "annee_dern_res", eDataType.SmallInt, False)
-        ad.AddWriteParameter("@id_score", "id_score", eDataType.Tint, False)
+        ad.AddWriteParameter("@id_score", "id_score", eDataType.Tinyint, False)
         ad.AddWriteParameter("@annee_score", "annee_score", eDataType.SmallInt, False)
         ad.AddWriteParameter("@memo_financier", "memo_financier", eDataType.Text, False)
-        ad.AddWriteParameter("@cod_fin_siret", "cod_fin_siret", eDataType.Str, False)
-        ad.AddWriteParameter("@id_commercial_2", "id_commercial_2", eDataType.Int, False)
-        ad.AddWriteParameter("@id_commercial_3", "id_commercial_3", eDataType.Int, False)
-        ad.AddWriteParameter("@montant_plafond", "montant_plafond", eDataType.Int, False)
-        ad.AddWriteParameter("@montant_encours", "montant_encours", eDataType.Int, False)
-        ad.AddWriteParameter("@id_mode_reglem", "id_mode_reglem", eDataType.Int, False)
-        ad.AddWriteParameter("@id_echeance", "id_echeance", eDataType.Int, False)
-        ad.AddWriteParameter("@id_validite", "id_validite", eDataType.Int, False)
+        ad.AddWriteParameter("@cod_fin_siret", "cod_fin_siret", eDataType.String, False)
+        ad.AddWriteParameter("@id_commercial_2", "id_commercial_2", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_commercial_3", "id_commercial_3", eDataType.Integer, False)
+        ad.AddWriteParameter("@montant_plafond", "montant_plafond", eDataType.Integer, False)
+        ad.AddWriteParameter("@montant_encours", "montant_encours", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_mode_reglem", "id_mode_reglem", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_echeance", "id_echeance", eDataType.Integer, False)
+        ad.AddWriteParameter("@id_validite", "id_validite", eDataType.Integer, False)
 
-        ad.AddInsertParameter("@id_env", "id_env", eDataType.Tint, False)
-        ad.AddInsertParameter("@id_societe", "id_societe", eDataType.Int, False)
+        ad.AddInsertParameter("@id_env", "id_env", eDataType.Tinyint, False)
+        ad.AddInsertParameter("@id_societe", "id_societe", eDataType.Integer, False)
         ad.AddInsertParameter("@date_creation", "date_creation", eDataType.Date, False)
-        ad.AddWhereParameter("@id_societe", "id_societe", eDataType.Int, False)
+        ad.AddWhereParameter("@id_societe", "id_societe", eDataType.Integer, False)
         ad.BuildWriteCommands()
     End Sub
 
@@ -203,7 +203,7 @@ Public Class claDataSociete
             .SelectText &= " WHERE op.id_societe = @id_societe"
             .SelectText &= " AND op.annule = 0 AND co.annule = 0"
             .SelectText &= ")"
-            .AddSelectParameter("@id_societe", "id_societe", eDataType.Int, False)
+            .AddSelectParameter("@id_societe", "id_societe", eDataType.Integer, False)
             .AddTableMappings("crmd_societe")
         End With
     End Sub
@@ -226,7 +226,7 @@ Public Class claDataSociete
             .SelectText &= " WHERE op.id_societe = @id_societe"
             .SelectText &= " AND op.annule = 0 AND pa.annule = 0"
             .SelectText &= ")"
-            .AddSelectParameter("@id_societe", "id_societe", eDataType.Int, False)
+            .AddSelectParameter("@id_societe", "id_societe", eDataType.Integer, False)
             .AddTableMappings("crmd_societe")
         End With
     End Sub
@@ -250,7 +250,7 @@ Public Class claDataSociete
             .SelectText &= " WHERE s2.id_groupe = @id_groupe"
             .SelectText &= " AND op.annule = 0 AND co.annule = 0"
             .SelectText &= ")"
-            .AddSelectParameter("@id_groupe", "id_groupe", eDataType.Int, False)
+            .AddSelectParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
             .AddTableMappings("crmd_societe")
         End With
     End Sub
@@ -274,7 +274,7 @@ Public Class claDataSociete
             .SelectText &= " WHERE s2.id_groupe = @id_groupe"
             .SelectText &= " AND op.annule = 0 AND pa.annule = 0"
             .SelectText &= ")"
-            .AddSelectParameter("@id_groupe", "id_groupe", eDataType.Int, False)
+            .AddSelectParameter("@id_groupe", "id_groupe", eDataType.Integer, False)
             .AddTableMappings("crmd_societe")
         End With
     End Sub
@@ -771,7 +771,7 @@ Public Class claDataSociete
         'opport : on boucle sur toutes les colonnes d'opportunités
         str_filtre_opport = ""
         'Pour le comptage (DemandeRequeteSQL=Count) : pas besoin de tout cela
-        If p_Demande_Requete <> eDemandeRequeteSQL.Count Then
+        If p_Demande_Requete <> eDemandeRequeteSQL.renvoyer_Count Then
             'Rempli la String avec le critère par défaut des opportunités si aucun autre critère n'est précisé
             For ind_col_opport = 0 To cols_opports.Length - 1
                 If _dt_Champs.FieldChecked(cols_opports(ind_col_opport)) Then
@@ -810,7 +810,7 @@ Public Class claDataSociete
         ChampsSelect = ChampsSelect.TrimEnd(" "c, ","c)
         Call f_Raz_Result()
         '3ème partie (Exécution de la requête proprement dite )
-        If p_Demande_Requete = eDemandeRequeteSQL.Count Then
+        If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Count Then
             'On récupère le nombre total d'éléments;
             dc = Me._DataObjectProvider.NewDataCommand
             With dc
@@ -838,7 +838,7 @@ Public Class claDataSociete
                 End If
                 .AddTableMappings("dt_liste")
                 Me._Result_Request = .SelectText
-                If p_Demande_Requete = eDemandeRequeteSQL.Select Then
+                If p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then
                     'On remplit uniquement la 1ère table qui correspond à un select simple des données
                     If Not .Fill(ds) Then
                         Call Me.f_Catch_Error(.ErrorMsg, "Fill_Liste_Parametrable_Societes")

@@ -92,26 +92,26 @@ Public Class claDataUser
             '  PARTIE   READ
             .SelectText = "SELECT * FROM crmp_user "
             .SelectText &= " WHERE login = @login "
-            .AddSelectParameter("@login", "login", eDataType.ctxString, False)
+            .AddSelectParameter("@login", "login", eDataType.String, False)
 
             '  PARTIE   WRITE
-            .AddInsertParameter("@id_user", "id_user", eDataType.ctxInt32, False)
+            .AddInsertParameter("@id_user", "id_user", eDataType.Integer, False)
             '  Table crmp_user
-            .AddWriteParameter("@login", "login", eDataType.ctxString, False)
-            .AddWriteParameter("@password", "password", eDataType.ctxString, False)
-            .AddWriteParameter("@nom", "nom", eDataType.ctxString, False)
-            .AddWriteParameter("@prenom", "prenom", eDataType.ctxString, False)
-            .AddWriteParameter("@id_env", "id_env", eDataType.ctxByte, False)
-            .AddWriteParameter("@roles", "roles", eDataType.ctxInt64, False)
-            .AddWriteParameter("@roles_cube", "roles_cube", eDataType.ctxInt64, False)
-            .AddWriteParameter("@roles_confidentiel", "roles_confidentiel", eDataType.ctxInt64, False)
-            .AddWriteParameter("@id_commercial", "id_commercial", eDataType.ctxInt32, False)
-            .AddWriteParameter("@id_suivi_affaire", "id_suivi_affaire", eDataType.ctxInt32, False)
-            .AddWriteParameter("@id_equipecom_encad", "id_equipecom_encad", eDataType.ctxInt32, False)
-            .AddWriteParameter("@email", "email", eDataType.ctxString, False)
-            .AddWriteParameter("@actif", "actif", eDataType.ctxInt32, False)
-            .AddWriteParameter("@id_profil", "id_profil", eDataType.ctxInt32, False)
-            .AddWhereParameter("@id_user", "id_user", eDataType.ctxInt32, False)
+            .AddWriteParameter("@login", "login", eDataType.String, False)
+            .AddWriteParameter("@password", "password", eDataType.String, False)
+            .AddWriteParameter("@nom", "nom", eDataType.String, False)
+            .AddWriteParameter("@prenom", "prenom", eDataType.String, False)
+            .AddWriteParameter("@id_env", "id_env", eDataType.Tinyint, False)
+            .AddWriteParameter("@roles", "roles", eDataType.Bigint, False)
+            .AddWriteParameter("@roles_cube", "roles_cube", eDataType.Bigint, False)
+            .AddWriteParameter("@roles_confidentiel", "roles_confidentiel", eDataType.Bigint, False)
+            .AddWriteParameter("@id_commercial", "id_commercial", eDataType.Integer, False)
+            .AddWriteParameter("@id_suivi_affaire", "id_suivi_affaire", eDataType.Integer, False)
+            .AddWriteParameter("@id_equipecom_encad", "id_equipecom_encad", eDataType.Integer, False)
+            .AddWriteParameter("@email", "email", eDataType.String, False)
+            .AddWriteParameter("@actif", "actif", eDataType.Integer, False)
+            .AddWriteParameter("@id_profil", "id_profil", eDataType.Integer, False)
+            .AddWhereParameter("@id_user", "id_user", eDataType.Integer, False)
 
             .BuildWriteCommands()
 

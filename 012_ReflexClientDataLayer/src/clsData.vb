@@ -41,15 +41,15 @@ Public Class ClaDataFavoris
             .InsertText = "INSERT INTO crmc_favoris "
             .InsertText &= "(id_user,id_table,id_favori)"
             .InsertText &= " VALUES (" & _Id_User & ",@id_table,@id_favori)"
-            .AddInsertParameter("@id_table", "id_table", eDataType.Int)
-            .AddInsertParameter("@id_favori", "id_favori", eDataType.LongInt)
+            .AddInsertParameter("@id_table", "id_table", eDataType.Integer)
+            .AddInsertParameter("@id_favori", "id_favori", eDataType.Integer)
             'DeleteText
             .DeleteText = "DELETE FROM crmc_favoris "
             .DeleteText &= " WHERE id_user = " & _Id_User
             .DeleteText &= " AND id_table = @id_table"
             .DeleteText &= " AND id_favori = @id_favori"
-            .AddDeleteParameter("@id_table", "id_table", eDataType.Int)
-            .AddDeleteParameter("@id_favori", "id_favori", eDataType.LongInt)
+            .AddDeleteParameter("@id_table", "id_table", eDataType.Integer)
+            .AddDeleteParameter("@id_favori", "id_favori", eDataType.Integer)
         End With
 
     End Sub
@@ -149,19 +149,19 @@ Public Class claDataFiliale
 
             ' SelectText
             .SelectText = "SELECT * FROM crmd_filiale WHERE id_filiale = @id_filiale "
-            .AddSelectParameter("@id_filiale", "id_filiale", eDataType.LongInt)
+            .AddSelectParameter("@id_filiale", "id_filiale", eDataType.Integer)
 
             .AddWriteParameter("@annule", "annule", eDataType.Boolean)
-            .AddWriteParameter("@pourcentage", "pourcentage", eDataType.Int)
+            .AddWriteParameter("@pourcentage", "pourcentage", eDataType.Integer)
             ' Parametres d'insertion
-            .AddInsertParameter("@id_env", "id_env", eDataType.Int)
-            .AddInsertParameter("@id_filiale", "id_filiale", eDataType.LongInt)
-            .AddInsertParameter("@id_societe_mere", "id_societe_mere", eDataType.LongInt)
-            .AddInsertParameter("@id_societe_filiale", "id_societe_filiale", eDataType.LongInt)
-            .AddInsertParameter("@id_relation", "id_relation", eDataType.LongInt)
+            .AddInsertParameter("@id_env", "id_env", eDataType.Integer)
+            .AddInsertParameter("@id_filiale", "id_filiale", eDataType.Integer)
+            .AddInsertParameter("@id_societe_mere", "id_societe_mere", eDataType.Integer)
+            .AddInsertParameter("@id_societe_filiale", "id_societe_filiale", eDataType.Integer)
+            .AddInsertParameter("@id_relation", "id_relation", eDataType.Integer)
 
             ' Parametres de modification et de suppression
-            .AddWhereParameter("@id_filiale", "id_filiale", eDataType.LongInt)
+            .AddWhereParameter("@id_filiale", "id_filiale", eDataType.Integer)
 
             .BuildWriteCommands()
         End With
@@ -191,7 +191,7 @@ Public Class claDataFiliale
             .SelectText &= "   AND fi.annule = 0"
 
             .AddTableMappings("crmd_filiale")
-            .AddSelectParameter("@id_societe", "", eDataType.LongInt)
+            .AddSelectParameter("@id_societe", "", eDataType.Integer)
         End With
 
     End Sub
@@ -469,7 +469,7 @@ Public Class claDataGenerique
                             End If
                             .SelectText &= "(" & _Nom_cle & _
                                            "  = 0 or id_env = " & _Id_env & ")"
-                            .AddInsertParameter("@id_env", "id_env", eDataType.Int)
+                            .AddInsertParameter("@id_env", "id_env", eDataType.Integer)
                         ElseIf (Col.ColumnName.ToLower = "annule") AndAlso (Not _VoirAnnules) Then
                             If set_where Then
                                 .SelectText &= " AND "
