@@ -28,8 +28,8 @@ Public Class claAppAction
         _DataAction = New claDataAction(_Id_env, p_Id_contexte)
         _AppModif = New claAppModif()
         _AppCache = New claAppCache(_Id_env, _Id_user, True)
-        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.OptionAction_Toutes)
-        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.OptionAction_Equipe)
+        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_actions_toutes)
+        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_actions_de_mon_équipe)
     End Sub
 
     Public Property ListeParam_InclureAnnules() As Boolean
@@ -607,7 +607,7 @@ Public Class claAppAction
     Public Function ListeParam_Get_RowCount(ByVal dt_Champs As dsListeConfig.dtListeChampDataTable) As Integer
         f_ListeParam_Parametrer_Data(dt_Champs)
         ' The count request fills no dataset, and a failed request is reported as 0 rows.
-        If _DataAction.Fill_Liste_Parametrable_Actions(Nothing, eDemandeRequeteSQL.rowcount) Then
+        If _DataAction.Fill_Liste_Parametrable_Actions(Nothing, eDemandeRequeteSQL.renvoyer_Count) Then
             Return _DataAction.Result_Count
         Else
             Return 0
@@ -637,7 +637,7 @@ Public Class claAppAction
         _DataAction.Fill_Liste_Parametrable_Actions(ds_Liste, p_Demande_Requete)
         ' Row counts and other non-select requests return here without label columns or delay
         ' values.
-        If p_Demande_Requete <> eDemandeRequeteSQL.select Then Exit Sub
+        If p_Demande_Requete <> eDemandeRequeteSQL.renvoyer_Enregistrements Then Exit Sub
 
         With ds_Liste
             '..................................................................
@@ -727,7 +727,7 @@ Public Class claAppAction
             ' content so the caller's dataset object stays the same.
             Dim l_dv As New DataView(ds_Liste.Tables(0))
             Dim l_dt As DataTable
-            If _ListeParam_EnRetard Then l_dv.RowFilter.addAnd("retard > 0")
+            If _ListeParam_EnRetard Then SqlTools.addAnd(l_dv.RowFilter, "retard > 0")
             l_dt = l_dv.ToTable
             ds_Liste.Tables(0).Rows.Clear()
             ds_Liste.Tables(0).Merge(l_dt)
@@ -762,7 +762,7 @@ Public Class claAppAction
             .ListeParam_Filtre = _ListeParam_Filtre
             ' The privilege clause is appended after the user's own filter, so the list query also
             ' honours visibility rights.
-            .ListeParam_Filtre.addAnd(Get_Filter_Privilege_String("ac", "so"))
+            SqlTools.addAnd(.ListeParam_Filtre, Get_Filter_Privilege_String("ac", "so"))
             .ListeParam_InclureAnnules = _ListeParam_InclureAnnules
         End With
     End Sub

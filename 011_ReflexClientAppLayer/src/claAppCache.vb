@@ -553,63 +553,63 @@ Public Class claAppCache
     ''' </summary>
     Public Function Get_Dataset(ByVal Id_Table As eSchemaTable) As DataSet
         Select Case Id_Table
-            Case eSchemaTable.FormeJuridique
+            Case eSchemaTable.crmp_forme_juridi
                 Return ds_FormeJuridique
-            Case eSchemaTable.DernEtat
+            Case eSchemaTable.crmp_dern_etat
                 Return ds_DernEtat
-            Case eSchemaTable.Categorie
+            Case eSchemaTable.crmp_categorie
                 Return ds_Categorie
-            Case eSchemaTable.Origine
+            Case eSchemaTable.crmp_origine
                 Return ds_Origine
-            Case eSchemaTable.SectActivite
+            Case eSchemaTable.crmp_sect_activite
                 Return ds_SectActivite
-            Case eSchemaTable.Score
+            Case eSchemaTable.crmp_score
                 Return ds_Score
-            Case eSchemaTable.NafDivision
+            Case eSchemaTable.crmp_naf_division
                 Return ds_NafDivision
-            Case eSchemaTable.Naf
+            Case eSchemaTable.crmp_naf
                 Return ds_Naf
-            Case eSchemaTable.Ambiance
+            Case eSchemaTable.crmp_ambiance
                 Return ds_Ambiance
-            Case eSchemaTable.Civilite
+            Case eSchemaTable.crmp_civilite
                 Return ds_Civilite
-            Case eSchemaTable.Titre
+            Case eSchemaTable.crmp_titre
                 Return ds_Titre
-            Case eSchemaTable.Service
+            Case eSchemaTable.crmp_service
                 Return ds_Service
-            Case eSchemaTable.Nationalite
+            Case eSchemaTable.crmp_nationalite
                 Return ds_Nationalite
-            Case eSchemaTable.SuiviAffaire
+            Case eSchemaTable.crmp_suivi_affaire
                 Return ds_SuiviAffaire
-            Case eSchemaTable.Commercial
+            Case eSchemaTable.crmp_commercial
                 Return ds_Commercial
-            Case eSchemaTable.TypeEtablis
+            Case eSchemaTable.crmp_type_etablis
                 Return ds_TypeEtablis
-            Case eSchemaTable.MotifCloture
+            Case eSchemaTable.crmp_motif_cloture
                 Return ds_MotifCloture
-            Case eSchemaTable.ScenarioVent
+            Case eSchemaTable.crmp_scenario_vent
                 Return ds_ScenarioVent
-            Case eSchemaTable.ProduitServ
+            Case eSchemaTable.crmp_produit_serv
                 Return ds_ProduitServ
-            Case eSchemaTable.NivInteret
+            Case eSchemaTable.crmp_niv_interet
                 Return ds_NivInteret
-            Case eSchemaTable.NivConcur
+            Case eSchemaTable.crmp_niv_concur
                 Return ds_NivConcur
-            Case eSchemaTable.EtapeVente
+            Case eSchemaTable.crmp_etape_vente
                 Return ds_EtapeVente
-            Case eSchemaTable.TypeAction
+            Case eSchemaTable.crmp_type_action
                 Return ds_TypeAction
-            Case eSchemaTable.CategorieMem
+            Case eSchemaTable.crmp_categorie_mem
                 Return ds_CategorieMem
-            Case eSchemaTable.Relation
+            Case eSchemaTable.crmp_relation
                 Return ds_Relation
-            Case eSchemaTable.ModeReglement
+            Case eSchemaTable.crmp_mode_reglem
                 Return ds_Mode_Reglement
-            Case eSchemaTable.Echeance
+            Case eSchemaTable.crmp_echeance
                 Return ds_Echeance
-            Case eSchemaTable.Validite
+            Case eSchemaTable.crmp_validite
                 Return ds_Validite
-            Case eSchemaTable.Fam_Opport
+            Case eSchemaTable.crmp_fam_opport
                 Return ds_FamOpport
 
             Case Else

@@ -33,13 +33,13 @@ Public Class claAppContact
 		_Id_user = p_oBag.UserProfile.Id_User
 		_AppModif = New claAppModif()
 		_AppCache = New claAppCache(_Id_env, _Id_user, True)
-		_AppMeta = New claAppMeta(_Id_env, _Id_user, eSchemaTable.contact)
+		_AppMeta = New claAppMeta(_Id_env, _Id_user, eSchemaTable.crmd_contact)
 		_DataContact = New claDataContact(_Id_env)
 		_DataOpport = Nothing
 		_oSoundex = New claSoundex()
 		' Privileges are read once here. Later profile changes are not seen by this instance.
-		_Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.toutes_societes)
-		_Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.equipe_commerc)
+		_Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_toutes)
+		_Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_de_mon_équipe)
 	End Sub
 
 	Public ReadOnly Property LastRequest() As String
@@ -197,7 +197,7 @@ Public Class claAppContact
 
 		' The id is taken inside the transaction, after the rules have passed. 0 means no id
 		' could be reserved.
-		row.id_contact = g_DataLayer.GetNextId(eSchemaTable.contact)
+		row.id_contact = g_DataLayer.GetNextId(eSchemaTable.crmd_contact)
 		If row.id_contact = 0 Then g_DataLayer.Rollback() : Return False
 
 		' Metadata and the add trace are keyed on the new id, so they must come after
@@ -208,7 +208,7 @@ Public Class claAppContact
 			Return False
 		End If
 		' Trace modif
-		If Not _AppModif.Trace_Add(eSchemaTable.contact, row.id_contact) Then
+		If Not _AppModif.Trace_Add(eSchemaTable.crmd_contact, row.id_contact) Then
 			_ErrorMsg = _AppModif.ErrorMsg
 			g_DataLayer.Rollback()
 			Return False
@@ -249,7 +249,7 @@ Public Class claAppContact
 			Return False
 		End If
 		' Trace modif
-		If Not _AppModif.Extract_Changes(ds, eSchemaTable.contact, row.id_contact, "") Then
+		If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_contact, row.id_contact, "") Then
 			_ErrorMsg = _AppModif.ErrorMsg
 			g_DataLayer.Rollback()
 			Return False
@@ -274,7 +274,7 @@ Public Class claAppContact
 		If Not f_Rule_Zero_References(p_id_Contact) Then g_DataLayer.Rollback() : Return False
 
 		' Marquer la ligne en supprimé en base pour cette table
-		If Not _AppModif.Trace_Logical_Remove(eSchemaTable.contact, p_id_Contact) Then
+		If Not _AppModif.Trace_Logical_Remove(eSchemaTable.crmd_contact, p_id_Contact) Then
 			_ErrorMsg = _AppModif.ErrorMsg
 			g_DataLayer.Rollback()
 			Return False
@@ -297,7 +297,7 @@ Public Class claAppContact
 		If Not f_Rule_UnRemove(p_id_Contact) Then g_DataLayer.Rollback() : Return False
 
 		' Restaurer la ligne en supprimé en base pour cette table
-		If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.contact, p_id_Contact) Then
+		If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.crmd_contact, p_id_Contact) Then
 			_ErrorMsg = _AppModif.ErrorMsg
 			g_DataLayer.Rollback()
 			Return False
@@ -394,7 +394,7 @@ Public Class claAppContact
 		If rowOtherPrincipal_2_IdContact > 0 Then
 			' trace la nullification du principal dans l'historique de modif
 			CodeColonne = _AppModif.ColumnName_2_IdColumn(ds, "principal")
-			If Not _AppModif.Trace_Update(eSchemaTable.contact, CodeColonne, rowOtherPrincipal_2_IdContact, True) Then
+			If Not _AppModif.Trace_Update(eSchemaTable.crmd_contact, CodeColonne, rowOtherPrincipal_2_IdContact, True) Then
 				_ErrorMsg = _AppModif.ErrorMsg
 				Return False
 			End If
@@ -450,7 +450,7 @@ Public Class claAppContact
 		If rowOtherPrincipal_2_IdContact > 0 Then
 			' trace la nullification du principal dans l'historique de modif
 			CodeColonne = _AppModif.ColumnName_2_IdColumn(ds, "principal_etablis")
-			If Not _AppModif.Trace_Update(eSchemaTable.contact, CodeColonne, rowOtherPrincipal_2_IdContact, True) Then
+			If Not _AppModif.Trace_Update(eSchemaTable.crmd_contact, CodeColonne, rowOtherPrincipal_2_IdContact, True) Then
 				_ErrorMsg = _AppModif.ErrorMsg
 				Return False
 			End If
@@ -603,7 +603,7 @@ Public Class claAppContact
 		' crée les champs et charge ceux des champs disponible pour ce type d'objet
 		Dim ds As New dsListeConfig
 		' crée une object App_Meta de type société
-		Dim appMeta_contact_soc As New claAppMeta(_Id_env, _Id_user, eSchemaTable.societe)
+		Dim appMeta_contact_soc As New claAppMeta(_Id_env, _Id_user, eSchemaTable.crmd_societe)
 		Dim NomFichier As String = "listechampcontact_"
 		' The file name carries the language, e.g. language "fr" reads
 		' xml\listechampcontact_fr.xml.
@@ -618,9 +618,9 @@ Public Class claAppContact
 		' Supprime les espaces en fin de chaque NAme
 		ds.dtListeChamp.TrimNames()
 		'ajoute les champs predefini meta
-		_AppMeta.ListeParam_Get_table_Champs(ds.dtListeChamp, eSchemaTable.contact, "meta")
+		_AppMeta.ListeParam_Get_table_Champs(ds.dtListeChamp, eSchemaTable.crmd_contact, "meta")
 		'ajoute les champs predefini meta_soc
-		appMeta_contact_soc.ListeParam_Get_table_Champs(ds.dtListeChamp, eSchemaTable.societe, "meta_soc")
+		appMeta_contact_soc.ListeParam_Get_table_Champs(ds.dtListeChamp, eSchemaTable.crmd_societe, "meta_soc")
 		' Metadata fields use the group names "meta" and "meta_soc". These must match
 		' GroupName in ListeParam_Get_table_Groupes.
 		Return ds.dtListeChamp
@@ -673,7 +673,7 @@ Public Class claAppContact
 	Public Function ListeParam_Get_RowCount(ByVal dt_Champs As dsListeConfig.dtListeChampDataTable) As Integer
 		f_ListeParam_Parametrer_Data(dt_Champs)
 		' Lance la requete de count
-		If _DataContact.Fill_Liste_Parametrable_Contacts(Nothing, eDemandeRequeteSQL.Count) Then
+		If _DataContact.Fill_Liste_Parametrable_Contacts(Nothing, eDemandeRequeteSQL.renvoyer_Count) Then
 			Return _DataContact.Result_Count
 		Else : Return 0
 		End If
@@ -690,7 +690,7 @@ Public Class claAppContact
 		' Lance la query Et Rempli La liste
 		_DataContact.Fill_Liste_Parametrable_Contacts(ds_Liste, p_Demande_Requete)
 		' Label columns are filled only when rows are returned. Other request kinds stop here.
-		If p_Demande_Requete <> eDemandeRequeteSQL.Returns Then Exit Sub
+		If p_Demande_Requete <> eDemandeRequeteSQL.renvoyer_Enregistrements Then Exit Sub
 
 		If dt_Champs.FieldChecked("lib_type_relation") Then
 			'--- Champ à afficher

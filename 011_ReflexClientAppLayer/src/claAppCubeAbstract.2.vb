@@ -267,7 +267,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         Dim l_dv As New DataView(_dsCubeSchema.dtCubeChamp)
         ' Only columns on the Category axis are taken, in position order. The fixed date and
         ' measure rows are appended after them.
-        l_dv.RowFilter = "cube_axis=" & StorageArea.eAxis.Category
+        l_dv.RowFilter = "cube_axis=" & eCubeAxe.eLigneVariable
         l_dv.Sort = "position"
         For Each l_Row As DataRowView In l_dv
             Dim l_rowChamp As StorageArea.dsCubeSchema.dtCubeChampRow = DirectCast(l_Row.Row, StorageArea.dsCubeSchema.dtCubeChampRow)
@@ -295,7 +295,7 @@ Partial Public MustInherit Class claAppCubeAbstract
                 ' When no display parent is set, the code parent is used for the join.
                 If String.IsNullOrEmpty(.JoinParent) Then .JoinParent = l_rowChamp.CodParent
                 ' Boolean categories show BoolFieldName instead of the display field.
-                If l_rowChamp.Cube_CatStyle = StorageArea.eCatStyle.Boolean Then
+                If l_rowChamp.Cube_CatStyle = StorageArea.eCubeCatStyle.Category_Boolean Then
                     .DisplayName = l_rowChamp.BoolFieldName
                 Else
                     .DisplayName = l_rowChamp.Cube_DisplayFieldName
@@ -572,7 +572,7 @@ Partial Public MustInherit Class claAppCubeAbstract
                 l_RowCubeChamp.ShortName = l_Libelle
                 l_RowCubeChamp.GroupName = "conf" '(menu) dans "Modules & Rubriques"
                 ' The Category axis is what makes Get_table_Categorie pick this row up.
-                l_RowCubeChamp.Cube_Axis = StorageArea.eAxis.Category
+                l_RowCubeChamp.Cube_Axis = eCubeAxe.eLigneVariable
                 l_RowCubeChamp.List_Field = True
                 l_RowCubeChamp.List_GridEnabled = True
                 l_RowCubeChamp.List_FilterEnabled = True

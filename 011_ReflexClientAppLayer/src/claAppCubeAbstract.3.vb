@@ -85,7 +85,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         Dim rowview As DataRowView
 
         dv = New DataView(_dsCubeSchema.dtCubeChamp)
-        dv.RowFilter = "cube_axis=" & Cube_Axis.AxisVariable
+        dv.RowFilter = "cube_axis=" & eCubeAxe.eMesure
         ' A calculated measure is one with a non-blank cube_operat. Passing False keeps only
         ' the others.
         If p_Avec_Mesures_Calculees = False Then
@@ -136,7 +136,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         Dim rowCubeChamp As dsCubeSchema.dtCubeChampRow
         Dim ListeMesures As New ArrayList
         Dataview_CubeChamp = New DataView(_dsCubeSchema.dtCubeChamp)
-        Dataview_CubeChamp.RowFilter = "cube_axis=" & Cube_Axis.AxisVariable
+        Dataview_CubeChamp.RowFilter = "cube_axis=" & eCubeAxe.eMesure
         Dataview_CubeChamp.RowFilter &= " AND fieldname NOT LIKE 'mesure_gen%' AND fieldname NOT LIKE 'mesure_typ%' AND LEN(TRIM(Cube_SQLSelect))=0 "
         Dataview_CubeChamp.RowFilter &= " AND LEN(TRIM(cube_operat))=0"
         Dataview_CubeChamp.Sort = "position"

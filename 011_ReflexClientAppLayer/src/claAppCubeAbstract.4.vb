@@ -639,16 +639,16 @@ Partial Public MustInherit Class claAppCubeAbstract
 
                     Select Case _crow.Cube_CatStyle
 
-                        Case eStyleCat.eDate
+                        Case eCubeCatStyle.eDate
                             'Cette catégorie est activée en vue dynamique dans refmon [infocentre]
                             ' car la catégorie DATE peut etre croisée avec un axe de vue dynamique
                             '[cube_axis=eCubeAxe.eLigneVariable]
                             'Ce n'est pas comme ça en publication dynamique: seuls les axes temporels sont croisés dans les publications dynamiques
                             'Les colonnes sans donnees, pour l'axe des dates = eCubeAxe.eLigneVariable set à zéro
                             f_Memoriser_Indicateur_ColonneAZero_TableCube(_crow.FieldName)
-                        Case eStyleCat.eCategorie
+                        Case eCubeCatStyle.Categorie_Table_Libelle
                             'OK traite dans [Indicateurs]
-                        Case eStyleCat.eTexte
+                        Case eCubeCatStyle.eTexte
                             f_Memoriser_Indicateur_ColonneVide_TableCube(_crow.FieldName)
                             Continue For
                         Case Else
@@ -663,10 +663,10 @@ Partial Public MustInherit Class claAppCubeAbstract
 
                 Case eCubeAxe.eUndefined
 
-                    ' Value and memo-text columns without data are recorded as empty; every other
+                    ' Text and text-code columns without data are recorded as empty; every other
                     ' style is recorded as zero.
                     Select Case _crow.List_Id_Style
-                        Case enumStyleCompositeIndicateur.Valeur, enumStyleCompositeIndicateur.MemoTexte
+                        Case eSchemaStyleChampListe.Code_Texte, eSchemaStyleChampListe.seChampListe_Texte
 
                             'Colonnes sans données = vides
                             f_Memoriser_Indicateur_ColonneVide_TableCube(_crow.FieldName)

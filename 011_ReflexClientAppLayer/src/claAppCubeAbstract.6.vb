@@ -391,24 +391,24 @@ Partial Public MustInherit Class claAppCubeAbstract
 
 	Public Function ListParam_Convert_CubeStyle_to_ListStyle(ByVal p_Id_Style As eCubeStyleMesure, ByVal p_Decimales As Integer) As eSchemaStyleChampListe
 		Select Case p_Id_Style
-			Case eCubeStyleMesure.style_heure
+			Case eCubeStyleMesure.mesure_heures
 				Return seChampListe_Num_Heure
-			Case eCubeStyleMesure.style_montant
+			Case eCubeStyleMesure.mesure_montant
 				Return seChampListe_Num_Montant
-			Case eCubeStyleMesure.style_pourcent
+			Case eCubeStyleMesure.mesure_pourcentage
 				Return seChampListe_Num_Pourcentage
 			Case eCubeStyleMesure.style_date
 				Return seChampListe_Calend
 			Case eCubeStyleMesure.style_datetime
 				Return seChampListe_DateHeure
-			Case eCubeStyleMesure.style_duree
+			Case eCubeStyleMesure.mesure_jours
 				' A duration with no decimals is shown as a plain integer.
 				If p_Decimales = 0 Then
 					Return seChampListe_Num_Entier
 				Else
 					Return seChampListe_Num_Duree
 				End If
-			Case eCubeStyleMesure.style_nombre
+			Case eCubeStyleMesure.mesure_quantite
 				Return seChampListe_Num_Monetaire
 			Case eCubeStyleMesure.style_texte
 				Return seChampListe_Texte
@@ -420,14 +420,14 @@ Partial Public MustInherit Class claAppCubeAbstract
 
 	Public Function Get_Default_DecimalDigits(ByVal p_Id_Style As eCubeStyleMesure, ByVal p_Pour_Liste As Boolean) As Int16
 		Select Case p_Id_Style
-			Case eCubeStyleMesure.style_heure
+			Case eCubeStyleMesure.mesure_heures
 				' Hours get 2 decimals in lists and 0 elsewhere.
 				If p_Pour_Liste Then Return 2 Else Return 0
-			Case eCubeStyleMesure.style_montant
+			Case eCubeStyleMesure.mesure_montant
 				Return 3
-			Case eCubeStyleMesure.style_pourcent
+			Case eCubeStyleMesure.mesure_pourcentage
 				Return 2
-			Case eCubeStyleMesure.style_nombre
+			Case eCubeStyleMesure.mesure_quantite
 				Return 2
 			Case Else
 				Return 0
@@ -438,7 +438,7 @@ Partial Public MustInherit Class claAppCubeAbstract
 		' The cube must be configured before every fill. Here no dataset is passed, and only
 		' the row count in NbEnrResult is used.
 		Me.f_ListeParam_Parametrer_Data(dt_Champs)
-		_DataCube.ListParam_Fill_Cube(Nothing, dt_Champs, eDemandeRequeteSQL.ReadData)
+		_DataCube.ListParam_Fill_Cube(Nothing, dt_Champs, eDemandeRequeteSQL.renvoyer_Count)
 		Return _DataCube.NbEnrResult
 	End Function
 

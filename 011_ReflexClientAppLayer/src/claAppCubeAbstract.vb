@@ -521,7 +521,7 @@ Partial Public MustInherit Class claAppCubeAbstract
                     nom_colonne_now = p_RacineColonne & "cond" & i
                     condition = Registre_Text_ReadKey(nom_colonne_now, "", False)
                     Try
-                        _DataCube.Update_Colonne_Configurable_TableCube(p_nom_Colonne, valeur, condition, eDemandeRequeteSQL.Chargement_Cube)
+                        _DataCube.Update_Colonne_Configurable_TableCube(p_nom_Colonne, valeur, condition, eDemandeRequeteSQL.renvoyer_Enregistrements)
                     Catch ex As Exception
                         ' Only exceptions are caught. The message is kept in _ErrorMsg for the
                         ' caller and is not shown on screen.
@@ -676,9 +676,9 @@ Partial Public MustInherit Class claAppCubeAbstract
 
             ' Only Chargement_Cube clears and fills ds. Any other request passes Nothing, and ds
             ' is left as it was.
-            If p_demande_requete = eDemandeRequeteSQL.Chargement_Cube Then
+            If p_demande_requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then
                 ds.Clear()
-                .Fill_Cube(ds, eDemandeRequeteSQL.Chargement_Cube)
+                .Fill_Cube(ds, eDemandeRequeteSQL.renvoyer_Enregistrements)
             Else
                 .Fill_Cube(Nothing, p_demande_requete)
                 Exit Sub

@@ -317,29 +317,29 @@ Public Class claAppERP
 
     Dim l_row As dsParamERP0.param_erpRow
     Select Case p_id_Table
-      Case eSchemaTable.EtablissementCategorie
+      Case eSchemaTable.crmp_categorie
         l_Result = _DataERP.Fill_Liste_Categorie(ds)
 
-      Case eSchemaTable.EtablissementOrigine
+      Case eSchemaTable.crmp_origine
         l_Result = _DataERP.Fill_Liste_Origine(ds)
 
-      Case eSchemaTable.EtablissementSecteurActivite
+      Case eSchemaTable.crmp_sect_activite
         l_Result = _DataERP.Fill_Liste_Sect_activite(ds)
 
-      Case eSchemaTable.PersonneCommercial
+      Case eSchemaTable.crmp_commercial
         l_Result = _DataERP.Fill_Liste_Commercial(ds)
 
-      Case eSchemaTable.SuiviAffaire
+      Case eSchemaTable.crmp_suivi_affaire
         l_Result = _DataERP.Fill_Liste_Suivi_affaire(ds)
 
-      Case eSchemaTable.TypeGeographique
+      Case eSchemaTable.crmp_sect_geo
         l_Result = _DataERP.Fill_Liste_Sect_geo(ds)
 
-      Case eSchemaTable.ReglementModeReglement
+      Case eSchemaTable.crmp_mode_reglem
         l_Result = _DataERP.Fill_Liste_Mode_Reglement(ds)
-      Case eSchemaTable.ReglementModeReglementRythme
+      Case eSchemaTable.crmp_echeance
         l_Result = _DataERP.Fill_Liste_Echeance(ds)
-      Case eSchemaTable.ReglementModeReglementRythmeValidite
+      Case eSchemaTable.crmp_validite
         l_Result = _DataERP.Fill_Liste_Validite(ds)
 
       Case Else

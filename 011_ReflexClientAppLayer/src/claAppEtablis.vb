@@ -181,7 +181,7 @@ Public Class claAppEtablis
         For Each drEtabl In ds.crmd_etablissement.Rows
             With drEtabl
                 ' Each row takes its relation label from the cache, keyed by id_type_relation.
-                .lib_type_relation = _AppCache.LibFix_TypeRelation.Item(.id_type_relation)
+                .lib_type_relation = _AppCache.LibFix_TypeRelation(.id_type_relation)
             End With
         Next
 
@@ -532,7 +532,7 @@ Public Class claAppEtablis
         End If
 
         'Actions
-        If _DataAction Is Nothing Then _DataAction = New claDataAction(_Id_env, eSchemaContexteAction.crmd_etablissement)
+        If _DataAction Is Nothing Then _DataAction = New claDataAction(_Id_env, eSchemaContexteAction.etablissement)
         If _DataAction.Count_ByIdcle(p_Id_Etablissement) = False Then
             Return False
         End If

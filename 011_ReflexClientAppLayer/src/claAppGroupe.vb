@@ -31,8 +31,8 @@ Public Class claAppGroupe
         _DataSociete = Nothing
         _oSoundex = New claSoundex()
 
-        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.toutes_societes)
-        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.equipe_commerciale)
+        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_toutes)
+        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_de_mon_équipe)
     End Sub
 
     Public ReadOnly Property ErrorMsg() As String

@@ -23,6 +23,13 @@ Public Class claAppMemo
 
 #Region "Constructeur"
     ''' <summary>
+    ''' Notes de toutes les tables (liste générale des notes).
+    ''' </summary>
+    Sub New(ByVal p_oBag As StorageArea.claBag)
+        MyClass.New(p_oBag, StorageArea.eSchemaTable.general)
+    End Sub
+
+    ''' <summary>
     ''' p_Id_Table selects the kind of record the memos and documents belong to, for both data
     ''' layers.
     ''' </summary>
@@ -96,7 +103,7 @@ Public Class claAppMemo
             ' filter for this one. Contacts and actions without a company leave it Nothing.
             rowSociete = Nothing
             Select Case row.id_table
-                Case StorageArea.eSchemaTable.societe
+                Case StorageArea.eSchemaTable.crmd_societe
                     rowSociete = row.getSociete
                     If rowSociete Is Nothing Then
                         ' Notes whose target record or company cannot be found are marked deleted.
@@ -106,7 +113,7 @@ Public Class claAppMemo
                         row.objet_concerne = rowSociete.lib_societe
                     End If
 
-                Case StorageArea.eSchemaTable.etablissement
+                Case StorageArea.eSchemaTable.crmd_etablissement
                     rowEtablis = row.getEtablissement
                     If rowEtablis Is Nothing = True Then
                         row.Delete()
@@ -123,7 +130,7 @@ Public Class claAppMemo
                     End If
                     rowEtablis = Nothing
 
-                Case StorageArea.eSchemaTable.groupe
+                Case StorageArea.eSchemaTable.crmd_groupe
                     rowGroupe = row.getGroupe
                     If rowGroupe Is Nothing Then
                         row.Delete()
@@ -132,7 +139,7 @@ Public Class claAppMemo
                     End If
                     rowGroupe = Nothing
 
-                Case StorageArea.eSchemaTable.contact
+                Case StorageArea.eSchemaTable.crmd_contact
                     rowContact = row.getContact
                     If rowContact Is Nothing Then
                         row.Delete()
@@ -150,7 +157,7 @@ Public Class claAppMemo
                     End If
                     rowContact = Nothing
 
-                Case StorageArea.eSchemaTable.opportunite_info
+                Case StorageArea.eSchemaTable.crmd_opport_info
                     rowOppor = row.getOpportunite
                     If rowOppor Is Nothing Then
                         row.Delete()
@@ -164,7 +171,7 @@ Public Class claAppMemo
                     End If
                     rowOppor = Nothing
 
-                Case StorageArea.eSchemaTable.action
+                Case StorageArea.eSchemaTable.crmd_action
                     rowActions = row.getAction
                     If rowActions Is Nothing Then
                         row.Delete()
@@ -192,7 +199,7 @@ Public Class claAppMemo
 
                 ' A group can belong to several companies, so the filter runs once per company of
                 ' the group.
-                If row.id_table = StorageArea.eSchemaTable.groupe Then
+                If row.id_table = StorageArea.eSchemaTable.crmd_groupe Then
                     dtSocietes = row.getSocieteOfGroupe
                     For Each rowSociete In dtSocietes
                         oAppMemoFiltre.Filtrer_Memo_pour_Liste(row, rowSociete)
@@ -246,14 +253,14 @@ Public Class claAppMemo
         g_DataLayer.BeginTransaction()
 
         ' GetNextId returns 0 on failure. The transaction is rolled back and ErrorMsg stays empty.
-        row.id_memo = g_DataLayer.GetNextId(StorageArea.eSchemaTable.memo)
+        row.id_memo = g_DataLayer.GetNextId(StorageArea.eSchemaTable.crmd_memo)
         If row.id_memo = 0 Then
             g_DataLayer.Rollback()
             Return False
         End If
 
         ' The creation trace and the insert share one transaction.
-        If _AppModif.Trace_Add(StorageArea.eSchemaTable.memo, row.id_memo) = False Then
+        If _AppModif.Trace_Add(StorageArea.eSchemaTable.crmd_memo, row.id_memo) = False Then
             Me._ErrorMsg = _AppModif.ErrorMsg
             g_DataLayer.Rollback()
             Return False
@@ -279,7 +286,7 @@ Public Class claAppMemo
         row.id_user_modif = _Id_user
 
         g_DataLayer.BeginTransaction()
-        If _AppModif.Extract_Changes(ds, StorageArea.eSchemaTable.memo, row.id_memo, "") = False Then
+        If _AppModif.Extract_Changes(ds, StorageArea.eSchemaTable.crmd_memo, row.id_memo, "") = False Then
             Me._ErrorMsg = _AppModif.ErrorMsg
             g_DataLayer.Rollback()
             Return False
@@ -303,8 +310,8 @@ Public Class claAppMemo
 
         f_Raz_indicateurs()
 
-        _AppModif.Trace_Update(StorageArea.eSchemaTable.memo, ds.crmd_memo.id_user_modifColumn.ExtendedProperties.Item("id_column"), row.id_memo, row.id_user_modif)
-        _AppModif.Trace_Update(StorageArea.eSchemaTable.memo, ds.crmd_memo.date_modifColumn.ExtendedProperties.Item("id_column"), row.id_memo, row.date_modif)
+        _AppModif.Trace_Update(StorageArea.eSchemaTable.crmd_memo, ds.crmd_memo.id_user_modifColumn.ExtendedProperties.Item("id_column"), row.id_memo, row.id_user_modif)
+        _AppModif.Trace_Update(StorageArea.eSchemaTable.crmd_memo, ds.crmd_memo.date_modifColumn.ExtendedProperties.Item("id_column"), row.id_memo, row.date_modif)
 
         _DataMemo.Actualiser_Modif_Memo(row.id_memo, _Id_user, p_Date_Modif)
 
@@ -317,7 +324,7 @@ Public Class claAppMemo
 
         ' The removal trace, the memo removal and the removal of its attachments share one
         ' transaction, so any failure undoes all of them.
-        If _AppModif.Trace_Logical_Remove(StorageArea.eSchemaTable.memo, p_id_Memo) = False Then
+        If _AppModif.Trace_Logical_Remove(StorageArea.eSchemaTable.crmd_memo, p_id_Memo) = False Then
             Me._ErrorMsg = _AppModif.ErrorMsg
             g_DataLayer.Rollback()
             Return False
@@ -474,7 +481,7 @@ Public Class claAppMemo
             End If
         End With
 
-        rowHeader.id_doc = CInt(g_DataLayer.GetNextId(StorageArea.eSchemaTable.doc_header))
+        rowHeader.id_doc = CInt(g_DataLayer.GetNextId(StorageArea.eSchemaTable.crmd_doc_header))
         If rowHeader.id_doc = 0 Then
             g_DataLayer.Rollback()
             Return False
@@ -512,7 +519,7 @@ Public Class claAppMemo
 
         g_DataLayer.UseBaseCRM()
 
-        If _AppModif.Trace_Add(StorageArea.eSchemaTable.doc_header, rowHeader.id_doc) = False Then
+        If _AppModif.Trace_Add(StorageArea.eSchemaTable.crmd_doc_header, rowHeader.id_doc) = False Then
             Me._ErrorMsg = _AppModif.ErrorMsg
             g_DataLayer.Rollback()
             Return False
@@ -558,7 +565,7 @@ Public Class claAppMemo
 
     Private Function f_Remove_1_PJ(ByVal p_Id_Doc As Int32) As Boolean
 
-        If _AppModif.Trace_Logical_Remove(StorageArea.eSchemaTable.doc_header, p_Id_Doc) = False Then
+        If _AppModif.Trace_Logical_Remove(StorageArea.eSchemaTable.crmd_doc_header, p_Id_Doc) = False Then
             Me._ErrorMsg = _AppModif.ErrorMsg
             Return False
         End If

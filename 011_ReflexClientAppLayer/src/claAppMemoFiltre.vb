@@ -68,7 +68,7 @@ Public Class claAppMemoFiltre
 				End If
 			End If
 			Select Case p_id_table
-				Case eSchemaTable.TIERS_SOCIETE, eSchemaTable.TIERS_PERSONNE, eSchemaTable.AFFAIRE
+				Case eSchemaTable.crmd_societe, eSchemaTable.crmd_contact, eSchemaTable.crmd_projet
 					If _dsListeFavoris.crmc_favoris.Contains(CByte(p_id_table), p_row.id_cle_table) Then
 						Return True
 					End If
@@ -115,7 +115,7 @@ Public Class claAppMemoFiltre
 				End If
 			End If
 		End If
-		If Not p_Row_Memo.filtre_mes AndAlso p_Row_Memo.id_table = eSchemaTable.AFF_OPPORTUNITE Then
+		If Not p_Row_Memo.filtre_mes AndAlso p_Row_Memo.id_table = eSchemaTable.crmd_opport_info Then
 			' The opportunity and action rows fetched in this part are kept for the team
 			' checks below. They are fetched there only if this part skipped them.
 			l_row_opport = p_Row_Memo.getOpportunite()
@@ -124,7 +124,7 @@ Public Class claAppMemoFiltre
 			End If
 		End If
 		'[KCRM-3422] On affiche également les mémos dont le SVU est créateur, action ou cloturant de la tache associé au mémo
-		If Not p_Row_Memo.filtre_mes AndAlso p_Row_Memo.id_table = eSchemaTable.TACHE Then
+		If Not p_Row_Memo.filtre_mes AndAlso p_Row_Memo.id_table = eSchemaTable.crmd_action Then
 			l_row_action = p_Row_Memo.getAction()
 			If l_row_action IsNot Nothing AndAlso (l_row_action.id_user_creation = _Id_user OrElse (Not l_row_action.Isid_user_actionNull AndAlso l_row_action.id_user_action = _Id_user) OrElse (Not l_row_action.Isid_user_clotureNull AndAlso l_row_action.id_user_cloture = _Id_user)) Then
 				p_Row_Memo.filtre_mes = True
@@ -132,7 +132,7 @@ Public Class claAppMemoFiltre
 		End If
 		If Not p_Row_Memo.filtre_mes Then
 			Select Case p_Row_Memo.id_table
-				Case eSchemaTable.TIERS_SOCIETE, eSchemaTable.TIERS_PERSONNE, eSchemaTable.AFFAIRE ' normal durable
+				Case eSchemaTable.crmd_societe, eSchemaTable.crmd_contact, eSchemaTable.crmd_projet ' normal durable
 					If _dsListeFavoris.crmc_favoris.Contains(p_Row_Memo.id_table, p_Row_Memo.id_cle_table) Then
 						p_Row_Memo.filtre_mes = True
 					End If
@@ -145,7 +145,7 @@ Public Class claAppMemoFiltre
 					p_Row_Memo.filtre_equipe = True
 				End If
 			End If
-			If Not p_Row_Memo.filtre_equipe AndAlso p_Row_Memo.id_table = eSchemaTable.AFF_OPPORTUNITE Then
+			If Not p_Row_Memo.filtre_equipe AndAlso p_Row_Memo.id_table = eSchemaTable.crmd_opport_info Then
 				If l_row_opport Is Nothing Then
 					l_row_opport = p_Row_Memo.getOpportunite()
 				End If
@@ -161,7 +161,7 @@ Public Class claAppMemoFiltre
 				End If
 			End If
 			'[KCRM-3422] On affiche également les mémos dont le SVU est créateur, action ou cloturant de la tache associé au mémo
-			If Not p_Row_Memo.filtre_equipe AndAlso p_Row_Memo.id_table = eSchemaTable.TACHE Then
+			If Not p_Row_Memo.filtre_equipe AndAlso p_Row_Memo.id_table = eSchemaTable.crmd_action Then
 				If l_row_action Is Nothing Then
 					l_row_action = p_Row_Memo.getAction()
 				End If
@@ -173,15 +173,15 @@ Public Class claAppMemoFiltre
 		' filtre_tous depends only on the privilege for the kind of record, whatever the other
 		' flags are. AFF_SOCIETE is listed here but not among the favourite kinds.
 		Select Case p_Row_Memo.id_table
-			Case eSchemaTable.TIERS_SOCIETE, eSchemaTable.AFF_SOCIETE, eSchemaTable.TIERS_PERSONNE, eSchemaTable.AFFAIRE
+			Case eSchemaTable.crmd_societe, eSchemaTable.crmd_etablissement, eSchemaTable.crmd_contact, eSchemaTable.crmd_projet
 				If oProfile.Privilege.VoirComboSocietesToutes Then
 					p_Row_Memo.filtre_tous = True
 				End If
-			Case eSchemaTable.AFF_OPPORTUNITE
+			Case eSchemaTable.crmd_opport_info
 				If oProfile.Privilege.VoirComboOpportunitesToutes Then
 					p_Row_Memo.filtre_tous = True
 				End If
-			Case eSchemaTable.TACHE
+			Case eSchemaTable.crmd_action
 				If oProfile.Privilege.VoirComboActionsToutes Then
 					p_Row_Memo.filtre_tous = True
 				End If
@@ -344,7 +344,7 @@ End Class
      If Not _DataMeta.Fill_Detail_Meta_Data_ById(ds, p_id_meta_data) Then
        Return eAppRetour.errAccesDonnees
      End If
-     Return eAppRetour.OK
+     Return eAppRetour.AppOk
    End Function
 
    '-------------------------------------------------------------------------------
@@ -361,11 +361,11 @@ End Class
      ' Update_Detail_Meta_data then takes the insert path for it.
      If ds.crmd_meta_data.Rows.Count = 0 Then
        Init_Detail_Meta_data(ds)
-       Return eAppRetour.AucunLigne
+       Return eAppRetour.AppNoData
      End If
 
      ds.AcceptChanges()
-     Return eAppRetour.OK
+     Return eAppRetour.AppOk
    End Function
 
    '-------------------------------------------------------------------------------
@@ -387,14 +387,14 @@ End Class
          Return True
        End If
 
-       row_meta_data.id_meta_data = g_DataLayer.GetNextId(eSchemaTable.META_DATA)
+       row_meta_data.id_meta_data = g_DataLayer.GetNextId(eSchemaTable.crmd_meta_data)
        ' GetNextId gives 0 when it cannot allocate, and nothing is traced or saved then. The id
        ' is set before Trace_Add so the trace records it.
        If row_meta_data.id_meta_data = 0 Then Return False
        ' The key is only set on insert; an existing row keeps the key it was loaded with.
        row_meta_data.id_cle_table = p_id_cle_table
 
-       If Not _AppModif.Trace_Add(eSchemaTable.META_DATA, _
+       If Not _AppModif.Trace_Add(eSchemaTable.crmd_meta_data, _
        row_meta_data.id_meta_data) Then
          _ErrorMsg = _AppModif.ErrorMsg
          Return False
@@ -402,7 +402,7 @@ End Class
      Else
        ' This runs before the save because AcceptChanges below clears the pending changes it
        ' reads.
-       If Not _AppModif.Extract_Changes(ds, eSchemaTable.META_DATA, _
+       If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_meta_data, _
        row_meta_data.id_meta_data, "") Then
          _ErrorMsg = _AppModif.ErrorMsg
          Return False
@@ -434,7 +434,7 @@ End Class
        dsMetaData0.crmd_meta_dataRow)
 
      'Suppression logique de l'élément
-     If Not _AppModif.Trace_Logical_Remove(eSchemaTable.META_DATA, _
+     If Not _AppModif.Trace_Logical_Remove(eSchemaTable.crmd_meta_data, _
      row_MetaData.id_meta_data) Then
        _ErrorMsg = _AppModif.ErrorMsg
        Return False
@@ -468,7 +468,7 @@ End Class
        dsMetaData0.crmd_meta_dataRow)
 
      'Restauration logique de l'élément
-     If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.META_DATA, _
+     If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.crmd_meta_data, _
      row_MetaData.id_meta_data) Then
        _ErrorMsg = _AppModif.ErrorMsg
        Return False
@@ -529,7 +529,7 @@ End Class
      End If
 
      ' The id is taken only after every check passes, so a rejected field consumes none.
-     row_Champ.id_meta_champ = g_DataLayer.GetNextId(eSchemaTable.META_CHAMP)
+     row_Champ.id_meta_champ = g_DataLayer.GetNextId(eSchemaTable.crmp_meta_champ)
      ds.crmp_meta_champ.Addcrmp_meta_champRow(row_Champ)
      Return True
    End Function
@@ -668,24 +668,24 @@ End Class
            .ColumnCast = True
            Select Case row_Champ.type_champ
              Case CByte(eMetaTypeChamp.ENTIER)
-               .id_Style = eStyleColonne.cNombreEntier
+               .id_Style = eSchemaStyleChampListe.seChampListe_Num_Entier
              Case CByte(eMetaTypeChamp.DECIMAL)
-               .id_Style = eStyleColonne.cNombrePersoDec
+               .id_Style = eSchemaStyleChampListe.seChampListe_Num_Monetaire
                .DecimalDigits = row_Champ.nb_decimale
              Case CByte(eMetaTypeChamp.JOUR)
-               .id_Style = eStyleColonne.cDate
+               .id_Style = eSchemaStyleChampListe.seChampListe_Calend
              Case CByte(eMetaTypeChamp.JOUR_HEURE)
-               .id_Style = eStyleColonne.cDateTime
+               .id_Style = eSchemaStyleChampListe.seChampListe_DateHeure
              Case CByte(eMetaTypeChamp.BOOLEEN)
-               .id_Style = eStyleColonne.cBoolean
+               .id_Style = eSchemaStyleChampListe.Booleen
                .JoinTable = "boolean"
              Case CByte(eMetaTypeChamp.LISTE)
-               .id_Style = eStyleColonne.cTextePerso
+               .id_Style = eSchemaStyleChampListe.seChampListe_Texte
                .JoinTable = "crmp_meta_list_elt"
                ' List values are resolved through crmp_meta_list_elt using the field's list id.
                .JoinId = row_Champ.id_meta_list
              Case Else
-               .id_Style = eStyleColonne.cTextePerso
+               .id_Style = eSchemaStyleChampListe.seChampListe_Texte
            End Select
          End With
          _dtChamps.Rows.Add(row)

@@ -98,8 +98,8 @@ Public Class claAppOpport
         _DataSociete = Nothing
 
         ' Lecture des privilèges.
-        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.Visu_Oppo_Tt)
-        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.VisuOppoEqpCo)
+        _Option_Toutes = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_opportunités_toutes)
+        _Option_Equipe = _oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_opportunités_de_mon_équipe)
     End Sub
 
 
@@ -300,7 +300,7 @@ Public Class claAppOpport
     Public Function Fill_Detail_Opport(ByVal ds As dsOpport0, _
                                         ByVal p_id_opport As Integer) As eAppRetour
         ' The read goes into a temporary dataset. ds is only cleared once a row exists, so on
-        ' AppNoData or DataErr the caller's ds keeps its previous content.
+        ' AppNoData or errAccesDonnees the caller's ds keeps its previous content.
         Dim dsTemp As New dsOpport0
         ' Retour objet = Initialisation.
         _Result_Objet = ""
@@ -317,7 +317,7 @@ Public Class claAppOpport
                 Return eAppRetour.AppOk
             End If
         Else
-            Return eAppRetour.DataErr
+            Return eAppRetour.errAccesDonnees
         End If
     End Function
 
@@ -350,7 +350,7 @@ Public Class claAppOpport
         End If
 
         'Recuperation Nouvelle Opport.
-        row.id_opport = CInt(Global.g_DataLayer.GetNextId(eSchemaTable.crmd_opport))
+        row.id_opport = CInt(Global.g_DataLayer.GetNextId(eSchemaTable.crmd_opport_info))
         ' An id of 0 is treated as a failure. No message is set, so ErrorMsg stays empty.
         If row.id_opport = 0 Then
             Global.g_DataLayer.Rollback()
@@ -358,7 +358,7 @@ Public Class claAppOpport
         End If
 
         'Trace Creation.
-        If Not _AppModif.Trace_Add(eSchemaTable.crmd_opport, row.id_opport) Then
+        If Not _AppModif.Trace_Add(eSchemaTable.crmd_opport_info, row.id_opport) Then
             _ErrorMsg = _AppModif.ErrorMsg
             Global.g_DataLayer.Rollback()
             Return False
@@ -425,7 +425,7 @@ Public Class claAppOpport
         End If
 
         'Trace Modifications.
-        If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_opport, row.id_opport, "") Then
+        If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_opport_info, row.id_opport, "") Then
             _ErrorMsg = _AppModif.ErrorMsg
             Global.g_DataLayer.Rollback()
             Return False
@@ -465,7 +465,7 @@ Public Class claAppOpport
         End If
 
         'Trace Modifications.
-        If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_opport, mon_row.id_opport, "") Then
+        If Not _AppModif.Extract_Changes(ds, eSchemaTable.crmd_opport_info, mon_row.id_opport, "") Then
             _ErrorMsg = _AppModif.ErrorMsg
             Global.g_DataLayer.Rollback()
             Return False
@@ -497,7 +497,7 @@ Public Class claAppOpport
         End If
 
         'Trace Suppression.
-        If Not _AppModif.Trace_Logical_Remove(eSchemaTable.crmd_opport, p_id_opport) Then
+        If Not _AppModif.Trace_Logical_Remove(eSchemaTable.crmd_opport_info, p_id_opport) Then
             _ErrorMsg = _AppModif.ErrorMsg
             Global.g_DataLayer.Rollback()
             Return False
@@ -529,7 +529,7 @@ Public Class claAppOpport
         End If
 
         'Trace restauration.
-        If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.crmd_opport, p_id_opport) Then
+        If Not _AppModif.Trace_Logical_UnRemove(eSchemaTable.crmd_opport_info, p_id_opport) Then
             _ErrorMsg = _AppModif.ErrorMsg
             Global.g_DataLayer.Rollback()
             Return False
@@ -567,7 +567,7 @@ Public Class claAppOpport
         id_col = _AppModif.ColumnName_2_IdColumn(ds, "id_etape_courante")
         ' p_Ancien_Id is traced as the previous value as given. It is not read from the database
         ' here, so the caller must pass the stored value.
-        If Not _AppModif.Trace_Update(eSchemaTable.crmd_opport _
+        If Not _AppModif.Trace_Update(eSchemaTable.crmd_opport_info _
                                     , id_col _
                                     , p_Id_Opport _
                                     , p_Ancien_Id) Then
@@ -617,7 +617,7 @@ Public Class claAppOpport
         Dim nAction As Integer = 0
 
         ' Contrainte ACTION.
-        If _DataAction Is Nothing Then _DataAction = New claDataAction(_Id_env, eSchemaContexteAction.avant_vente)
+        If _DataAction Is Nothing Then _DataAction = New claDataAction(_Id_env, eSchemaContexteAction.opportunite)
         ' A failed count returns False without setting ErrorMsg. _DataAction is created once, with
         ' the avant_vente context, and reused on later calls.
         If Not _DataAction.Count_ByIdcle(p_Id_opport) Then Return False

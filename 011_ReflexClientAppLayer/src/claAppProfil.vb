@@ -123,7 +123,7 @@ Public Class claAppProfil
         ' one, so a caller creating several rows passes the same variable each time: if
         ' GetNextId returns 40, the next calls give 41 and 42.
         If p_id = -1 Then
-            p_id = CInt(g_DataLayer.GetNextId(ReflexClient.StorageArea.eSchemaTable.crm_profil_regis))
+            p_id = CInt(g_DataLayer.GetNextId(ReflexClient.StorageArea.eSchemaTable.crmp_profil_regis))
         Else
             p_id = p_id + 1
         End If
@@ -149,7 +149,7 @@ Public Class claAppProfil
         ' Same id scheme as New_Profil_Regis: -1 draws from the data layer, otherwise the
         ' caller's previous id plus one.
         If p_id = -1 Then
-            p_id = CInt(g_DataLayer.GetNextId(ReflexClient.StorageArea.eSchemaTable.crm_profil_champ))
+            p_id = CInt(g_DataLayer.GetNextId(ReflexClient.StorageArea.eSchemaTable.crmp_profil_champ))
         Else
             p_id = p_id + 1
         End If
@@ -207,7 +207,7 @@ Public Class claAppProfil
             '---------------------------
 
             'Création du code 
-            l_Code = CInt(g_DataLayer.GetNextId(StorageArea.eSchemaTable.crm_profil))
+            l_Code = CInt(g_DataLayer.GetNextId(StorageArea.eSchemaTable.crmp_profil))
 
             'Application du code identifiant aux registres de chaque profil
             For Each l_rowHabi As StorageArea.dsProfil1.crmp_profil_regisRow In p_ds.crmp_profil_regis.Rows

@@ -193,7 +193,7 @@ Public Class claAppRecents
 		End If
 
 		For Each rowRec As dsRecents1.crmc_recentsRow In dsRec.crmc_recents.Rows
-			If rowRec.id_table = StorageArea.eSchemaTable.crmd_opport Then
+			If rowRec.id_table = StorageArea.eSchemaTable.crmd_opport_info Then
 				Dim rowOp As dsOpport1.crmd_opport_infoRow
 
 				rowOp = ds.crmd_opport_info.FindByid_opport(rowRec.id_recent)

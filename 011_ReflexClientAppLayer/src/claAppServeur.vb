@@ -576,7 +576,7 @@ Public Class claAppServeur
         If MsgBox(l_Msg, MsgBoxStyle.YesNo, "") = MsgBoxResult.No Then
             Exit Sub
         End If
-        If _DataServeur.Delete_Total_Table("crmx_lock", ReflexClient.StorageArea.eConnexion.CreationLock) Then
+        If _DataServeur.Delete_Total_Table("crmx_lock", ReflexClient.StorageArea.eConnexion.cnxServeur) Then
             ' Result_Count tells how many lock rows were removed: 0, 1 or several each get their
             ' own message. If the delete itself fails, no message is shown.
             Select Case _DataServeur.Result_Count

@@ -69,8 +69,8 @@ Public Class claAppSociete
 
         ' Privileges are read once here. A later change to the user's privileges is not seen
         ' by an existing instance.
-        Me._Option_Toutes = Me._oBag.UserProfile.Privilege.Get(ePrivilege.eListeSocGrpToutes)
-        Me._Option_Equipe = Me._oBag.UserProfile.Privilege.Get(ePrivilege.eListeSocGrpCollegues)
+        Me._Option_Toutes = Me._oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_toutes)
+        Me._Option_Equipe = Me._oBag.UserProfile.Privilege.Get(ePrivilege.Visibilité_des_sociétés_de_mon_équipe)
 
     End Sub 'New
 
@@ -135,7 +135,7 @@ Public Class claAppSociete
             End If
             ' lib_type_relation is resolved from the cached fixed list. The other Fill_Liste_*
             ' methods leave it unset.
-            dr.lib_type_relation = Me._AppCache.LibFix_TypeRelation.Item(dr.id_type_relation)
+            dr.lib_type_relation = Me._AppCache.LibFix_TypeRelation(dr.id_type_relation)
 
             Me.Set_Filter_Row(dr)
         Next
@@ -1202,7 +1202,7 @@ Public Class claAppSociete
         'a. appliquer les règles
         Me.f_ListeParam_Parametrer_Data(dt_Champs)
         'b. fill le dataset 
-        If Me._DataSociete.Fill_Liste_Parametrable_Societes(Nothing, eDemandeRequeteSQL.Count_Enregistrement) Then
+        If Me._DataSociete.Fill_Liste_Parametrable_Societes(Nothing, eDemandeRequeteSQL.renvoyer_Count) Then
             Return Me._DataSociete.Result_Count
         Else
             Return 0
@@ -1227,7 +1227,7 @@ Public Class claAppSociete
 
         ' Computed label columns are added only for a select request. Every other request kind
         ' returns right after the fill.
-        If Not p_Demande_Requete = eDemandeRequeteSQL.Select_Enregistrement Then Exit Sub
+        If Not p_Demande_Requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then Exit Sub
 
         '-------------------------------------------------
         'c. ajout des champs calcules et chargment des iconcalculés
@@ -1256,7 +1256,7 @@ Public Class claAppSociete
                 If v_Field_Calculated_Lib_potentiel Then
                     ' id_potentiel is required only when lib_potentiel is checked, the same
                     ' condition that adds this column.
-                    row("lib_potentiel") = Me._AppCache.LibFix_potentiel.Item(CInt(row("id_potentiel")))
+                    row("lib_potentiel") = Me._AppCache.LibFix_potentiel(CInt(row("id_potentiel")))
                 End If
 
             Next

@@ -295,11 +295,11 @@ Partial Public Class claAppSynchro
         ActualiseFenetreProgression(7, l_prefixe & "crmx_reference")
         ' crmx_reference is emptied first, because the rebuild writes a reference for every
         ' row it copies back.
-        If Not _DataServeur.Delete_Total_Table("crmx_reference", eConnexion.Serveur) Then Return False
+        If Not _DataServeur.Delete_Total_Table("crmx_reference", eConnexion.cnxServeur) Then Return False
         ActualiseFenetreProgression(7, l_prefixe & "crms_modif")
         ' This purge runs on the client connection, so a server rebuild also empties the
         ' client's crms_modif.
-        If Not _DataServeur.Delete_Total_Table("crms_modif", eConnexion.Client) Then Return False
+        If Not _DataServeur.Delete_Total_Table("crms_modif", eConnexion.cnxCliente) Then Return False
         ' Tables are purged in reverse of their rebuild order so that dependent rows go before
         ' the rows they point to. _Tables is read from 1 to _NbTables, so index 0 is never
         ' used.
@@ -313,7 +313,7 @@ Partial Public Class claAppSynchro
             If _Flag_Ignorer_commune_fr AndAlso _Tables(i) = "crmp_commune_fr" Then
                 Continue For
             End If
-            If Not _DataServeur.Delete_Total_Table(_Tables(i), eConnexion.Serveur) Then Return False
+            If Not _DataServeur.Delete_Total_Table(_Tables(i), eConnexion.cnxServeur) Then Return False
         Next
         Return True
     End Function
@@ -330,12 +330,12 @@ Partial Public Class claAppSynchro
         ActualiseFenetreProgression(7, l_prefixe & "crms_modif")
         ' The client purge empties crms_modif, crmc_favoris and crmc_recents before the
         ' ordered tables.
-        If Not _DataServeur.Delete_Total_Table("crms_modif", eConnexion.Client) Then Return False
+        If Not _DataServeur.Delete_Total_Table("crms_modif", eConnexion.cnxCliente) Then Return False
 
         ActualiseFenetreProgression(8, l_prefixe & "crmc_favoris")
-        If Not _DataServeur.Delete_Total_Table("crmc_favoris", eConnexion.Client) Then Return False
+        If Not _DataServeur.Delete_Total_Table("crmc_favoris", eConnexion.cnxCliente) Then Return False
         ActualiseFenetreProgression(9, l_prefixe & "crmc_recents")
-        If Not _DataServeur.Delete_Total_Table("crmc_recents", eConnexion.Client) Then Return False
+        If Not _DataServeur.Delete_Total_Table("crmc_recents", eConnexion.cnxCliente) Then Return False
 
         'Remarque : l'ordre utilisé pour l'épuration a été déterminé pour éviter que l'épuration
         '           ne bloque pas à cause d'une contrainte de la base (ex : FK).
@@ -356,7 +356,7 @@ Partial Public Class claAppSynchro
             If _Flag_Ignorer_commune_fr AndAlso _Tables(i) = "crmp_commune_fr" Then
                 Continue For
             End If
-            If Not _DataServeur.Delete_Total_Table(_Tables(i), eConnexion.Client) Then Return False
+            If Not _DataServeur.Delete_Total_Table(_Tables(i), eConnexion.cnxCliente) Then Return False
         Next
         Return True
     End Function
@@ -428,7 +428,7 @@ Partial Public Class claAppSynchro
         ' References are recorded only for tables with a simple key. The first column of each
         ' row is taken as that key.
         Select Case claTables.Get_eTypeCle(l_eSchemaTable)
-            Case eTypeCle.Simple
+            Case eTypeCle.CleSimple
                 For Each l_row In _dsGenerique_Srv.Tables(0).Rows
                     ' A failed reference stops the rebuild of this table and returns False.
                     If Not Mise_a_jour_Reference(CShort(l_eSchemaTable), CInt(l_row(0)), 251, _DataServeur.Id_Session, 0) Then Return False

@@ -31,7 +31,7 @@ Partial Public Class claAppSynchro
 
         If Not Me.Initialize() Then
             _ErrorMsg = g_Local.GetText("_#0157", "La connexion avec le serveur n'a pas pu être réalisée.")
-            Me.Controle_Version_Serveur = False
+            Controle_Version_Serveur = False
             Exit Function
         End If
 
@@ -39,13 +39,13 @@ Partial Public Class claAppSynchro
             _ErrorMsg = g_Local.GetText("_#0253", "La base serveur doit auparavant être mise à jour.")
             ' The connection is closed on the version failure as well as on success.
             Me.Terminate()
-            Me.Controle_Version_Serveur = False
+            Controle_Version_Serveur = False
             Exit Function
         End If
 
         Me.Terminate()
 
-        Me.Controle_Version_Serveur = True
+        Controle_Version_Serveur = True
     End Function
 
     ''' <summary>
@@ -67,7 +67,7 @@ Partial Public Class claAppSynchro
 
         If Not Me.Initialize() Then
             f_AffMsg(g_Local.GetText("_#0157", "La connexion avec le serveur n'a pas pu être réalisée.") + vbCr + g_Local.GetText("_#0454", "Veuillez vérifier votre connexion réseau et la disponibilité de ce serveur."), MsgBoxStyle.Critical, "")
-            Me.Debute_DeclarationBaseCliente = False
+            Debute_DeclarationBaseCliente = False
             Exit Function
         End If
 
@@ -77,7 +77,7 @@ Partial Public Class claAppSynchro
             l_Msg2 = g_Local.GetText("_#0198", "Le serveur est actuellement en maintenance.")
             f_AffMsg(l_Msg1 & vbCrLf & l_Msg2, MsgBoxStyle.Critical, "")
             Me.Terminate()
-            Me.Debute_DeclarationBaseCliente = False
+            Debute_DeclarationBaseCliente = False
             Exit Function
         End If
 
@@ -85,7 +85,7 @@ Partial Public Class claAppSynchro
             l_Msg2 = g_Local.GetText("_#0159", "Echec de la déclaration du poste auprès du serveur !") + vbCrLf + g_Local.GetText("_#0253", "La base serveur doit auparavant être mise à jour.")
             f_AffMsg(l_Msg2, MsgBoxStyle.Critical, "")
             Me.Terminate()
-            Me.Debute_DeclarationBaseCliente = False
+            Debute_DeclarationBaseCliente = False
             Exit Function
         End If
 
@@ -93,7 +93,7 @@ Partial Public Class claAppSynchro
         Me.f_Lire_OptionsCube_Serveur()
 
         ' The result is the lock creation's result.
-        Me.Debute_DeclarationBaseCliente = Me.Creation_Lock_Synchronisation()
+        Debute_DeclarationBaseCliente = Me.Creation_Lock_Synchronisation()
     End Function
 
     ''' <summary>
@@ -296,13 +296,11 @@ Partial Public Class claAppSynchro
             Me._DataServeur.WriteRegistry(False, l_CleRegistre, l_ValeurRegistre)
         Next
 
-        ' Only these six tables have their CRC key copied.
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.groupe_societe)
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.contact)
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.opportunite_indicateur)
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.indicateur_calcule)
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.indicateur_base)
-        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.type_action)
+        ' Only these four tables have their CRC key copied.
+        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.crmd_societe)
+        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.crmd_contact)
+        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.crmd_opport_info)
+        Me.Envoi_Cle_Crc_vers_Client(StorageArea.eSchemaTable.crmp_type_action)
     End Sub
 
     Private Sub Envoi_Cle_Crc_vers_Client(ByVal p_IdTable As StorageArea.eSchemaTable)
@@ -334,7 +332,7 @@ Partial Public Class claAppSynchro
         _BasesProgression = _NomBaseLocale & " ---> " & Me._DataServeur.Srv_DataBaseName
 
         Me.ActualiseFenetreProgression(50, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0089", "groupes"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.groupe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_groupe)
 
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
@@ -342,7 +340,7 @@ Partial Public Class claAppSynchro
         End If
 
         Me.ActualiseFenetreProgression(52, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0090", "meta données"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.entete_colonne_utilisateur)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_meta_data)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
@@ -350,21 +348,21 @@ Partial Public Class claAppSynchro
 
 
         Me.ActualiseFenetreProgression(53, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0091", "sociétes"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.groupe_societe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_societe)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(54, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0092", "établissements"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.groupe_etablissement)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_etablissement)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(56, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0093", "filiales"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.societe_liaison)
+        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.crmd_filiale)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
@@ -372,56 +370,56 @@ Partial Public Class claAppSynchro
 
 
         Me.ActualiseFenetreProgression(58, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0094", "Contacts"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.contact)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_contact)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(59, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0378", "Projets"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.dossier)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_projet)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(60, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0095", "Opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.opportunite)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_opport_info)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(62, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0096", "étapes opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.etape)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_opport_etape)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(64, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0097", "concurrences opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.opportunite_concurrence)
+        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.crmd_opport_conc)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(66, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0098", "partenariats opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.opportunite_commanditaire)
+        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Serveur(StorageArea.eSchemaTable.crmd_opport_part)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(68, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0099", "produits et services opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.opportunite_besoin)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_opport_prod)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(70, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0100", "actions"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.action)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_action)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
@@ -429,14 +427,14 @@ Partial Public Class claAppSynchro
 
         ' Notes and attachments always show their label, even when _Flag_SynchroAvecCRM is False.
         Me.ActualiseFenetreProgression(72, l_Msg & g_Local.GetText("_#0101", "notes"))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.note)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_memo)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(74, l_Msg & g_Local.GetText("_#0318", "pièces jointes"))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.piecejointe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Serveur(StorageArea.eSchemaTable.crmd_doc_header)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Serveur = False
             Exit Function
@@ -459,35 +457,35 @@ Partial Public Class claAppSynchro
 
         Me.ActualiseFenetreProgression(75, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0089", "groupes"), ""))
 
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.groupe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_groupe)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(76, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0090", "meta données"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.entete_colonne_utilisateur)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_meta_data)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(77, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0091", "sociétes"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.groupe_societe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_societe)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(78, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0092", "établissements"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.groupe_etablissement)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_etablissement)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(80, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0093", "filiales"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Client(StorageArea.eSchemaTable.societe_liaison)
+        l_Bool = Me.Envoi_Une_table_Donnees_Vers_Client(StorageArea.eSchemaTable.crmd_filiale)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
@@ -495,56 +493,56 @@ Partial Public Class claAppSynchro
 
 
         Me.ActualiseFenetreProgression(82, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0094", "Contacts"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.contact)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_contact)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(83, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0378", "Projets"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.dossier)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_projet)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(84, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0095", "Opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.opportunite)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_opport_info)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(86, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0096", "étapes opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.etape)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_opport_etape)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(87, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0103", "concurrence opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.opportunite_concurrence)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_opport_conc)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(88, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0110", "partenariat opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.opportunite_commanditaire)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_opport_part)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(89, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0099", "produits et services opportunités"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.opportunite_besoin)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_opport_prod)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(90, IIf(_Flag_SynchroAvecCRM = True, l_Msg & g_Local.GetText("_#0100", "actions"), ""))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.action)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_action)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
@@ -552,14 +550,14 @@ Partial Public Class claAppSynchro
 
         ' Like the upload, the last two steps always show their label.
         Me.ActualiseFenetreProgression(92, l_Msg & g_Local.GetText("_#0101", "notes"))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.note)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_memo)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function
         End If
 
         Me.ActualiseFenetreProgression(94, l_Msg & g_Local.GetText("_#0319", "entêtes pièces jointes"))
-        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.piecejointe)
+        l_Bool = Me.Envoi_Une_table_Donnees_vers_Client(StorageArea.eSchemaTable.crmd_doc_header)
         If Not l_Bool Then
             Envoi_Toutes_les_tables_Donnees_vers_Client = False
             Exit Function

@@ -394,8 +394,8 @@ Partial Public Class claAppSynchro
             Return (False)
         End If
 
-        _DataDoc_Cli = New claDataDoc(0, eSchemaTable.News, 1)
-        _DataDoc_Srv = New claDataDoc(0, eSchemaTable.News, 2)
+        _DataDoc_Cli = New claDataDoc(0, eSchemaTable.general, 1)
+        _DataDoc_Srv = New claDataDoc(0, eSchemaTable.general, 2)
 
         l_progression = 20
         ' Integer division splits 60 points between the documents. Example: 3 documents give 20
@@ -457,8 +457,8 @@ Partial Public Class claAppSynchro
             Return (False)
         End If
 
-        _DataDoc_Cli = New claDataDoc(0, eSchemaTable.News, 1)
-        _DataDoc_Srv = New claDataDoc(0, eSchemaTable.News, 2)
+        _DataDoc_Cli = New claDataDoc(0, eSchemaTable.general, 1)
+        _DataDoc_Srv = New claDataDoc(0, eSchemaTable.general, 2)
 
         '--- Epuration des pièces jointes annulées
         If _DocHeader_AnnuClientDetectee OrElse _DocHeader_AnnuServeurDetectee Then
@@ -702,32 +702,32 @@ Partial Public Class claAppSynchro
         Me.ActualiseFenetreProgression(25, g_Local.GetText("_#0327", "Réception de documents '%1'", "News"))
         ' Tables are processed in a fixed order with rising progress values, and the first failing
         ' table stops the reception.
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.News) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.general) = False Then
             Return (False)
         End If
         Me.ActualiseFenetreProgression(30, g_Local.GetText("_#0327", "Réception de documents '%1'", "Société"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Company) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_societe) = False Then
             Return (False)
         End If
         Me.ActualiseFenetreProgression(40, g_Local.GetText("_#0327", "Réception de documents '%1'", "Groupe"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Group) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_groupe) = False Then
             Return (False)
         End If
         Me.ActualiseFenetreProgression(50, g_Local.GetText("_#0327", "Réception de documents '%1'", "Etablissement"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Establishment) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_etablissement) = False Then
             Return (False)
         End If
         Me.ActualiseFenetreProgression(60, g_Local.GetText("_#0327", "Réception de documents '%1'", "Contact"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Individual) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_contact) = False Then
             Return (False)
         End If
 
         Me.ActualiseFenetreProgression(70, g_Local.GetText("_#0327", "Réception de documents '%1'", "Opportunité"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Opportunity) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_opport_info) = False Then
             Return (False)
         End If
         Me.ActualiseFenetreProgression(80, g_Local.GetText("_#0327", "Réception de documents '%1'", "Action"))
-        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.Planning) = False Then
+        If Documents_Envoi_Bodys_vers_Client_par_Table(eSchemaTable.crmd_action) = False Then
             Return (False)
         End If
 

@@ -73,7 +73,7 @@ Partial Public Class claAppSynchro
         End If
 
         ' Filtrage des DocHeaders à garder sur la base du filtre mémo
-        If p_Id_Table = StorageArea.eSchemaTable.Memo Then
+        If p_Id_Table = StorageArea.eSchemaTable.crmd_memo Then
 
             ' Keeps only the first accepted header for each id_doc; a row equal to the last
             ' kept id_doc is dropped without filtering. This relies on rows with the same
@@ -92,7 +92,7 @@ Partial Public Class claAppSynchro
                 End If
             Next
 
-        ElseIf p_Id_Table <> StorageArea.eSchemaTable.MemoProjet Then
+        ElseIf p_Id_Table <> StorageArea.eSchemaTable.crmd_projet Then
 
             For Each w_row_memo As dsDocHeader2.crmd_doc_headerRow In w_dsDocH_Memo.Tables(0).Rows
                 ' Attention en SP5 : la fonction use_historique du filtre est déclaré à partir de dsCRM et plus dsMemo

@@ -18,7 +18,7 @@ Partial Public Class claAppSynchro
     ''' written.
     ''' </summary>
     Private Function Termine_Session() As Boolean
-        Dim lrowSession As dsSession.crmx_sessionRow
+        Dim lrowSession As dsSession0.crmx_sessionRow
         lrowSession = _dsSession.crmx_session.Rows.Item(0)
         With lrowSession
             .session_terminee = True
@@ -78,10 +78,10 @@ Partial Public Class claAppSynchro
     ''' and modif that touched that cell.
     ''' </summary>
     Private Function Mise_a_jour_Reference(ByVal p_id_table As Int16, ByVal p_id_cle_table As Int32, ByVal p_id_colonne As Int16, ByVal p_id_session As Integer, ByVal p_id_modif As Integer) As Boolean
-        Dim ldsReference As dsReference
-        Dim lrowReference As dsReference.crmx_referenceRow
+        Dim ldsReference As dsReference0
+        Dim lrowReference As dsReference0.crmx_referenceRow
 
-        ldsReference = New dsReference
+        ldsReference = New dsReference0
         If Not _DataServeur.Fill_Detail_Reference(ldsReference, p_id_table, p_id_cle_table, p_id_colonne) Then
             _MessageErreur_Session = _DataServeur.ErrorMsg
             Return False
@@ -167,7 +167,7 @@ Partial Public Class claAppSynchro
         ' Only a thrown exception counts as failure here, and its text goes to _ErrorMsg rather
         ' than _MessageErreur_Session.
         Try
-            _DataServeur.Execute_Traitement(p_Chaine_SQL, eConnexion.MobileReflex)
+            _DataServeur.Execute_Traitement(p_Chaine_SQL, eConnexion.cnxServeur)
         Catch ex As Exception
             _ErrorMsg = ex.Message
             Return False
@@ -192,7 +192,7 @@ Partial Public Class claAppSynchro
         liNumeric_table = p_id_table
 
         Select Case liNumeric_table
-            Case CStr(tiTableNumber.RT_AMBIANCE)
+            Case CStr(eSchemaTable.crmp_ambiance)
 
                 'mettre les reference a jour pour la sync 
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_ambiance", p_id_annule, p_id_remplacement) = False Then
@@ -202,12 +202,12 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_CATEGORIE_CLIENT)
+            Case CStr(eSchemaTable.crmp_categorie)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_categorie", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SUIVI_AFFAIRE)
+            Case CStr(eSchemaTable.crmp_suivi_affaire)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_suivi_affaire", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -215,7 +215,7 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SECT_ACTIV)
+            Case CStr(eSchemaTable.crmp_sect_activite)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_sect_activite", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -226,7 +226,7 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SECT_GEO)
+            Case CStr(eSchemaTable.crmp_sect_geo)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_sect_geo", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -234,7 +234,7 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SOURCE_PROSPECT)
+            Case CStr(eSchemaTable.crmp_origine)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_origine", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -242,17 +242,17 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_ETAT_CLIENT)
+            Case CStr(eSchemaTable.crmp_dern_etat)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_dern_etat", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_CIVILITE)
+            Case CStr(eSchemaTable.crmp_civilite)
                 If Traitement_Ajouter_RAZ("crmd_contact", "id_civilite", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SERVICE)
+            Case CStr(eSchemaTable.crmp_service)
                 If Traitement_Ajouter_RAZ("crmd_contact", "id_service", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -262,44 +262,44 @@ Partial Public Class claAppSynchro
                 End If
 
 
-            Case CStr(tiTableNumber.RT_TITRE)
+            Case CStr(eSchemaTable.crmp_titre)
                 If Traitement_Ajouter_RAZ("crmd_contact", "id_titre", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_FORME_JURIDIQUE)
+            Case CStr(eSchemaTable.crmp_forme_juridi)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_forme_juridique", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_TYPE_RELATION)
+            Case CStr(eSchemaTable.crmp_relation)
                 If Traitement_Ajouter_RAZ("crmd_filiale", "id_relation", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SCORE)
+            Case CStr(eSchemaTable.crmp_score)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_score", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_TYPE_ETABLIS)
+            Case CStr(eSchemaTable.crmp_type_etablis)
                 If Traitement_Ajouter_RAZ("crmd_etablissement", "id_type_etablis", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_NIVEAU_INTERVENTION)
+            Case CStr(eSchemaTable.crmp_niv_concur)
 
                 If Traitement_Ajouter_RAZ("crmd_opport_conc", "id_niv_concur", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_NIVEAU_INTERET)
+            Case CStr(eSchemaTable.crmp_niv_interet)
                 If Traitement_Ajouter_RAZ("crmd_opport_prod", "id_niv_interet", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
 
-            Case CStr(tiTableNumber.RT_NATIONALITE)
+            Case CStr(eSchemaTable.crmp_nationalite)
                 If Traitement_Ajouter_RAZ("crmd_contact", "id_nationalite", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -307,17 +307,17 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_FAMILLE_OPPORTUNITE)
+            Case CStr(eSchemaTable.crmp_fam_opport)
                 If Traitement_Ajouter_RAZ("crmd_opport_info", "id_fam_opport", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_PRODUIT_SERV)
+            Case CStr(eSchemaTable.crmp_produit_serv)
                 If Traitement_Ajouter_RAZ("crmd_opport_prod", "id_produit_serv", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_COMMERCIAL)
+            Case CStr(eSchemaTable.crmp_commercial)
                 If Traitement_Ajouter_RAZ("crmp_user", "id_commercial", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -335,7 +335,7 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_MODE_REGLEMENT)
+            Case CStr(eSchemaTable.crmp_mode_reglem)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_mode_reglem", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -344,7 +344,7 @@ Partial Public Class claAppSynchro
                 End If
 
 
-            Case CStr(tiTableNumber.RT_ECHEANCE)
+            Case CStr(eSchemaTable.crmp_echeance)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_echeance", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
@@ -352,34 +352,31 @@ Partial Public Class claAppSynchro
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_VALIDITE_OFFRE)
+            Case CStr(eSchemaTable.crmp_validite)
                 If Traitement_Ajouter_RAZ("crmd_societe", "id_validite", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_CATEGORIE_MEMO)
+            Case CStr(eSchemaTable.crmp_categorie_mem)
                 If Traitement_Ajouter_RAZ("crmd_memo", "id_categorie_memo", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_TYPE_ACTION)
+            Case CStr(eSchemaTable.crmp_type_action)
                 If Traitement_Ajouter_RAZ("crmd_action", "id_type_action", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_SCENARIO)
+            Case CStr(eSchemaTable.crmp_scenario_vent)
                 If Traitement_Ajouter_RAZ("crmd_opport_info", "id_scenario_vente", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            Case CStr(tiTableNumber.RT_MOTIF_CLOTURE)
+            Case CStr(eSchemaTable.crmp_motif_cloture)
                 If Traitement_Ajouter_RAZ("crmd_opport_info", "id_motif_cloture", p_id_annule, p_id_remplacement) = False Then
                     Return False
                 End If
 
-            ' Returns True without queuing anything.
-            Case CStr(tiTableNumber.RT_LANGUE)
-                ' table sans révision
 
             Case Else
 
@@ -450,10 +447,10 @@ Partial Public Class claAppSynchro
     ''' session and its SQL is replaced, so it is picked up again by this session's execution list.
     ''' </summary>
     Private Function Traitement_Mise_a_jour(ByVal p_code_traitement As String, ByVal p_requete_sql As String) As Boolean
-        Dim ldsTraitement As dsTraitement
-        Dim lrowTraitement As dsTraitement.crmx_traitementRow
+        Dim ldsTraitement As dsTraitement0
+        Dim lrowTraitement As dsTraitement0.crmx_traitementRow
 
-        ldsTraitement = New dsTraitement
+        ldsTraitement = New dsTraitement0
         If Not _DataServeur.Fill_Detail_Traitement(ldsTraitement, p_code_traitement) Then
             _MessageErreur_Session = _DataServeur.ErrorMsg
             Return False
@@ -486,9 +483,9 @@ Partial Public Class claAppSynchro
 
     Private Function Traitement_Executer_Session_En_Cours() As Boolean
 
-        Dim ldsTraitement As dsTraitement
+        Dim ldsTraitement As dsTraitement0
 
-        ldsTraitement = New dsTraitement
+        ldsTraitement = New dsTraitement0
         If Not _DataServeur.Fill_Liste_Traitement_1_Session(ldsTraitement, _DataServeur.Id_Session) Then
             _MessageErreur_Session = _DataServeur.ErrorMsg
             Return False
@@ -497,13 +494,13 @@ Partial Public Class claAppSynchro
         ' Each query runs on the mobile base first, then on the local base. The loop stops at the
         ' first failure: earlier queries stay applied on both bases, and the failing one may
         ' already be applied on the mobile base.
-        For Each lrowTraitement As dsTraitement.crmx_traitementRow In ldsTraitement.crmx_traitement
+        For Each lrowTraitement As dsTraitement0.crmx_traitementRow In ldsTraitement.crmx_traitement
             ' appliquer la requete dans MobileBase ET dans ReflexBase
-            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.MobileReflex) Then
+            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.cnxServeur) Then
                 _MessageErreur_Session = _DataServeur.ErrorMsg
                 Return False
             End If
-            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.LocalReflex) Then
+            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.cnxCliente) Then
                 _MessageErreur_Session = _DataServeur.ErrorMsg
                 Return False
             End If
@@ -520,18 +517,18 @@ Partial Public Class claAppSynchro
     ''' </summary>
     Private Function Traitement_Executer_Sur_Client_Entre_2_Sessions() As Boolean
 
-        Dim ldsTraitement As dsTraitement
-        Dim lrowTraitement As dsTraitement.crmx_traitementRow
+        Dim ldsTraitement As dsTraitement0
+        Dim lrowTraitement As dsTraitement0.crmx_traitementRow
 
         ActualiseFenetreProgression(49, g_Local.GetText("_#0172", "Traitements de modifications des données."))
-        ldsTraitement = New dsTraitement
+        ldsTraitement = New dsTraitement0
         If Not _DataServeur.Fill_Liste_Traitement_entre_2_Sessions(ldsTraitement, _DataServeur.Id_Session_Precedente, _DataServeur.Id_Session) Then
             _MessageErreur_Session = _DataServeur.ErrorMsg
             Return False
         End If
 
         For Each lrowTraitement In ldsTraitement.crmx_traitement
-            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.LocalReflex) Then
+            If Not _DataServeur.Execute_Traitement(lrowTraitement.requete_sql, eConnexion.cnxCliente) Then
                 _MessageErreur_Session = _DataServeur.ErrorMsg
                 Return False
             End If
@@ -547,9 +544,9 @@ Partial Public Class claAppSynchro
     ''' "avant" values come from the modif row and the "apres" values from the _Histo_*_apres
     ''' fields, which the caller sets beforehand.
     ''' </summary>
-    Private Function Creation_Modif_Histo(ByVal p_row_modif As dsModif.crms_modifRow) As Boolean
-        Dim ldsModif_Histo As dsModifHisto
-        Dim lrowModif_Histo As dsModifHisto.crmx_modif_histoRow
+    Private Function Creation_Modif_Histo(ByVal p_row_modif As dsModif0.crms_modifRow) As Boolean
+        Dim ldsModif_Histo As dsModifHisto0
+        Dim lrowModif_Histo As dsModifHisto0.crmx_modif_histoRow
 
         If Not _DataServeur.Get_Modif_Histo() Then
             'le message d'erreur est déjà renseigné
@@ -559,7 +556,7 @@ Partial Public Class claAppSynchro
         ' Numbering within the session is shared with integrity history rows.
         _Histo_Num_Modif = _Histo_Num_Modif + 1
 
-        ldsModif_Histo = New dsModifHisto
+        ldsModif_Histo = New dsModifHisto0
         lrowModif_Histo = ldsModif_Histo.crmx_modif_histo.Newcrmx_modif_histoRow
         With lrowModif_Histo
             .id_modif_histo = _DataServeur.Id_Modif_Histo
@@ -628,8 +625,8 @@ Partial Public Class claAppSynchro
     ''' before and after value is null. It shares the session numbering with Creation_Modif_Histo.
     ''' </summary>
     Private Function Creation_Modif_Histo_Integrite(ByVal p_id_table As Integer, ByVal p_id_cle_table As Integer) As Boolean
-        Dim ldsModif_Histo As dsModifHisto
-        Dim lrowModif_Histo As dsModifHisto.crmx_modif_histoRow
+        Dim ldsModif_Histo As dsModifHisto0
+        Dim lrowModif_Histo As dsModifHisto0.crmx_modif_histoRow
 
         If Not _DataServeur.Get_Modif_Histo() Then
             _MessageErreur_Session = _DataServeur.ErrorMsg
@@ -638,7 +635,7 @@ Partial Public Class claAppSynchro
 
         _Histo_Num_Modif = _Histo_Num_Modif + 1
 
-        ldsModif_Histo = New dsModifHisto
+        ldsModif_Histo = New dsModifHisto0
         lrowModif_Histo = ldsModif_Histo.crmx_modif_histo.Newcrmx_modif_histoRow
         With lrowModif_Histo
             .id_modif_histo = _DataServeur.Id_Modif_Histo

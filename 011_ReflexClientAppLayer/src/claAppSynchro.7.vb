@@ -536,7 +536,7 @@ Partial Public Class claAppSynchro
                 _dsAction_Cli = New dsAction0
                 ' The Action data objects also take a context argument, fixed here to
                 ' Standard_Action for both sides.
-                If _DataAction_Cli Is Nothing Then _DataAction_Cli = New ReflexClient.DataLayer.claDataAction(0, eSchemaContexteAction.Standard_Action, 1)
+                If _DataAction_Cli Is Nothing Then _DataAction_Cli = New ReflexClient.DataLayer.claDataAction(0, eSchemaContexteAction.aucun, 1)
                 If Not (_DataAction_Cli.Fill_Detail_Action(_dsAction_Cli, p_id_cle)) Then
                     _MessageErreur_Session = _DataAction_Cli.ErrorMsg
                     Return False
@@ -544,7 +544,7 @@ Partial Public Class claAppSynchro
                     _Flag_Enr_Cli_Trouve = (Not _dsAction_Cli.crmd_action.Rows.Count = 0)
                 End If
                 _dsAction_Srv = New dsAction0
-                If _DataAction_Srv Is Nothing Then _DataAction_Srv = New ReflexClient.DataLayer.claDataAction(0, eSchemaContexteAction.Standard_Action, 2)
+                If _DataAction_Srv Is Nothing Then _DataAction_Srv = New ReflexClient.DataLayer.claDataAction(0, eSchemaContexteAction.aucun, 2)
                 If Not (_DataAction_Srv.Fill_Detail_Action(_dsAction_Srv, p_id_cle)) Then
                     _MessageErreur_Session = _DataAction_Srv.ErrorMsg
                     Return False

@@ -28,7 +28,7 @@ Partial Public Class claAppSynchro
                 ' as a match.
                 _dsMetaData_Srv = New dsMetaData0
                 If _DataMetaData_Srv Is Nothing Then
-                    _DataMetaData_Srv = New claDataMeta(0, eSchemaTable.Nothing, 2)
+                    _DataMetaData_Srv = New claDataMeta(0, eSchemaTable.general, 2)
                 End If
                 If _DataMetaData_Srv.Fill_Detail_Meta_Data_ByTableCle(_dsMetaData_Srv, _Index_Cli, _Id_Cle_Table_Srv) = False Then
                     _MessageErreur_Session = _DataMetaData_Srv.ErrorMsg
@@ -513,10 +513,10 @@ Partial Public Class claAppSynchro
                 Update_dataset_Client = _DataAction_Cli.Update_Detail_Action(_dsAction_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataAction_Cli.ErrorMsg
             Case 45 'La table des memos
-                ' A memo whose id_table is eSchemaTable.Nothing raises _Flag_NouvelleNewsDetectee.
+                ' A memo whose id_table is eSchemaTable.general raises _Flag_NouvelleNewsDetectee.
                 ' The check runs before the save, so the flag is set even if the save fails. Row 0
                 ' must exist.
-                If _dsMemo_Cli.crmd_memo.Rows(0).Item("id_table") = eSchemaTable.Nothing Then
+                If _dsMemo_Cli.crmd_memo.Rows(0).Item("id_table") = eSchemaTable.general Then
                     _Flag_NouvelleNewsDetectee = True
                 End If
                 Update_dataset_Client = _DataMemo_Cli.Update_Detail_Memo(_dsMemo_Cli)

@@ -9,54 +9,67 @@ Partial Public Class claAppSynchro
     Private _dsSociete_Cli As dsSociete0
     Private _dsSociete_Srv As dsSociete0
     Private _DataSociete_Cli As DataLayer.claDataSociete
+    Private _DataSociete_Srv As DataLayer.claDataSociete
 
     Private _dsContact_Cli As dsContact0
     Private _dsContact_Srv As dsContact0
     Private _DataContact_Cli As DataLayer.claDataContact
+    Private _DataContact_Srv As DataLayer.claDataContact
 
     Private _dsEtablis_Cli As StorageArea.dsEtablissement0
     Private _dsEtablis_Srv As StorageArea.dsEtablissement0
     Private _DataEtablis_Cli As DataLayer.claDataEtablis
+    Private _DataEtablis_Srv As DataLayer.claDataEtablis
 
     Private _dsGroupe_Cli As StorageArea.dsGroupe0
     Private _dsGroupe_Srv As StorageArea.dsGroupe0
     Private _DataGroupe_Cli As DataLayer.claDataGroupe
+    Private _DataGroupe_Srv As DataLayer.claDataGroupe
 
     Private _dsFiliale_Cli As StorageArea.dsFiliale0
     Private _dsFiliale_Srv As StorageArea.dsFiliale0
     Private _DataFiliale_Cli As DataLayer.claDataFiliale
+    Private _DataFiliale_Srv As DataLayer.claDataFiliale
 
     Private _dsOpport_Cli As StorageArea.dsOpport0
     Private _dsOpport_Srv As StorageArea.dsOpport0
     Private _DataOpport_Cli As DataLayer.claDataOpport
+    Private _DataOpport_Srv As DataLayer.claDataOpport
 
     Private _dsOpportEtape_Cli As StorageArea.dsOpportEtape0
     Private _dsOpportEtape_Srv As StorageArea.dsOpportEtape0
     Private _DataOpportEtape_Cli As DataLayer.claDataOpportEtape
+    Private _DataOpportEtape_Srv As DataLayer.claDataOpportEtape
 
     Private _dsOpportProd_Cli As ReflexClient.StorageArea.dsOpportProd0
     Private _dsOpportProd_Srv As ReflexClient.StorageArea.dsOpportProd0
     Private _DataOpportProd_Cli As DataLayer.claDataOpportProd
+    Private _DataOpportProd_Srv As DataLayer.claDataOpportProd
 
     Private _dsOpportPart_Cli As ReflexClient.StorageArea.dsOpportPart0
     Private _dsOpportPart_Srv As ReflexClient.StorageArea.dsOpportPart0
     Private _DataOpportPart_Cli As DataLayer.claDataOpportPart
+    Private _DataOpportPart_Srv As DataLayer.claDataOpportPart
 
     Private _dsOpportConc_Cli As ReflexClient.StorageArea.dsOpportConc0
     Private _dsOpportConc_Srv As ReflexClient.StorageArea.dsOpportConc0
     Private _DataOpportConc_Cli As DataLayer.claDataOpportConc
+    Private _DataOpportConc_Srv As DataLayer.claDataOpportConc
 
     Dim _dsAction_Cli As dsAction0
     Dim _dsAction_Srv As dsAction0
     Dim _DataAction_Cli As DataLayer.claDataAction
+    Dim _DataAction_Srv As DataLayer.claDataAction
 
     Dim _dsMemo_Cli As StorageArea.dsMemo0
     Dim _dsMemo_Srv As StorageArea.dsMemo0
     Dim _DataMemo_Cli As DataLayer.claDataMemo
+    Dim _DataMemo_Srv As DataLayer.claDataMemo
 
     Private _dsMetaData_Cli As StorageArea.dsMetaData0
     Private _dsMetaData_Srv As StorageArea.dsMetaData0
     Private _DataMetaData_Cli As DataLayer.claDataMeta
+    Private _DataMetaData_Srv As DataLayer.claDataMeta
 
     Private _dsDocHeader_Cli As StorageArea.dsDocHeader0
     Private _dsDocHeader_Srv As StorageArea.dsDocHeader0
@@ -64,6 +77,7 @@ Partial Public Class claAppSynchro
     Private _dsProjet_Cli As StorageArea.dsProjet0
     Private _dsProjet_Srv As StorageArea.dsProjet0
     Private _DataProjet_Cli As DataLayer.claDataProjet
+    Private _DataProjet_Srv As DataLayer.claDataProjet
 
     ''' <summary>
     ''' Returns the result of the table's removal call. On failure the session error message takes

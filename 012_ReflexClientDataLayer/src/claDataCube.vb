@@ -2081,7 +2081,7 @@ Public Class claDataCube
 
                 Select Case CShort(_rowCubeChamp.List_Id_Style)
 
-                    Case eCubeCatStyle.Categorie_Table_Libelle
+                    Case eSchemaStyleChampListe.seChampListe_Texte
                         If CBool(_rowCubeChamp.BoolFieldName.Trim.Length) Then
                             If String.IsNullOrEmpty(_rowCubeChamp.TextTrue) Then
                                 f_Catch_Error("Internal Error - SCHEMA/Field " & _rowCubeChamp.FieldName & " - TextTrue is empty", "Fill_Cube")
@@ -2234,7 +2234,7 @@ Public Class claDataCube
                             End If
                         End If
 
-                    Case eCubeCatStyle.Categorie_Nombre
+                    Case eSchemaStyleChampListe.seChampListe_Num_Entier
 
                         If Not String.IsNullOrEmpty(_rowCubeChamp.List_SQLSelect.Trim) Then
                             _routine_SQL = f_Remplacer_CodesGeneriques_SQL(_rowCubeChamp.List_SQLSelect, NomChampAxeTemporel_Defaut, Me._rowCubeInfo.Def_Measure_FieldName)

@@ -30,6 +30,13 @@ Public Class claDataDoc
     Private _ErrorMsg As String = ""
 
     ''' <summary>
+    ''' Connection a document object is built on: NORMAL is the client base (connection 1).
+    ''' </summary>
+    Public Enum eModeAffectation As Byte
+        NORMAL = 1
+    End Enum
+
+    ''' <summary>
     ''' Connection 1 is the default.
     ''' </summary>
     Public Sub New(ByVal p_Id_env As Integer, ByVal p_Id_Table As eSchemaTable)

@@ -212,6 +212,24 @@ Public Class claDataMemo
     '-------------------------------------------------------
     '-----  fonctions utilisees par d'autres couches  -----
 
+    ' Nouvelle note, non enregistrée, de la table et de l'environnement de l'objet.
+    Public Sub Init_Row_Memo(ByVal Row As dsMemo0.crmd_memoRow)
+        With Row
+            .id_memo = 0
+            .id_env = _Id_env
+            .id_table = _Id_Table
+            .id_cle_table = 0
+            .annule = False
+            .id_categorie_memo = 0
+            .code_couleur = 0
+            .memo = ""
+            .date_creation = Now
+            .id_user_creation = 0
+            .date_modif = Now
+            .id_user_modif = 0
+        End With
+    End Sub
+
     Public Function Fill_Detail_Memo(ByVal ds As dsMemo0, ByVal p_id_memo As Integer) As Boolean
 
         With _DataAdapter_Detail

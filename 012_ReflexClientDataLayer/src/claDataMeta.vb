@@ -328,6 +328,30 @@ Public Class claDataMeta
   End Function
 
 
+  ''' <summary>
+  ''' A new row of the table, not saved: each defined field holds the default that
+  ''' Has_New_Row_Changes compares with ("" for type 0, "0" for types 1, 2, 5 and 6), the others
+  ''' stay DBNull.
+  ''' </summary>
+  Public Sub Init_Row_Meta_Data(ByVal Row As dsMetaData0.crmd_meta_dataRow)
+    Dim row_champ As dsMetaChamp0.crmp_meta_champRow
+
+    With Row
+      .id_meta_data = 0
+      .id_table = _Id_Table
+      .id_cle_table = 0
+      .annule = False
+      For Each row_champ In ds_ListeMetaChamp.crmp_meta_champ.Rows
+        Select Case row_champ.type_champ
+          Case 0
+            Row("val_champ_" & row_champ.num_champ.ToString) = ""
+          Case 1, 2, 5, 6
+            Row("val_champ_" & row_champ.num_champ.ToString) = "0"
+        End Select
+      Next
+    End With
+  End Sub
+
   Public Function Fill_Detail_Meta_Data_ById(ByVal ds As dsMetaData0 _
                                        , ByVal p_id_meta_data As Integer) As Boolean
 
@@ -507,6 +531,25 @@ Public Class claDataMeta
 
 	End Function
 
+
+	''' <summary>
+	''' A new active text field of the table, not saved, placed on the next free line of screen
+	''' column p_num_colonne and given the next free field number.
+	''' </summary>
+	Public Sub Init_Row_Meta_Champ(ByVal Row As dsMetaChamp0.crmp_meta_champRow, ByVal p_num_colonne As Integer)
+		With Row
+			.id_meta_champ = 0
+			.id_table = _Id_Table
+			.num_champ = f_Get_Next_num_champ()
+			.actif = True
+			.lib_champ = ""
+			.type_champ = 0
+			.id_meta_list = 0
+			.nb_decimale = 0
+			.ecran_num_colonne = p_num_colonne
+			.ecran_num_ligne = f_Get_Next_num_ligne(p_num_colonne)
+		End With
+	End Sub
 
 	''' <summary>
 	''' The adapter is built only when _DataAdapter_Detail_Champ is Nothing. f_fill_Liste_MetaChamp
@@ -697,13 +740,13 @@ Public Class claDataMeta
         Else
           ' Values are stored as text and cast here, with NULL turned into 0 for number, decimal
           ' and boolean styles. Grouping uses the raw column.
-          If infoColonne.id_Style = eStyleColonne.cNombreEntier Then
+          If infoColonne.id_Style = eSchemaStyleChampListe.seChampListe_Num_Entier Then
             p_sql_select &= "CAST(ISNULL(" & colonneSql & ",0) AS INT) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
-          ElseIf infoColonne.id_Style = eStyleColonne.cNombrePersoDec Then
+          ElseIf infoColonne.id_Style = eSchemaStyleChampListe.seChampListe_Num_Monetaire Then
             p_sql_select &= "CAST(ISNULL(" & colonneSql & ",0) AS DECIMAL(15," & infoColonne.DecimalDigits & ")) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
-          ElseIf infoColonne.id_Style = eStyleColonne.cBoolean Then
+          ElseIf infoColonne.id_Style = eSchemaStyleChampListe.Booleen Then
             p_sql_select &= "ISNULL(" & colonneSql & ",0) AS " & aliasChampMeta & ","
             p_sql_group &= colonneSql & ","
           Else

@@ -58,8 +58,8 @@ Public Enum eSchemaContexteAction
 End Enum
 
 ''' <summary>
-''' Display style of a cube category (dsCubeSchema Cube_CatStyle, and List_Id_Style in the cube's
-''' list): a code shown through its label table, a number, a boolean, a date or a free text.
+''' Display style of a cube category (dsCubeSchema Cube_CatStyle): a code shown through its label
+''' table, a number, a boolean, a date or a free text.
 ''' </summary>
 Public Enum eCubeCatStyle As Short
     Categorie_Table_Libelle = 0

@@ -133,7 +133,8 @@ Partial Public Class claSession
                 End If
             Case "sp_helpfile"
                 l_Colonnes = New List(Of claColonne) From {New claColonne("name", "nvarchar", 128), New claColonne("fileid", "smallint"), New claColonne("filename", "nchar", 260), New claColonne("filegroup", "nvarchar", 128), New claColonne("size", "nvarchar", 18), New claColonne("maxsize", "nvarchar", 18), New claColonne("growth", "nvarchar", 18), New claColonne("usage", "varchar", 9)}
-                Dim l_Fichier As String = claServeur.Fichier(Base)
+                ' Le nom est rendu sous la forme Windows qu'a SQL Server : le client en tire le dossier des bases.
+                Dim l_Fichier As String = "C:" & claServeur.Fichier(Base).Replace("/", "\")
                 l_Lignes.Add({Base & "_Data", 1L, l_Fichier, "PRIMARY", TailleKo(_Cnx) & " KB", "Unlimited", "10%", "data only"})
                 l_Colonnes(2) = New claColonne("filename", "nvarchar", 260)
             Case "sp_who"
