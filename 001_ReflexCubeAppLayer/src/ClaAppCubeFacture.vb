@@ -22,7 +22,7 @@ Public Class ClaAppCubeFacture
     End Sub
 
     Private Sub f_Configurer_Cube()
-        _TypeCube = StorageArea.eTypeCube.tcVentes
+        _TypeCube = StorageArea.eTypeCube.Facture
         _Abreviation = "fac"
         _IdTableCube = StorageArea.eSchemaTable.crmk_facture
         _NomTableCube = "crmk_facture"

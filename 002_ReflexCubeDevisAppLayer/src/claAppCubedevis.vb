@@ -20,10 +20,10 @@ Public Class claAppCubedevis
     End Sub
 
     Private Sub f_Configurer_Cube()
-        _TypeCube = ReflexClient.StorageArea.eTypeCube.Standard
+        _TypeCube = ReflexClient.StorageArea.eTypeCube.Devis
         _Abreviation = "dev"
 
-        _IdTableCube = ReflexClient.StorageArea.eSchemaTable.devis
+        _IdTableCube = ReflexClient.StorageArea.eSchemaTable.crmk_devis
         _NomTableCube = "crmk_devis"
         _AbreviationTableCube = "dev"
         ' Composite key, separated by semicolons.

@@ -24,10 +24,10 @@ Public Class ClaAppCubePrixrevient
     End Sub
 
     Private Sub f_Configurer_Cube()
-        _TypeCube = eTypeCube.PrixrevientV2
-        _TypeCubeParent = eTypeCube.Production
+        _TypeCube = eTypeCube.Prixrevient
+        _TypeCubeParent = eTypeCube.Commande
         _Abreviation = "prv"
-        _IdTableCube = eSchemaTable.tableCube_Prixrevient
+        _IdTableCube = eSchemaTable.crmk_commande
         _NomTableCube = "crmk_commande"
         _AbreviationTableCube = "cde"
         ' Key columns are listed in order, separated by semicolons.

@@ -62,7 +62,7 @@ Public Class claAppCubeAchat
     Public Overrides Sub MiseAJour_Actualiser_Parametres_Configuration()
         ' Reads the registry key named in f_Configurer_Cube; an empty value disables the buyer
         ' filter.
-        Filtre_Commerciaux_ou_Acheteurs = Registre_ReadKey(CleReg_RestrictionCodesERP)
+        Filtre_Commerciaux_ou_Acheteurs = Registre_ReadKey(CleReg_RestrictionCodesERP, "")
 
         ' Quote, sales order header and extra client parameters are always off in the purchase
         ' cube.

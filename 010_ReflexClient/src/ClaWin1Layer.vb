@@ -1133,10 +1133,10 @@ Public Class ClaWin1Layer
   Public Function Synchro_RAZ_Fichiers_Liste_CRM() As Integer
     Dim iSynchro_fichiers_crees As Integer = 0
 
-    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmx_societe)           'liste des sociétés
-    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmx_agenda_action)     'liste des actions
-    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmx_contact)           'liste des contacts
-    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmx_dossier)           'liste des opportunités
+    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmd_societe)           'liste des sociétés
+    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmd_action)     'liste des actions
+    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmd_contact)           'liste des contacts
+    iSynchro_fichiers_crees += Me.f_Synchro_RAZ_Fichiers_Table(eSchemaTable.crmd_opport_info)           'liste des opportunités
 
     Return iSynchro_fichiers_crees
 
@@ -1147,7 +1147,7 @@ Public Class ClaWin1Layer
     Dim claListes As claWinListe
     Dim sFichier As String
 
-    claListes = New claWinListe(p_IdTable, eTypeCube.aucun, False)
+    claListes = New claWinListe(p_IdTable, eTypeCube.NULL, False)
 
     f_fichier_supprime = 0
 
@@ -1262,10 +1262,10 @@ Public Class ClaWin1Layer
 
     Synchro_Auto_Fichiers_Liste_CRM = 0
 
-    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmx_societe, g_Local.GetText("_#0013", "Liste des sociétés"))              'liste des sociétés
-    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmx_agenda_action, g_Local.GetText("_#0336", "Liste des actions"))        'liste des actions
-    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmx_contact, g_Local.GetText("_#0024", "Liste des contacts"))              'liste des contacts
-    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmx_dossier, g_Local.GetText("_#0142", "Liste des opportunités"))           'liste des opportunités
+    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmd_societe, g_Local.GetText("_#0013", "Liste des sociétés"))              'liste des sociétés
+    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmd_action, g_Local.GetText("_#0336", "Liste des actions"))        'liste des actions
+    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmd_contact, g_Local.GetText("_#0024", "Liste des contacts"))              'liste des contacts
+    Synchro_Auto_Fichiers_Liste_CRM += Me.f_Synchro_Auto_Fichiers_Table(eSchemaTable.crmd_opport_info, g_Local.GetText("_#0142", "Liste des opportunités"))           'liste des opportunités
 
   End Function
 
@@ -1273,7 +1273,7 @@ Public Class ClaWin1Layer
     Dim claListes As claWinListe
     Dim sPath_Synchro_Source As String
 
-    claListes = New claWinListe(p_IdTable, eTypeCube.aucun, False)
+    claListes = New claWinListe(p_IdTable, eTypeCube.NULL, False)
 
     f_Synchro_Auto_Fichiers_Table = 0
 

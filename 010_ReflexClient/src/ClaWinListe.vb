@@ -37,7 +37,7 @@ Public Class claWinListe
         Dim l_nom_liste As String
         ' A cube type other than Standard names the list instead of the table, so every table
         ' opened with the same cube type shares one folder and extension.
-        If p_TypeCube <> StorageArea.eTypeCube.Standard Then
+        If p_TypeCube <> StorageArea.eTypeCube.NULL Then
             l_nom_liste = [Enum].GetName(GetType(StorageArea.eTypeCube), p_TypeCube)
         Else
             l_nom_liste = [Enum].GetName(GetType(StorageArea.eSchemaTable), p_Id_Table)
@@ -239,31 +239,31 @@ Public Class claWinListe
         ' Any style not listed here, Repere_Couleur included, returns the enum's zero value.
         Select Case p_Id_Style
 
-            Case StorageArea.eSchemaStyleChampListe.Cumul, StorageArea.eSchemaStyleChampListe.CumulN_1
-                Return eTextBoxColumnType.Number
-            Case StorageArea.eSchemaStyleChampListe.Date
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Entier, StorageArea.eSchemaStyleChampListe.seChampListe_Num_Monetaire
+                Return eTextBoxColumnType.Numeric
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Calend
                 Return eTextBoxColumnType.DateOnly
-            Case StorageArea.eSchemaStyleChampListe.Heure
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Heure
                 Return eTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulN_1_Pondere
+            Case StorageArea.eSchemaStyleChampListe.Monetaire_Large
                 Return eTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulPondere
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Montant
                 Return eTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulPercent
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Pourcentage
                 Return eTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulN_1_Percent
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Duree
                 Return eTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.Texte
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Texte
                 Return eTextBoxColumnType.Text
             Case StorageArea.eSchemaStyleChampListe.IDPK
                 Return eTextBoxColumnType.[Integer]
             ' Combo gets a drop-down in the grid but plain text in the filter.
             Case StorageArea.eSchemaStyleChampListe.Combo
                 Return eTextBoxColumnType.DropDownList
-            Case StorageArea.eSchemaStyleChampListe.CheckBox
+            Case StorageArea.eSchemaStyleChampListe.Booleen
                 Return eTextBoxColumnType.Text
             ' Date and time fields are shown with the date only.
-            Case StorageArea.eSchemaStyleChampListe.DateHeure
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_DateHeure
                 Return eTextBoxColumnType.DateOnly
         End Select
 
@@ -274,21 +274,21 @@ Public Class claWinListe
         ' Any style not listed here returns the enum's zero value.
         Select Case p_Id_Style
 
-            Case StorageArea.eSchemaStyleChampListe.Cumul, StorageArea.eSchemaStyleChampListe.CumulN_1
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Entier, StorageArea.eSchemaStyleChampListe.seChampListe_Num_Monetaire
                 Return eFilterTextBoxColumnType.Numeric
-            Case StorageArea.eSchemaStyleChampListe.Date
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Calend
                 Return eFilterTextBoxColumnType.DateOnly
-            Case StorageArea.eSchemaStyleChampListe.Heure
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Heure
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulN_1_Pondere
+            Case StorageArea.eSchemaStyleChampListe.Monetaire_Large
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulPondere
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Montant
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulPercent
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Pourcentage
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.CumulN_1_Percent
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Num_Duree
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.Texte
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_Texte
                 Return eFilterTextBoxColumnType.Text
             Case StorageArea.eSchemaStyleChampListe.IDPK
                 Return eFilterTextBoxColumnType.[Integer]
@@ -296,9 +296,9 @@ Public Class claWinListe
                 Return eFilterTextBoxColumnType.Text
             Case StorageArea.eSchemaStyleChampListe.Repere_Couleur
                 Return eFilterTextBoxColumnType.Color
-            Case StorageArea.eSchemaStyleChampListe.CheckBox
+            Case StorageArea.eSchemaStyleChampListe.Booleen
                 Return eFilterTextBoxColumnType.Text
-            Case StorageArea.eSchemaStyleChampListe.DateHeure
+            Case StorageArea.eSchemaStyleChampListe.seChampListe_DateHeure
                 Return eFilterTextBoxColumnType.DateOnly
         End Select
 

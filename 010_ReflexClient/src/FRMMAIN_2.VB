@@ -11,7 +11,7 @@ Imports ReflexClient.StorageArea
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized _
             AndAlso Me.Split_Memo.SplitPosition > Me.ong_Notes.Height - Me.Split_Memo.MinExtra Then
@@ -41,7 +41,7 @@ Partial Public Class frmMain
 
     Private Sub frmListe_LocationChanged_OR_ReSizeEnd( _
       ByVal sender As Object, _
-      ByVal e As System.EventArgs)
+      ByVal e As System.EventArgs) Handles MyBase.LocationChanged, MyBase.ResizeEnd
 
         If _FormulaireCharge AndAlso Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
             g_AppLayer.UserBaseSettings.frmMain_State = Me.WindowState
@@ -64,7 +64,7 @@ Partial Public Class frmMain
         strMessageBox += g_Local.GetText("_#0805", "Identifiant de la base") & " : " & g_AppLayer.Registry_Id_base & ControlChars.NewLine
         strMessageBox += g_Local.GetText("_#0806", "Version de la base") & " : " & g_AppLayer.Registry_Version_Base & ControlChars.NewLine
         strMessageBox += g_Local.GetText("_#0807", "Version de la base cube") & " : " & g_AppLayer.Registry_Version_Base_Cube & ControlChars.NewLine
-        strMessageBox += "SQLServer " & g_AppLayer.SQLServer_Infos & ControlChars.NewLine
+        strMessageBox += "SQLServer " & g_AppLayer.SQLServer_Instance & ControlChars.NewLine
         strMessageBox += "-----------------------------------------------------" & ControlChars.NewLine
         strMessageBox += g_Local.GetText("_#0578", "Nom du serveur") & " : " & g_AppLayer.Registry_Srv_Host & ControlChars.NewLine
         strMessageBox += g_Local.GetText("_#0643", "Base serveur") & " : " & g_AppLayer.Registry_Srv_Base & ControlChars.NewLine
@@ -219,11 +219,11 @@ Partial Public Class frmMain
             mnu_ConfigurerImpression.Visible = False
         End If
 
-        ts_btn_Admin_User.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.CreerUtilisateurs)
+        ts_btn_Admin_User.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.Server_Des_Users_Admin)
         ts_btn_Admin_Profil.Visible = g_WinUser.Option_CRM_Acceder
-        ts_btn_Admin_Profil.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.CreerUtilisateurs)
-        ts_btn_Admin_Param.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.GestionParametre)
-        ts_btn_Admin_Meta.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.GestionParametre)
+        ts_btn_Admin_Profil.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.Server_Des_Users_Admin)
+        ts_btn_Admin_Param.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.Server_Paramètres_Admin)
+        ts_btn_Admin_Meta.Enabled = _oBag.UserProfile.Privilege.Get(ePrivilege.Server_Paramètres_Admin)
         ts_btn_Admin_Meta.Visible = g_WinUser.Option_CRM_Acceder
 
         If Not (ts_btn_Admin_User.Enabled OrElse ts_btn_Admin_Param.Enabled OrElse ts_btn_Admin_Meta.Enabled) Then

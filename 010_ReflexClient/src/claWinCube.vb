@@ -240,7 +240,7 @@ Partial Public Class claWinCube
             .chk_Cde_dossier_clos.Checked = False
             .chk_Devis_accepte.Checked = False
             .chk_Devis_renouvellement.Checked = False
-            If _Contexte_TypeCube = eTypeCube.idCubeOpportunite Then
+            If _Contexte_TypeCube = eTypeCube.CRMOpport Then
                 .chk_Opport_Ouvert.Checked = True
                 .chk_Opport_Gagne.Checked = True
                 .chk_Opport_Perdu.Checked = False
@@ -543,13 +543,13 @@ Partial Public Class claWinCube
         With _frmCube
             ' Filtre Tableau -----------------------------------------------
             Select Case _Contexte_TypeCube
-                Case eTypeCube.idCubeDevis
+                Case eTypeCube.Devis
                     ' The element number filter key only exists for quotes, orders and invoices;
                     ' other cube types ignore it.
                     .Selection_Remplir_Slot_Filtre("num_devis", _Serial.ReadKey(_ctSection_Tableau, "txt_FiltreElement"))
-                Case eTypeCube.idCubeCommande
+                Case eTypeCube.Commande
                     .Selection_Remplir_Slot_Filtre("num_commande", _Serial.ReadKey(_ctSection_Tableau, "txt_FiltreElement"))
-                Case eTypeCube.idCubeFacture
+                Case eTypeCube.Facture
                     .Selection_Remplir_Slot_Filtre("num_facture", _Serial.ReadKey(_ctSection_Tableau, "txt_FiltreElement"))
             End Select
 
@@ -1219,20 +1219,20 @@ Partial Public Class claWinCube
 
             ' Fallbacks match the defaults of Fichier_Initialiser_Cube_Vide; checkboxes of other
             ' cube types are not read.
-            Case eTypeCube.idCubeCommande
+            Case eTypeCube.Commande
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production, False)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre, False)
-            Case eTypeCube.idCubeDevis
+            Case eTypeCube.Devis
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Devis_accepte, False)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Devis_renouvellement, False)
-            Case eTypeCube.idCubeAffaire
+            Case eTypeCube.Prixrevient
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production, False)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre, False)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_dossier_histo, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_dossier_clos, False)
-            Case eTypeCube.idCubeOpportunite
+            Case eTypeCube.CRMOpport
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Ouvert, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Gagne, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Perdu, False)
@@ -1270,20 +1270,20 @@ Partial Public Class claWinCube
         ' Type d'objet
         Select Case _Contexte_TypeCube
 
-            Case eTypeCube.idCubeCommande
+            Case eTypeCube.Commande
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre)
-            Case eTypeCube.idCubeDevis
+            Case eTypeCube.Devis
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Devis_accepte)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Devis_renouvellement)
-            Case eTypeCube.idCubeAffaire
+            Case eTypeCube.Prixrevient
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_dossier_histo)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_dossier_clos)
-            Case eTypeCube.idCubeOpportunite
+            Case eTypeCube.CRMOpport
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Ouvert)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Gagne)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Opport_Perdu)
@@ -1824,14 +1824,14 @@ Partial Public Class claWinCube
 
     Public Function Get_Libelle_CubeStyle(ByVal p_Id_Style As eCubeStyleMesure) As String
         Select Case p_Id_Style
-            Case eCubeStyleMesure.idCubeStyleMesure_Euro : Return "Euros"
-            Case eCubeStyleMesure.idCubeStyleMesure_Pourcent : Return g_Local.GetText("_#0551", "Pourcentage")
-            Case eCubeStyleMesure.idCubeStyleMesure_Surface : Return g_Local.GetText("_#0895", "Mètres carrés")
-            Case eCubeStyleMesure.idCubeStyleMesure_Tonne : Return g_Local.GetText("_#1029", "Tonnes")
-            Case eCubeStyleMesure.idCubeStyleMesure_Kilogramme : Return g_Local.GetText("_#1030", "Kilogrammes")
-            Case eCubeStyleMesure.idCubeStyleMesure_Grammage : Return g_Local.GetText("_#0923", "Grammage")
-            Case eCubeStyleMesure.idCubeStyleMesure_Heure : Return g_Local.GetText("_#0413", "Heures")
-            Case eCubeStyleMesure.idCubeStyleMesure_Jour : Return g_Local.GetText("_#0792", "Jours")
+            Case eCubeStyleMesure.mesure_montant : Return "Euros"
+            Case eCubeStyleMesure.mesure_pourcentage : Return g_Local.GetText("_#0551", "Pourcentage")
+            Case eCubeStyleMesure.mesure_surface : Return g_Local.GetText("_#0895", "Mètres carrés")
+            Case eCubeStyleMesure.mesure_poids_tonnes : Return g_Local.GetText("_#1029", "Tonnes")
+            Case eCubeStyleMesure.mesure_poids_kg : Return g_Local.GetText("_#1030", "Kilogrammes")
+            Case eCubeStyleMesure.mesure_grammage : Return g_Local.GetText("_#0923", "Grammage")
+            Case eCubeStyleMesure.mesure_heures : Return g_Local.GetText("_#0413", "Heures")
+            Case eCubeStyleMesure.mesure_jours : Return g_Local.GetText("_#0792", "Jours")
             ' Every style not listed, including unknown values, is labelled as a quantity.
             Case Else : Return g_Local.GetText("_#0909", "Quantité")
         End Select
@@ -1883,7 +1883,7 @@ Partial Public Class claWinCube
         Dim str_format As String
 
         ' Percentages always get two decimals, whatever p_Nb_Decimales says.
-        If p_Id_Style = eCubeStyleMesure.idCubeStyleMesure_Pourcent Then
+        If p_Id_Style = eCubeStyleMesure.mesure_pourcentage Then
             str_format = "0" & _Export_PointDecimal & "00%"
             Return str_format
         ElseIf p_Nb_Decimales = 0 Then
@@ -1913,6 +1913,81 @@ Partial Public Class claWinCube
         Else
             Call f_OpenOffice_Exporter()
         End If
+
+    End Sub
+
+    ' ==================================================
+    Private Sub f_Excel_Exporter()
+        ' Export du tableau du cube (table de rapport) vers Excel
+        ' ==================================================
+        Dim l_Table As DataTable = _frmCube.vs_Cube.ReportTable
+        Dim l_Ligne As Integer = 0
+        Dim l_Col As Integer = 0
+        Dim l_Chaine As String = ""
+
+        If l_Table Is Nothing Then Exit Sub
+        Try
+            _Phase_Tableur = "CreateObject"
+            Dim l_Excel As Object = CreateObject("Excel.Application")
+            _Phase_Tableur = "Workbooks.Add"
+            Dim l_Feuille As Object = l_Excel.Workbooks.Add().Worksheets(1)
+
+            _Phase_Tableur = "Cells"
+            ' Ligne 1 : le titre des colonnes ; ensuite une ligne par ligne du tableau
+            For l_Col = 0 To l_Table.Columns.Count - 1
+                l_Chaine = l_Table.Columns(l_Col).Caption
+                l_Feuille.Cells(1, l_Col + 1).Value = l_Chaine
+            Next
+            For l_Ligne = 0 To l_Table.Rows.Count - 1
+                For l_Col = 0 To l_Table.Columns.Count - 1
+                    If Not IsDBNull(l_Table.Rows(l_Ligne)(l_Col)) Then
+                        l_Chaine = CStr(l_Table.Rows(l_Ligne)(l_Col))
+                        l_Feuille.Cells(l_Ligne + 2, l_Col + 1).Value = l_Table.Rows(l_Ligne)(l_Col)
+                    End If
+                Next
+            Next
+
+            _Phase_Tableur = "Visible"
+            l_Excel.Visible = True
+        Catch ex As Exception
+            f_Message_Erreur_Exception_Export(ex, l_Ligne, l_Col, l_Chaine, _Nom_Tableur)
+        End Try
+
+    End Sub
+
+    ' ============================================================
+    Private Sub f_OpenOffice_Exporter()
+        ' Export du tableau du cube vers OpenOffice : un fichier CSV ouvert par le tableur du poste
+        ' ============================================================
+        Dim l_Table As DataTable = _frmCube.vs_Cube.ReportTable
+        Dim l_Ligne As Integer = 0
+        Dim l_Col As Integer = 0
+        Dim l_Chaine As String = ""
+
+        If l_Table Is Nothing Then Exit Sub
+        Try
+            _Phase_Tableur = "CSV"
+            Dim l_Fichier As String = IO.Path.Combine(IO.Path.GetTempPath, "cube.csv")
+            Dim l_Texte As New System.Text.StringBuilder
+            Dim l_Valeurs(l_Table.Columns.Count - 1) As String
+            For l_Col = 0 To l_Table.Columns.Count - 1
+                l_Valeurs(l_Col) = """" & l_Table.Columns(l_Col).Caption.Replace("""", """""") & """"
+            Next
+            l_Texte.AppendLine(String.Join(";", l_Valeurs))
+            For l_Ligne = 0 To l_Table.Rows.Count - 1
+                For l_Col = 0 To l_Table.Columns.Count - 1
+                    l_Chaine = If(IsDBNull(l_Table.Rows(l_Ligne)(l_Col)), "", CStr(l_Table.Rows(l_Ligne)(l_Col)))
+                    l_Valeurs(l_Col) = """" & l_Chaine.Replace("""", """""") & """"
+                Next
+                l_Texte.AppendLine(String.Join(";", l_Valeurs))
+            Next
+            IO.File.WriteAllText(l_Fichier, l_Texte.ToString, System.Text.Encoding.UTF8)
+
+            _Phase_Tableur = "Process.Start"
+            Process.Start(l_Fichier)
+        Catch ex As Exception
+            f_Message_Erreur_Exception_Export(ex, l_Ligne, l_Col, l_Chaine, _Nom_Tableur)
+        End Try
 
     End Sub
 

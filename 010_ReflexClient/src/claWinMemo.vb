@@ -59,7 +59,7 @@ Public Class claWinMemo
         _Id_Cle = 0
         _App_Memo = New claAppMemo(_oBag, p_Id_Table)
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.Administration)
+        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         _oFileIcons = New claFileIcons()
         f_Charger_Images()
     End Sub

@@ -175,15 +175,15 @@ Public Class claWinMeta
             .LabelText = p_row.lib_champ
             Select Case p_row.type_champ
                 Case 1
-                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric_Integer
+                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
                     .TextAlign = HorizontalAlignment.Right
                 Case 2
-                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric_Real
+                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
                     .TextAlign = HorizontalAlignment.Right
                     .DecimalDigits = p_row.nb_decimale
                     .ThousandsVisible = True
                 Case Else
-                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Alphanumeric
+                    .BoxDataType = CalreVo.Controls.eTextBoxDataType.Text
                     .TextAlign = HorizontalAlignment.Left
             End Select
 
@@ -224,7 +224,7 @@ Public Class claWinMeta
             .LabelText = p_row.lib_champ
             Select Case p_row.type_champ
                 Case 4 ' date
-                    .BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+                    .BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
                     .BoxWidth = 82
                 ' Type 3 reaches here and shows date and time.
                 Case Else

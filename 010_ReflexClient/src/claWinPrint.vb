@@ -112,6 +112,24 @@ Public Class claWinPrint
 
 #End Region
 
+#Region "CONSTRUCTEUR"
+
+    Public Sub New(ByVal p_PrintDocument As Printing.PrintDocument)
+        _PrintDocument = p_PrintDocument
+        _PageSettings = New Printing.PageSettings()
+        ' Marges en centièmes de pouce : un demi-pouce sur les côtés, 0,75 en haut et 1 en bas.
+        ' Le curseur part des marges posées, sans les relire (la relecture demande une imprimante).
+        Dim l_Marges As New Printing.Margins(50, 50, 75, 100)
+        _PageSettings.Margins = l_Marges
+        _X = l_Marges.Left
+        _Y = l_Marges.Top
+
+        _StringFormat = New Drawing.StringFormat()
+        _StringFormat.Trimming = Drawing.StringTrimming.Character
+    End Sub
+
+#End Region
+
 #Region "EVENEMENTS PUBLIQUES"
 
     ''' <summary>
@@ -130,7 +148,7 @@ Public Class claWinPrint
         _PageNum = 0
 
         With _frmPreview
-            .Icon = VSKERNEL.VSFORMS.GetFrmMainIcon()
+            .Icon = frmMain.DefInstance.Icon
             .AdjustmentVisible = _AdjustmentVisible
             .PrintAdjustment = _PrintAdjustment
             .Formulaire_Configurer(_PrintDocument)

@@ -526,11 +526,11 @@ Public Class claWinUser
         If _oBag.UserProfile.EnvironnementDefini Then
             If g_AppLayer.Base_DEMO_GRC Then
                 'Base de la Démo GRC
-                Me._Option_CRM_Acceder = Not _oBag.UserProfile.Privilege.Get(ePrivilege.adminuser)
+                Me._Option_CRM_Acceder = Not _oBag.UserProfile.Privilege.Get(ePrivilege.Accès_Désactivé)
             Else
                 ' Otherwise CRM needs the licence option and the server option, and is refused
                 ' to adminuser.
-                Me._Option_CRM_Acceder = g_Option_GRC AndAlso g_AppLayer.Registry_Srv_Option_GRC AndAlso Not _oBag.UserProfile.Privilege.Get(ePrivilege.adminuser)
+                Me._Option_CRM_Acceder = g_Option_GRC AndAlso g_AppLayer.Registry_Srv_Option_GRC AndAlso Not _oBag.UserProfile.Privilege.Get(ePrivilege.Accès_Désactivé)
             End If
 
             If g_AppLayer.Base_DEMO_CUBE Then
@@ -547,13 +547,13 @@ Public Class claWinUser
             Else
                 ' Without an environment, CRM needs the licence and server options plus
                 ' visu_env or configurator rights.
-                Me._Option_CRM_Acceder = g_Option_GRC AndAlso g_AppLayer.Registry_Srv_Option_GRC AndAlso (_oBag.UserProfile.Privilege.Get(ePrivilege.visu_env) OrElse _oBag.UserProfile.Privilege.Get(ePrivilege.configurator))
+                Me._Option_CRM_Acceder = g_Option_GRC AndAlso g_AppLayer.Registry_Srv_Option_GRC AndAlso (_oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser) OrElse _oBag.UserProfile.Privilege.Get(ePrivilege.Server_Paramètres_Admin))
             End If
         End If
 
         ' Administering cubes needs the adminmodel right and at least one cube available to
         ' the user.
-        Me._Option_CubesAdministrer = Me._Liste_Cube_User.Count > 0 AndAlso _oBag.UserProfile.Privilege.Get(ePrivilege.adminmodel)
+        Me._Option_CubesAdministrer = Me._Liste_Cube_User.Count > 0 AndAlso _oBag.UserProfile.Privilege.Get(ePrivilege.Cubes_Admin)
 
     End Sub
 

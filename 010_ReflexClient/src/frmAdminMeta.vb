@@ -178,11 +178,11 @@ Public Class frmAdminMeta
             R = .NewRow
             ' Each row added here makes one table selectable in cbo_Filtre and therefore
             ' configurable.
-            R("id") = eSchemaTable.crm_societe
+            R("id") = eSchemaTable.crmd_societe
             R("libelle") = g_Local.GetText("_#0286", "Societé")
             .Rows.Add(R)
             R = .NewRow
-            R("id") = eSchemaTable.crm_contact
+            R("id") = eSchemaTable.crmd_contact
             R("libelle") = g_Local.GetText("_#0041", "Contact")
             .Rows.Add(R)
 
@@ -307,7 +307,7 @@ PB:
             ' A width of 0 hides "actif" while keeping its value available to the cell formatter.
             .Width = 0
             .MappingName = "actif"
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Bool
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
 
         With _Colonne(1)
@@ -363,7 +363,7 @@ PB:
         With _Colonne(0)
             .Width = 0
             .MappingName = "actif"
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Bool
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
 
         With _Colonne(1)

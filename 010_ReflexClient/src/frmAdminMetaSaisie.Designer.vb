@@ -76,7 +76,7 @@ Partial Class frmAdminMetaSaisie
         'txt_num_champ
         '
         Me.txt_num_champ.Autoscaling = True
-        Me.txt_num_champ.BoxDataType = CalreVo.Controls.eTextBoxDataType.TB_Integer
+        Me.txt_num_champ.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_num_champ.BoxWidth = 164
         Me.txt_num_champ.LabelText = "Numéro du  champ"
         Me.txt_num_champ.Location = New System.Drawing.Point(16, 32)
@@ -112,7 +112,7 @@ Partial Class frmAdminMetaSaisie
         'txt_ecran_num_colonne
         '
         Me.txt_ecran_num_colonne.Autoscaling = True
-        Me.txt_ecran_num_colonne.BoxDataType = CalreVo.Controls.eTextBoxDataType.TB_Integer
+        Me.txt_ecran_num_colonne.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_ecran_num_colonne.BoxWidth = 84
         Me.txt_ecran_num_colonne.LabelText = "Colonne à l'écran"
         Me.txt_ecran_num_colonne.Location = New System.Drawing.Point(328, 32)
@@ -125,7 +125,7 @@ Partial Class frmAdminMetaSaisie
         'txt_ecran_num_ligne
         '
         Me.txt_ecran_num_ligne.Autoscaling = True
-        Me.txt_ecran_num_ligne.BoxDataType = CalreVo.Controls.eTextBoxDataType.TB_Integer
+        Me.txt_ecran_num_ligne.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_ecran_num_ligne.BoxWidth = 84
         Me.txt_ecran_num_ligne.LabelText = "Ligne à l'écran"
         Me.txt_ecran_num_ligne.Location = New System.Drawing.Point(328, 56)
@@ -138,7 +138,7 @@ Partial Class frmAdminMetaSaisie
         'txt_nb_decimale
         '
         Me.txt_nb_decimale.Autoscaling = True
-        Me.txt_nb_decimale.BoxDataType = CalreVo.Controls.eTextBoxDataType.TB_Integer
+        Me.txt_nb_decimale.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_nb_decimale.BoxWidth = 164
         Me.txt_nb_decimale.LabelText = "Nombre de décimales"
         Me.txt_nb_decimale.Location = New System.Drawing.Point(16, 128)
@@ -146,7 +146,7 @@ Partial Class frmAdminMetaSaisie
         Me.txt_nb_decimale.Name = "txt_nb_decimale"
         Me.txt_nb_decimale.Size = New System.Drawing.Size(304, 20)
         Me.txt_nb_decimale.TabIndex = 5
-        Me.txt_nb_decimale.ZeroValue = CalreVo.Controls.eTextBoxZero.TB_Zero_Default
+        Me.txt_nb_decimale.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_Table
         '

@@ -135,8 +135,8 @@ Public Class frmAdminMetaSaisie
     ' ==================================================
     Private Sub Formulaire_Agencer()
         ' Reads the row, so this may only run once row_DetailMetaChamp is set.
-        Me.cbo_Meta_list.Visible = (row_DetailMetaChamp.type_champ = eTableLibelleType.TL_List)
-        Me.txt_nb_decimale.Visible = (row_DetailMetaChamp.type_champ = eTableLibelleType.TL_Numeric)
+        Me.cbo_Meta_list.Visible = (row_DetailMetaChamp.type_champ = eMetaTypeChamp.LISTE)
+        Me.txt_nb_decimale.Visible = (row_DetailMetaChamp.type_champ = eMetaTypeChamp.DECIMAL)
     End Sub
 
     '' ==================================================
@@ -450,17 +450,17 @@ Public Class frmAdminMetaSaisie
 
         Select Case type_champ_Org
             ' From Text, any change of type erases.
-            Case eTableLibelleType.TL_Text
+            Case eMetaTypeChamp.TEXTE
 
                 If type_champ_Org <> type_champ_Cur Then Return True
 
             ' Memo and Numeric convert freely between Text, Memo and Numeric; any other target
             ' erases.
-            Case eTableLibelleType.TL_Memo, eTableLibelleType.TL_Numeric
+            Case eMetaTypeChamp.ENTIER, eMetaTypeChamp.DECIMAL
 
                 If type_champ_Org <> type_champ_Cur Then
                     Select Case type_champ_Cur
-                        Case eTableLibelleType.TL_Text, eTableLibelleType.TL_Memo, eTableLibelleType.TL_Numeric
+                        Case eMetaTypeChamp.TEXTE, eMetaTypeChamp.ENTIER, eMetaTypeChamp.DECIMAL
 
                             ' Pas de RAZ nécessaire
                         Case Else
@@ -470,14 +470,14 @@ Public Class frmAdminMetaSaisie
                 End If
 
             ' Date and Time keep their data only when changed to Text, Date or Time.
-            Case eTableLibelleType.TL_Date, eTableLibelleType.TL_Time
+            Case eMetaTypeChamp.JOUR, eMetaTypeChamp.JOUR_HEURE
 
                 If type_champ_Org <> type_champ_Cur Then
                     Select Case type_champ_Cur
-                        Case eTableLibelleType.TL_Text, eTableLibelleType.TL_Date, eTableLibelleType.TL_Time
+                        Case eMetaTypeChamp.TEXTE, eMetaTypeChamp.JOUR, eMetaTypeChamp.JOUR_HEURE
 
                             ' Pas de RAZ nécessaire
-                        Case eTableLibelleType.TL_Memo, eTableLibelleType.TL_Numeric
+                        Case eMetaTypeChamp.ENTIER, eMetaTypeChamp.DECIMAL
                             Return True
                         Case Else
 
@@ -485,11 +485,11 @@ Public Class frmAdminMetaSaisie
                     End Select
                 End If
             ' Virtual keeps its data only when changed to Text.
-            Case eTableLibelleType.TL_Virtual
+            Case eMetaTypeChamp.BOOLEEN
 
                 If type_champ_Org <> type_champ_Cur Then
                     Select Case type_champ_Cur
-                        Case eTableLibelleType.TL_Text
+                        Case eMetaTypeChamp.TEXTE
                             Return False
                         Case Else
                             Return True
@@ -497,7 +497,7 @@ Public Class frmAdminMetaSaisie
                 End If
             ' A list field erases on any change of type, or when it is linked to a different list
             ' with the same type.
-            Case eTableLibelleType.TL_List
+            Case eMetaTypeChamp.LISTE
 
                 If type_champ_Org <> type_champ_Cur Then Return True
 
@@ -528,13 +528,13 @@ Public Class frmAdminMetaSaisie
         If Me._FormulaireCharge Then
             ' A type other than List must not keep a linked list, so the hidden value is reset to
             ' 0 rather than saved stale.
-            If Me.row_DetailMetaChamp.type_champ <> eTableLibelleType.TL_List Then
+            If Me.row_DetailMetaChamp.type_champ <> eMetaTypeChamp.LISTE Then
                 Me.row_DetailMetaChamp.id_meta_list = 0
                 Me.cbo_Meta_list.SelectedIndex = 0
             End If
 
             ' Decimals only apply to Numeric; other types are saved with 0.
-            If Me.row_DetailMetaChamp.type_champ <> eTableLibelleType.TL_Numeric Then
+            If Me.row_DetailMetaChamp.type_champ <> eMetaTypeChamp.DECIMAL Then
                 Me.row_DetailMetaChamp.nb_decimale = 0
                 Me.txt_nb_decimale.BoxText = CStr(0)
             End If

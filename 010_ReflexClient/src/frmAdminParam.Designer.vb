@@ -262,7 +262,7 @@ Partial Class frmAdminParam
         'txt_Num_ordre
         '
         Me.txt_Num_ordre.Autoscaling = True
-        Me.txt_Num_ordre.BoxDataType = CalreVo.Controls.eTextBoxDataType.num
+        Me.txt_Num_ordre.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_Num_ordre.BoxWidth = 80
         Me.txt_Num_ordre.Location = New System.Drawing.Point(498, 395)
         Me.txt_Num_ordre.MinValue = 1
@@ -270,7 +270,7 @@ Partial Class frmAdminParam
         Me.txt_Num_ordre.Size = New System.Drawing.Size(80, 20)
         Me.txt_Num_ordre.TabIndex = 5
         Me.txt_Num_ordre.Visible = False
-        Me.txt_Num_ordre.ZeroValue = CalreVo.Controls.eTextBoxZero.NonZero
+        Me.txt_Num_ordre.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'pan_Grille
         '

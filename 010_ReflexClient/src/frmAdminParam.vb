@@ -115,7 +115,7 @@ Public Class frmAdminParam
             .TabPages.Clear()
             .TabPages.Add(ong_Param1)
             .TabPages.Add(ong_Param2)
-            If _oBag.UserProfile.Privilege.Get(ePrivilege.Administration) Then
+            If _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser) Then
                 .TabPages.Add(ong_Param3)
             End If
             .SelectedTab = ong_Param1
@@ -405,7 +405,7 @@ Public Class frmAdminParam
             ligneList2("libelle") = g_Local.GetText("_#0239", "Commercial")
             .Rows.Add(ligneList2)
             ligneList2 = .NewRow
-            ligneList2("id") = eSchemaTable.crmp_correspondant
+            ligneList2("id") = eSchemaTable.crmp_suivi_affaire
             ligneList2("libelle") = g_Local.GetText("_#0240", "Correspondant interne")
             .Rows.Add(ligneList2)
             ' Contact
@@ -680,7 +680,7 @@ Public Class frmAdminParam
 
                     ' Géographique : Pays, Codes Postaux, Communes Françaises et Surcharges de code postal
                 Case eSchemaTable.crmp_pays, eSchemaTable.crmp_commune_fr, _
-                                                  eSchemaTable.crmp_code_postal_x, eSchemaTable.crmp_sect_geo, eSchemaTable.crmp_sect_geo_det
+                                                  eSchemaTable.crmp_departem_fr, eSchemaTable.crmp_sect_geo, eSchemaTable.crmp_region_fr
                     ds_ListeParam = _App_Geo.Get_Dataset(_Id_Table_Grille)
 
                     ' Géographique : Naf
@@ -959,7 +959,7 @@ Public Class frmAdminParam
                     'Type de données
                     .DataColumnType = col.DataType
                     'Valeur Zéro visible
-                    .ZeroValue = eTextBoxZero.Visible
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
                     If col.ColumnName.StartsWith("lib_") OrElse col.ColumnName.StartsWith("objet") Then
                         .Width = 132
@@ -1693,9 +1693,9 @@ Public Class frmAdminParam
         With colonnes(0)
             .HeaderText = g_Local.GetText("_#0862", "Session")
             .MappingName = "id_session"
-            .ColumnType = eTextBoxColumnType.Entier
+            .ColumnType = eTextBoxColumnType.Integer
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = eTextBoxZero.Visible
+            .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
             .ReadOnly = True
             .Width = 50
         End With
@@ -1703,7 +1703,7 @@ Public Class frmAdminParam
         With colonnes(1)
             .HeaderText = g_Local.GetText("_#0863", "Code traitement")
             .MappingName = "code_traitement"
-            .ColumnType = eTextBoxColumnType.Texte
+            .ColumnType = eTextBoxColumnType.Text
             .ReadOnly = True
             .Width = 180
         End With
@@ -1711,7 +1711,7 @@ Public Class frmAdminParam
         With colonnes(2)
             .HeaderText = g_Local.GetText("_#0868", "Requête SQL")
             .MappingName = "requete_sql"
-            .ColumnType = eTextBoxColumnType.Texte
+            .ColumnType = eTextBoxColumnType.Text
             .ReadOnly = True
             .Autosize = True
         End With

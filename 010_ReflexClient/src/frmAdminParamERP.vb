@@ -306,7 +306,7 @@ Public Class frmAdminParamERP
         With col_Grid(2)
             .MappingName = _ColumnName_Id
             .HeaderText = g_Local.GetText("_#0499", "Identifiant")
-            .ColumnType = eTextBoxColumnType.id
+            .ColumnType = eTextBoxColumnType.Integer
             .Width = 60
         End With
 

@@ -112,9 +112,9 @@ Public Class frmAdminParamRemp
         With PR_Colonnes(0)
             .HeaderText = g_Local.GetText("_#0499", "Identifiant")
             .MappingName = ds_ListeParam.Tables(0).Columns(0).ColumnName
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Number
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = System.Drawing.StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.NumberWithoutLabel
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ReadOnly = True
             .Width = 60
         End With
@@ -122,7 +122,7 @@ Public Class frmAdminParamRemp
         With PR_Colonnes(1)
             .HeaderText = g_Local.GetText("_#0092", "Libellé")
             .MappingName = _ColumnName_Libelle
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.VarChar
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Text
             .ReadOnly = True
             .Autosize = True
         End With

@@ -371,7 +371,7 @@ Public Class frmAdminParamSaisie
             .BoxDataType = p_DataType
             .TextAlign = HorizontalAlignment.Left
             .DecimalDigits = 2
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.NullValue
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
             .Location = New System.Drawing.Point(8, 8 + 24 * _idx_Control)
             .BindData(ds_ListeParam, p_ds_Table.TableName & "." & p_ds_Col.ColumnName)
             ' The first column is read-only. The one exception is id_env when creating an

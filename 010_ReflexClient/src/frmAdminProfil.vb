@@ -87,7 +87,7 @@ Public Class frmAdminProfil
             AddHandler col(i).CellFormat, AddressOf Profil_FormatterCellules
         Next
 
-        col(1).ColumnType = eTextBoxColumnType.Checkbox
+        col(1).ColumnType = eTextBoxColumnType.Boolean
 
         lbl_ts_AdminProfil_Titre.Text = g_Local.GetText("_#1098", "Liste des profils")
 

@@ -129,12 +129,12 @@ Public Class frmAdminProfilChampSaisie
 
         ' Index 0 is unused; 1 to 6 receive the relation type labels and 7 to 9 stay empty.
         ReDim _tabTextesLoc(9)
-        _tabTextesLoc(1) = g_AppCache.LibFix_TypeRelation.Item(1)
-        _tabTextesLoc(2) = g_AppCache.LibFix_TypeRelation.Item(2)
-        _tabTextesLoc(3) = g_AppCache.LibFix_TypeRelation.Item(3)
-        _tabTextesLoc(4) = g_AppCache.LibFix_TypeRelation.Item(4)
-        _tabTextesLoc(5) = g_AppCache.LibFix_TypeRelation.Item(5)
-        _tabTextesLoc(6) = g_AppCache.LibFix_TypeRelation.Item(6)
+        _tabTextesLoc(1) = g_AppCache.LibFix_TypeRelation(1)
+        _tabTextesLoc(2) = g_AppCache.LibFix_TypeRelation(2)
+        _tabTextesLoc(3) = g_AppCache.LibFix_TypeRelation(3)
+        _tabTextesLoc(4) = g_AppCache.LibFix_TypeRelation(4)
+        _tabTextesLoc(5) = g_AppCache.LibFix_TypeRelation(5)
+        _tabTextesLoc(6) = g_AppCache.LibFix_TypeRelation(6)
 
         Me.Text = g_Local.GetText("_#1104", "Détail du profil de gestion des modifications")
         btn_Annuler.Text = g_Local.GetText("_#0426", "Annuler")
@@ -205,7 +205,7 @@ Public Class frmAdminProfilChampSaisie
     End Sub
 
     Private Function ProfilChamp_Saisie_Initialiser() As Boolean
-        cbo_Table.SelectedValue = eSchemaTable.equipes
+        cbo_Table.SelectedValue = eSchemaTable.crmp_equipecom
         cbo_Type.SelectedValue = 0
         cbo_Champ.SelectedValue = 0
 
@@ -351,12 +351,12 @@ Public Class frmAdminProfilChampSaisie
     ''' </summary>
     Private Function f_Get_Habilitation() As Integer
         If rdo_Modification.Checked Then
-            Return eAccessReglementaire.creation
+            Return 0
         ElseIf rdo_Visualisation.Checked Then
-            Return eAccessReglementaire.consultation
+            Return 1
         ElseIf rdo_Invisibilite.Checked Then
 
-            Return eAccessReglementaire.invisibilite
+            Return 2
         End If
     End Function
 
@@ -366,11 +366,11 @@ Public Class frmAdminProfilChampSaisie
     ''' </summary>
     Private Sub f_Set_Habilitation(ByVal p_Habilitation As Integer)
         Select Case p_Habilitation
-            Case eAccessReglementaire.creation
+            Case 0
                 rdo_Modification.Checked = True
-            Case eAccessReglementaire.consultation
+            Case 1
                 rdo_Visualisation.Checked = True
-            Case eAccessReglementaire.invisibilite
+            Case 2
                 rdo_Invisibilite.Checked = True
         End Select
 

@@ -203,12 +203,12 @@ Partial Public Class frmAdminProfilSaisie
             AddHandler oDGT(i).CellFormat, AddressOf Me.ProfilChamp_FormatterCellules
         Next i
         oDGT(1).ColumnType = eTextBoxColumnType.NUMERIC
-        oDGT(2).ColumnType = eTextBoxColumnType.ALPHA
-        oDGT(3).ColumnType = eTextBoxColumnType.ALPHA
-        oDGT(4).ColumnType = eTextBoxColumnType.ALPHA
-        oDGT(5).ColumnType = eTextBoxColumnType.OTHER
-        oDGT(6).ColumnType = eTextBoxColumnType.OTHER
-        oDGT(7).ColumnType = eTextBoxColumnType.OTHER
+        oDGT(2).ColumnType = eTextBoxColumnType.Text
+        oDGT(3).ColumnType = eTextBoxColumnType.Text
+        oDGT(4).ColumnType = eTextBoxColumnType.Text
+        oDGT(5).ColumnType = eTextBoxColumnType.Text
+        oDGT(6).ColumnType = eTextBoxColumnType.Text
+        oDGT(7).ColumnType = eTextBoxColumnType.Text
 
         ' This replaces the toolbar title set in Formulaire_Localiser, because
         ' Formulaire_Configurer runs this method after Formulaire_Localiser.

@@ -1220,7 +1220,7 @@ Partial Class frmAdminProfilSaisie
         '
         'txt_IdProfil
         '
-        Me.txt_IdProfil.BoxDataType = CalreVo.Controls.eTextBoxDataType.AsNumber
+        Me.txt_IdProfil.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_IdProfil.BoxWidth = 80
         Me.txt_IdProfil.LabelText = "ID Profil"
         Me.txt_IdProfil.Location = New System.Drawing.Point(6, 6)

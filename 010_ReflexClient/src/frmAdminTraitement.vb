@@ -110,7 +110,7 @@ Public Class frmAdminTraitement
     Public Sub Formulaire_Configurer(ByVal p_Mode As eModeSaisie)
 
         _ModeSaisie = p_Mode
-        If _ModeSaisie = Consultation Then
+        If _ModeSaisie = eModeSaisie.Consultation Then
             Me.btn_OK.Visible = False
             Me.btn_TesterSyntaxe.Visible = False
             Me.btn_Annuler.Text = g_Local.GetText("_#0367", "Fermer")

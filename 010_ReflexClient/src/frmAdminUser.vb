@@ -125,7 +125,7 @@ Public Class frmAdminUser
         Next
 
         ' Column 1 is bound to "actif" below and is drawn as a check box.
-        c(1).ColumnType = eTextBoxColumnType.Check
+        c(1).ColumnType = eTextBoxColumnType.Boolean
 
         ' Passage en multilangue
         lbl_ts_AdminUser_Titre.Text = g_Local.GetText("_#0311", "Liste des Utilisateurs")

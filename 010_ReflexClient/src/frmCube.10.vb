@@ -543,7 +543,7 @@ Partial Public Class frmCube
     _tab_txt_Filtre(p_Index).Validate()
 
     With lefp
-      ._Contexte = sContexteSelectPicker.CubeOLAP
+      ._Contexte = 0
       ._dt_Cat = _dt_CatRef
       ._dt_Cat_Groupe = _dt_CatGroupe
       ._dt_AxeTemporel = _dt_AxeTemporel

@@ -88,7 +88,7 @@ Partial Public Class frmCube
         '-- Déterminer le type de sélection 
         '------------------------------------------------------------------------------
         'Cas d'une sélection d'une liste (cas général)
-        If p_row_cat.ColumnType = OLAP_SqlColumnType.Boolean Then
+        If p_row_cat.ColumnType = eCubeCatStyle.Category_Boolean Then
             'Cas particulier des booléens
             ls_DisplayTable = "boolean"
         Else
@@ -168,7 +168,7 @@ Partial Public Class frmCube
             ._TextBox = p_TextBox
             ._FiltreGrille = ls_Pick_Where
             ' Boolean lists allow a single choice, and the code column is given width 0.
-            If p_row_cat.ColumnType = OLAP_SqlColumnType.Boolean Then
+            If p_row_cat.ColumnType = eCubeCatStyle.Category_Boolean Then
                 '----------------------------------------------------------
                 '-- Cas des booleens
                 '----------------------------------------------------------

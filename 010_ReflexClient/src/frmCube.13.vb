@@ -62,7 +62,7 @@ Partial Public Class frmCube
             ' Stored and operand measures are loaded only for a data request with a measure level
             ' in the layout. A syntax test, or a layout without that level, always gets the single
             ' default measure under the key "mes00".
-            If Me._flag_LevelMeasure AndAlso p_demande_requete = eDemandeRequeteSQL.Donnees Then
+            If Me._flag_LevelMeasure AndAlso p_demande_requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then
 
                 '---Ajout de la somme(qte) de la ligne (si elle n'existe pas)
                 For Each kvp As KeyValuePair(Of String, String) In Me._ListeOperandes
@@ -143,7 +143,7 @@ Partial Public Class frmCube
 
             '---Pour éviter d'afficher dans les filtres les cases cochées par défaut
             If Me._Contexte_TypeCube = eTypeCube.Commande OrElse _
-            Me._Contexte_TypeCube = eTypeCube.Affaire Then
+            Me._Contexte_TypeCube = eTypeCube.Prixrevient Then
 
                 'Modif 02/02/2009 "Commandes validées" ---> "Commandes commerciales"
                 If .FiltreCategorie_Cde_Commerciale Then
@@ -194,7 +194,7 @@ Partial Public Class frmCube
 
             ' Affaire cubes also get the order-type text above. For dossier states, nothing is
             ' added only when neither box is checked; both checked are still listed.
-            If Me._Contexte_TypeCube = eTypeCube.Affaire Then
+            If Me._Contexte_TypeCube = eTypeCube.Prixrevient Then
 
                 If .FiltreCategorie_Prv_Dossier_Histo Then
                     If .FiltreCategorie_Prv_Dossier_Clos Then
@@ -220,7 +220,7 @@ Partial Public Class frmCube
             ' Cleared on every call so that a value set while handling an Appel cube does not
             ' carry over to other cube types.
             .FiltreCategorie_EtatOpport = ""
-            If Me._Contexte_TypeCube = eTypeCube.Appel Then
+            If Me._Contexte_TypeCube = eTypeCube.CRMOpport Then
                 Me.Cube_Charger_Dataset_Opportunites()
                 '---Le champ Opportunité ne doit pas être utilisé ici, 
                 '   il a déjà été utilisé dans Cube_Charger_Dataset_Opportunités et injecté dans les filtres 
@@ -420,7 +420,7 @@ Partial Public Class frmCube
                 ' values. The other two pairs are cleared so that only one kind of day filter is
                 ' ever active.
                 Select Case Me._Win_Cube._Config_Numerotation_Jours
-                    Case eNumerotationJours.Annuelle
+                    Case 0
                         Me._App_Cube.FiltreCategorie_JourAnDeb = str_condition_jour1
                         Me._App_Cube.FiltreCategorie_JourAnFin = str_condition_jour2
                         Me._App_Cube.FiltreCategorie_JourMoisDeb = ""
@@ -428,7 +428,7 @@ Partial Public Class frmCube
                         Me._App_Cube.FiltreCategorie_JourSemDeb = 0
                         Me._App_Cube.FiltreCategorie_JourSemFin = 0
 
-                    Case eNumerotationJours.Mensuelle
+                    Case 1
                         Me._App_Cube.FiltreCategorie_JourAnDeb = ""
                         Me._App_Cube.FiltreCategorie_JourAnFin = ""
                         Me._App_Cube.FiltreCategorie_JourMoisDeb = str_condition_jour1
@@ -585,10 +585,10 @@ Partial Public Class frmCube
 
             ' A data request always loads into a new DataSet. A failure stores the message in
             ' _Msg_Controle and returns False.
-            If p_demande_requete = eDemandeRequeteSQL.Donnees Then
+            If p_demande_requete = eDemandeRequeteSQL.renvoyer_Enregistrements Then
                 ds_Cube = New DataSet
                 Try
-                    .Fill_Cube(Me.ds_Cube, eDemandeRequeteSQL.Donnees)
+                    .Fill_Cube(Me.ds_Cube, eDemandeRequeteSQL.renvoyer_Enregistrements)
                 Catch exp As Exception
                     Me._Msg_Controle = g_Local.GetText("_#0833", "Echec de la lecture des données : ") & vbCrLf & exp.Message
                     Return False

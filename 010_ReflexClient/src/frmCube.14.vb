@@ -18,6 +18,9 @@ Partial Public Class frmCube
 
 #End Region
 
+    ' Mode d'exécution du cube : Classique, tant que rien ne demande le mode Kiosk
+    Private _AppExecType As eExecType = eExecType.Classique
+
     Private Sub Cube_Parametrer_Sous_Total(ByVal p_UpFieldName As String, ByVal p_Level As Integer, ByVal p_flag_AvecScore As Boolean, ByVal p_flag_AvecHighlight As Boolean, ByVal p_flag_AvecMesureCalculee As Boolean)
 
         ' Only Classique and Kiosk are handled; any other mode adds no subtotal calcs. Kiosk shows

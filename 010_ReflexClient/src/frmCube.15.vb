@@ -96,7 +96,7 @@ Partial Public Class frmCube
                 ' generic measure borrows the default measure's style, decimals and colorization.
                 If p_Row_Mesure.FieldName.StartsWith("mesure_gen") Then
                     If p_Row_Mesure.SQLSelect.Contains("mesure_cube") = False Then
-                        iStyle = eCubeStyleMesure.Text     ' Formattage d'une mesure générique non typee.
+                        iStyle = eCubeStyleMesure.mesure_quantite     ' Formattage d'une mesure générique non typee.
                         byDecimalDigits = -1
                     Else
                         iStyle = p_Row_Mesure_Defaut.id_Style
@@ -226,7 +226,7 @@ Partial Public Class frmCube
             ' Any operator containing "%" always gets the Percentage style. This check comes
             ' before the Select Case, so it wins over the operand-based styles below.
             If p_Row_Mesure.Operat.Contains("%") Then
-                iStyle = eCubeStyleMesure.Percentage
+                iStyle = eCubeStyleMesure.mesure_pourcentage
             Else
                 Select Case p_Row_Mesure.Operat
                     ' These operators keep operand A's unit, so they inherit operand A's style
@@ -236,7 +236,7 @@ Partial Public Class frmCube
                         If p_Row_OperandA.Generic = True Then
                             If p_Row_OperandA.FieldName.StartsWith("mesure_gen") Then
                                 If p_Row_OperandA.SQLSelect.Contains("mesure_cube") = False Then
-                                    iStyle = eCubeStyleMesure.Text     ' Formattage d'une mesure générique non typee.
+                                    iStyle = eCubeStyleMesure.mesure_quantite     ' Formattage d'une mesure générique non typee.
                                 Else
                                     iStyle = p_Row_Mesure_Defaut.id_Style
                                 End If
@@ -247,7 +247,7 @@ Partial Public Class frmCube
                             iStyle = p_Row_OperandA.id_Style
                         End If
                     Case Else
-                        iStyle = eCubeStyleMesure.Text
+                        iStyle = eCubeStyleMesure.mesure_quantite
                 End Select
             End If
             .Style = _Style(iStyle).Clone
@@ -309,7 +309,7 @@ Partial Public Class frmCube
                 '
                 ' '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                 '
-                vs_Cube.ScoreDimension = eCubeDimension.ColumnGroup
+                vs_Cube.ScoreDimension = eCubeDimension.ColumnAxis
                 ' The deepest row level with a field name decides the setting. For example, if R1
                 ' is empty, R0's box is used; if only R2 is empty, R1's box is used.
                 If lbl_FieldName_R1.Text.Length = 0 Then
@@ -371,7 +371,7 @@ Partial Public Class frmCube
 #Region "Cube - Build"
     Private Function Cube_Build() As Boolean
 
-        _frmAttente.Invoke(New frmSynchro.Delegate_Attente_2args(AddressOf _frmAttente.Delegate_Attente_Progression), New Object() {"Paramètrage du cube", 35})
+        _frmAttente.Invoke(_frmAttente.Delegate_Attente_Progression, New Object() {"Paramètrage du cube", 35})
 
         ' Cube_Build sets this to -1 before the axes are built. While it stays -1,
         ' Cube_Parametrer_Mesure_Liste skips every calculated measure, and the column report
@@ -402,7 +402,7 @@ Partial Public Class frmCube
             .CalcStepMessage = [Global].g_Local.GetText("_#0967", "Calculs complexes")
             .SortStepMessage = [Global].g_Local.GetText("_#0968", "Tri du cube")
 
-            .ColorOrderDimension = eCubeDimension.Column
+            .ColorOrderDimension = eCubeDimension.ColumnAxis
             .ImageList = iml_Scorecards
             ' IIf evaluates both branches and returns Object, so the CType is needed to turn the
             ' result back into an eCubeHighlightType.

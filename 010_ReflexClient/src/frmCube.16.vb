@@ -336,7 +336,7 @@ Partial Public Class frmCube
         _frmAttente.Invoke(
                _frmAttente.Delegate_Attente_Progression,
                g_Local.GetText("_#0969", "Lecture des données"), 10)
-        If Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.Donnees) = False Then
+        If Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.renvoyer_Enregistrements) = False Then
 
             '----- Afficher le data cube
             pan_Cube.Visible = True

@@ -477,26 +477,26 @@ Partial Public Class frmCube
 
         ' The order group is also shown for production cost, which then adds the cost-price group
         ' as well.
-        grp_Commande.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Commandes OrElse
-                                _Contexte_TypeCube = StorageArea.eTypeCube.Cout_Fabrication)
+        grp_Commande.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Commande OrElse
+                                _Contexte_TypeCube = StorageArea.eTypeCube.Prixrevient)
 
         grp_Devis.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Devis)
 
-        grp_PrixRevient.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Cout_Fabrication)
+        grp_PrixRevient.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Prixrevient)
 
-        grp_Opport.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Opportunites_Sociétés)
-        grp_Opport_Probabilite.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.Opportunites_Sociétés)
+        grp_Opport.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.CRMOpport)
+        grp_Opport_Probabilite.Visible = (_Contexte_TypeCube = StorageArea.eTypeCube.CRMOpport)
 
         Select Case _Contexte_TypeCube
-            Case StorageArea.eTypeCube.Commandes
+            Case StorageArea.eTypeCube.Commande
                 ' The button is placed 10 pixels below the last group shown for the cube type.
                 ' This reads Bottom after any shift above, so it must follow the repositioning.
                 btn_FiltreAvance.Top = grp_Commande.Bottom + 10
-            Case StorageArea.eTypeCube.Cout_Fabrication
+            Case StorageArea.eTypeCube.Prixrevient
                 btn_FiltreAvance.Top = grp_PrixRevient.Bottom + 10
             Case StorageArea.eTypeCube.Devis
                 btn_FiltreAvance.Top = grp_Devis.Bottom + 10
-            Case StorageArea.eTypeCube.Opportunites_Sociétés
+            Case StorageArea.eTypeCube.CRMOpport
                 btn_FiltreAvance.Top = grp_Opport_Probabilite.Bottom + 10
             Case Else
                 ' Other cube types (sales) only have the general filters group above the button.

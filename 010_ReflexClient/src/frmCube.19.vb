@@ -52,7 +52,7 @@ Partial Public Class frmCube
     ' 3, and -1 when nothing is selected, falls through to day.
     Select Case Me.cbo_FiltreNbPeriodes.SelectedIndex
       Case 0
-        If _Config_Exercice_Mois = 0 Then
+        If _Win_Cube._Config_Exercice_Mois = 0 Then
           v_LibPeriode = g_Local.GetText("_#0840", "l'Année")
         Else
           v_LibPeriode = g_Local.GetText("_#1062", "l'Exercice")
@@ -69,7 +69,7 @@ Partial Public Class frmCube
     ' %1 takes the period label, e.g. "Et intégrer le Mois en cours".
     Me.chk_FiltrePeriodeEnCours.Text = g_Local.GetText("_#0845", "Et intégrer %1 en cours", v_LibPeriode)
 
-    If _Config_Exercice_Mois = 0 Then
+    If _Win_Cube._Config_Exercice_Mois = 0 Then
       Me.txt_FiltreAnneeDeb.LabelText = g_Local.GetText("_#0970", "De l'année")
       Me.txt_FiltreAnneeFin.LabelText = g_Local.GetText("_#0976", "à l'année")
       Me.txt_FiltreTrimestreDeb.LabelText = g_Local.GetText("_#0971", "Du trimestre")
@@ -99,7 +99,7 @@ Partial Public Class frmCube
 
     ' 0 numbers days within the year, 1 within the month, and any other value within the week,
     ' with Monday as 1.
-    Select Case _Config_Numerotation_Jours
+    Select Case _Win_Cube._Config_Numerotation_Jours
       Case 0
         Me.txt_FiltreJourDeb.MaxValue = 366
         Me.txt_FiltreJourFin.MaxValue = 366
@@ -130,14 +130,14 @@ Partial Public Class frmCube
   ''' is never left true with a zero year.
   ''' </summary>
   Public Sub Construction_Definir_AnneeRef()
-    _Config_AnneeRef_Forcee = Me.rad_AnneeRef_Forcee.Checked
+    _Win_Cube._Config_AnneeRef_Forcee = Me.rad_AnneeRef_Forcee.Checked
     If Me.rad_AnneeRef_Forcee.Checked Then
-      _Config_AnneeRef = CInt(Val(Me.txt_AnneeRef.BoxText))
-      If _Config_AnneeRef = 0 Then
-        _Config_AnneeRef_Forcee = False
+      _Win_Cube._Config_AnneeRef = CInt(Val(Me.txt_AnneeRef.BoxText))
+      If _Win_Cube._Config_AnneeRef = 0 Then
+        _Win_Cube._Config_AnneeRef_Forcee = False
       End If
     Else
-      _Config_AnneeRef = 0
+      _Win_Cube._Config_AnneeRef = 0
     End If
   End Sub
 
@@ -147,8 +147,8 @@ Partial Public Class frmCube
   ''' </summary>
   Public Sub Construction_RAZ()
     Me.Text = _App_Cube.Info.TitreCube & " - " & g_Local.GetText("_#0545", "Nouveau tableau") & " - " & g_AppLayer.Registry_Cli_Base_Description
-    _Path_Fichier_Tableau = ""
-    _Nom_Tableau = ""
+    _Win_Cube._Path_Fichier_Tableau = ""
+    _Win_Cube._Nom_Tableau = ""
 
     'Effacer le tableau
     Me.vs_Cube.Clear()
@@ -185,11 +185,11 @@ Partial Public Class frmCube
     Me.Chk_Sum_C_Report.Checked = False
     Me.Chk_Cum_C_Report.Checked = False
     Me.Chk_Sum_R_Report.Checked = False
-    _Config_Classement = False
-    _Config_LimiterLignes = False
-    _Config_Limite_NbLignes = 50
+    _Win_Cube._Config_Classement = False
+    _Win_Cube._Config_LimiterLignes = False
+    _Win_Cube._Config_Limite_NbLignes = 50
     ' Takes the first reference measure, so _dt_MesureRef must hold at least one row here.
-    _Config_DefaultMeasure = _dt_MesureRef.Rows(0).Item("FieldName")
+    _Win_Cube._Config_DefaultMeasure = _dt_MesureRef.Rows(0).Item("FieldName")
 
     Construction_Agencer_Pan_Construction()
     Cube_Effacer_Selection()

@@ -714,7 +714,7 @@ Partial Public Class frmCube
         Me.lbl_AnneeRef.Name = "lbl_AnneeRef"
         'txt_AnneeRef
         Me.txt_AnneeRef.Autoscaling = True
-        Me.txt_AnneeRef.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_AnneeRef.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_AnneeRef, "txt_AnneeRef")
         Me.txt_AnneeRef.LabelUnderLine = False
         Me.txt_AnneeRef.MaxLength = 10
@@ -771,7 +771,7 @@ Partial Public Class frmCube
         Me.lbl_MoisDeb.Name = "lbl_MoisDeb"
         'txt_FiltreJourFin
         Me.txt_FiltreJourFin.Autoscaling = True
-        Me.txt_FiltreJourFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreJourFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreJourFin, "txt_FiltreJourFin")
         Me.txt_FiltreJourFin.MaxValue = 31
         Me.txt_FiltreJourFin.MinValue = 1
@@ -781,7 +781,7 @@ Partial Public Class frmCube
         Me.txt_FiltreJourFin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreJourDeb
         Me.txt_FiltreJourDeb.Autoscaling = True
-        Me.txt_FiltreJourDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreJourDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreJourDeb, "txt_FiltreJourDeb")
         Me.txt_FiltreJourDeb.MaxValue = 31
         Me.txt_FiltreJourDeb.MinValue = 1
@@ -789,7 +789,7 @@ Partial Public Class frmCube
         Me.txt_FiltreJourDeb.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreSemFin
         Me.txt_FiltreSemFin.Autoscaling = True
-        Me.txt_FiltreSemFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreSemFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreSemFin, "txt_FiltreSemFin")
         Me.txt_FiltreSemFin.MaxValue = 53
         Me.txt_FiltreSemFin.Name = "txt_FiltreSemFin"
@@ -798,7 +798,7 @@ Partial Public Class frmCube
         Me.txt_FiltreSemFin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreSemDeb
         Me.txt_FiltreSemDeb.Autoscaling = True
-        Me.txt_FiltreSemDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreSemDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreSemDeb, "txt_FiltreSemDeb")
         Me.txt_FiltreSemDeb.MaxValue = 53
         Me.txt_FiltreSemDeb.Name = "txt_FiltreSemDeb"
@@ -833,7 +833,7 @@ Partial Public Class frmCube
         Me.dat_FiltreDateDu.Name = "dat_FiltreDateDu"
         'txt_FiltreTrimestreDeb
         Me.txt_FiltreTrimestreDeb.Autoscaling = True
-        Me.txt_FiltreTrimestreDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreTrimestreDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreTrimestreDeb, "txt_FiltreTrimestreDeb")
         Me.txt_FiltreTrimestreDeb.MaxValue = 4
         Me.txt_FiltreTrimestreDeb.MinValue = 1
@@ -841,7 +841,7 @@ Partial Public Class frmCube
         Me.txt_FiltreTrimestreDeb.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreAnneeFin
         Me.txt_FiltreAnneeFin.Autoscaling = True
-        Me.txt_FiltreAnneeFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreAnneeFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreAnneeFin, "txt_FiltreAnneeFin")
         Me.txt_FiltreAnneeFin.MaxValue = 2999
         Me.txt_FiltreAnneeFin.MinValue = 1900
@@ -851,7 +851,7 @@ Partial Public Class frmCube
         Me.txt_FiltreAnneeFin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreAnneeDeb
         Me.txt_FiltreAnneeDeb.Autoscaling = True
-        Me.txt_FiltreAnneeDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreAnneeDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreAnneeDeb, "txt_FiltreAnneeDeb")
         Me.txt_FiltreAnneeDeb.MaxValue = 2999
         Me.txt_FiltreAnneeDeb.MinValue = 1900
@@ -859,7 +859,7 @@ Partial Public Class frmCube
         Me.txt_FiltreAnneeDeb.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreMoisFin
         Me.txt_FiltreMoisFin.Autoscaling = True
-        Me.txt_FiltreMoisFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreMoisFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreMoisFin, "txt_FiltreMoisFin")
         Me.txt_FiltreMoisFin.MaxValue = 12
         Me.txt_FiltreMoisFin.MinValue = 1
@@ -869,7 +869,7 @@ Partial Public Class frmCube
         Me.txt_FiltreMoisFin.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreMoisDeb
         Me.txt_FiltreMoisDeb.Autoscaling = True
-        Me.txt_FiltreMoisDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreMoisDeb.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreMoisDeb, "txt_FiltreMoisDeb")
         Me.txt_FiltreMoisDeb.MaxValue = 12
         Me.txt_FiltreMoisDeb.MinValue = 1
@@ -877,7 +877,7 @@ Partial Public Class frmCube
         Me.txt_FiltreMoisDeb.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'txt_FiltreTrimestreFin
         Me.txt_FiltreTrimestreFin.Autoscaling = True
-        Me.txt_FiltreTrimestreFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Int32
+        Me.txt_FiltreTrimestreFin.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_FiltreTrimestreFin, "txt_FiltreTrimestreFin")
         Me.txt_FiltreTrimestreFin.MaxValue = 4
         Me.txt_FiltreTrimestreFin.MinValue = 1
@@ -1213,12 +1213,12 @@ Partial Public Class frmCube
         Me.vs_Cube.CalcStepMessage = "Calculs complexes"
         Me.vs_Cube.CellHeight = 18
         Me.vs_Cube.CellWidth = 100
-        Me.vs_Cube.ColorOrderDimension = CalreVo.Controls.eCubeDimension.Columns
+        Me.vs_Cube.ColorOrderDimension = CalreVo.Controls.eCubeDimension.ColumnAxis
         Me.vs_Cube.CubeStepMessage = "Calcul du cube"
         Me.vs_Cube.CubeTable = Nothing
         Me.vs_Cube.DateFieldName = "Date"
         Me.vs_Cube.DateRef = New Date(2005, 5, 17, 0, 0, 0, 0)
-        Me.vs_Cube.DayNumbering = CalreVo.Controls.eCubeDayNumbering.FirstDayIs1
+        Me.vs_Cube.DayNumbering = CalreVo.Controls.eCubeDayNumbering.Absolute
         Me.vs_Cube.EmptyCubeText = Nothing
         resources.ApplyResources(Me.vs_Cube, "vs_Cube")
         Me.vs_Cube.Highlight = False
@@ -1232,7 +1232,7 @@ Partial Public Class frmCube
         VsCubeScore1.BaseImageIndex = -1
         VsCubeScore1.ScoreType = CalreVo.Controls.eCubeScoreType.None
         Me.vs_Cube.Score = VsCubeScore1
-        Me.vs_Cube.ScoreDimension = CalreVo.Controls.eCubeDimension.Columns
+        Me.vs_Cube.ScoreDimension = CalreVo.Controls.eCubeDimension.ColumnAxis
         Me.vs_Cube.ScoreVisible = False
         Me.vs_Cube.SortStepMessage = "Tri du cube"
         Me.vs_Cube.SubTitleFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

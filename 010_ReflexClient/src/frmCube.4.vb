@@ -113,7 +113,7 @@ Partial Public Class frmCube
             Select Case .Tableur
                 Case eLogiciel.excel
                     btn_ts_Actions_ExportTableur.Image = resImages.excel
-                Case eLogiciel.oOo
+                Case eLogiciel.OpenOfficeCalc
                     btn_ts_Actions_ExportTableur.Image = resImages.OpenOffice_Calc_16
                 Case Else
                     btn_ts_Actions_ExportTableur.Image = Nothing
@@ -159,7 +159,7 @@ Partial Public Class frmCube
 
         ' The stage combo is needed only for opportunity cubes, and having no stages aborts the
         ' setup.
-        If _Contexte_TypeCube = eTypeCube.Opportunite Then
+        If _Contexte_TypeCube = eTypeCube.CRMOpport Then
             If Not Formulaire_Charger_Combo_Opport_Etape() Then
                 Return False
             End If
@@ -250,7 +250,7 @@ Partial Public Class frmCube
                     Me.chk_Cde_commerciale.Select()
                     Return False
                 End If
-            Case eTypeCube.Opportunite
+            Case eTypeCube.CRMOpport
                 If chk_Opport_Ouvert.Checked = False AndAlso chk_Opport_Gagne.Checked = False AndAlso _
                     chk_Opport_Perdu.Checked = False AndAlso chk_Opport_Abandon.Checked = False Then
                     s = g_Local.GetText("_#1339", "Il faut cocher au moins un état d'opportunité")

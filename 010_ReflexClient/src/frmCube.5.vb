@@ -489,7 +489,7 @@ Partial Public Class frmCube
                 mPieSlice.LabelType = p_PieLabelType
                 mPieSlice.LabelDetail.FontSpec.Family = "Arial"
                 mPieSlice.LabelDetail.FontSpec.Size = 10
-                mPieSlice.LabelDetail.FontSpec.Border.PenWidth = 1
+                mPieSlice.LabelDetail.FontSpec.Border.Width = 1
             Next
 
         End With

@@ -325,7 +325,7 @@ Partial Public Class frmCube
             Else
                 ' The wait window runs on its own thread, so its progress has to be updated
                 ' through Invoke, never directly from this handler.
-                _frmAttente.Invoke(New frmSynchro.Delegate_Attente_2args(AddressOf _frmAttente.Delegate_Attente_Progression), e.StepText, e.StepPourcent)
+                _frmAttente.Invoke(_frmAttente.Delegate_Attente_Progression, e.StepText, e.StepPourcent)
             End If
         End If
 
@@ -385,7 +385,7 @@ Partial Public Class frmCube
             Pourcent = _frmAttente.PourcentageProgression
             ' The wait window belongs to another thread, so it is closed through Invoke. It must
             ' be gone before the modal message box is shown.
-            _frmAttente.Invoke(New MethodInvoker(AddressOf _frmAttente.Delegate_Attente_Fermer))
+            _frmAttente.Invoke(_frmAttente.Delegate_Attente_Fermer)
             ' Brings this form back into view before the message box appears.
             Show()
         End If
@@ -442,7 +442,7 @@ Partial Public Class frmCube
             WaitHandle.WaitAny(_EventHandle)
             ' Restores the progress saved before the message box, so the bar does not restart from
             ' zero.
-            _frmAttente.Invoke(New frmSynchro.Delegate_Attente_2args(AddressOf _frmAttente.Delegate_Attente_Progression), StepText, Pourcent)
+            _frmAttente.Invoke(_frmAttente.Delegate_Attente_Progression, StepText, Pourcent)
         End If
 
     End Sub

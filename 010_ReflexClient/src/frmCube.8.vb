@@ -581,7 +581,7 @@ Continuer:
         Dim TitleDisplay As eCubeTitleDisplay
 
         ' Any dimension other than Row is treated as a column.
-        If p_Dimension = eCubeDimension.Row Then
+        If p_Dimension = eCubeDimension.RowAxis Then
             TitleDisplay = vs_Cube.RowLevel(p_Level).TitleDisplay
         Else
             TitleDisplay = vs_Cube.ColumnLevel(p_Level).TitleDisplay

@@ -500,6 +500,23 @@ Partial Public Class frmCube
 
     End Sub
 
+    ''' <summary>
+    ''' Affichage du titre d'un niveau (code, désignation...) : la catégorie garde le choix et le
+    ''' repasse au niveau à chaque construction du cube.
+    ''' </summary>
+    Private Sub MenuContextuel_Action_Afficher(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Dim v_Param As sMenuCubeParam = CType(sender.tag, sMenuCubeParam)
+        Dim v_Categorie As dsCubeConfig.dtCubeCategorieRow = CType(_dt_CatRef.Rows.Find(v_Param.Categorie0), dsCubeConfig.dtCubeCategorieRow)
+
+        If v_Categorie IsNot Nothing Then v_Categorie.TitleDisplay = v_Param.TitleDisplay
+
+        If Not v_Param.DoubleEffet Then
+            Cube_MiseAJour()
+        End If
+
+    End Sub
+
     Private Sub MenuContextuel_Action_Trier(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim v_Item As VSToolStripAreaMenuItem = CType(sender, VSToolStripAreaMenuItem)

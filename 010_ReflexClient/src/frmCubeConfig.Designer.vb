@@ -147,7 +147,7 @@ Partial Class frmCubeConfig
         'txt_Limite_NbLignes
         '
         Me.txt_Limite_NbLignes.Autoscaling = True
-        Me.txt_Limite_NbLignes.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_Limite_NbLignes.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_Limite_NbLignes.BoxText = "10"
         resources.ApplyResources(Me.txt_Limite_NbLignes, "txt_Limite_NbLignes")
         Me.txt_Limite_NbLignes.LabelUnderLine = False
@@ -193,7 +193,7 @@ Partial Class frmCubeConfig
         '
         Me.txt_LargeurColonnes.Autoscaling = True
         Me.txt_LargeurColonnes.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.txt_LargeurColonnes.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_LargeurColonnes.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_LargeurColonnes.BoxRoBackColor = System.Drawing.SystemColors.ControlLight
         Me.txt_LargeurColonnes.BoxRoForeColor = System.Drawing.SystemColors.WindowText
         Me.txt_LargeurColonnes.BoxText = "10"
@@ -367,7 +367,7 @@ Partial Class frmCubeConfig
         'txt_Score4
         '
         Me.txt_Score4.Autoscaling = True
-        Me.txt_Score4.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_Score4.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Score4, "txt_Score4")
         Me.txt_Score4.LabelUnderLine = False
         Me.txt_Score4.MaxLength = 100
@@ -375,12 +375,12 @@ Partial Class frmCubeConfig
         Me.txt_Score4.Name = "txt_Score4"
         Me.txt_Score4.TabStop = False
         Me.txt_Score4.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_Score4.ZeroValue = CalreVo.Controls.eTextBoxZero.VSNoZero
+        Me.txt_Score4.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'txt_Score3
         '
         Me.txt_Score3.Autoscaling = True
-        Me.txt_Score3.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_Score3.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Score3, "txt_Score3")
         Me.txt_Score3.LabelUnderLine = False
         Me.txt_Score3.MaxLength = 100
@@ -388,12 +388,12 @@ Partial Class frmCubeConfig
         Me.txt_Score3.Name = "txt_Score3"
         Me.txt_Score3.TabStop = False
         Me.txt_Score3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_Score3.ZeroValue = CalreVo.Controls.eTextBoxZero.VSNoZero
+        Me.txt_Score3.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'txt_Score5
         '
         Me.txt_Score5.Autoscaling = True
-        Me.txt_Score5.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_Score5.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Score5, "txt_Score5")
         Me.txt_Score5.LabelUnderLine = False
         Me.txt_Score5.MaxLength = 100
@@ -401,12 +401,12 @@ Partial Class frmCubeConfig
         Me.txt_Score5.Name = "txt_Score5"
         Me.txt_Score5.TabStop = False
         Me.txt_Score5.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_Score5.ZeroValue = CalreVo.Controls.eTextBoxZero.VSNoZero
+        Me.txt_Score5.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'txt_Score2
         '
         Me.txt_Score2.Autoscaling = True
-        Me.txt_Score2.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNum
+        Me.txt_Score2.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Score2, "txt_Score2")
         Me.txt_Score2.LabelUnderLine = False
         Me.txt_Score2.MaxLength = 100
@@ -414,7 +414,7 @@ Partial Class frmCubeConfig
         Me.txt_Score2.Name = "txt_Score2"
         Me.txt_Score2.TabStop = False
         Me.txt_Score2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_Score2.ZeroValue = CalreVo.Controls.eTextBoxZero.VSNoZero
+        Me.txt_Score2.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'Label19
         '

@@ -77,11 +77,11 @@ Public Class frmCubeFiltreAvance
 
     End Sub
     Private Sub Formulaire_Localiser()
-        Me.Text = Global.g_Local.GetText("_#0864", "Complément de sélection")
-        btn_TesterSyntaxe.Text = Global.g_Local.GetText("_#0865", "Tester la syntaxe")
-        btn_AfficherRequete.Text = Global.g_Local.GetText("_#0950", "Voir la requête")
-        btn_OK.Text = Global.g_Local.GetText("_#0368", "OK")
-        btn_Annuler.Text = Global.g_Local.GetText("_#0426", "Annuler")
+        Me.Text = [Global].g_Local.GetText("_#0864", "Complément de sélection")
+        btn_TesterSyntaxe.Text = [Global].g_Local.GetText("_#0865", "Tester la syntaxe")
+        btn_AfficherRequete.Text = [Global].g_Local.GetText("_#0950", "Voir la requête")
+        btn_OK.Text = [Global].g_Local.GetText("_#0368", "OK")
+        btn_Annuler.Text = [Global].g_Local.GetText("_#0426", "Annuler")
     End Sub
     ''' <summary>
     ''' One of the two overloads must be called once before the dialog closes without Escape. Saving
@@ -107,7 +107,7 @@ Public Class frmCubeFiltreAvance
         Dim cols As ArrayList = _frmCube._App_Cube.Get_ColumnList_TableCube()
         ' The list is sorted, so the order of the returned columns does not matter.
         lis_Colonnes.Items.AddRange(cols.ToArray())
-        lbl_Colonnes.Text = Global.g_Local.GetText("_#0866", "Table %1", _frmCube._App_Cube.NomTableCube)
+        lbl_Colonnes.Text = [Global].g_Local.GetText("_#0866", "Table %1", _frmCube._App_Cube.NomTableCube)
 
         ' Initialisation du formulaire terminee
         _FormulaireCharge = True
@@ -128,7 +128,7 @@ Public Class frmCubeFiltreAvance
         ' Zone "Champs disponibles"
         Dim cols As ArrayList = _frmListe.Switch_Get_ColumnList()
         lis_Colonnes.Items.AddRange(cols.ToArray())
-        lbl_Colonnes.Text = Global.g_Local.GetText("_#0866", "Table %1", _frmListe.Switch_Get_NomTableBase())
+        lbl_Colonnes.Text = [Global].g_Local.GetText("_#0866", "Table %1", _frmListe.Switch_Get_NomTableBase())
 
         ' Initialisation du formulaire terminee
         _FormulaireCharge = True
@@ -147,7 +147,7 @@ Public Class frmCubeFiltreAvance
 #End Region
 #Region "Actions sur boutons"
     Private Sub Action_Tester_Syntaxe()
-        Dim strTitre As String = Global.g_Local.GetText("_#0867", "Test de syntaxe SQL.")
+        Dim strTitre As String = [Global].g_Local.GetText("_#0867", "Test de syntaxe SQL.")
         Dim ComplementSelectSQL_OLD As String = ""
         Dim ComplementSelectSQL_NEW As String = ""
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -158,7 +158,7 @@ Public Class frmCubeFiltreAvance
             ' The host builds its query from its own stored filter, so the edited text is swapped
             ' in only for this call and the previous value is put back right after. The typed text
             ' is kept only when the dialog closes.
-            ReponseOK = _frmCube.Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.rRequeteSQL_TestSyntaxe)
+            ReponseOK = _frmCube.Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.renvoyer_Count)
             _frmCube._Win_Cube._Config_Filtre_ComplementSQL = ComplementSelectSQL_OLD
             ' Read after the call, because the host fills this message while it builds the test
             ' query.
@@ -166,20 +166,20 @@ Public Class frmCubeFiltreAvance
         Else
             ComplementSelectSQL_OLD = _frmListe._FiltreAvance
             _frmListe._FiltreAvance = txt_ComplementSelect.Text
-            ReponseOK = _frmListe.Liste_Remplir_Dataset(False, StorageArea.eDemandeRequeteSQL.rRequeteSQL_TestSyntaxe)
+            ReponseOK = _frmListe.Liste_Remplir_Dataset(False, StorageArea.eDemandeRequeteSQL.renvoyer_Count)
             _frmListe._FiltreAvance = ComplementSelectSQL_OLD
             ComplementSelectSQL_NEW = _frmListe._Msg_Test_Syntaxe
         End If
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Me.BringToFront()
         If ReponseOK Then
-            MsgBox(Global.g_Local.GetText("_#0767", "Syntaxe correcte."), MsgBoxStyle.Information, strTitre)
+            MsgBox([Global].g_Local.GetText("_#0767", "Syntaxe correcte."), MsgBoxStyle.Information, strTitre)
         Else
-            MsgBox(Global.g_Local.GetText("_#0768", "Syntaxe incorrecte.") & vbCrLf & vbCrLf & ComplementSelectSQL_NEW, MsgBoxStyle.Critical, strTitre)
+            MsgBox([Global].g_Local.GetText("_#0768", "Syntaxe incorrecte.") & vbCrLf & vbCrLf & ComplementSelectSQL_NEW, MsgBoxStyle.Critical, strTitre)
         End If
     End Sub
     Private Sub Action_Afficher_Requete()
-        Dim strTitre As String = Global.g_Local.GetText("_#0868", "Requête SQL")
+        Dim strTitre As String = [Global].g_Local.GetText("_#0868", "Requête SQL")
         Dim ComplementSelectSQL_OLD As String = ""
         Dim ComplementSelectSQL_NEW As String = ""
         If _Contexte_Cube Then
@@ -187,13 +187,13 @@ Public Class frmCubeFiltreAvance
             _frmCube._Win_Cube._Config_Filtre_ComplementSQL = txt_ComplementSelect.Text
             ' Same temporary swap as the syntax test. Here the message holds the full query text,
             ' which is what gets shown and copied.
-            Dim ReponseOK As Boolean = _frmCube.Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.rRequeteSQL_SyntaxeSQL)
+            Dim ReponseOK As Boolean = _frmCube.Cube_Charger_Dataset_Donnees(StorageArea.eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete)
             _frmCube._Win_Cube._Config_Filtre_ComplementSQL = ComplementSelectSQL_OLD
             ComplementSelectSQL_NEW = _frmCube._Msg_Test_Syntaxe
         Else
             ComplementSelectSQL_OLD = _frmListe._FiltreAvance
             _frmListe._FiltreAvance = txt_ComplementSelect.Text
-            _frmListe.Liste_Remplir_Dataset(False, StorageArea.eDemandeRequeteSQL.rRequeteSQL_SyntaxeSQL)
+            _frmListe.Liste_Remplir_Dataset(False, StorageArea.eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete)
             _frmListe._FiltreAvance = ComplementSelectSQL_OLD
             ComplementSelectSQL_NEW = _frmListe._Msg_Test_Syntaxe
         End If

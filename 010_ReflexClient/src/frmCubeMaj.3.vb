@@ -163,12 +163,12 @@ Partial Public Class frmCubeMaj
     App_cube.Mode_Export_Config = True
     frm.Formulaire_Configurer(_oBag, Me, App_cube)
     ' Exporte les Groupes
-    frm.Formulaire_Exporter_Groupes_XML()
+    frm.Formulaire_Exporter_Groupes_XML(True)
     ' Exporte les Mesures agregees et calculee
     Select Case p_TypeMesure
       ' Any other measure type exports the groups only.
-      Case "mesure_gen_spe" : frm.Formulaire_Exporter_MesuAgre_XML()
-      Case "mesure_calc_gen_spe" : frm.Formulaire_Exporter_MesuCalc_XML()
+      Case "mesure_gen_spe" : frm.Formulaire_Exporter_MesuAgre_XML(True)
+      Case "mesure_calc_gen_spe" : frm.Formulaire_Exporter_MesuCalc_XML(True)
     End Select
 
     frm.Dispose()

@@ -209,7 +209,7 @@ Partial Public Class frmCubeMaj
         v_NbEnr_TableERP = _App_ERPMaj.Count_NbEnr_Table(v_Cube.NomTableCube, v_Condition)
 
         ' Charger la liste des blocs de la table ERP correspondant à cette table
-        v_CodeReturn = Charge_ListeBloc_ERP(v_Cube.CodeCube, v_Cube.NomTableCube, v_Condition, eDemandeRequeteSQL.Normal)
+        v_CodeReturn = Charge_ListeBloc_ERP(v_Cube.CodeCube, v_Cube.NomTableCube, v_Condition, eDemandeRequeteSQL.Aucune)
         If Not v_CodeReturn Then
             Return False
         End If

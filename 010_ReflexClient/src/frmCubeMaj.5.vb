@@ -483,13 +483,13 @@ Partial Public Class frmCubeMaj
         Exporter_Donnees_Cube_XML()
     End Sub
     Private Sub btn_ImporterConfigXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ImporterConfigXML.Click
-        Importer_Config_XML(eTypeCube.Tous)
+        Importer_Config_XML(eTypeCube.All)
     End Sub
     Private Sub btn_ExporterConfigXML_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ExporterConfigXML.Click
         ' Saving first makes the exported XML match what is currently on screen.
         Sauver_Configuration_Generale()
         Sauver_Configuration_Cube()
-        Exporter_Config_XML(eTypeCube.Tous)
+        Exporter_Config_XML(eTypeCube.All)
     End Sub
     Private Sub btn_ImporterConfigCube_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Importer_Config_XML(cbo_ImportExport_TypeCube.SelectedValue)
@@ -517,10 +517,10 @@ Partial Public Class frmCubeMaj
         Action_Mise_A_Jour_Automatique_Parametres()
     End Sub
     Private Sub btn_AfficherRequete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Synchroniser_Tester_Syntaxe(eDemandeRequeteSQL.GET_REQUETE)
+        Synchroniser_Tester_Syntaxe(eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete)
     End Sub
     Private Sub btn_TesterSyntaxe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_TesterSyntaxe.Click
-        Synchroniser_Tester_Syntaxe(eDemandeRequeteSQL.TEST_SYNTAXE_REQUETE)
+        Synchroniser_Tester_Syntaxe(eDemandeRequeteSQL.renvoyer_Count)
     End Sub
     Private Sub btn_MAJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_MAJ.Click
         ' The configuration is saved before synchronising, so the run uses the values on screen.

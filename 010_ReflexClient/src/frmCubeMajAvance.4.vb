@@ -35,7 +35,7 @@ Partial Public Class frmCubeMajAvance
             .LibCol = Me._LibMesureERP
 
             .IndexCol = Row.Index
-            .TypeSaisie = eTypeColonne.ColumnERP
+            .TypeSaisie = 2
         End With
 
         Formulaire.Formulaire_Configurer(Me._oBag, Me._App_cube)
@@ -587,14 +587,14 @@ Partial Public Class frmCubeMajAvance
             .MappingName = dt_MesuAgre.StandardColumn.ColumnName
             .Width = 60
             .ReadOnly = True
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.ColumnReadOnlyBoolean
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
         With Cols(3)
             .HeaderText = g_Local.GetText("_#1257", "Générique")
             .MappingName = dt_MesuAgre.GenericColumn.ColumnName
             .Width = 60
             .ReadOnly = True
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.ColumnReadOnlyBoolean
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
 
         Me.gri_MesuAgre.CalcAutosize()

@@ -142,14 +142,14 @@ Partial Public Class frmCubeMajAvance
             .Width = 60
             .ReadOnly = True
             ' Shown as a check box, so the column holds a flag rather than text.
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.egCheckBox
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
         With t_Column(3)
             .HeaderText = g_Local.GetText("_#1257", "Générique")
             .MappingName = dt_MesuCalc.GenericColumn.ColumnName
             .Width = 60
             .ReadOnly = True
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.egCheckBox
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Boolean
         End With
         gri_MesuCalc.CalcAutosize()
     End Sub

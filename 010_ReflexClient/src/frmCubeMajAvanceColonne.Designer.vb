@@ -145,7 +145,7 @@ Partial Class frmCubeMajAvanceColonne
         Me.txt_IndexCol.Size = New System.Drawing.Size(214, 20)
         Me.txt_IndexCol.TabIndex = 0
         Me.txt_IndexCol.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_IndexCol.ZeroValue = CalreVo.Controls.eTextBoxZero.Value0
+        Me.txt_IndexCol.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_LongName
         '

@@ -240,47 +240,47 @@ Public Class frmCubeMajAvanceColonne
         v_NewRow = _dt_Style.NewRow
         ' Format with "d" gives the enum's numeric value as text; the Int32 column converts it, so
         ' SelectedValue returns the number stored in id_Style.
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Montant, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_montant, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0165", "Montant")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Quantite, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_quantite, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0909", "Quantité")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Poids_KG, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_poids_kg, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#1007", "Poids (en Kg)")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Poids_T, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_poids_tonnes, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0910", "Poids (en Tonnes)")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Surface, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_surface, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0911", "Surface")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Grammage, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_grammage, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0923", "Grammage")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Pourcentage, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_pourcentage, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0551", "Pourcentage")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Temps_Heure, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_heures, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0413", "Heures")
         _dt_Style.Rows.Add(v_NewRow)
 
         v_NewRow = _dt_Style.NewRow
-        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.Temps_Jour, "d")
+        v_NewRow("Id") = [Enum].Format(GetType(StorageArea.eCubeStyleMesure), StorageArea.eCubeStyleMesure.mesure_jours, "d")
         v_NewRow("Libelle") = g_Local.GetText("_#0792", "Jours")
         _dt_Style.Rows.Add(v_NewRow)
 

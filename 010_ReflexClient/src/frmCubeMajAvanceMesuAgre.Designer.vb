@@ -382,7 +382,7 @@ Partial Class frmCubeMajAvanceMesuAgre
         'txt_List_Width
         '
         Me.txt_List_Width.Autoscaling = True
-        Me.txt_List_Width.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSInteger
+        Me.txt_List_Width.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_List_Width.BoxWidth = 60
         Me.txt_List_Width.KeepRbtnSpace = False
         Me.txt_List_Width.LabelText = "xxx"

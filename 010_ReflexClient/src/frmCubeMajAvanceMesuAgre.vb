@@ -352,47 +352,47 @@ Public Class frmCubeMajAvanceMesuAgre
         l_rowStyle = _dt_Style.NewRow
         ' Enum.Format with "d" gives the number as text, which the Int32 column stores as a
         ' number. SelectedValue is therefore an Int32, matching the CInt used when loading.
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Montant, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_montant, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0165", "Montant")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Quantite, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_quantite, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0909", "Quantité")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.PoidsKG, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_poids_kg, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#1007", "Poids (en Kg)")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.PoidsT, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_poids_tonnes, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0910", "Poids (en Tonnes)")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Surface, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_surface, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0911", "Surface")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Volume, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_grammage, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0923", "Grammage")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Coefficient, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_pourcentage, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0551", "Pourcentage")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Temps, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_heures, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0413", "Heures")
         _dt_Style.Rows.Add(l_rowStyle)
 
         l_rowStyle = _dt_Style.NewRow
-        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Duree, "d")
+        l_rowStyle.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_jours, "d")
         l_rowStyle.Item("Libelle") = [Global].g_Local.GetText("_#0792", "Jours")
         _dt_Style.Rows.Add(l_rowStyle)
 
@@ -452,7 +452,7 @@ Public Class frmCubeMajAvanceMesuAgre
 
                 Me.chk_Confidentiel.Checked = False
 
-                Me.cbo_Style.SelectedValue = CInt(eCubeStyleMesure.Montant)
+                Me.cbo_Style.SelectedValue = CInt(eCubeStyleMesure.mesure_montant)
                 Me.upd_Cube_DecimalDigits.Value = 0
                 Me.upd_List_DecimalDigits.Value = 0
 
@@ -696,7 +696,7 @@ Public Class frmCubeMajAvanceMesuAgre
             Else
 
                 .Confidentiel = False
-                .id_Style = eCubeStyleMesure.Montant
+                .id_Style = eCubeStyleMesure.mesure_montant
                 .Cube_DecimalDigits = -1
                 .Colorization = 1
                 .List_Field = False
@@ -818,18 +818,18 @@ Public Class frmCubeMajAvanceMesuAgre
             Try
                 ' Any exception counts as a syntax error. In AfficheRequete mode errors are
                 ' silent, and LastRequest is shown whatever the outcome.
-                .Fill_Cube(Nothing, eDemandeRequeteSQL.TestSyntaxeSQL)
+                .Fill_Cube(Nothing, eDemandeRequeteSQL.RequeteCube_SommerMesureTrouveeRequisCube)
 
                 Cursor.Current = Cursors.Default
 
-                If p_DemandeRequete = eDemandeRequeteSQL.TestSyntaxeSQL Then
+                If p_DemandeRequete = eDemandeRequeteSQL.RequeteCube_SommerMesureTrouveeRequisCube Then
                     l_Msg = [Global].g_Local.GetText("_#0767", "Syntaxe correcte.")
                     MsgBox(l_Msg, MsgBoxStyle.Information, l_Titre)
                 End If
 
             Catch l_Err
                 Cursor.Current = Cursors.Default
-                If p_DemandeRequete = eDemandeRequeteSQL.TestSyntaxeSQL Then
+                If p_DemandeRequete = eDemandeRequeteSQL.RequeteCube_SommerMesureTrouveeRequisCube Then
                     l_SQLTest = l_Err.Message
                     l_Msg = [Global].g_Local.GetText("_#0768", "Syntaxe incorrecte.")
                     MsgBox(l_Msg & vbCrLf & vbCrLf & l_SQLTest, MsgBoxStyle.Critical, l_Titre)
@@ -839,7 +839,7 @@ Public Class frmCubeMajAvanceMesuAgre
             ' ---------------
             ' CONSTRUCTION du message d'information SQL
             ' ---------------
-            If p_DemandeRequete = eDemandeRequeteSQL.AfficheRequete Then
+            If p_DemandeRequete = eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete Then
 
                 l_LastRequest = .LastRequest
 
@@ -994,11 +994,11 @@ Public Class frmCubeMajAvanceMesuAgre
     End Sub
 
     Private Sub btn_TesterSyntaxe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_TesterSyntaxe.Click
-        Action_Tester_Syntaxe(eDemandeRequeteSQL.TestSyntaxeSQL)
+        Action_Tester_Syntaxe(eDemandeRequeteSQL.RequeteCube_SommerMesureTrouveeRequisCube)
     End Sub
 
     Private Sub btn_AfficherRequete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_AfficherRequete.Click
-        Action_Tester_Syntaxe(eDemandeRequeteSQL.AfficheRequete)
+        Action_Tester_Syntaxe(eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete)
     End Sub
 
     Private Sub btn_Aide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Aide.Click

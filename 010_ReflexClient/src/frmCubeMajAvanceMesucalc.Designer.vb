@@ -269,7 +269,7 @@ Partial Class frmCubeMajAvanceMesucalc
         'txt_Index
         '
         Me.txt_Index.Autoscaling = True
-        Me.txt_Index.BoxDataType = CalreVo.Controls.eTextBoxDataType.tbdNumeric
+        Me.txt_Index.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_Index.BoxWidth = 75
         Me.txt_Index.KeepRbtnSpace = False
         Me.txt_Index.LabelText = "xxx"

@@ -125,7 +125,7 @@ Public Class frmCubeMajAvanceSaisie
         Dim Ok As Boolean
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Ok = _App_cube.Test_Syntaxe_Colonne_Configurable(_NomCol, txt_Valeur.Text, txt_Condition.Text, eDemandeRequeteSQL.deExecuterRequeteTest)
+        Ok = _App_cube.Test_Syntaxe_Colonne_Configurable(_NomCol, txt_Valeur.Text, txt_Condition.Text, eDemandeRequeteSQL.renvoyer_Count)
         Windows.Forms.Cursor.Current = Cursors.Default
 
         Me.BringToFront()
@@ -142,7 +142,7 @@ Public Class frmCubeMajAvanceSaisie
         Dim Sql As String
 
         ' The preview shows LastRequest whether or not the generation succeeded.
-        Ok = _App_cube.Test_Syntaxe_Colonne_Configurable(_NomCol, txt_Valeur.Text, txt_Condition.Text, eDemandeRequeteSQL.deAfficherRequeteGeneree)
+        Ok = _App_cube.Test_Syntaxe_Colonne_Configurable(_NomCol, txt_Valeur.Text, txt_Condition.Text, eDemandeRequeteSQL.RequeteCube_SeulementAfficherRequete)
         Sql = _App_cube.LastRequest
         MsgBox(Sql, MsgBoxStyle.Information, Titre)
 

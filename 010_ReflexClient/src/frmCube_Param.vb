@@ -651,63 +651,63 @@ Partial Public Class frmCube
             ' With units hidden, RightUnit is simply not set, and because the style objects are
             ' new it stays at its default.
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "%"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Pourcent, 2)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_pourcentage, 2)
         End With
         With _Style(1)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = _App_Cube.Parametre_Devise
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Euro, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_montant, 0)
         End With
         With _Style(2)
             .DecimalDigits = 3
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "T"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Tonnes, 3)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_poids_tonnes, 3)
         End With
         With _Style(6)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "KG"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.KG, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_poids_kg, 0)
         End With
         With _Style(3)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "m²"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.M2, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_surface, 0)
         End With
         With _Style(4)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             ' Style 4 never gets a right unit, whether units are hidden or not.
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Volume_L, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_quantite, 0)
         End With
         With _Style(5)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "g/m²"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.gm2, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_grammage, 0)
         End With
         With _Style(7)
             .DecimalDigits = 2
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = "H"
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Heure, 2)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_heures, 2)
         End With
         With _Style(8)
             .DecimalDigits = 0
             .Sign = eCubeSign.Console
             .Zero = eCubeZero.Smart
             If _Win_Cube._Config_CacherUnites = False Then .RightUnit = g_Local.GetText("_#1206", "J")
-            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.Distance_m, 0)
+            .ExcelFormat = _Win_Cube.Get_ExcelFormat(eCubeStyleMesure.mesure_jours, 0)
         End With
 
     End Sub

@@ -14,10 +14,10 @@ Partial Public Class frmDetailAction
 
 #Region " Déclarations "
 
-    Dim _Id_Societe_Forcee As Integer = 0
-    Dim _Id_Etablis_Force As Integer = 0
-    Dim _Id_Contact_Force As Integer = 0
-    Dim _Id_Opport_Force As Integer = 0
+    Public _Id_Societe_Forcee As Integer = 0
+    Public _Id_Etablis_Force As Integer = 0
+    Public _Id_Contact_Force As Integer = 0
+    Public _Id_Opport_Force As Integer = 0
 
     Dim _oVSCtlManager As New VSCtlManager
     Dim _Id_choix_Famille_action As Int32 = 0
@@ -138,7 +138,7 @@ Partial Public Class frmDetailAction
         Option_Afficher()
 
         '-Création des objets nécessaires
-        _App_Action = New AppLayer.claAppAction(_oBag, eSchemaContexteAction.Action)
+        _App_Action = New AppLayer.claAppAction(_oBag, eSchemaContexteAction.groupe)
         _App_Societe = New AppLayer.claAppSociete(_oBag)
         _App_Etablis = New AppLayer.claAppEtablis(_oBag)
         _App_Contact = New AppLayer.claAppContact(_oBag)
@@ -162,7 +162,7 @@ Partial Public Class frmDetailAction
         _Win_Print = New claWinPrint(PrintDocument1)
 
         'Init des objets Win qui gèrent les mémos
-        _Win_Memo = New claWinMemo(_oBag, Me.gri_ListeMemo, eSchemaTable.crmd_link)
+        _Win_Memo = New claWinMemo(_oBag, Me.gri_ListeMemo, eSchemaTable.crmd_action)
         _Win_Memo.Init_Combobox_Categorie(Me.cbo_CategorieMemo)
         _Win_Memo.Init_RichTextBox_Visu(Me.txt_VisuMemo)
         _Win_Memo.Init_Combobox_UserCreation(Me.cbo_UserCreationMemo)

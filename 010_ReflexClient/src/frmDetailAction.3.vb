@@ -33,7 +33,7 @@ Partial Public Class frmDetailAction
             modeEdit = True
             mnu_Enregistrer.Enabled = Not actionAnnule
             mnu_Supprimer.Enabled = Not actionAnnule
-            mnu_Reactiver.Enabled = actionAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.Suppression)
+            mnu_Reactiver.Enabled = actionAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.Option_réactiver_client_annulé)
             lbl_ts_Annule.Visible = actionAnnule
             ong_General.Enabled = Not actionAnnule
             ong_Notes.Enabled = Not actionAnnule

@@ -845,7 +845,7 @@ Partial Public Class frmDetailAction
             txt_Lib_opport.LbtnEnabled = False
             txt_Lib_opport.RbtnEnabled = False
         Else
-            txt_Lib_opport.LbtnEnabled = (row_DetailAction.id_opport > 0) AndAlso (l_Rtn = eAppRetour.Ok)
+            txt_Lib_opport.LbtnEnabled = (row_DetailAction.id_opport > 0) AndAlso (l_Rtn = eAppRetour.AppOk)
             txt_Lib_opport.RbtnEnabled = True
         End If
 

@@ -31,7 +31,7 @@ Partial Public Class frmDetailAction
         ' Columns 6 to 9 map the principal, principal_etablis, decideur and signataire flags, so
         ' they are shown as check boxes.
         For i = 6 To 9
-            collgrid(i).ColumnType = eTextBoxColumnType.BooleanColumn
+            collgrid(i).ColumnType = eTextBoxColumnType.Boolean
         Next
 
         '--------------------------
@@ -507,7 +507,7 @@ Partial Public Class frmDetailAction
             ' The site picker is limited to the current company. Choosing a site never changes the
             ' company.
             ._Id_Societe = row_DetailAction.id_societe
-            .Formulaire_Configurer(_oBag, eSchemaTable.T_Etablissement)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmd_etablissement)
             .StartPosition = Windows.Forms.FormStartPosition.CenterParent
 
             If .ShowDialog = DialogResult.OK Then
@@ -664,7 +664,7 @@ Partial Public Class frmDetailAction
         Dim p As New frmPickerStandard
         With p
 
-            .Formulaire_Configurer(_oBag, eSchemaTable.P_UserLight)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmp_user)
             .StartPosition = Windows.Forms.FormStartPosition.CenterParent
 
             If .ShowDialog = DialogResult.OK Then
@@ -695,7 +695,7 @@ Partial Public Class frmDetailAction
         Dim p As New frmPickerStandard
         With p
 
-            .Formulaire_Configurer(_oBag, eSchemaTable.P_UserLight)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmp_user)
             .StartPosition = Windows.Forms.FormStartPosition.CenterParent
 
             If .ShowDialog = DialogResult.OK Then
@@ -937,10 +937,10 @@ Partial Public Class frmDetailAction
         'Affichage "Général"
         '---------------------
 
-        If _EcranCourant = e_form_detailaction.Aucun Then Return
+        If _EcranCourant = ECRAN_CHANGEMENT Then Return
 
         'Déjà affiché?
-        If _EcranCourant = e_form_detailaction.General Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ' Already in this view: only the General tab is re-selected and the tabs are not
             ' rebuilt.
             Me.ongr_Action.SelectedTab = ong_General
@@ -949,7 +949,7 @@ Partial Public Class frmDetailAction
 
         ' Blocks other view changes while the tab pages are cleared and added again. The real view
         ' is set only at the end of the method.
-        _EcranCourant = e_form_detailaction.Aucun
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Action
             ' Layout is suspended so the tab control is laid out once, after all pages are added,
@@ -970,7 +970,7 @@ Partial Public Class frmDetailAction
 
         Me.ts_btn_ListeGeneral.Checked = True
 
-        _EcranCourant = e_form_detailaction.General
+        _EcranCourant = ECRAN_GENERAL
 
         Call Formulaire_Rafraichir_Bar_Statut()
 
@@ -985,11 +985,11 @@ Partial Public Class frmDetailAction
         '---------------------
         'Affichage "Création"
         '--------------------
-        If _EcranCourant = e_form_detailaction.Aucun Or _
-        _EcranCourant = e_form_detailaction.Creation Then Return
+        If _EcranCourant = ECRAN_CHANGEMENT Or _
+        _EcranCourant = ECRAN_CREATION Then Return
 
         ' Same guard value as in the other view switches, kept until the end of the method.
-        _EcranCourant = e_form_detailaction.Aucun
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Action
             .SuspendLayout()
@@ -1007,7 +1007,7 @@ Partial Public Class frmDetailAction
         Me.mnu_AllerGeneral.Checked = True
         Me.ts_btn_ListeGeneral.Checked = True
 
-        _EcranCourant = e_form_detailaction.Creation
+        _EcranCourant = ECRAN_CREATION
 
         Call Formulaire_Rafraichir_Bar_Statut()
 
@@ -1020,10 +1020,10 @@ Partial Public Class frmDetailAction
         '--------------------------------------
         'Affichage "Liste de contacts dans CRM"
         '--------------------------------------
-        If _EcranCourant = e_form_detailaction.Contact Or _
-        _EcranCourant = e_form_detailaction.Aucun Then Return
+        If _EcranCourant = ECRAN_CONTACTS Or _
+        _EcranCourant = ECRAN_CHANGEMENT Then Return
 
-        _EcranCourant = e_form_detailaction.Aucun
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Action
             .SuspendLayout()
@@ -1041,7 +1041,7 @@ Partial Public Class frmDetailAction
 
         gri_ListeContact.Select(0)
 
-        _EcranCourant = e_form_detailaction.Contact
+        _EcranCourant = ECRAN_CONTACTS
 
         Call Formulaire_Rafraichir_Bar_Statut()
 

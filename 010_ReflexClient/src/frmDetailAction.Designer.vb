@@ -380,7 +380,7 @@ Partial Class frmDetailAction
         'dat_date_action
         '
         Me.dat_date_action.BackColor = System.Drawing.Color.Transparent
-        Me.dat_date_action.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_date_action.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_date_action.BoxDate = New Date(2004, 6, 30, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_date_action, "dat_date_action")
         Me.dat_date_action.CalButtonsVisible = True
@@ -390,7 +390,7 @@ Partial Class frmDetailAction
         'dat_Date_echeance
         '
         Me.dat_Date_echeance.BackColor = System.Drawing.Color.Transparent
-        Me.dat_Date_echeance.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_Date_echeance.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_Date_echeance.BoxDate = New Date(2004, 6, 30, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_Date_echeance, "dat_Date_echeance")
         Me.dat_Date_echeance.CalButtonsVisible = True
@@ -435,7 +435,7 @@ Partial Class frmDetailAction
         'dat_Date_cloture
         '
         Me.dat_Date_cloture.BackColor = System.Drawing.Color.Transparent
-        Me.dat_Date_cloture.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_Date_cloture.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_Date_cloture.BoxDate = New Date(2004, 6, 30, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_Date_cloture, "dat_Date_cloture")
         Me.dat_Date_cloture.DayNameVisible = True
@@ -444,7 +444,7 @@ Partial Class frmDetailAction
         'dat_Date_debut
         '
         Me.dat_Date_debut.BackColor = System.Drawing.Color.Transparent
-        Me.dat_Date_debut.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_Date_debut.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_Date_debut.BoxDate = New Date(2004, 6, 18, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_Date_debut, "dat_Date_debut")
         Me.dat_Date_debut.CalButtonsVisible = True
@@ -502,7 +502,7 @@ Partial Class frmDetailAction
         'dat_recap_Date_action
         '
         Me.dat_recap_Date_action.BackColor = System.Drawing.Color.Transparent
-        Me.dat_recap_Date_action.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_recap_Date_action.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_recap_Date_action.BoxDate = New Date(2004, 6, 18, 0, 0, 0, 0)
         Me.dat_recap_Date_action.BoxRoForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.dat_recap_Date_action, "dat_recap_Date_action")
@@ -513,7 +513,7 @@ Partial Class frmDetailAction
         'dat_recap_Date_echeance
         '
         Me.dat_recap_Date_echeance.BackColor = System.Drawing.Color.Transparent
-        Me.dat_recap_Date_echeance.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_recap_Date_echeance.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_recap_Date_echeance.BoxDate = New Date(2004, 6, 30, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_recap_Date_echeance, "dat_recap_Date_echeance")
         Me.dat_recap_Date_echeance.DayNameVisible = True
@@ -523,7 +523,7 @@ Partial Class frmDetailAction
         'dat_recap_Date_cloture
         '
         Me.dat_recap_Date_cloture.BackColor = System.Drawing.Color.Transparent
-        Me.dat_recap_Date_cloture.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_recap_Date_cloture.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_recap_Date_cloture.BoxDate = New Date(2004, 6, 19, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_recap_Date_cloture, "dat_recap_Date_cloture")
         Me.dat_recap_Date_cloture.DayNameVisible = True
@@ -544,7 +544,7 @@ Partial Class frmDetailAction
         'dat_recap_Date_creation
         '
         Me.dat_recap_Date_creation.BackColor = System.Drawing.Color.Transparent
-        Me.dat_recap_Date_creation.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_recap_Date_creation.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_recap_Date_creation.BoxDate = New Date(2004, 6, 1, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_recap_Date_creation, "dat_recap_Date_creation")
         Me.dat_recap_Date_creation.DayNameVisible = True
@@ -565,7 +565,7 @@ Partial Class frmDetailAction
         'dat_recap_Date_debut
         '
         Me.dat_recap_Date_debut.BackColor = System.Drawing.Color.Transparent
-        Me.dat_recap_Date_debut.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_recap_Date_debut.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_recap_Date_debut.BoxDate = New Date(2004, 6, 18, 0, 0, 0, 0)
         resources.ApplyResources(Me.dat_recap_Date_debut, "dat_recap_Date_debut")
         Me.dat_recap_Date_debut.DayNameVisible = True

@@ -8,8 +8,8 @@ Partial Public Class frmDetailContact
     ' Variables privées formulaire
     '''''''''''''''''''''''''''''''''
 
-    Private _Id_Societe_Forcee As Int32 = 0
-    Private _Id_Etablis_Force As Int32 = 0
+    Public _Id_Societe_Forcee As Int32 = 0
+    Public _Id_Etablis_Force As Int32 = 0
     Private _Cod_Pays_Defaut As String = ""
     Private _EcranCourant As Int16 = -1
     Private _FormulaireCharge As Boolean = False
@@ -41,7 +41,7 @@ Partial Public Class frmDetailContact
     Private _LibelleVoirAction(2) As String
     Private _Nb_Actions_Retard As Int32 = 0
 
-    Structure sEtatCheckBoxesAction
+    Partial Structure sEtatCheckBoxesAction
         Public Etat_FiltreAction_Etat0 As Boolean
         Public Etat_FiltreAction_Etat1 As Boolean
         Public Etat_FiltreAction_Etat2 As Boolean
@@ -158,7 +158,7 @@ Partial Public Class frmDetailContact
         ' _oBag, so recents follow the logged-in environment and user.
         _App_Recents = New AppLayer.claAppRecents([Global].g_WinUser.ID_Env, [Global].g_WinUser.ID_User)
         _App_Opport = New AppLayer.claAppOpport(_oBag)
-        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.sca_Contact)
+        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.contact)
 
         'Création des datasets
         ds_DetailContact = New StorageArea.dsContact0
@@ -241,50 +241,50 @@ Partial Public Class frmDetailContact
     Private Sub Formulaire_Initialiser_Menus()
 
 
-        mnu_Enregistrer_Fermer.Image = Me.resImages.enregistrerQuitter
-        mnu_Enregistrer.Image = Me.resImages.enregistrer
-        mnu_Enregistrer_Nouveau.Image = Me.resImages.enregistrerNouveau
-        mnu_Supprimer.Image = Me.resImages.supprimer
-        mnu_Apercu.Image = Me.resImages.apercu
-        mnu_Imprimer.Image = Me.resImages.imprimer
-        mnu_Couper.Image = Me.resImages.couper
-        mnu_Copier.Image = Me.resImages.copier
-        mnu_Coller.Image = Me.resImages.coller
-        mnu_NouveauAction.Image = Me.resImages.creer
-        mnu_ModifierAction.Image = Me.resImages.modifier
-        mnu_SupprimerAction.Image = Me.resImages.supprimer
-        mnu_NouveauOpport.Image = Me.resImages.creer
-        mnu_ModifierOpportunite.Image = Me.resImages.modifier
-        mnu_SupprimerOpportunite.Image = Me.resImages.supprimer
-        mnu_NouveauMemo.Image = Me.resImages.creer
-        mnu_ModifierMemo.Image = Me.resImages.modifier
-        mnu_SupprimerMemo.Image = Me.resImages.supprimer
-        mnu_AllerGeneral.Image = Me.resImages.crm_contact
-        mnu_AllerActions.Image = Me.resImages.crm_action
-        mnu_AllerOpportunites.Image = Me.resImages.crm_opportunite
-        mnu_Element_Premier.Image = Me.resImages.flechePremier
-        mnu_Element_Precedent.Image = Me.resImages.flechePrec
-        mnu_Element_Suivant.Image = Me.resImages.flecheSuiv
-        mnu_Element_Dernier.Image = Me.resImages.flecheDernier
-        mnu_Quitter.Image = Me.resImages.quitter
+        mnu_Enregistrer_Fermer.Image = resImages.enregistrerQuitter
+        mnu_Enregistrer.Image = resImages.enregistrer
+        mnu_Enregistrer_Nouveau.Image = resImages.enregistrerNouveau
+        mnu_Supprimer.Image = resImages.supprimer
+        mnu_Apercu.Image = resImages.apercu
+        mnu_Imprimer.Image = resImages.imprimer
+        mnu_Couper.Image = resImages.couper
+        mnu_Copier.Image = resImages.copier
+        mnu_Coller.Image = resImages.coller
+        mnu_NouveauAction.Image = resImages.creer
+        mnu_ModifierAction.Image = resImages.modifier
+        mnu_SupprimerAction.Image = resImages.supprimer
+        mnu_NouveauOpport.Image = resImages.creer
+        mnu_ModifierOpportunite.Image = resImages.modifier
+        mnu_SupprimerOpportunite.Image = resImages.supprimer
+        mnu_NouveauMemo.Image = resImages.creer
+        mnu_ModifierMemo.Image = resImages.modifier
+        mnu_SupprimerMemo.Image = resImages.supprimer
+        mnu_AllerGeneral.Image = resImages.crm_contact
+        mnu_AllerActions.Image = resImages.crm_action
+        mnu_AllerOpportunites.Image = resImages.crm_opportunite
+        mnu_Element_Premier.Image = resImages.flechePremier
+        mnu_Element_Precedent.Image = resImages.flechePrec
+        mnu_Element_Suivant.Image = resImages.flecheSuiv
+        mnu_Element_Dernier.Image = resImages.flecheDernier
+        mnu_Quitter.Image = resImages.quitter
 
         'Mémos, PJ, Actions et Opport
-        pop_ts_NouveauOpport.Image = Me.resImages.creer
-        pop_ts_ModifierOpport.Image = Me.resImages.modifier
-        pop_ts_SupprimerOpport.Image = Me.resImages.supprimer
-        pop_ts_NouveauAction.Image = Me.resImages.creer
-        pop_ts_ModifierAction.Image = Me.resImages.modifier
-        pop_ts_SupprimerAction.Image = Me.resImages.supprimer
-        pop_ts_nouveauMemo.Image = Me.resImages.creer
-        pop_ts_ModifierMemo.Image = Me.resImages.modifier
-        pop_ts_SupprimerMemo.Image = Me.resImages.supprimer
-        pop_ts_PrioriteAction_0.Image = Me.resImages.priBasse
-        pop_ts_PrioriteAction_2.Image = Me.resImages.priHaute
-        pop_ts_ActionAfaire.Image = Me.resImages.calendrier
-        pop_ts_EtatAction_0.Image = Me.resImages.etat_a_faire
-        pop_ts_EtatAction_1.Image = Me.resImages.etat_en_cours
-        pop_ts_EtatAction_2.Image = Me.resImages.etat_abandonne
-        pop_ts_EtatAction_3.Image = Me.resImages.etat_termine
+        pop_ts_NouveauOpport.Image = resImages.creer
+        pop_ts_ModifierOpport.Image = resImages.modifier
+        pop_ts_SupprimerOpport.Image = resImages.supprimer
+        pop_ts_NouveauAction.Image = resImages.creer
+        pop_ts_ModifierAction.Image = resImages.modifier
+        pop_ts_SupprimerAction.Image = resImages.supprimer
+        pop_ts_nouveauMemo.Image = resImages.creer
+        pop_ts_ModifierMemo.Image = resImages.modifier
+        pop_ts_SupprimerMemo.Image = resImages.supprimer
+        pop_ts_PrioriteAction_0.Image = resImages.priBasse
+        pop_ts_PrioriteAction_2.Image = resImages.priHaute
+        pop_ts_ActionAfaire.Image = resImages.calendrier
+        pop_ts_EtatAction_0.Image = resImages.etat_a_faire
+        pop_ts_EtatAction_1.Image = resImages.etat_en_cours
+        pop_ts_EtatAction_2.Image = resImages.etat_abandonne
+        pop_ts_EtatAction_3.Image = resImages.etat_termine
 
     End Sub
 

@@ -53,7 +53,7 @@ Partial Public Class frmDetailContact
             mnu_Enregistrer.Enabled = Not bAnnule
             mnu_Supprimer.Enabled = Not bAnnule
             ' Reactivation needs both a cancelled record and the Reactivation privilege.
-            mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.Reactivation)
+            mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.Option_réactiver_client_annulé)
 
             lbl_ts_Annule.Visible = bAnnule
 

@@ -60,7 +60,7 @@ Partial Public Class frmDetailContact
                         .lib_societe = drSociete.lib_societe
                         .id_groupe = drSociete.id_groupe
                         .id_type_relation = drSociete.id_type_relation
-                        .lib_type_relation = g_AppCache.LibFix_TypeRelation.Item(drSociete.id_type_relation)
+                        .lib_type_relation = g_AppCache.LibFix_TypeRelation(drSociete.id_type_relation)
                         .id_commercial = drSociete.id_commercial
                         .id_commercial_2 = drSociete.id_commercial_2
                         .id_commercial_3 = drSociete.id_commercial_3
@@ -305,9 +305,9 @@ Partial Public Class frmDetailContact
         With c(1)
             .HeaderText = "%"
             .MappingName = "probabilite"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = System.Drawing.StringAlignment.Far 'alignement à droite
-            .ZeroValue = eTextBoxZero.Hide
+            .ZeroValue = eTextBoxZero.Display_EmptyString
             .RightUnit = "%"                'conversion unité % (les valeurs en base SOC-152 sont bien des %, pas des entiers)
             .Width = 35
         End With
@@ -350,7 +350,7 @@ Partial Public Class frmDetailContact
         With c(7)
             .HeaderText = g_Local.GetText("_#0165", "Montant")
             .MappingName = "montant"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = System.Drawing.StringAlignment.Far 'alignement à droite
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -361,7 +361,7 @@ Partial Public Class frmDetailContact
         With c(8)
             .HeaderText = g_Local.GetText("_#0131", "Mt pondéré")
             .MappingName = "montant_pondere"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = System.Drawing.StringAlignment.Far 'alignement à droite
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -385,7 +385,7 @@ Partial Public Class frmDetailContact
         With c(11)
             .HeaderText = g_Local.GetText("_#0133", "Signature")
             .MappingName = "date_sign_prevue"
-            .ColumnType = eTextBoxColumnType.Date_Text
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 
@@ -555,9 +555,9 @@ Partial Public Class frmDetailContact
         gri_ListeOpport.UnSelectAllRows()
 
         'SOC-323
-        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Societe.Checked, "id_type_relation", CInt(eTypeRelation.Interne))
-        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Part.Checked, "id_type_relation", CInt(eTypeRelation.Partenaire))
-        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Conc.Checked, "id_type_relation", CInt(eTypeRelation.Concurent))
+        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Societe.Checked, "id_type_relation", CInt(eSchemaTypeRelation.Client))
+        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Part.Checked, "id_type_relation", CInt(eSchemaTypeRelation.Partenaire))
+        SqlTools.AddCheckedFilter(crit, critOr, chk_FiltreOpport_Conc.Checked, "id_type_relation", CInt(eSchemaTypeRelation.Concurrent))
 
         SqlTools.AddAnd(p_rFilter, crit)
         SqlTools.AddAnd(p_rFilter, critOr)
@@ -568,16 +568,16 @@ Partial Public Class frmDetailContact
         ' Filtrer : affares cloturés ?
         If chk_FiltreOpport_Cloture.Checked = False Then
             ' When closed opportunities are not requested, only those in progress are kept.
-            SqlTools.AddAnd(p_rFilter, " id_etat_opport = " & CStr(eOpportStatut.EnCours))
+            SqlTools.AddAnd(p_rFilter, " id_etat_opport = " & CStr(0))
         End If
 
         'View filters
         Select Case CShort(cbo_VoirOpport.SelectedValueMember)
-            Case eOpportFilter.Visibles
+            Case _iVoirOpport_Tous
                 SqlTools.AddAnd(p_rFilter, " filtre_visible = true")
-            Case eOpportFilter.Equipe
+            Case _iVoirOpport_Equipe
                 SqlTools.AddAnd(p_rFilter, " filtre_equipe = true")
-            Case eOpportFilter.Mes
+            Case _iVoirOpport_Mes
                 SqlTools.AddAnd(p_rFilter, " filtre_mes = true")
         End Select
 

@@ -42,7 +42,7 @@ Partial Public Class frmDetailContact
 
 #Region " estion des ecrans bascule "
 
-    Private Structure sEtatCheckBoxesAction
+    Private Partial Structure sEtatCheckBoxesAction
         Public Bas_Checked As Boolean
         Public Normal_Checked As Boolean
         Public Haut_Checked As Boolean
@@ -84,7 +84,7 @@ Partial Public Class frmDetailContact
 
         ' Already on the detail screen, the General tab is only brought back to the front, without
         ' rebuilding the pages.
-        If _EcranCourant = calreVo.eEcran.Detail Then
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ongr_Contact.SelectedTab = Me.ong_General
             Exit Sub
 
@@ -113,7 +113,7 @@ Partial Public Class frmDetailContact
         Me.mnu_AllerGeneral.Checked = True
 
         ' Stored before the status bar refresh, so that refresh sees the detail screen and not 0.
-        _EcranCourant = calreVo.eEcran.Detail
+        _EcranCourant = ECRAN_GENERAL
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -125,7 +125,7 @@ Partial Public Class frmDetailContact
 
         ' A new contact shows only the General tab. The Meta and Notes tabs and the Memo menu stay
         ' hidden.
-        If _EcranCourant = 0 Or _EcranCourant = calreVo.eEcran.creation Then Exit Sub
+        If _EcranCourant = 0 Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
         _EcranCourant = 0
         With ongr_Contact
@@ -141,7 +141,7 @@ Partial Public Class frmDetailContact
         Me.mnu_AllerGeneral.Checked = True
         Me.ts_btn_General.Checked = True
 
-        _EcranCourant = calreVo.eEcran.creation
+        _EcranCourant = ECRAN_CREATION
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -154,7 +154,7 @@ Partial Public Class frmDetailContact
     ''' </summary>
     Private Sub ChangementAffichage_Opportunités()
 
-        If _EcranCourant = calreVo.eEcran.ListeOppor Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -176,7 +176,7 @@ Partial Public Class frmDetailContact
 
         gri_ListeOpport.Select(0)
 
-        _EcranCourant = calreVo.eEcran.ListeOppor
+        _EcranCourant = ECRAN_OPPORTUNITES
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -184,7 +184,7 @@ Partial Public Class frmDetailContact
 
     Private Sub ChangementAffichage_Actions()
 
-        If _EcranCourant = calreVo.eEcran.ListeAction Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -206,7 +206,7 @@ Partial Public Class frmDetailContact
 
         gri_ListeAction.Select(0)
 
-        _EcranCourant = calreVo.eEcran.ListeAction
+        _EcranCourant = ECRAN_ACTIONS
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -605,13 +605,13 @@ Partial Public Class frmDetailContact
 
         Select Case _EcranCourant
 
-            Case calreVo.eEcran.Detail, calreVo.eEcran.creation
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 Call Impression_Detail(e)
 
-            Case calreVo.eEcran.ListeOppor
+            Case ECRAN_OPPORTUNITES
                 Call Impression_ListeOpport(e)
 
-            Case calreVo.eEcran.ListeAction
+            Case ECRAN_ACTIONS
                 Call Impression_ListeAction(e)
 
         End Select
@@ -629,10 +629,10 @@ Partial Public Class frmDetailContact
 
         Select Case _EcranCourant
 
-            Case calreVo.eEcran.ListeOppor
+            Case ECRAN_OPPORTUNITES
                 Me.gri_ListeOpport.InitPrint()
 
-            Case calreVo.eEcran.ListeAction
+            Case ECRAN_ACTIONS
                 Me.gri_ListeAction.InitPrint()
 
         End Select
@@ -793,7 +793,7 @@ Partial Public Class frmDetailContact
             ' The picker lists only the sites of the contact's current company.
             ._Id_Societe = row_DetailContact.id_societe
 
-            .Formulaire_Configurer(_oBag, VS.eSchemaTable.etablis)
+            .Formulaire_Configurer(_oBag, VS.eSchemaTable.crmd_etablissement)
 
             .StartPosition = FormStartPosition.CenterParent
 

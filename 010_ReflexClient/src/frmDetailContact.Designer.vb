@@ -434,7 +434,7 @@ Partial Class frmDetailContact
         Me.lin_Contact_3.Font = Nothing
         Me.lin_Contact_3.ForeColor = System.Drawing.SystemColors.Window
         Me.lin_Contact_3.Name = "lin_Contact_3"
-        Me.lin_Contact_3.Style = CalreVo.Controls.VSLine.VSLine_STYLE.HORIZONTAL
+        Me.lin_Contact_3.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.lin_Contact_3.TabStop = False
         '
         'dat_date_naissance
@@ -458,7 +458,7 @@ Partial Class frmDetailContact
         Me.lin_Contact_2.Font = Nothing
         Me.lin_Contact_2.ForeColor = System.Drawing.SystemColors.Window
         Me.lin_Contact_2.Name = "lin_Contact_2"
-        Me.lin_Contact_2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.HORIZONTAL
+        Me.lin_Contact_2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.lin_Contact_2.TabStop = False
         '
         'lin_Contact_1
@@ -472,7 +472,7 @@ Partial Class frmDetailContact
         Me.lin_Contact_1.Font = Nothing
         Me.lin_Contact_1.ForeColor = System.Drawing.SystemColors.Window
         Me.lin_Contact_1.Name = "lin_Contact_1"
-        Me.lin_Contact_1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.HORIZONTAL
+        Me.lin_Contact_1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.lin_Contact_1.TabStop = False
         '
         'txt_email_perso
@@ -2433,7 +2433,7 @@ Partial Class frmDetailContact
         CType(Me.ts_bar_Outlook, System.Windows.Forms.TabControl).Multiline = True
         Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
         CType(Me.ts_bar_Outlook, System.Windows.Forms.TabControl).SelectedIndex = 0
-        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.ONGLET_LISTE
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.Outlook
         '
         'ts_cat_Donnees
         '

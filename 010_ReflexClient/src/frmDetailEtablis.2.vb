@@ -152,7 +152,7 @@ Partial Public Class frmDetailEtablis
         ' Geo and recents layers are keyed on the global user's environment and user ids rather
         ' than on the bag.
         _App_Geo = New AppLayer.claAppGeo(g_WinUser.ID_Env)
-        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.CrmAction)
+        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.etablissement)
         _App_Recents = New AppLayer.claAppRecents(g_WinUser.ID_Env, g_WinUser.ID_User)
         ' Cleared explicitly so a reused form does not keep the company layer from a previous
         ' record.
@@ -173,7 +173,7 @@ Partial Public Class frmDetailEtablis
         ' ---- Option d'impression-------------------------------------------
         _Win_Print = New claWinPrint(Me.PrintDocument1)
 
-        _Win_Memo = New claWinMemo(_oBag, Me.gri_ListeMemo, StorageArea.eSchemaTable.Etablissement)
+        _Win_Memo = New claWinMemo(_oBag, Me.gri_ListeMemo, StorageArea.eSchemaTable.crmd_etablissement)
 
         _Win_Memo.Init_Combobox_Categorie(cbo_CategorieMemo)
         _Win_Memo.Init_RichTextBox_Visu(Me.txt_VisuMemo)
@@ -223,8 +223,8 @@ Partial Public Class frmDetailEtablis
         chk_FiltreAction_Retard.Checked = False
 
         'CARTOTHEQUE ESPIONNE GRATUITE 
-        lnk_carto1.Visible = _oBag.UserProfile.Privilege.[Get](ePrivilege.Demo_Cartotheque)
-        lnk_carto2.Visible = _oBag.UserProfile.Privilege.[Get](ePrivilege.Demo_CartothequeEntreprise)
+        lnk_carto1.Visible = _oBag.UserProfile.Privilege.[Get](ePrivilege.Option_Afficher_les_liens_vers_internet_explorer)
+        lnk_carto2.Visible = _oBag.UserProfile.Privilege.[Get](ePrivilege.Option_Afficher_les_liens_vers_cartes_Mappy)
 
         lnk_google_maps_adresse.Visible = True 'Non
         lnk_google_maps_entreprise.Visible = True 'Non

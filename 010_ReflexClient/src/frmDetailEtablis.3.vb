@@ -61,7 +61,7 @@ Partial Public Class frmDetailEtablis
 				Me.mnu_Supprimer.Enabled = Not Flg_Annule
 				' Reactivation needs both a cancelled record and the UnDeleteElement privilege.
 				' With And, the privilege is read even when the record is not cancelled.
-				Me.mnu_Reactiver.Enabled = Flg_Annule And Me._oBag.UserProfile.Privilege.Get(ePrivilege.UnDeleteElement)
+				Me.mnu_Reactiver.Enabled = Flg_Annule And Me._oBag.UserProfile.Privilege.Get(ePrivilege.Option_réactiver_client_annulé)
 
 				'Libellé fiche annulée 
 				Me.lbl_ts_Annule.Visible = Flg_Annule

@@ -184,10 +184,10 @@ Partial Public Class frmDetailEtablis
 
         Select Case _EcranCourant
 
-            Case eZoneSaisie.ListeContact
+            Case ECRAN_CONTACTS
                 _NombreElements = Me.dv_ListeContact.Count
 
-            Case eZoneSaisie.ListeOpport
+            Case ECRAN_OPPORTUNITES
                 _NombreElements = Me.dv_ListeOpport.Count
                 ' "#,0" rounds to whole units and groups thousands per the current culture. In
                 ' English, 1234567.8 shows as 1,234,568. %3 is the currency symbol.
@@ -200,7 +200,7 @@ Partial Public Class frmDetailEtablis
                                                            Format(_MtOpport_Pondere_Selection, "#,0"), _
                                                            g_AppLayer.Symb_Devise})
 
-            Case eZoneSaisie.ListeAction
+            Case ECRAN_ACTIONS
                 _NombreElements = Me.dv_ListeAction.Count
                 ' With no late actions, the message panel stays empty.
                 If _Nb_Actions_Retard = 1 Then
@@ -571,7 +571,7 @@ Partial Public Class frmDetailEtablis
 
         ' Focus moves to the label only when the identity screen is showing, so the user stays on
         ' the list tab they were on.
-        If _EcranCourant = eZoneSaisie.Detail_Identite Then
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ActiveControl = Me.txt_Lib_Etablis
             Me.txt_Lib_Etablis.Focus()
         End If

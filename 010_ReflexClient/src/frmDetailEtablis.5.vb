@@ -164,7 +164,7 @@ Partial Public Class frmDetailEtablis
 
         ' Recent-item removal is also skipped when no site list is open, because of the early exit
         ' above.
-        frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.Société, p_Id_etablissement)
+        frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_societe, p_Id_etablissement)
 
         frmMain.DefInstance.Formulaire_Rafraichir_Bar_Statut()
 
@@ -217,7 +217,7 @@ Partial Public Class frmDetailEtablis
         ' The timestamp is read once and passed in.
         Dim _Now As DateTime = Now
 
-        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.Société, row_DetailEtablis.id_etablissement, _Now)
+        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_societe, row_DetailEtablis.id_etablissement, _Now)
 
 
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class frmDetailEtablis
 
         ' Columns 6 to 9 hold the boolean principal, decision-maker and signatory flags.
         For _ChampOrigine = 6 To 9
-            _Col(_ChampOrigine).ColumnType = eTextBoxColumnType.Bool
+            _Col(_ChampOrigine).ColumnType = eTextBoxColumnType.Boolean
         Next
 
         lbl_ts_Contact_Titre.Text = g_Local.GetText("_#0099", "Liste des contacts de l'établissement")
@@ -505,10 +505,10 @@ Partial Public Class frmDetailEtablis
         With _Col(1)
             .HeaderText = "%"
             .MappingName = "probabilite"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             ' A probability of 0 is shown blank instead of "0%".
-            .ZeroValue = eTextBoxZero.Blank
+            .ZeroValue = eTextBoxZero.Display_EmptyString
             .RightUnit = "%"
             .Width = 35
         End With
@@ -544,7 +544,7 @@ Partial Public Class frmDetailEtablis
         With _Col(6)
             .HeaderText = g_Local.GetText("_#0165", "Montant")
             .MappingName = "montant"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -554,7 +554,7 @@ Partial Public Class frmDetailEtablis
         With _Col(7)
             .HeaderText = g_Local.GetText("_#0131", "Mt pondéré")
             .MappingName = "montant_pondere"
-            .ColumnType = eTextBoxColumnType.Number
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -577,7 +577,7 @@ Partial Public Class frmDetailEtablis
         With _Col(10)
             .HeaderText = g_Local.GetText("_#0133", "Signature")
             .MappingName = "date_sign_prevue"
-            .ColumnType = eTextBoxColumnType.Day
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 

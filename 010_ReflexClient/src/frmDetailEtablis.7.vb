@@ -41,18 +41,18 @@ Partial Public Class frmDetailEtablis
         lOk = _oSoundex.InitSearchRank(txt_RechercherAction.BoxText)
 
         ' Sélection Actions par état
-        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat0.Checked, "id_etat_action", eEtatA.Planifiee)
-        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat1.Checked, "id_etat_action", eEtatA.AReprogrammer)
-        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat2.Checked, "id_etat_action", eEtatA.Reportee)
-        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat3.Checked, "id_etat_action", eEtatA.Annulee)
+        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat0.Checked, "id_etat_action", 0)
+        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat1.Checked, "id_etat_action", 1)
+        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat2.Checked, "id_etat_action", 2)
+        SqlTools.addCheckedFilter(sRowFilters(1), sFilters(1), Me.chk_FiltreAction_Etat3.Checked, "id_etat_action", 3)
 
         ' Sélection Actions par Famille
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille1.Checked, "id_famille_action", eFamilleA.Apriori)
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille2.Checked, "id_famille_action", eFamilleA.Journal)
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille3.Checked, "id_famille_action", eFamilleA.RDV)
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille4.Checked, "id_famille_action", eFamilleA.Lettre)
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille5.Checked, "id_famille_action", eFamilleA.Mail)
-        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille6.Checked, "id_famille_action", eFamilleA.Message)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille1.Checked, "id_famille_action", 1)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille2.Checked, "id_famille_action", 2)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille3.Checked, "id_famille_action", 3)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille4.Checked, "id_famille_action", 4)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille5.Checked, "id_famille_action", 5)
+        SqlTools.addCheckedFilter(sRowFilters(2), sFilters(2), Me.chk_FiltreAction_Famille6.Checked, "id_famille_action", 6)
 
         ' Quick search (colonnes de la Datagrid)
         SqlTools.addLikeStartFilter(sRowFilter, _oSoundex.Ref_Exactly, "objet")

@@ -502,7 +502,7 @@ Partial Public Class frmDetailEtablis
         '
         Me.txt_Effectif.Autoscaling = True
         Me.txt_Effectif.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Effectif.BoxDataType = CalreVo.Controls.eTextBoxDataType.VSNombreEntier
+        Me.txt_Effectif.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         resources.ApplyResources(Me.txt_Effectif, "txt_Effectif")
         Me.txt_Effectif.MaxLength = 6
         Me.txt_Effectif.MaxValue = 100000
@@ -897,7 +897,7 @@ Partial Public Class frmDetailEtablis
         Me.gri_ListeMemo.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeMemo.CaptionVisible = False
         Me.gri_ListeMemo.ContextMenuStrip = Me.popr_ts_ListeMemo
-        Me.gri_ListeMemo.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeMemo.DataMember = My.Resources.Champs.LIST_GRID_DATAMEMBER
         Me.gri_ListeMemo.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeMemo.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeMemo.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -990,7 +990,7 @@ Partial Public Class frmDetailEtablis
         Me.gri_ListeOpport.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeOpport.CaptionVisible = False
         Me.gri_ListeOpport.ContextMenuStrip = Me.popr_ts_ListeOpport
-        Me.gri_ListeOpport.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeOpport.DataMember = My.Resources.Champs.LIST_GRID_DATAMEMBER
         Me.gri_ListeOpport.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeOpport.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeOpport.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1106,7 +1106,7 @@ Partial Public Class frmDetailEtablis
         Me.gri_ListeContact.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeContact.CaptionVisible = False
         Me.gri_ListeContact.ContextMenuStrip = Me.popr_ts_ListeContact
-        Me.gri_ListeContact.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeContact.DataMember = My.Resources.Champs.LIST_GRID_DATAMEMBER
         Me.gri_ListeContact.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeContact.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeContact.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1240,7 +1240,7 @@ Partial Public Class frmDetailEtablis
         resources.ApplyResources(Me.gri_ListeAction, "gri_ListeAction")
         Me.gri_ListeAction.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeAction.CaptionVisible = False
-        Me.gri_ListeAction.DataMember = Global.ReflexClient.__1049
+        Me.gri_ListeAction.DataMember = My.Resources.Champs.LIST_GRID_DATAMEMBER
         Me.gri_ListeAction.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeAction.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeAction.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -2097,7 +2097,7 @@ Partial Public Class frmDetailEtablis
         Me.ts_bar_Outlook.Multiline = True
         Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
         Me.ts_bar_Outlook.SelectedIndex = 0
-        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.TOOLSTRIP
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.Outlook
         '
         'ts_cat_Donnees
         '

@@ -142,7 +142,7 @@ Partial Public Class frmDetailGroupe
         _App_Recents = New AppLayer.claAppRecents(g_WinUser.ID_Env, g_WinUser.ID_User)
         _App_Favoris = New AppLayer.claAppFavoris(g_WinUser.ID_Env, g_WinUser.ID_User)
         _App_Opport = New AppLayer.claAppOpport(_oBag)
-        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.ACTION)
+        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.groupe)
         'create new DataSet
         ds_DetailGroupe = New StorageArea.dsGroupe0()
         ' Competitors and partners use the same dataset type but separate instances, so loading
@@ -155,7 +155,7 @@ Partial Public Class frmDetailGroupe
         'Navigation dans liste de résultat
         _oNavigation = New claNavigation()
         _Win_Print = New claWinPrint(PrintDocument1)
-        _Win_Memo = New claWinMemo(_oBag, gri_ListeMemo, StorageArea.eSchemaTable.GROUPE_DETAIL)
+        _Win_Memo = New claWinMemo(_oBag, gri_ListeMemo, StorageArea.eSchemaTable.crmd_groupe)
         _Win_Memo.Init_Combobox_Categorie(cbo_CategorieMemo)
         _Win_Memo.Init_RichTextBox_Visu(txt_VisuMemo)
         _Win_Memo.Init_Combobox_UserCreation(cbo_UserCreationMemo)

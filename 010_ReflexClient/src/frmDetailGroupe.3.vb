@@ -534,7 +534,7 @@ Partial Public Class frmDetailGroupe
             r.annule = True
             Me.ds_ListeGroupe.AcceptChanges()
         End If
-        frmMain.DefInstance.Recents_SupprimerElement(StorageArea.eSchemaTable.Groupe, p_Id_groupe)
+        frmMain.DefInstance.Recents_SupprimerElement(StorageArea.eSchemaTable.crmd_groupe, p_Id_groupe)
         frmMain.DefInstance.Formulaire_Rafraichir_Bar_Statut()
         Me.TopMost = False
         Me.BringToFront()

@@ -29,7 +29,7 @@ Partial Public Class frmDetailGroupe
         Next i
 
         ' The principal flag is drawn as a check box instead of text.
-        DataGridCols(7).ColumnType = eTextBoxColumnType.Check
+        DataGridCols(7).ColumnType = eTextBoxColumnType.Boolean
 
         'Titre du formulaire
         lbl_ts_Contact_Titre.Text = [Global].g_Local.GetText("_#0096", "Liste des contacts dans le groupe")
@@ -144,7 +144,7 @@ Partial Public Class frmDetailGroupe
         gri_ListeContact.SetRowBrushes(e)
         ' Display position 0 is the hidden favori column; favourites are drawn in blue except on
         ' the focused row, which keeps its highlight.
-        If gri_ListeContact.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Focused Then
+        If gri_ListeContact.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
     End Sub
@@ -341,7 +341,7 @@ Partial Public Class frmDetailGroupe
 
         ' Display position 0 is the hidden favori column; favourites are drawn in blue except on
         ' the focused row, which keeps its highlight.
-        If gri_ListeSociete.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Focused Then
+        If gri_ListeSociete.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
 
@@ -550,7 +550,7 @@ Partial Public Class frmDetailGroupe
 #Region "Societe - Action - Nouveau"
     Private Sub btn_ts_societe_Nouveau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ts_Societe_Nouveau.Click
         ' A new company is created as a group prospect already linked to this group.
-        frmMain.DefInstance.Societe_Nouveau(StorageArea.eSchemaTypeRelation.Groupe_Prospect, row_DetailGroupe.id_groupe)
+        frmMain.DefInstance.Societe_Nouveau(StorageArea.eSchemaTypeRelation.Prospect, row_DetailGroupe.id_groupe)
     End Sub
 #End Region
 

@@ -43,10 +43,10 @@ Partial Public Class frmDetailGroupe
         With oColumns(1)
             .HeaderText = "%"
             .MappingName = "probabilite"
-            .ColumnType = eTextBoxColumnType.AlignDigit
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             ' A probability of zero is shown as an empty cell.
-            .ZeroValue = eTextBoxZero.isEmpty
+            .ZeroValue = eTextBoxZero.Display_EmptyString
             .RightUnit = "%"
             .Width = 35
         End With
@@ -81,7 +81,7 @@ Partial Public Class frmDetailGroupe
         With oColumns(6)
             .HeaderText = g_Local.GetText("_#0165", "Montant")
             .MappingName = "montant"
-            .ColumnType = eTextBoxColumnType.AlignDigit
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -91,7 +91,7 @@ Partial Public Class frmDetailGroupe
         With oColumns(7)
             .HeaderText = g_Local.GetText("_#0131", "Mt pondéré")
             .MappingName = "montant_pondere"
-            .ColumnType = eTextBoxColumnType.AlignDigit
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -115,7 +115,7 @@ Partial Public Class frmDetailGroupe
         With oColumns(10)
             .HeaderText = g_Local.GetText("_#0133", "Signature")
             .MappingName = "date_sign_prevue"
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 
@@ -149,11 +149,11 @@ Partial Public Class frmDetailGroupe
         ' The closed state (hidden column 8 > 0) takes priority over lateness colours. Lateness
         ' comes from hidden column 11: 1 is orange and 2 is red. Selected rows use lighter tones.
         If gri_ListeOpport.Item(e.Row, 8) > 0 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.IsSelected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray))
         ElseIf gri_ListeOpport.Item(e.Row, 11) = 1 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.IsSelected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Orange))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Orange))
         ElseIf gri_ListeOpport.Item(e.Row, 11) = 2 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.IsSelected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Red))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Red))
         End If
 
     End Sub
@@ -217,11 +217,11 @@ Partial Public Class frmDetailGroupe
 
         ' Any other choice adds no visibility condition.
         Select Case CShort(cbo_VoirOpport.SelectedValueMember)
-            Case eGridFilter.MeAndVisible
+            Case _iVoirOpport_Tous
                 SqlTools.addAnd(lstrFiltre, " filtre_visible = true")
-            Case eGridFilter.MeAndTeam
+            Case _iVoirOpport_Equipe
                 SqlTools.addAnd(lstrFiltre, " filtre_equipe = true")
-            Case eGridFilter.MeOnly
+            Case _iVoirOpport_Mes
                 SqlTools.addAnd(lstrFiltre, " filtre_mes = true")
         End Select
 
@@ -542,7 +542,7 @@ Partial Public Class frmDetailGroupe
         ' Grid position 0 is the hidden favori column. Favourite rows are drawn blue unless
         ' selected.
         If gri_ListeConc.Item(e.Row, 0) = True And _
-           e.RowState <> eDataGridRowState.IsSelected Then
+           e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
 	End Sub

@@ -143,7 +143,7 @@ Partial Public Class frmDetailGroupe
         ' Favourites turn blue only when the row is not the active selection, so the selection
         ' colours stay readable.
         If (gri_ListePart.Item(e.Row, 0) = True) _
-            And (Not e.RowState = CalreVo.Controls.eDataGridRowState.SELECTION_ACTIVE) Then
+            And (Not e.RowState = CalreVo.Controls.eDataGridRowState.Selected) Then
             'Afficher les lignes des partenaires favoris en bleu
             e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
         End If
@@ -431,12 +431,12 @@ Partial Public Class frmDetailGroupe
         ' paints it red. The active selection is painted light pink instead. A value below 1 keeps
         ' the default brush.
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
-            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.SELECTION_ACTIVE, _
+            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, _
                                 New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
                             New System.Drawing.SolidBrush(System.Drawing.Color.Orange))
 
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
-            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.SELECTION_ACTIVE, _
+            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, _
                                 New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
                             New System.Drawing.SolidBrush(System.Drawing.Color.Red))
         End If

@@ -21,18 +21,18 @@ Partial Public Class frmDetailGroupe
         bFiltrer_Action = _oSoundex.InitSearchRank(txt_RechercherAction.BoxText)
 
         ' Analyse des etats des actions
-        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat0.Checked, "id_etat_action", enumEtatAction.EnAttente)
-        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat1.Checked, "id_etat_action", enumEtatAction.EnCours)
-        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat2.Checked, "id_etat_action", enumEtatAction.Terminee)
-        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat3.Checked, "id_etat_action", enumEtatAction.Refusee)
+        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat0.Checked, "id_etat_action", 0)
+        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat1.Checked, "id_etat_action", 1)
+        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat2.Checked, "id_etat_action", 2)
+        SqlTools.addCheckedFilter(sFiltre_Action(1), sFiltre_ActionGlob(1), chk_FiltreAction_Etat3.Checked, "id_etat_action", 3)
 
         ' Si l'utilisateur a selectionné certaines familles
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille1.Checked, "id_famille_action", enumFamilleAction.Téléphone)
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille2.Checked, "id_famille_action", enumFamilleAction.Réunion)
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille3.Checked, "id_famille_action", enumFamilleAction.Visite)
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille4.Checked, "id_famille_action", enumFamilleAction.Mail)
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille5.Checked, "id_famille_action", enumFamilleAction.Note)
-        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille6.Checked, "id_famille_action", enumFamilleAction.Autre)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille1.Checked, "id_famille_action", 1)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille2.Checked, "id_famille_action", 2)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille3.Checked, "id_famille_action", 3)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille4.Checked, "id_famille_action", 4)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille5.Checked, "id_famille_action", 5)
+        SqlTools.addCheckedFilter(sFiltre_Action(2), sFiltre_ActionGlob(2), chk_FiltreAction_Famille6.Checked, "id_famille_action", 6)
 
 
         ' Analyse de la chaine de caractere à rechercher
@@ -250,7 +250,7 @@ Partial Public Class frmDetailGroupe
         ' nor the row is touched. Both receive the same timestamp.
         If Not drGroupe Is Nothing Then
             With drGroupe
-                _App_Recents.Add_Recent(ds_ListeRecents, EnumModule.e_module.Groupe, row_DetailGroupe.id_groupe, dtConsultation)
+                _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_groupe, row_DetailGroupe.id_groupe, dtConsultation)
 
                 .recent = True
                 .date_consultation = dtConsultation
@@ -341,17 +341,17 @@ Partial Public Class frmDetailGroupe
     Private Sub ChangementAffichage_general()
         ' While _EcranCourant is Pas_Défini this method does nothing, so the first screen has to
         ' be set some other way.
-        If _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         'je suis deajà la
-        If _EcranCourant = enumEcran.Groupe Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ongr_Groupe.SelectedTab = ong_General
             Exit Sub
         End If
         ' Pas_Défini is held while the tabs are rebuilt, and the final screen is stored only at
         ' the end. A nested call made in between stops at the first check, as do all
         ' ChangementAffichage methods while no screen is set.
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Groupe
             .SuspendLayout()
@@ -371,7 +371,7 @@ Partial Public Class frmDetailGroupe
 
 
         ' validate
-        _EcranCourant = enumEcran.Groupe
+        _EcranCourant = ECRAN_GENERAL
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -381,9 +381,9 @@ Partial Public Class frmDetailGroupe
   ''' </summary>
   Private Sub ChangementAffichage_Creation()
     'je suis deajà la
-    If _EcranCourant = enumEcran.Pas_Défini Or _EcranCourant = enumEcran.Creation_Groupe Then Exit Sub
+    If _EcranCourant = ECRAN_CHANGEMENT Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
-    _EcranCourant = enumEcran.Pas_Défini
+    _EcranCourant = ECRAN_CHANGEMENT
 
     With ongr_Groupe
       .SuspendLayout()
@@ -401,19 +401,19 @@ Partial Public Class frmDetailGroupe
 
 
     ' validate
-    _EcranCourant = enumEcran.Creation_Groupe
+    _EcranCourant = ECRAN_CREATION
 
     Formulaire_Rafraichir_Bar_Statut()
   End Sub
   Private Sub ChangementAffichage_Contacts()
         'je suis deajà la
-        If _EcranCourant = enumEcran.contact_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
 
         ' This follows the same order as the other list screens: mark the screen busy, show one
         ' tab, reset the menus, check this screen's items, select the first row, then store the
         ' screen.
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -436,16 +436,16 @@ Partial Public Class frmDetailGroupe
         gri_ListeContact.Select(0)
 
         ' validate
-        _EcranCourant = enumEcran.contact_groupe
+        _EcranCourant = ECRAN_CONTACTS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
     Private Sub ChangementAffichage_Societes()
         'je suis deajà la
-        If _EcranCourant = enumEcran.societe_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_SOCIETES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
 
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -468,16 +468,16 @@ Partial Public Class frmDetailGroupe
         gri_ListeSociete.Select(0)
 
         ' validate
-        _EcranCourant = enumEcran.societe_groupe
+        _EcranCourant = ECRAN_SOCIETES
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
     Private Sub ChangementAffichage_Actions()
         'je suis deajà la
-        If _EcranCourant = enumEcran.action_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -500,16 +500,16 @@ Partial Public Class frmDetailGroupe
         gri_ListeAction.Select(0)
 
         ' validate
-        _EcranCourant = enumEcran.action_groupe
+        _EcranCourant = ECRAN_ACTIONS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
     Private Sub ChangementAffichage_Opportunités()
         'je suis deajà la
-        If _EcranCourant = enumEcran.opportunite_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -532,16 +532,16 @@ Partial Public Class frmDetailGroupe
         gri_ListeOpport.Select(0)
 
         ' validate
-        _EcranCourant = enumEcran.opportunite_groupe
+        _EcranCourant = ECRAN_OPPORTUNITES
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
     Private Sub ChangementAffichage_Partenaires()
         'je suis deajà la
-        If _EcranCourant = enumEcran.partenaire_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_PARTENAIRES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -564,15 +564,15 @@ Partial Public Class frmDetailGroupe
         gri_ListePart.Select(0)
 
         ' validate
-        _EcranCourant = enumEcran.partenaire_groupe
+        _EcranCourant = ECRAN_PARTENAIRES
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
     Private Sub ChangementAffichage_Concurrents()
         'je suis deajà la
-        If _EcranCourant = enumEcran.concurrent_groupe Or _EcranCourant = enumEcran.Pas_Défini Then Exit Sub
+        If _EcranCourant = ECRAN_CONCURRENTS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = enumEcran.Pas_Défini
+        _EcranCourant = ECRAN_CHANGEMENT
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
@@ -595,7 +595,7 @@ Partial Public Class frmDetailGroupe
         gri_ListeConc.Select(0)
 
         'validate
-        _EcranCourant = enumEcran.concurrent_groupe
+        _EcranCourant = ECRAN_CONCURRENTS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -820,31 +820,31 @@ Partial Public Class frmDetailGroupe
 
 
     Private Sub mnu_Action_Priorite0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_PrioriteAction_0.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", CType(0, enumPrioriteAction))
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", 0)
     End Sub
 
     Private Sub mnu_Action_Priorite1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_PrioriteAction_1.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", CType(1, enumPrioriteAction))
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", 1)
     End Sub
 
     Private Sub mnu_Action_Priorite2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_PrioriteAction_2.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", CType(2, enumPrioriteAction))
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_priorite", 2)
     End Sub
 
     Private Sub mnu_Action_Etat0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_0.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", CType(0, enumEtatAction))
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", 0)
     End Sub
 
     Private Sub mnu_Action_Etat1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_1.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", enumEtatAction.EnCours)
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", 1)
     End Sub
 
     Private Sub mnu_Action_Etat2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_2.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", enumEtatAction.Terminee)
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", 2)
     End Sub
 
     Private Sub mnu_Action_Etat3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_3.Click
-        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", enumEtatAction.Refusee)
+        frmMain.DefInstance.Action_ModifRapide(gri_ListeAction, "id_etat_action", 3)
     End Sub
 
     Private Sub mnu_Action_Afaire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_ActionAfaire.Click

@@ -79,19 +79,19 @@ Partial Public Class frmDetailGroupe
         ' Both the group detail and the DetailMG screen print the same detail sheet. Every other
         ' value prints a list. An unlisted value prints only the page footer.
         Select Case _EcranCourant
-            Case frmMain.eChamps.DetailGroupe, frmMain.eChamps.DetailMG
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 Call Impression_Detail(e)
-            Case frmMain.eChamps.Contact
+            Case ECRAN_CONTACTS
                 gri_ListeContact.PrintPage(e)
-            Case frmMain.eChamps.Societe
+            Case ECRAN_SOCIETES
                 gri_ListeSociete.PrintPage(e)
-            Case frmMain.eChamps.Concurrent
+            Case ECRAN_CONCURRENTS
                 gri_ListeConc.PrintPage(e)
-            Case frmMain.eChamps.Partenaire
+            Case ECRAN_PARTENAIRES
                 gri_ListePart.PrintPage(e)
-            Case frmMain.eChamps.Opportunite
+            Case ECRAN_OPPORTUNITES
                 Call Impression_ListeOpport(e)
-            Case frmMain.eChamps.Action
+            Case ECRAN_ACTIONS
                 Call Impression_ListeAction(e)
         End Select
 
@@ -105,12 +105,12 @@ Partial Public Class frmDetailGroupe
     ''' </summary>
     Private Sub Impression_Init()
         Select Case _EcranCourant
-            Case frmMain.eChamps.Contact : gri_ListeContact.InitPrint()
-            Case frmMain.eChamps.Societe : gri_ListeSociete.InitPrint()
-            Case frmMain.eChamps.Concurrent : gri_ListeConc.InitPrint()
-            Case frmMain.eChamps.Partenaire : gri_ListePart.InitPrint()
-            Case frmMain.eChamps.Opportunite : gri_ListeOpport.InitPrint()
-            Case frmMain.eChamps.Action : gri_ListeAction.InitPrint()
+            Case ECRAN_CONTACTS : gri_ListeContact.InitPrint()
+            Case ECRAN_SOCIETES : gri_ListeSociete.InitPrint()
+            Case ECRAN_CONCURRENTS : gri_ListeConc.InitPrint()
+            Case ECRAN_PARTENAIRES : gri_ListePart.InitPrint()
+            Case ECRAN_OPPORTUNITES : gri_ListeOpport.InitPrint()
+            Case ECRAN_ACTIONS : gri_ListeAction.InitPrint()
         End Select
     End Sub
     Private Sub Impression_Detail(ByVal e As System.Drawing.Printing.PrintPageEventArgs)

@@ -2072,7 +2072,7 @@ Partial Class frmDetailGroupe
         Me.ts_bar_Outlook.Multiline = True
         Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
         Me.ts_bar_Outlook.SelectedIndex = 0
-        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.vsOutlook
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.Outlook
         '
         'ts_cat_Donnees
         '

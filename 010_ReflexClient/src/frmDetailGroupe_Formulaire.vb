@@ -39,7 +39,7 @@ Partial Public Class frmDetailGroupe
             Me.mnu_Supprimer.Enabled = Not (flag_annule)
             ' Reactivation needs both a cancelled record and the delete/reactivate group
             ' privilege; save and delete are only open on a record that is not cancelled.
-            Me.mnu_Reactiver.Enabled = flag_annule And Me._oBag.UserProfile.Privilege.Get(StorageArea.ePrivilege.SupprimerReactiverGroupe)
+            Me.mnu_Reactiver.Enabled = flag_annule And Me._oBag.UserProfile.Privilege.Get(StorageArea.ePrivilege.Option_réactiver_client_annulé)
             Me.lbl_ts_Annule.Visible = flag_annule
 
             '----- blocs d'infos -----------------------------------------------

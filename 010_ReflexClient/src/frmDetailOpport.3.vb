@@ -3,9 +3,9 @@ Imports System.Resources
 Partial Public Class frmDetailOpport
     Inherits System.Windows.Forms.Form
 
-    Private _Id_Societe_Forcee As Integer = 0
-    Private _Id_Etablis_Force As Integer = 0
-    Private _Id_Contact_Force As Integer = 0
+    Public _Id_Societe_Forcee As Integer = 0
+    Public _Id_Etablis_Force As Integer = 0
+    Public _Id_Contact_Force As Integer = 0
     Private _EcranCourant As Integer = -1
     Private _FormulaireCharge As Boolean = False
     Private _FormulaireSocieteForcee As Boolean = False
@@ -109,7 +109,7 @@ Partial Public Class frmDetailOpport
         _App_Recents = New AppLayer.claAppRecents(g_WinUser.ID_Env, g_WinUser.ID_User)
         '   b) pour les actions
         '----------------------------------------------------------
-        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.Organis_Details_Action)
+        _App_Action = New AppLayer.claAppAction(_oBag, StorageArea.eSchemaContexteAction.opportunite)
         '   c) pour les projets
         '----------------------------------------------------------
         _App_Projet = New AppLayer.claAppProjet(_oBag)
@@ -312,7 +312,7 @@ Partial Public Class frmDetailOpport
             ' Reactivation needs both a cancelled opportunity and the modify privilege. And does
             ' not short-circuit, so the privilege is looked up even when the opportunity is not
             ' cancelled.
-            mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(StorageArea.ePrivilege.PRI_MODIFIER)
+            mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(StorageArea.ePrivilege.Option_modifier_un_element)
             lbl_ts_Annule.Visible = bAnnule
             ong_General.Enabled = Not bAnnule
             ong_Notes.Enabled = Not bAnnule

@@ -273,9 +273,9 @@ Partial Public Class frmDetailOpport
 
         '
         Select Case _EcranCourant
-            Case eEcran.Contacts
+            Case ECRAN_CONTACTS
                 _Nb_Elements = dv_ListeContact.Count
-            Case eEcran.Actions
+            Case ECRAN_ACTIONS
                 _Nb_Elements = dv_ListeAction.Count
                 '
                 If _Nb_Actions_Retard = 1 Then
@@ -283,9 +283,9 @@ Partial Public Class frmDetailOpport
                 ElseIf _Nb_Actions_Retard > 1 Then
                     _ListeRetard = g_Local.GetText("_#0334", "%1 actions en retard", _Nb_Actions_Retard)
                 End If
-            Case eEcran.Partenaires
+            Case ECRAN_PARTENAIRES
                 _Nb_Elements = dv_ListeOpportPart.Count
-            Case eEcran.Concurrents
+            Case ECRAN_CONCURRENTS
                 _Nb_Elements = dv_ListeOpportConc.Count
         End Select
 
@@ -779,7 +779,7 @@ Partial Public Class frmDetailOpport
         ' DéFocuser le Split Control si le focus est sur un onglet
         ' -------------------------------------------------
         '
-        If _EcranCourant = eEcran.General Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ' Focus goes to the subject only on the General screen, so a user on a list tab stays
             ' there.
             Me.ActiveControl = txt_Objet

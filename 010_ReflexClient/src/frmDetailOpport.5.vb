@@ -277,7 +277,7 @@ Partial Public Class frmDetailOpport
 	'------------------------------------------------------------------------------------------
 	Public Function Opport_Saisie_Charger_Cloture() As Boolean
 
-		txt_Etat_Opport.BoxText = [Global].g_AppCache.LibFix_EtatOpport.Item(row_Cloture.id_etat_opport)
+		txt_Etat_Opport.BoxText = [Global].g_AppCache.LibFix_EtatOpport(row_Cloture.id_etat_opport)
 
 		' The control is cleared explicitly for a null date, so it never shows the date of a
 		' previously loaded record.
@@ -516,7 +516,7 @@ Partial Public Class frmDetailOpport
         End If
 
     ' The deleted opportunity is dropped from the recent items of the main window.
-    frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmt_opport, p_Id_opport)
+    frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_opport_info, p_Id_opport)
 
     'MAJ des  formulaires connexes
     frmMain.DefInstance.Opport_Externe_Rafraichir_Liste( -1)
@@ -565,7 +565,7 @@ Partial Public Class frmDetailOpport
 
         End If
 
-    frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmt_opport, p_Id_opport)
+    frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_opport_info, p_Id_opport)
 
     'MAJ des  formulaires connexes
     frmMain.DefInstance.Opport_Externe_Rafraichir_Liste( -1)

@@ -78,7 +78,7 @@ Partial Public Class frmDetailOpport
         With v_Col_OpportEtape(6)
             .HeaderText() = g_Local.GetText("_#0165", "Montant")
             .MappingName = "montant"
-            .ColumnType = eTextBoxColumnType.Decimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             ' The currency symbol is read once, when the columns are built.
             .RightUnit = g_AppLayer.Symb_Devise
@@ -88,15 +88,15 @@ Partial Public Class frmDetailOpport
         With v_Col_OpportEtape(7)
             .HeaderText() = "%"
             .MappingName = "probabilite"
-            .ColumnType = eTextBoxColumnType.Decimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .RightUnit = "%"
-            .ZeroValue = eTextBoxZero.Display_0
+            .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
             .Width() = 40
         End With
         With v_Col_OpportEtape(8)
             .HeaderText() = g_Local.GetText("_#0131", "Mt pondéré")
             .MappingName = "montant_pondere"
-            .ColumnType = eTextBoxColumnType.Decimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .RightUnit = g_AppLayer.Symb_Devise
             .ThousandsVisible = True
@@ -138,7 +138,7 @@ Partial Public Class frmDetailOpport
         ' Grid column 2 is date_deb_etape. A stage with no start date is inactive, the same test
         ' used before editing or deleting, so its row text is greyed.
         If IsDBNull(gri_ListeOpportEtape.Item(e.Row, 2)) Then
-            e.ForeBrush = CType(IIf(e.RowState = eDataGridRowState.NormalSelected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray)), Brush)
+            e.ForeBrush = CType(IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray)), Brush)
         End If
 
     End Sub
@@ -487,7 +487,7 @@ Partial Public Class frmDetailOpport
         Next
         ' Columns 6 to 9 (principal, principal_etablis, decideur, signataire) show flags.
         For i_iCol As Integer = 6 To 9
-            v_Col_Contact(i_iCol).ColumnType = eTextBoxColumnType.Bool
+            v_Col_Contact(i_iCol).ColumnType = eTextBoxColumnType.Boolean
         Next
 
         lbl_ts_Contact_Titre.Text() = g_Local.GetText("_#0095", "Liste des contacts dans la société")

@@ -223,7 +223,7 @@ Partial Public Class frmDetailOpport
 				CType(tboCol(4), System.Windows.Forms.DataGridColumnStyle).MappingName = "montant_eval"
 				.ColumnType = eTextBoxColumnType.Numeric
 				.ThousandsVisible = True
-				.ZeroValue = eTextBoxZero.Keep
+				.ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 				.TextAlignment = System.Drawing.StringAlignment.Far
 				' The currency symbol is shown to the right of the amount, and the text is
 				' right-aligned so the amounts line up.

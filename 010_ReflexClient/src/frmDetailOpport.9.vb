@@ -67,7 +67,7 @@ Partial Public Class frmDetailOpport
         With _Win
             ' The site picker is restricted to the opportunity's current company.
             ._Id_Societe = row_DetailOpport.id_societe
-            .Formulaire_Configurer(_oBag, eSchemaTable.etablis)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmd_etablissement)
             .StartPosition = FormStartPosition.CenterParent   'Place au centre de la fiche
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 row_DetailOpport.id_etablissement = ._Id_Choisi
@@ -120,7 +120,7 @@ Partial Public Class frmDetailOpport
             ' Preselects the project already linked to the opportunity.
             ._Id_Choisi = row_DetailOpport.id_projet
             ._BarreOutilsVisible = True
-            .Formulaire_Configurer(_oBag, eSchemaTable.projet)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmd_projet)
             .StartPosition = FormStartPosition.CenterParent   'Place au centre de la fiche
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Unlike company, site and contact, a project choice does not call
@@ -291,7 +291,7 @@ Partial Public Class frmDetailOpport
 
         ' Already on the general layout: only bring its first tab forward, since the user may be
         ' looking at Detail or Notes. The other layouts simply return when already shown.
-        If _EcranCourant = eEcranCourant.General_Saisie Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ongr_Opport.SelectedTab = ong_General
             Exit Sub
         End If
@@ -319,7 +319,7 @@ Partial Public Class frmDetailOpport
         mnut_Memo.Visible = True
         ts_btn_General.Checked = True
 
-        _EcranCourant = eEcranCourant.General_Saisie
+        _EcranCourant = ECRAN_GENERAL
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -329,7 +329,7 @@ Partial Public Class frmDetailOpport
     Private Sub ChangementAffichage_Creation()
         ' The creation layout has no Notes tab and no product, stage or memo menus. It is left
         ' alone when already shown or while another switch is running.
-        If _EcranCourant = 0 Or _EcranCourant = eEcranCourant.General_Creation Then Exit Sub
+        If _EcranCourant = 0 Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
         _EcranCourant = 0
 
@@ -347,7 +347,7 @@ Partial Public Class frmDetailOpport
         mnu_AllerGeneral.Checked = True
         ts_btn_General.Checked = True
 
-        _EcranCourant = eEcranCourant.General_Creation
+        _EcranCourant = ECRAN_CREATION
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -357,7 +357,7 @@ Partial Public Class frmDetailOpport
     Private Sub ChangementAffichage_Contacts()
         ' Same guard as the other list screens: nothing to do when this list is already shown or
         ' while a switch is running.
-        If _EcranCourant = eEcranCourant.Liste_Contacts Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -376,7 +376,7 @@ Partial Public Class frmDetailOpport
         ts_btn_ListeContact.Checked = True
         gri_ListeContact.Select(0)
 
-        _EcranCourant = eEcranCourant.Liste_Contacts
+        _EcranCourant = ECRAN_CONTACTS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -385,7 +385,7 @@ Partial Public Class frmDetailOpport
     '* Affichage de la liste des actions liées à l'opport
     '****************************************************************
     Private Sub ChangementAffichage_Actions()
-        If _EcranCourant = eEcranCourant.Liste_Actions Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -404,7 +404,7 @@ Partial Public Class frmDetailOpport
         ts_btn_ListeActions.Checked = True
         gri_ListeAction.Select(0)
 
-        _EcranCourant = eEcranCourant.Liste_Actions
+        _EcranCourant = ECRAN_ACTIONS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -412,7 +412,7 @@ Partial Public Class frmDetailOpport
     '* Affichage de la liste des Partenaires de l'opportunité
     '****************************************************************
     Private Sub ChangementAffichage_Partenaires()
-        If _EcranCourant = eEcranCourant.Liste_Partenaires Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_PARTENAIRES Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -432,7 +432,7 @@ Partial Public Class frmDetailOpport
         ts_btn_ListePartenaires.Checked = True
         gri_ListeOpportPart.Select(0)
 
-        _EcranCourant = eEcranCourant.Liste_Partenaires
+        _EcranCourant = ECRAN_PARTENAIRES
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -441,7 +441,7 @@ Partial Public Class frmDetailOpport
     '****************************************************************
     Private Sub ChangementAffichage_Concurrents()
 
-        If _EcranCourant = eEcranCourant.Liste_Concurrents Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONCURRENTS Or _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
 
@@ -461,7 +461,7 @@ Partial Public Class frmDetailOpport
         ts_btn_ListeConcurrents.Checked = True
         gri_ListeOpportConc.Select(0)
 
-        _EcranCourant = eEcranCourant.Liste_Concurrents
+        _EcranCourant = ECRAN_CONCURRENTS
 
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
@@ -787,15 +787,15 @@ Partial Public Class frmDetailOpport
         ' shown at print time, and for the actions list it is drawn by Impression_ListeAction.
         _Win_Print.NewPage()
         Select Case _EcranCourant
-            Case eEcranCourant.General_Saisie, eEcranCourant.General_Creation
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 Impression_Detail(e)
-            Case eEcranCourant.Liste_Contacts
+            Case ECRAN_CONTACTS
                 gri_ListeContact.PrintPage(e)
-            Case eEcranCourant.Liste_Concurrents
+            Case ECRAN_CONCURRENTS
                 gri_ListeOpportConc.PrintPage(e)
-            Case eEcranCourant.Liste_Partenaires
+            Case ECRAN_PARTENAIRES
                 gri_ListeOpportPart.PrintPage(e)
-            Case eEcranCourant.Liste_Actions
+            Case ECRAN_ACTIONS
                 Impression_ListeAction(e)
         End Select
         _Win_Print.Imprimer_bas_page(e, False)
@@ -808,13 +808,13 @@ Partial Public Class frmDetailOpport
     ''' </summary>
     Private Sub Impression_Init()
         Select Case _EcranCourant
-            Case eEcranCourant.Liste_Contacts
+            Case ECRAN_CONTACTS
                 gri_ListeContact.InitPrint()
-            Case eEcranCourant.Liste_Concurrents
+            Case ECRAN_CONCURRENTS
                 gri_ListeOpportConc.InitPrint()
-            Case eEcranCourant.Liste_Partenaires
+            Case ECRAN_PARTENAIRES
                 gri_ListeOpportPart.InitPrint()
-            Case eEcranCourant.Liste_Actions
+            Case ECRAN_ACTIONS
                 gri_ListeAction.InitPrint()
         End Select
     End Sub

@@ -2275,7 +2275,7 @@ Partial Class frmDetailOpport
         Me.ts_bar_Outlook.Multiline = True
         Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
         Me.ts_bar_Outlook.SelectedIndex = 0
-        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.ExplorerTreeView
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.Outlook
         '
         'ts_cat_Donnees
         '

@@ -113,7 +113,7 @@ Partial Public Class frmDetailSociete
 
         ' Favourite rows are drawn in blue, except the active row, which keeps the selection
         ' colours.
-        If gri_ListeConc.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Active Then
+        If gri_ListeConc.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
 
@@ -324,7 +324,7 @@ Partial Public Class frmDetailSociete
                 e.ImageIndex = CInt(gri_ListePart.Item(e.Row, 3))
         End Select
 
-        If gri_ListePart.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Active Then
+        If gri_ListePart.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
 
@@ -511,7 +511,7 @@ Partial Public Class frmDetailSociete
             ' The sales cube is filtered on the company ID. Every other cube type is filtered on
             ' the ERP company code.
             Select Case l_TypeCube
-                Case eTypeCube.cubeVente
+                Case eTypeCube.Facture
                     ._Contexte_IdSociete = p_Id_Societe_Cube
                 Case Else
                     ._Contexte_CodeSociete = p_Cod_Societe_Cube

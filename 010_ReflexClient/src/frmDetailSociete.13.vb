@@ -15,12 +15,12 @@ Partial Public Class frmDetailSociete
 
 
         ' Does nothing if this view is already shown, or if a view switch is still in progress.
-        If _EcranCourant = eSchemaTable.Concurrents Then Exit Sub
-        If _EcranCourant = eSchemaTable.none Then Exit Sub
+        If _EcranCourant = ECRAN_CONCURRENTS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         ' Cleared for the duration of the switch, so a re-entrant call exits at the guard above.
         ' The real screen is set only at the end.
-        _EcranCourant = eSchemaTable.none
+        _EcranCourant = ECRAN_CHANGEMENT
 
         ' rem : il faut enlever tout le monde avant d'Ã¯Â¿Â½tre sÃ¯Â¿Â½r qu'il n'y aura pas de doublon
         ' rem : les clear sont juste pour enlever d'Ã¯Â¿Â½ventuels tabulations "centrales" affichÃ¯Â¿Â½es
@@ -46,7 +46,7 @@ Partial Public Class frmDetailSociete
         Me.gri_ListeConc.Select(0)
 
         ' Set last, once the tab, menu and toolbar state are in place.
-        _EcranCourant = eSchemaTable.Concurrents
+        _EcranCourant = ECRAN_CONCURRENTS
         Formulaire_Rafraichir_Bar_Statut()
 
     End Sub
@@ -95,7 +95,7 @@ Partial Public Class frmDetailSociete
         ts_btn_Cube(p_TypeCube).Checked = True
 
         ' RECENTRAGE DE LA GRIDLIST SUR LE BON ELEMENT
-        _EcranCourant = eSchemaTable.Cubes
+        _EcranCourant = ECRAN_CUBES
 
         Formulaire_Localiser_Cubes_Listes()
 
@@ -844,21 +844,21 @@ Partial Public Class frmDetailSociete
 
         ' Screens with no case here, such as the cube view, get no body on the page.
         Select Case _EcranCourant
-            Case eSchemaTable.DetailSociete, eSchemaTable.DetailPartenaire
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 Impression_Detail(e)
-            Case eSchemaTable.Contacts
+            Case ECRAN_CONTACTS
                 gri_ListeContact.PrintPage(e)
-            Case eSchemaTable.Etablissements
+            Case ECRAN_ETABLISSEMENTS
                 gri_ListeEtablis.PrintPage(e)
-            Case eSchemaTable.Filiales
+            Case ECRAN_FILIALES
                 Impression_Filiales(e)
-            Case eSchemaTable.Opportunites
+            Case ECRAN_OPPORTUNITES
                 Impression_ListeOpport(e)
-            Case eSchemaTable.Actions
+            Case ECRAN_ACTIONS
                 Impression_ListeAction(e)
-            Case eSchemaTable.Concurrents
+            Case ECRAN_CONCURRENTS
                 gri_ListeConc.PrintPage(e)
-            Case eSchemaTable.Partenaires
+            Case ECRAN_PARTENAIRES
                 gri_ListePart.PrintPage(e)
         End Select
 
@@ -871,17 +871,17 @@ Partial Public Class frmDetailSociete
     ''' </summary>
     Private Sub Impression_Init()
         Select Case _EcranCourant
-            Case eSchemaTable.Contacts
+            Case ECRAN_CONTACTS
                 gri_ListeContact.InitPrint()
-            Case eSchemaTable.Etablissements
+            Case ECRAN_ETABLISSEMENTS
                 gri_ListeEtablis.InitPrint()
-            Case eSchemaTable.Opportunites
+            Case ECRAN_OPPORTUNITES
                 gri_ListeOpport.InitPrint()
-            Case eSchemaTable.Actions
+            Case ECRAN_ACTIONS
                 gri_ListeAction.InitPrint()
-            Case eSchemaTable.Concurrents
+            Case ECRAN_CONCURRENTS
                 gri_ListeConc.InitPrint()
-            Case eSchemaTable.Partenaires
+            Case ECRAN_PARTENAIRES
                 gri_ListePart.InitPrint()
         End Select
     End Sub

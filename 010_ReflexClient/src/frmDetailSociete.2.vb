@@ -19,12 +19,12 @@ Partial Public Class frmDetailSociete
 
 #Region " Champs "
 
-  Private _Id_Groupe_Force As Integer = 0
+  Public _Id_Groupe_Force As Integer = 0
 
 #Region " Objets "
   Private WithEvents _oSoundex As New claSoundex
   Private _oVSCtlManager As New VSCtlManager()
-  Private WithEvents _oNavigation As claNavigation
+  Public WithEvents _oNavigation As claNavigation
 
 #End Region
 
@@ -155,7 +155,7 @@ Partial Public Class frmDetailSociete
     _App_Filiale = New claAppFiliale(g_WinUser.ID_Env, g_WinUser.ID_User)
     _App_Opport = New claAppOpport(_oBag)
     _App_Geo = New claAppGeo(g_WinUser.ID_Env)
-    _App_Action = New claAppAction(_oBag, eSchemaContexteAction.Action_LinkSociete)
+    _App_Action = New claAppAction(_oBag, eSchemaContexteAction.societe)
     _oNavigation = New claNavigation
     _Win_Print = New claWinPrint(PrintDocument1)
 
@@ -180,12 +180,12 @@ Partial Public Class frmDetailSociete
 
     ' The memo helper is built against the memo grid and bound to the SOCIETE table. It then wires
     ' up its category, viewer, creator and attachment controls.
-    _Win_Memo = New claWinMemo(_oBag, gri_ListeMemo, eSchemaTable.SOCIETE)
+    _Win_Memo = New claWinMemo(_oBag, gri_ListeMemo, eSchemaTable.crmd_societe)
     _Win_Memo.Init_Combobox_Categorie(cbo_CategorieMemo)
     _Win_Memo.Init_RichTextBox_Visu(txt_VisuMemo)
     _Win_Memo.Init_Combobox_UserCreation(cbo_UserCreationMemo)
     _Win_Memo.Init_ListView_PJ(lvw_PJ)
-    _Win_Meta = New claWinMeta(ong_Meta, eSchemaTable.SOCIETE)
+    _Win_Meta = New claWinMeta(ong_Meta, eSchemaTable.crmd_societe)
 
     ds_DetailSociete.crmd_societe.IdentifyColumns()
 
@@ -235,9 +235,9 @@ Partial Public Class frmDetailSociete
     chk_FiltreAction_Famille6.Checked = True ' TACHE
     chk_FiltreAction_Retard.Checked = False ' Action en retard
     ' The mapping and editing links are shown only when the matching user privilege is granted.
-    lnk_carto1.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.CARTO1)
-    lnk_carto2.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.CARTO2)
-    lnk_societe_com.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.EDITIQ)
+    lnk_carto1.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.Option_Afficher_les_liens_vers_internet_explorer)
+    lnk_carto2.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.Option_Afficher_les_liens_vers_cartes_Mappy)
+    lnk_societe_com.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.Option_Afficher_les_liens_vers_sites_société)
 
     ' The map search links are always shown. Their extra search panel starts hidden.
     lnk_google_maps_adresse.Visible = True

@@ -167,7 +167,7 @@ Partial Public Class frmDetailSociete
             Me.mnu_Supprimer.Enabled = Not bAnnule
             ' Reactivate needs both a cancelled record and the privilege to reactivate deleted
             ' files. Save and Delete are the reverse of it.
-            Me.mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.ReactiverDossierSupprime)
+            Me.mnu_Reactiver.Enabled = bAnnule And _oBag.UserProfile.Privilege.Get(ePrivilege.Option_réactiver_client_annulé)
             lbl_ts_Annule.Visible = bAnnule
             ong_General.Enabled = Not bAnnule
             ong_Notes.Enabled = Not bAnnule

@@ -192,7 +192,7 @@ Partial Public Class frmDetailSociete
                 strProfilDroit = "autorisation_saisie_prospect"
             Case eSchemaTypeRelation.Suspect
                 strProfilDroit = "autorisation_saisie_suspect"
-            Case eSchemaTypeRelation.Concurent
+            Case eSchemaTypeRelation.Concurrent
                 strProfilDroit = "autorisation_saisie_concurrent"
             Case eSchemaTypeRelation.Fournisseur
                 strProfilDroit = "autorisation_saisie_fournisseur"

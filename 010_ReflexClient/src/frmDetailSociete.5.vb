@@ -180,11 +180,11 @@ Partial Public Class frmDetailSociete
                     Case StorageArea.eSchemaTypeRelation.Client
                         mLowerBound = 1
                         mUpperBound = 3
-                    Case StorageArea.eSchemaTypeRelation.Prescripteur
-                        mLowerBound = StorageArea.eSchemaTypeRelation.Prescripteur
+                    Case StorageArea.eSchemaTypeRelation.Partenaire
+                        mLowerBound = StorageArea.eSchemaTypeRelation.Partenaire
                         mUpperBound = mLowerBound
-                    Case StorageArea.eSchemaTypeRelation.Compte
-                        mLowerBound = StorageArea.eSchemaTypeRelation.Compte
+                    Case StorageArea.eSchemaTypeRelation.Fournisseur
+                        mLowerBound = StorageArea.eSchemaTypeRelation.Fournisseur
                         mUpperBound = mLowerBound
                     Case StorageArea.eSchemaTypeRelation.Concurrent
                         mLowerBound = StorageArea.eSchemaTypeRelation.Concurrent
@@ -225,7 +225,7 @@ Partial Public Class frmDetailSociete
                 ' The Prospect row is offered first, and only when the record is not synchronised
                 ' and is not already a Prospect. Both operands of this And are evaluated, so the
                 ' synchronisation check also runs for a Prospect.
-                If oHab.Enregistrement_Est_Synchroniser(StorageArea.eMdbTable.Societe, StorageArea.eModeEnregistrement.Physique, Row_DetailSociete.id_societe) = False And
+                If oHab.Enregistrement_Est_Synchroniser(StorageArea.eSchemaTable.crmd_societe, StorageArea.eModeEnregistrement.Physique, Row_DetailSociete.id_societe) = False And
                 Row_DetailSociete.id_type_relation <> eSchemaTypeRelation.Prospect Then
                     oRow = .NewRow
                     oRow("id") = eSchemaTypeRelation.Prospect
@@ -513,13 +513,13 @@ Partial Public Class frmDetailSociete
                 chk_FiltreOpport_Conc.Checked = False
                 ts_btn_ListeConcurrents.Visible = False
                 ts_btn_ListePartenaires.Visible = False
-            Case eSchemaTypeRelation.Prescripteur 'ce cas n'est plus possible
+            Case eSchemaTypeRelation.Partenaire 'ce cas n'est plus possible
                 chk_FiltreOpport_Societe.Checked = False
                 chk_FiltreOpport_Part.Checked = False
                 chk_FiltreOpport_Conc.Checked = True '' coche tous mais sans CA
                 ts_btn_ListeConcurrents.Visible = False
                 ts_btn_ListePartenaires.Visible = False
-            Case eSchemaTypeRelation.Compte
+            Case eSchemaTypeRelation.Fournisseur
                 chk_FiltreOpport_Societe.Checked = True
                 chk_FiltreOpport_Part.Checked = False
                 chk_FiltreOpport_Conc.Checked = False

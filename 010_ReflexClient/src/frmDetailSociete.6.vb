@@ -343,7 +343,7 @@ Partial Public Class frmDetailSociete
         txt_Teleph_second.Format()
         txt_FAx.Format()
 
-        If _EcranCourant = eEcran.Identite_Societe Then
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ActiveControl = txt_Societe
             txt_Societe.Focus()
         End If
@@ -368,15 +368,15 @@ Partial Public Class frmDetailSociete
         ' -1 means the current screen has no list, so the count panel is left empty.
         Dim iNbLignes As Integer = -1
         Select Case _EcranCourant
-            Case eEcran.Opport
+            Case ECRAN_OPPORTUNITES
                 iNbLignes = dv_ListeOpport.Count
                 ' "#,0" rounds to whole units with group separators from the current culture. For
                 ' example, 1234567.8 becomes 1,234,568 in an English culture.
                 sMessage = g_Local.GetText("_#0331", "Total montants: %1 %3 (pondéré: %2 %3)", Format(_MtOpport_Total, "#,0"), Format(_MtOpport_Pondere_Total, "#,0"), g_AppLayer.Symb_Devise)
                 sMessage = sMessage & " - " & g_Local.GetText("_#0332", "Sélection: %1 %3 (pondéré: %2 %3)", Format(_MtOpport_Selection, "#,0"), Format(_MtOpport_Pondere_Selection, "#,0"), g_AppLayer.Symb_Devise)
-            Case eEcran.Identite_Contacts
+            Case ECRAN_CONTACTS
                 iNbLignes = dv_ListeContact.Count
-            Case eEcran.Actions_Appels
+            Case ECRAN_ACTIONS
                 iNbLignes = dv_ListeAction.Count
                 ' With no overdue actions, the message stays empty.
                 If _Nb_Actions_Retard = 1 Then
@@ -384,11 +384,11 @@ Partial Public Class frmDetailSociete
                 ElseIf _Nb_Actions_Retard > 1 Then
                     sMessage = g_Local.GetText("_#0334", "%1 actions en retard", CStr(_Nb_Actions_Retard))
                 End If
-            Case eEcran.Relations_Partenaires
+            Case ECRAN_PARTENAIRES
                 iNbLignes = dv_ListePart.Count
-            Case eEcran.Relations_Concurrents
+            Case ECRAN_CONCURRENTS
                 iNbLignes = dv_ListeConc.Count
-            Case eEcran.Etablissements
+            Case ECRAN_ETABLISSEMENTS
                 iNbLignes = dv_ListeEtablis.Count
         End Select
 

@@ -511,7 +511,7 @@ Partial Public Class frmDetailSociete
 
         gri_ListeContact.SetRowBrushes(e)
 
-        If gri_ListeContact(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Select Then
+        If gri_ListeContact(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
             e.ForeBrush = New SolidBrush(Color.Blue)
         End If
 

@@ -62,7 +62,7 @@ Partial Public Class frmDetailSociete
                 .MappingName = "probabilite"
                 .ColumnType = eTextBoxColumnType.Integer
                 .TextAlignment = StringAlignment.Far
-                .ZeroValue = eTextBoxZero.NoZero
+                .ZeroValue = eTextBoxZero.Display_EmptyString
                 .RightUnit = "%"
                 .Width = 35
             End With
@@ -128,7 +128,7 @@ Partial Public Class frmDetailSociete
             With Acolumns(11)
                 .HeaderText = g_Local.GetText("_#0133", "Signature")
                 .MappingName = "date_sign_prevue"
-                .ColumnType = eTextBoxColumnType.Date
+                .ColumnType = eTextBoxColumnType.DateOnly
                 .Width = 70
             End With
             ' This column is hidden the same way. Its lateness value at position 12 drives the row

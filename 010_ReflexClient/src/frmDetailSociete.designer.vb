@@ -906,7 +906,7 @@ Partial Class frmDetailSociete
         Me.lin_General_2.ForeColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.lin_General_2, "lin_General_2")
         Me.lin_General_2.Name = "lin_General_2"
-        Me.lin_General_2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.stNormal
+        Me.lin_General_2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.lin_General_2.TabStop = False
         '
         'cbo_Dern_Etat
@@ -1134,7 +1134,7 @@ Partial Class frmDetailSociete
         Me.lin_General_1.ForeColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.lin_General_1, "lin_General_1")
         Me.lin_General_1.Name = "lin_General_1"
-        Me.lin_General_1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.stNormal
+        Me.lin_General_1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.lin_General_1.TabStop = False
         '
         'lis_Commune
@@ -1201,7 +1201,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_Montant_Encours.Autoscaling = True
         Me.txt_Montant_Encours.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Montant_Encours.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Montant_Encours.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Montant_Encours, "txt_Montant_Encours")
         Me.txt_Montant_Encours.MaxValue = 1000000000
         Me.txt_Montant_Encours.MinValue = -1000000
@@ -1209,13 +1209,13 @@ Partial Class frmDetailSociete
         Me.txt_Montant_Encours.ReadOnly = True
         Me.txt_Montant_Encours.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_Montant_Encours.ThousandsVisible = True
-        Me.txt_Montant_Encours.ZeroValue = CalreVo.Controls.eTextBoxZero.tzDisplay
+        Me.txt_Montant_Encours.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_Plafond_Autorise
         '
         Me.txt_Plafond_Autorise.Autoscaling = True
         Me.txt_Plafond_Autorise.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Plafond_Autorise.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Plafond_Autorise.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Plafond_Autorise, "txt_Plafond_Autorise")
         Me.txt_Plafond_Autorise.MaxValue = 1000000000
         Me.txt_Plafond_Autorise.MinValue = -1000000
@@ -1223,13 +1223,13 @@ Partial Class frmDetailSociete
         Me.txt_Plafond_Autorise.ReadOnly = True
         Me.txt_Plafond_Autorise.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_Plafond_Autorise.ThousandsVisible = True
-        Me.txt_Plafond_Autorise.ZeroValue = CalreVo.Controls.eTextBoxZero.tzDisplay
+        Me.txt_Plafond_Autorise.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_Effectif
         '
         Me.txt_Effectif.Autoscaling = True
         Me.txt_Effectif.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Effectif.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Effectif.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Effectif, "txt_Effectif")
         Me.txt_Effectif.MaxLength = 6
         Me.txt_Effectif.MaxValue = 100000
@@ -1254,7 +1254,7 @@ Partial Class frmDetailSociete
         Me.VsLine2.ForeColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.VsLine2, "VsLine2")
         Me.VsLine2.Name = "VsLine2"
-        Me.VsLine2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.stNormal
+        Me.VsLine2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.VsLine2.TabStop = False
         '
         'txt_Cod_fin_siret
@@ -1301,7 +1301,7 @@ Partial Class frmDetailSociete
         Me.VsLine1.ForeColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.VsLine1, "VsLine1")
         Me.VsLine1.Name = "VsLine1"
-        Me.VsLine1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.stNormal
+        Me.VsLine1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Normal
         Me.VsLine1.TabStop = False
         '
         'txt_Memo_Origine
@@ -1356,7 +1356,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_Annee_score.Autoscaling = True
         Me.txt_Annee_score.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Annee_score.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Annee_score.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Annee_score, "txt_Annee_score")
         Me.txt_Annee_score.MaxLength = 4
         Me.txt_Annee_score.MaxValue = 2999
@@ -1368,7 +1368,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_Annee_dern_res.Autoscaling = True
         Me.txt_Annee_dern_res.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Annee_dern_res.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Annee_dern_res.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Annee_dern_res, "txt_Annee_dern_res")
         Me.txt_Annee_dern_res.MaxLength = 4
         Me.txt_Annee_dern_res.MaxValue = 2999
@@ -1380,7 +1380,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_dern_res.Autoscaling = True
         Me.txt_dern_res.BackColor = System.Drawing.Color.Transparent
-        Me.txt_dern_res.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_dern_res.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_dern_res, "txt_dern_res")
         Me.txt_dern_res.MaxValue = 1000000000
         Me.txt_dern_res.MinValue = -1000000
@@ -1392,7 +1392,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_Annee_dern_CA.Autoscaling = True
         Me.txt_Annee_dern_CA.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Annee_dern_CA.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Annee_dern_CA.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Annee_dern_CA, "txt_Annee_dern_CA")
         Me.txt_Annee_dern_CA.MaxLength = 4
         Me.txt_Annee_dern_CA.MaxValue = 2999
@@ -1404,7 +1404,7 @@ Partial Class frmDetailSociete
         '
         Me.txt_Dern_CA_connu.Autoscaling = True
         Me.txt_Dern_CA_connu.BackColor = System.Drawing.Color.Transparent
-        Me.txt_Dern_CA_connu.BoxDataType = CalreVo.Controls.eTextBoxDataType.tdtNumeric
+        Me.txt_Dern_CA_connu.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_Dern_CA_connu, "txt_Dern_CA_connu")
         Me.txt_Dern_CA_connu.MaxValue = 1000000000
         Me.txt_Dern_CA_connu.MinValue = -1000000
@@ -3294,7 +3294,7 @@ Partial Class frmDetailSociete
         Me.ts_bar_Outlook.Multiline = True
         Me.ts_bar_Outlook.Name = "ts_bar_Outlook"
         Me.ts_bar_Outlook.SelectedIndex = 0
-        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.stFlat
+        Me.ts_bar_Outlook.Style = Calrevo.Controls.VSTabControlStyle.Outlook
         '
         'ts_cat_Donnees
         '

@@ -112,7 +112,7 @@ Public Class frmDialogCopieCubeListe
         End If
 
         ' The espace type always uses the list folder, whatever _Contexte_Cube says.
-        If Me._Contexte_TypeCube = StorageArea.eTypeCube.espace Then
+        If Me._Contexte_TypeCube = StorageArea.eTypeCube.NULL Then
             Me.Formulaire_Lire_Path_Local_Liste()
         Else
             If Me._Contexte_Cube Then
@@ -173,10 +173,10 @@ Public Class frmDialogCopieCubeListe
 
         Dim l_AppListe As claWinListe
         ' For espace the context table is used; any other type always uses Modele_Cube_Entete.
-        If Me._Contexte_TypeCube = StorageArea.eTypeCube.espace Then
-            l_AppListe = New claWinListe(Me._Contexte_Table, StorageArea.eTypeCube.espace, False)
+        If Me._Contexte_TypeCube = StorageArea.eTypeCube.NULL Then
+            l_AppListe = New claWinListe(Me._Contexte_Table, StorageArea.eTypeCube.NULL, False)
         Else
-            l_AppListe = New claWinListe(StorageArea.eSchemaTable.Modele_Cube_Entete, Me._Contexte_TypeCube, False)
+            l_AppListe = New claWinListe(StorageArea.eSchemaTable.general, Me._Contexte_TypeCube, False)
         End If
         If Not My.Computer.FileSystem.DirectoryExists(l_AppListe.RepertoireSauvegardeListe) Then
             My.Computer.FileSystem.CreateDirectory(l_AppListe.RepertoireSauvegardeListe)

@@ -122,7 +122,7 @@ Partial Class frmDialogFiliale
         'txt_Pourcentage_Filiale
         '
         Me.txt_Pourcentage_Filiale.Autoscaling = True
-        Me.txt_Pourcentage_Filiale.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric_int_type
+        Me.txt_Pourcentage_Filiale.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_Pourcentage_Filiale.BoxWidth = 46
         Me.txt_Pourcentage_Filiale.LabelUnderLine = False
         Me.txt_Pourcentage_Filiale.Location = New System.Drawing.Point(156, 73)
@@ -144,7 +144,7 @@ Partial Class frmDialogFiliale
         'txt_Pourcentage_Mere
         '
         Me.txt_Pourcentage_Mere.Autoscaling = True
-        Me.txt_Pourcentage_Mere.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric_int_type
+        Me.txt_Pourcentage_Mere.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_Pourcentage_Mere.BoxWidth = 46
         Me.txt_Pourcentage_Mere.LabelUnderLine = False
         Me.txt_Pourcentage_Mere.Location = New System.Drawing.Point(71, 46)

@@ -90,7 +90,7 @@
         '
         'dat_Date_creation
         '
-        Me.dat_Date_creation.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_Date_creation.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_Date_creation.BoxDate = New Date(2004, 6, 1, 0, 0, 0, 0)
         Me.dat_Date_creation.BoxWidth = 65
         Me.dat_Date_creation.DayNameVisible = True
@@ -456,7 +456,7 @@
         '
         'dat_Date_Modif
         '
-        Me.dat_Date_Modif.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.Date
+        Me.dat_Date_Modif.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_Date_Modif.BoxDate = New Date(2004, 6, 1, 0, 0, 0, 0)
         Me.dat_Date_Modif.BoxWidth = 65
         Me.dat_Date_Modif.DayNameVisible = True

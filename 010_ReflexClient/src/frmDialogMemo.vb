@@ -105,7 +105,7 @@ Public Class frmDialogMemo
         ' _Id_Table is read here, so it must already be set.
         _App_memo = New claAppMemo(_oBag, _Id_Table)
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.Reflex_SuperUser)
+        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         Fomulaire_Charger_Images()
         ' p_Mode only chooses between creating and loading. A loaded memo gets Modification or
         ' Consultation from the user's privileges.
@@ -563,7 +563,7 @@ Public Class frmDialogMemo
             .HeaderText = g_Local.GetText("_#1174", "Taille (Ko)")
             .MappingName = "taille_ori_ko"
             .ColumnType = eTextBoxColumnType.Integer
-            .ZeroValue = eTextBoxZero.Hide
+            .ZeroValue = eTextBoxZero.Display_EmptyString
             .TextAlignment = System.Drawing.StringAlignment.Far
             .Width = 60
         End With

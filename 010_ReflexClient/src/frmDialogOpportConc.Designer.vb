@@ -133,7 +133,7 @@ Partial Class frmDialogOpportConc
     Me.txt_Montant_eval.TabIndex = 4
     Me.txt_Montant_eval.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.txt_Montant_eval.ThousandsVisible = True
-    Me.txt_Montant_eval.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+    Me.txt_Montant_eval.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
     '
     'btn_Annuler
     '

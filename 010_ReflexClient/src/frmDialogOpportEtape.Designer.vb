@@ -121,7 +121,7 @@ Partial Class frmDialogOpportEtape
 		Me.txt_Montant.TabIndex = 4
 		Me.txt_Montant.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
 		Me.txt_Montant.ThousandsVisible = True
-		Me.txt_Montant.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+		Me.txt_Montant.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
 		'
 		'dat_date_sign_prevue
 		'
@@ -223,7 +223,7 @@ Partial Class frmDialogOpportEtape
 		Me.txt_Montant_pondere.TabIndex = 5
 		Me.txt_Montant_pondere.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
 		Me.txt_Montant_pondere.ThousandsVisible = True
-		Me.txt_Montant_pondere.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+		Me.txt_Montant_pondere.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
 		'
 		'dat_Date_echean_etape
 		'
@@ -247,7 +247,7 @@ Partial Class frmDialogOpportEtape
 		'txt_Indicateur
 		'
 		Me.txt_Indicateur.Autoscaling = True
-		Me.txt_Indicateur.BoxDataType = CalreVo.Controls.eTextBoxDataType.Decimal
+		Me.txt_Indicateur.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
 		Me.txt_Indicateur.BoxWidth = 156
 		Me.txt_Indicateur.DecimalDigits = 3
 		Me.txt_Indicateur.Location = New System.Drawing.Point(8, 154)
@@ -257,12 +257,12 @@ Partial Class frmDialogOpportEtape
 		Me.txt_Indicateur.TabIndex = 6
 		Me.txt_Indicateur.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
 		Me.txt_Indicateur.ThousandsVisible = True
-		Me.txt_Indicateur.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+		Me.txt_Indicateur.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
 		'
 		'txt_Indicateur_Pondere
 		'
 		Me.txt_Indicateur_Pondere.Autoscaling = True
-		Me.txt_Indicateur_Pondere.BoxDataType = CalreVo.Controls.eTextBoxDataType.Decimal
+		Me.txt_Indicateur_Pondere.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
 		Me.txt_Indicateur_Pondere.BoxWidth = 156
 		Me.txt_Indicateur_Pondere.DecimalDigits = 3
 		Me.txt_Indicateur_Pondere.Location = New System.Drawing.Point(8, 180)
@@ -274,7 +274,7 @@ Partial Class frmDialogOpportEtape
 		Me.txt_Indicateur_Pondere.TabIndex = 7
 		Me.txt_Indicateur_Pondere.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
 		Me.txt_Indicateur_Pondere.ThousandsVisible = True
-		Me.txt_Indicateur_Pondere.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+		Me.txt_Indicateur_Pondere.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
 		'
 		'txt_Indicateur_Calcule
 		'
@@ -291,7 +291,7 @@ Partial Class frmDialogOpportEtape
 		Me.txt_Indicateur_Calcule.TabIndex = 8
 		Me.txt_Indicateur_Calcule.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
 		Me.txt_Indicateur_Calcule.ThousandsVisible = True
-		Me.txt_Indicateur_Calcule.ZeroValue = CalreVo.Controls.eTextBoxZero.Blank
+		Me.txt_Indicateur_Calcule.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
 		'
 		'frmDialogOpportEtape
 		'

@@ -229,20 +229,20 @@ Public Class frmDialogOpportEtape
 		' Only tonnes get a multiplier: a stored value is 1000 times the displayed tonnes. Unknown
 		' units show no unit and 0 decimals.
 		Select Case g_AppLayer.Opport_Indic_Unite
-			Case eCubeStyleMesure.Quantite_kg
+			Case eCubeStyleMesure.mesure_poids_kg
 				_UniteIndicateur = "KG"
 				_DigitIndicateur = 3
-			Case eCubeStyleMesure.Quantite_poids
+			Case eCubeStyleMesure.mesure_poids_tonnes
 				_UniteIndicateur = "T"
 				_DigitIndicateur = 3
 				_Indicateur_Multiplicateur = 1000
-			Case eCubeStyleMesure.Quantite_surface
+			Case eCubeStyleMesure.mesure_surface
 				_UniteIndicateur = "m2"
 				_DigitIndicateur = 3
-			Case eCubeStyleMesure.Quantite_heure
+			Case eCubeStyleMesure.mesure_heures
 				_UniteIndicateur = "H"
 				_DigitIndicateur = 2
-			Case eCubeStyleMesure.Quantite_jour
+			Case eCubeStyleMesure.mesure_jours
 				_UniteIndicateur = "J"
 				_DigitIndicateur = 2
 			Case Else

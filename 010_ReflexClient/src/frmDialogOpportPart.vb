@@ -384,7 +384,7 @@ Public Class frmDialogOpportPart
         With New frmPickerSociete
             .ds_ListeSociete = ds_ListeSociete
             ._Option_Voir_Id_zero = False
-            ._Option_Id_Type_Relation = StorageArea.eSchemaTypeRelation.All_Tiers
+            ._Option_Id_Type_Relation = StorageArea.eSchemaTypeRelation.Tous
             .StartPosition = FormStartPosition.CenterParent
             .Formulaire_Configurer()
             If .ShowDialog() = DialogResult.OK Then

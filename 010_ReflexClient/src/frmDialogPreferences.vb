@@ -176,7 +176,7 @@ Public Class frmDialogPreferences
         ' Any stored value other than OpenOffice shows Excel. Both buttons are cleared first so
         ' exactly one ends up checked.
         Select Case _oBag.UserGlobalSettings.Tableur
-            Case eLogiciel.OpenOffice
+            Case eLogiciel.OpenOfficeCalc
                 rad_OpenOffice.Checked = True
             Case Else
                 rad_Excel.Checked = True
@@ -277,7 +277,7 @@ Public Class frmDialogPreferences
             ' Any state other than Excel checked is saved as OpenOffice.
             ug.Tableur = eLogiciel.Excel
         Else
-            ug.Tableur = eLogiciel.OpenOffice
+            ug.Tableur = eLogiciel.OpenOfficeCalc
         End If
 
         ' On fonctionne avec ID dans la table Localisation. On stocke donc l'ID et non pas le code langue.

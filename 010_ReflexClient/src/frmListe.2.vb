@@ -151,7 +151,7 @@ Partial Public Class frmListe
       End If
 
       ' --- Ajout de Opport_Etape
-      If _Contexte_TableListe = eSchemaTable.crmt_opport Then
+      If _Contexte_TableListe = eSchemaTable.crmd_opport_info Then
          With cbo_Opport_Etape
             .DataSource = g_AppCache.ds_EtapeVente.crmp_etape_vente
             .DisplayMember = "lib_etape_vente"
@@ -243,7 +243,7 @@ Partial Public Class frmListe
          End If
       End If
 
-      If _Contexte_TableListe = eSchemaTable.crmt_action Then
+      If _Contexte_TableListe = eSchemaTable.crmd_action Then
          If Not dat_DateAction_du.IsNullDate AndAlso Not dat_DateAction_au.IsNullDate _
          AndAlso dat_DateAction_du.BoxDate > dat_DateAction_au.BoxDate Then
             Message = g_Local.GetText("_#0681", "La date de fin doit être supérieure à la date de début.")
@@ -261,7 +261,7 @@ Partial Public Class frmListe
          End If
       End If
 
-      If _Contexte_TableListe = eSchemaTable.crmt_fincde Then
+      If _Contexte_TableListe = eSchemaTable.crmk_commande Then
          ' At least one order type must stay checked; focus goes back to the first box.
          If Not chk_Cde_commerciale.Checked AndAlso Not chk_Cde_production.Checked AndAlso Not chk_Cde_Autre.Checked Then
             MsgBox(g_Local.GetText("_#0572", "Il faut cocher au moins un type de commande"), MsgBoxStyle.Exclamation, Me.Text)
@@ -569,28 +569,28 @@ Partial Public Class frmListe
          _Contexte_Cube = True
       Else
          Select Case _Contexte_TableListe
-            Case eSchemaTable.crmt_societe
+            Case eSchemaTable.crmd_societe
                _App_Societe = New claAppSociete(_oBag)
                _Titre_Liste = g_Local.GetText("_#0013", "Liste des sociétés")
                _Alias_Table = "so"
                _Contexte_AxeTemporel = False
                _Contexte_TypeRelation = True
                _Contexte_Cube = False
-            Case eSchemaTable.crmt_action
+            Case eSchemaTable.crmd_action
                _App_Action = New claAppAction(_oBag, eSchemaContexteAction.Aucun)
                _Titre_Liste = g_Local.GetText("_#0336", "Liste des actions")
                _Alias_Table = "ac"
                _Contexte_AxeTemporel = False
                _Contexte_TypeRelation = False
                _Contexte_Cube = False
-            Case eSchemaTable.crmt_contact
+            Case eSchemaTable.crmd_contact
                _App_Contact = New claAppContact(_oBag)
                _Titre_Liste = g_Local.GetText("_#0024", "Liste des contacts")
                _Alias_Table = "co"
                _Contexte_AxeTemporel = False
                _Contexte_TypeRelation = True
                _Contexte_Cube = False
-            Case eSchemaTable.crmt_opport
+            Case eSchemaTable.crmd_opport_info
                _App_Opport = New claAppOpport(_oBag)
                _Titre_Liste = g_Local.GetText("_#0142", "Liste des opportunités")
                _Alias_Table = "op"
@@ -621,16 +621,16 @@ Partial Public Class frmListe
          Case _Contexte_Cube
             Return _App_Cube.LastRequest
 
-         Case _Contexte_TableListe = eSchemaTable.crmt_societe
+         Case _Contexte_TableListe = eSchemaTable.crmd_societe
             Return _App_Societe.LastRequest
 
-         Case _Contexte_TableListe = eSchemaTable.crmt_action
+         Case _Contexte_TableListe = eSchemaTable.crmd_action
             Return _App_Action.LastRequest
 
-         Case _Contexte_TableListe = eSchemaTable.crmt_contact
+         Case _Contexte_TableListe = eSchemaTable.crmd_contact
             Return _App_Contact.LastRequest
 
-         Case _Contexte_TableListe = eSchemaTable.crmt_opport
+         Case _Contexte_TableListe = eSchemaTable.crmd_opport_info
             Return _App_Opport.LastRequest
 
          Case Else
@@ -648,16 +648,16 @@ Partial Public Class frmListe
          _dt_Groupe = _App_Cube.ListeParam_Get_table_Groupes
       Else
          Select Case _Contexte_TableListe
-            Case eSchemaTable.crmt_societe
+            Case eSchemaTable.crmd_societe
                _dt_Groupe = _App_Societe.ListeParam_Get_table_Groupes
 
-            Case eSchemaTable.crmt_action
+            Case eSchemaTable.crmd_action
                _dt_Groupe = _App_Action.ListeParam_Get_table_Groupes
 
-            Case eSchemaTable.crmt_contact
+            Case eSchemaTable.crmd_contact
                _dt_Groupe = _App_Contact.ListeParam_Get_table_Groupes
 
-            Case eSchemaTable.crmt_opport
+            Case eSchemaTable.crmd_opport_info
                _dt_Groupe = _App_Opport.ListeParam_Get_table_Groupes
 
             Case Else
@@ -675,16 +675,16 @@ Partial Public Class frmListe
          _dt_ChampRef = _App_Cube.ListeParam_Get_table_Champs
       Else
          Select Case _Contexte_TableListe
-            Case eSchemaTable.crmt_societe
+            Case eSchemaTable.crmd_societe
                _dt_ChampRef = _App_Societe.ListeParam_Get_table_Champs
 
-            Case eSchemaTable.crmt_action
+            Case eSchemaTable.crmd_action
                _dt_ChampRef = _App_Action.ListeParam_Get_table_Champs
 
-            Case eSchemaTable.crmt_contact
+            Case eSchemaTable.crmd_contact
                _dt_ChampRef = _App_Contact.ListeParam_Get_table_Champs
 
-            Case eSchemaTable.crmt_opport
+            Case eSchemaTable.crmd_opport_info
                _dt_ChampRef = _App_Opport.ListeParam_Get_table_Champs
             Case Else
                _dt_ChampRef = Nothing
@@ -702,16 +702,16 @@ Partial Public Class frmListe
       Else
          ' An unknown table does nothing here, whereas the Get methods set Nothing.
          Select Case _Contexte_TableListe
-            Case eSchemaTable.crmt_societe
+            Case eSchemaTable.crmd_societe
                _App_Societe.ListeParam_Init_table_Champs(_dt_ChampRef)
 
-            Case eSchemaTable.crmt_action
+            Case eSchemaTable.crmd_action
                _App_Action.ListeParam_Init_table_Champs(_dt_ChampRef)
 
-            Case eSchemaTable.crmt_contact
+            Case eSchemaTable.crmd_contact
                _App_Contact.ListeParam_Init_table_Champs(_dt_ChampRef)
 
-            Case eSchemaTable.crmt_opport
+            Case eSchemaTable.crmd_opport_info
                _App_Opport.ListeParam_Init_table_Champs(_dt_ChampRef)
          End Select
       End If
@@ -726,16 +726,16 @@ Partial Public Class frmListe
          Return _App_Cube.ListeParam_Get_SelectFieldName
       Else
          Select Case _Contexte_TableListe
-            Case eSchemaTable.crmt_societe
+            Case eSchemaTable.crmd_societe
                Return _App_Societe.ListeParam_Get_SelectFieldName
 
-            Case eSchemaTable.crmt_action
+            Case eSchemaTable.crmd_action
                Return _App_Action.ListeParam_Get_SelectFieldName
 
-            Case eSchemaTable.crmt_contact
+            Case eSchemaTable.crmd_contact
                Return _App_Contact.ListeParam_Get_SelectFieldName
 
-            Case eSchemaTable.crmt_opport
+            Case eSchemaTable.crmd_opport_info
                Return _App_Opport.ListeParam_Get_SelectFieldName
 
             Case Else

@@ -33,13 +33,13 @@ Partial Public Class frmListe
                 Switch_Get_Liste_RowCount = _App_Cube.ListeParam_Get_RowCount(_dt_ChampRef)
             Else
                 Select Case _Contexte_TableListe
-                    Case eSchemaTable.Societe
+                    Case eSchemaTable.crmd_societe
                         Switch_Get_Liste_RowCount = _App_Societe.ListeParam_Get_RowCount(_dt_ChampRef)
-                    Case eSchemaTable.Action
+                    Case eSchemaTable.crmd_action
                         Switch_Get_Liste_RowCount = _App_Action.ListeParam_Get_RowCount(_dt_ChampRef)
-                    Case eSchemaTable.Contact
+                    Case eSchemaTable.crmd_contact
                         Switch_Get_Liste_RowCount = _App_Contact.ListeParam_Get_RowCount(_dt_ChampRef)
-                    Case eSchemaTable.Opportunite
+                    Case eSchemaTable.crmd_opport_info
                         Switch_Get_Liste_RowCount = _App_Opport.ListeParam_Get_RowCount(_dt_ChampRef)
                     ' Tables outside the four known ones have no count and report 0.
                     Case Else
@@ -58,17 +58,17 @@ Partial Public Class frmListe
     Private Sub Switch_Fill_Liste()
 
         If _Contexte_Cube Then
-            _App_Cube.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.RequeteSQL)
+            _App_Cube.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.renvoyer_Enregistrements)
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
-                    _App_Societe.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.RequeteSQL)
-                Case eSchemaTable.Action
-                    _App_Action.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.RequeteSQL)
-                Case eSchemaTable.Contact
-                    _App_Contact.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.RequeteSQL)
-                Case eSchemaTable.Opportunite
-                    _App_Opport.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.RequeteSQL)
+                Case eSchemaTable.crmd_societe
+                    _App_Societe.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                Case eSchemaTable.crmd_action
+                    _App_Action.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                Case eSchemaTable.crmd_contact
+                    _App_Contact.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                Case eSchemaTable.crmd_opport_info
+                    _App_Opport.ListeParam_Fill_Liste(_ds_Liste, _dt_ChampRef, eDemandeRequeteSQL.renvoyer_Enregistrements)
             End Select
         End If
 
@@ -100,7 +100,7 @@ Partial Public Class frmListe
             Return True
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     Try
                         _App_Societe.ListeParam_Fill_Liste(Nothing, _dt_ChampRef, p_Demande_Requete)
                     Catch ex As Exception
@@ -110,7 +110,7 @@ Partial Public Class frmListe
                     _Msg_Test_Syntaxe = _App_Societe.LastRequest
                     Return True
 
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     Try
                         _App_Action.ListeParam_Fill_Liste(Nothing, _dt_ChampRef, p_Demande_Requete)
                     Catch ex As Exception
@@ -120,7 +120,7 @@ Partial Public Class frmListe
                     _Msg_Test_Syntaxe = _App_Action.LastRequest
                     Return True
 
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     Try
                         _App_Contact.ListeParam_Fill_Liste(Nothing, _dt_ChampRef, p_Demande_Requete)
                     Catch ex As Exception
@@ -130,7 +130,7 @@ Partial Public Class frmListe
                     _Msg_Test_Syntaxe = _App_Contact.LastRequest
                     Return True
 
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     Try
                         _App_Opport.ListeParam_Fill_Liste(Nothing, _dt_ChampRef, p_Demande_Requete)
                     Catch ex As Exception
@@ -167,16 +167,16 @@ Partial Public Class frmListe
 
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     _App_Societe.Fill_Picker_Generique(ds, p_ChampRef.JoinTable, CType(p_ChampRef.JoinId, Integer), p_Filtre)
 
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     _App_Action.Fill_Picker_Generique(ds, p_ChampRef.JoinTable, CType(p_ChampRef.JoinId, Integer), p_Filtre)
 
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     _App_Contact.Fill_Picker_Generique(ds, p_ChampRef.JoinTable, CType(p_ChampRef.JoinId, Integer), p_Filtre)
 
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     _App_Opport.Fill_Picker_Generique(ds, p_ChampRef.JoinTable, CType(p_ChampRef.JoinId, Integer), p_Filtre)
 
             End Select
@@ -205,13 +205,13 @@ Partial Public Class frmListe
             End With
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     _App_Societe.ListeParam_Filtre = ""
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     _App_Action.ListeParam_Filtre = ""
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     _App_Contact.ListeParam_Filtre = ""
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     _App_Opport.ListeParam_Filtre = ""
             End Select
         End If
@@ -228,13 +228,13 @@ Partial Public Class frmListe
             addAnd(_App_Cube.Filtre_Avance, p_Filtre)
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     addAnd(_App_Societe.ListeParam_Filtre, p_Filtre)
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     addAnd(_App_Action.ListeParam_Filtre, p_Filtre)
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     addAnd(_App_Contact.ListeParam_Filtre, p_Filtre)
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     addAnd(_App_Opport.ListeParam_Filtre, p_Filtre)
             End Select
         End If
@@ -267,13 +267,13 @@ Partial Public Class frmListe
             Return _App_Cube.ListeParam_Get_SortFieldName()
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     v = _App_Societe.ListeParam_Get_SortFieldName()
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     v = _App_Action.ListeParam_Get_SortFieldName()
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     v = _App_Contact.ListeParam_Get_SortFieldName()
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     v = _App_Opport.ListeParam_Get_SortFieldName()
             End Select
             Return v
@@ -287,13 +287,13 @@ Partial Public Class frmListe
             Return _App_Cube.ListeParam_Get_BreakFieldName()
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     Return _App_Societe.ListeParam_Get_BreakFieldName()
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     Return _App_Action.ListeParam_Get_BreakFieldName()
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     Return _App_Contact.ListeParam_Get_BreakFieldName()
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     Return _App_Opport.ListeParam_Get_BreakFieldName()
                 Case Else
                     Return ""
@@ -379,7 +379,7 @@ Partial Public Class frmListe
 
         If _Contexte_Cube Then
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Facture
+                Case eSchemaTable.crmk_facture
                     '
                     ' FILTRES
                     box_FiltreRestriction.Visible = True
@@ -396,7 +396,7 @@ Partial Public Class frmListe
                     pan_Selection_Devis.Top = l_Top
                     l_Top += pan_Selection_Devis.Height + l_SpaceHeight
 
-                Case eSchemaTable.Commande
+                Case eSchemaTable.crmk_commande
                     '
                     ' FILTRES
                     box_FiltreRestriction.Visible = True
@@ -415,7 +415,7 @@ Partial Public Class frmListe
 
                     ' Only the purchase order line cube gets the cost price group, placed under
                     ' the order group.
-                    If _Contexte_TypeCube = eTypeCube.generique_Ligne_Commande_Achat Then
+                    If _Contexte_TypeCube = eTypeCube.Achat Then
 
                         grp_Selection_PrixRevient.Visible = True
                         grp_Selection_PrixRevient.Left = l_Left
@@ -425,7 +425,7 @@ Partial Public Class frmListe
                     End If
 
                 ' The opportunity cube has no restriction filter box, unlike the other cube cases.
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     '
                     ' OPTIONS
                     '
@@ -457,13 +457,13 @@ Partial Public Class frmListe
             End Select
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     pan_Selection_Options.Visible = True
                     pan_Selection_Options.Left = l_Left
                     pan_Selection_Options.Top = l_Top
                     l_Top += pan_Selection_Options.Height + l_SpaceHeight
 
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     pan_Selection_Action.Visible = True
                     pan_Selection_Action.Left = l_Left
                     pan_Selection_Action.Top = l_Top
@@ -474,7 +474,7 @@ Partial Public Class frmListe
                     pan_Selection_Options.Top = l_Top
                     l_Top += pan_Selection_Options.Height + l_SpaceHeight
 
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     ' The "without company" checkbox only applies to contacts.
                     chk_Sans_Societe.Visible = True
                     pan_Selection_Contact.Visible = True
@@ -487,7 +487,7 @@ Partial Public Class frmListe
                     pan_Selection_Options.Top = l_Top
                     l_Top += pan_Selection_Options.Height + l_SpaceHeight
 
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     pan_Selection_Opport.Visible = True
                     pan_Selection_Opport.Left = l_Left
                     pan_Selection_Opport.Top = l_Top
@@ -511,13 +511,13 @@ Partial Public Class frmListe
 
         If _Contexte_Cube Then
             Select Case _Contexte_TypeCube
-                Case eTypeCube.gnrqCubeDevis
+                Case eTypeCube.Devis
                     _App_Cube.FiltreInclureAnnules = chk_InclureAnnule.Checked
                     _App_Cube.FiltreUniquementRepresentatifs = chk_FiltreDevis_Representatif.Checked
                     _App_Cube.FiltreUniquementAcceptes = chk_FiltreDevis_Accepte.Checked
                     _App_Cube.FiltreUniquementRenouvellement = chk_FiltreDevis_Renouvellement.Checked
 
-                Case eTypeCube.gnrqCubeCommande, eTypeCube.generique_Ligne_Commande_Achat
+                Case eTypeCube.Commande, eTypeCube.Achat
                     _App_Cube.FiltreInclureAnnules = chk_InclureAnnule.Checked
                     _App_Cube.FiltreCategorie_Cde_Commerciale = chk_Cde_commerciale.Checked
                     _App_Cube.FiltreCategorie_Cde_Production = chk_Cde_production.Checked
@@ -525,12 +525,12 @@ Partial Public Class frmListe
 
                     ' The dossier history and closed flags exist only for purchase order lines,
                     ' even though this branch also serves order cubes.
-                    If _Contexte_TypeCube = eTypeCube.generique_Ligne_Commande_Achat Then
+                    If _Contexte_TypeCube = eTypeCube.Achat Then
                         _App_Cube.FiltreCategorie_Prv_Dossier_Histo = chk_Cde_dossier_histo.Checked
                         _App_Cube.FiltreCategorie_Prv_Dossier_Clos = chk_Cde_dossier_clos.Checked
                     End If
 
-                Case eTypeCube.gnrqCubeOpportunite
+                Case eTypeCube.CRMOpport
                     _App_Cube.FiltreInclureAnnules = chk_InclureAnnule.Checked
 
                 Case Else
@@ -538,13 +538,13 @@ Partial Public Class frmListe
             End Select
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     _App_Societe.ListeParam_InclureAnnules = chk_InclureAnnule.Checked
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     _App_Action.ListeParam_InclureAnnules = chk_InclureAnnule.Checked
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     _App_Contact.ListeParam_InclureAnnules = chk_InclureAnnule.Checked
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     _App_Opport.ListeParam_InclureAnnules = chk_InclureAnnule.Checked
             End Select
         End If
@@ -577,13 +577,13 @@ Partial Public Class frmListe
         Else
             ' Lists never show the sales rep or buyer filter.
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     txt_FiltreCommerciauxAcheteurs.Visible = False
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     txt_FiltreCommerciauxAcheteurs.Visible = False
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     txt_FiltreCommerciauxAcheteurs.Visible = False
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     txt_FiltreCommerciauxAcheteurs.Visible = False
             End Select
         End If
@@ -597,18 +597,18 @@ Partial Public Class frmListe
 
         If _Contexte_Cube Then
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     frmMain.DefInstance.Opport_Modifier(gri_Liste)
             End Select
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     frmMain.DefInstance.Societe_Modifier(gri_Liste)
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     frmMain.DefInstance.Action_Modifier(gri_Liste)
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     frmMain.DefInstance.Contact_Modifier(gri_Liste)
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     frmMain.DefInstance.Opport_Modifier(gri_Liste)
             End Select
         End If
@@ -654,13 +654,13 @@ Partial Public Class frmListe
             Return _App_Cube.NomTableCube
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     Return "crmd_societe"
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     Return "crmd_action"
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     Return "crmd_contact"
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     Return "crmd_opport_info"
                 Case Else
                     Return ""
@@ -678,13 +678,13 @@ Partial Public Class frmListe
             Return _App_Cube.Get_ColumnList_TableCube()
         Else
             Select Case _Contexte_TableListe
-                Case eSchemaTable.Societe
+                Case eSchemaTable.crmd_societe
                     Return _App_Societe.Get_ColumnList()
-                Case eSchemaTable.Action
+                Case eSchemaTable.crmd_action
                     Return _App_Action.Get_ColumnList()
-                Case eSchemaTable.Contact
+                Case eSchemaTable.crmd_contact
                     Return _App_Contact.Get_ColumnList()
-                Case eSchemaTable.Opportunite
+                Case eSchemaTable.crmd_opport_info
                     Return _App_Opport.Get_ColumnList()
             End Select
         End If

@@ -320,7 +320,7 @@ Partial Public Class frmListe
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_Sans_Societe, False)
         End If
 
-        If Me._Contexte_TableListe = eSchemaTable.action Then
+        If Me._Contexte_TableListe = eSchemaTable.crmd_action Then
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreAction_Famille1, True)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreAction_Famille2, True)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreAction_Famille3, True)
@@ -345,14 +345,14 @@ Partial Public Class frmListe
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreAction_Retard, False)
         End If
 
-        If Me._Contexte_TableListe = eSchemaTable.contact Then
+        If Me._Contexte_TableListe = eSchemaTable.crmd_contact Then
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreContact_Decideurs, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreContact_Signataires, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreContact_Principal, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreContact_Principal_Etablis, False)
         End If
 
-        If Me._Contexte_TableListe = eSchemaTable.opport Then
+        If Me._Contexte_TableListe = eSchemaTable.crmd_opport_info Then
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreOpport_Bas, True)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreOpport_Normal, True)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreOpport_Haut, True)
@@ -365,13 +365,13 @@ Partial Public Class frmListe
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.trk_Opport_Probabilite)
         End If
 
-        If Me._Contexte_TableListe = eSchemaTable.devis Then
+        If Me._Contexte_TableListe = eSchemaTable.crmk_devis Then
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreDevis_Representatif, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreDevis_Accepte, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_FiltreDevis_Renouvellement, False)
         End If
 
-        If Me._Contexte_TableListe = eSchemaTable.cde_entete Then
+        If Me._Contexte_TableListe = eSchemaTable.crmk_commande Then
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_Cde_commerciale, True)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_Cde_production, False)
             Me.Formulaire_Deserialiser(Me._ctSection_Selection, Me.chk_Cde_Autre, False)

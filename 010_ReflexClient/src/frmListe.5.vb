@@ -143,7 +143,7 @@ Partial Public Class frmListe
 
         End If
 
-        If _Contexte_TableListe = eSchemaTable.Action Then
+        If _Contexte_TableListe = eSchemaTable.crmd_action Then
             'Filtre sur les actions
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreAction_Famille1)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreAction_Famille2)
@@ -172,14 +172,14 @@ Partial Public Class frmListe
             Formulaire_Serialiser(_ctSection_Selection, chk_Action_Sans_Societe)
         End If
 
-        If _Contexte_TableListe = eSchemaTable.Contact Then
+        If _Contexte_TableListe = eSchemaTable.crmd_contact Then
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreContact_Decideurs)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreContact_Signataires)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreContact_Principal)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreContact_Principal_Etablis)
         End If
 
-        If _Contexte_TableListe = eSchemaTable.Opport Then
+        If _Contexte_TableListe = eSchemaTable.crmd_opport_info Then
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreOpport_Bas)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreOpport_Normal)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreOpport_Haut)
@@ -192,19 +192,19 @@ Partial Public Class frmListe
             Formulaire_Serialiser(_ctSection_Selection, trk_Opport_Probabilite)
         End If
 
-        If _Contexte_TableListe = eSchemaTable.Devis Then
+        If _Contexte_TableListe = eSchemaTable.crmk_devis Then
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreDevis_Representatif)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreDevis_Accepte)
             Formulaire_Serialiser(_ctSection_Selection, chk_FiltreDevis_Renouvellement)
         End If
 
-        If _Contexte_TableListe = eSchemaTable.Commande Then
+        If _Contexte_TableListe = eSchemaTable.crmk_commande Then
             Formulaire_Serialiser(_ctSection_Selection, chk_Cde_commerciale)
             Formulaire_Serialiser(_ctSection_Selection, chk_Cde_production)
             Formulaire_Serialiser(_ctSection_Selection, chk_Cde_Autre)
         End If
 
-        If _Contexte_TypeCube = eTypeCube.Cde_Dossier Then
+        If _Contexte_TypeCube = eTypeCube.Prixrevient Then
             Formulaire_Serialiser(_ctSection_Selection, chk_Cde_dossier_histo)
             Formulaire_Serialiser(_ctSection_Selection, chk_Cde_dossier_clos)
         End If
@@ -527,30 +527,30 @@ Partial Public Class frmListe
             .ColumnType = _Win_Liste.Convert_IdStyle_to_ColumnType(p_Row.id_Style)
 
             Select Case p_Row.id_Style
-                Case eSchemaStyleChampListe.DateEx
+                Case eSchemaStyleChampListe.seChampListe_Calend
                     ' Fixed pattern, whatever the culture.
                     .Format = "dd/MM/yyyy"
 
-                Case eSchemaStyleChampListe.DateTimeEx
+                Case eSchemaStyleChampListe.seChampListe_DateHeure
                     .Format = "dd/MM/yyyy HH:mm"
 
-                Case eSchemaStyleChampListe.Numerique
+                Case eSchemaStyleChampListe.seChampListe_Num_Entier
                     .TextAlignment = StringAlignment.Far
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
-                Case eSchemaStyleChampListe.Decimal1
+                Case eSchemaStyleChampListe.seChampListe_Num_Monetaire
                     .TextAlignment = StringAlignment.Far
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
-                Case eSchemaStyleChampListe.Monetaire
+                Case eSchemaStyleChampListe.seChampListe_Num_Montant
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = Switch_Get_Devise()
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
                 Case eSchemaStyleChampListe.Monetaire_Large
                     .TextAlignment = StringAlignment.Far
@@ -558,50 +558,50 @@ Partial Public Class frmListe
                     ' Always two decimals here. DecimalDigits of the row is not used.
                     .DecimalDigits = 2
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
                 Case eSchemaStyleChampListe.Tonnage
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = "T"
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
                 Case eSchemaStyleChampListe.Poids
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = "kg"
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
                 Case eSchemaStyleChampListe.Surface
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = "m²"
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
-                Case eSchemaStyleChampListe.Pourcentage
+                Case eSchemaStyleChampListe.seChampListe_Num_Pourcentage
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = "%"
                     .DecimalDigits = p_Row.DecimalDigits
                     ' Percentages show no thousands separator and use OnlyZero, unlike the other
                     ' numeric styles.
-                    .ZeroValue = eTextBoxZero.OnlyZero
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
-                Case eSchemaStyleChampListe.Durée
+                Case eSchemaStyleChampListe.seChampListe_Num_Heure
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = "H"
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
 
-                Case eSchemaStyleChampListe.DuréeJour ' Durée en jour
+                Case eSchemaStyleChampListe.seChampListe_Num_Duree ' Durée en jour
                     .TextAlignment = StringAlignment.Far
                     .RightUnit = g_Local.GetText("_#1206", "J")
                     .DecimalDigits = p_Row.DecimalDigits
                     .ThousandsVisible = True
-                    .ZeroValue = eTextBoxZero.Value
+                    .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
             End Select
         End With
     End Sub

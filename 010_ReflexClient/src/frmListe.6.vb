@@ -315,22 +315,22 @@ Partial Public Class frmListe
         '+----------------------------------------------------------------------------+
         Select Case _Contexte_TableListe
 
-            Case eSchemaTable.relation
+            Case eSchemaTable.crmp_relation
 
                 Call Filtres_Construire_SQL_TypeRelation()
 
             ' Contacts also get the relation type filter. Any table not listed here gets no extra
             ' filter at this step.
-            Case eSchemaTable.contact
+            Case eSchemaTable.crmd_contact
 
                 Call Filtres_Construire_SQL_TypeRelation()
                 Call Filtres_Construire_SQL_Contacts()
 
-            Case eSchemaTable.opportunite
+            Case eSchemaTable.crmd_opport_info
 
                 Call Filtres_Construire_SQL_Opportunites()
 
-            Case eSchemaTable.action
+            Case eSchemaTable.crmd_action
 
                 Call Filtres_Construire_SQL_Actions()
 
@@ -368,7 +368,7 @@ Partial Public Class frmListe
         '| Si l'appel de cette fonction ne vient pas de la simulation de la requete elle-même,
         '| alors lancer la simulation et retourner ici ... Inception.
         '+-------------------------------------------------------------------------------------------+
-        If p_Demande_Requete <> eDemandeRequeteSQL.Aucun Then
+        If p_Demande_Requete <> eDemandeRequeteSQL.Aucune Then
 
             ' Only a request of type Aucun goes past this point. Every other type returns the
             ' simulation result here, which skips the row count warning, the fill, AcceptChanges

@@ -119,12 +119,12 @@ Partial Public Class frmListe
 
                 ' Le picker se présente sous la forme d'un bouton s'il a un alias de table
                 Select Case v_dbDescFormatFields.id_Style
-                    Case eSchemaStyleChampListe.date_, _
-                         eSchemaStyleChampListe.datetime_, _
-                         eSchemaStyleChampListe.Boolean
+                    Case eSchemaStyleChampListe.seChampListe_Calend, _
+                         eSchemaStyleChampListe.seChampListe_DateHeure, _
+                         eSchemaStyleChampListe.Booleen
                         .RbtnVisible = True
-                    Case eSchemaStyleChampListe.Generique, _
-                         eSchemaStyleChampListe.String_
+                    Case eSchemaStyleChampListe.seChampListe_Texte, _
+                         eSchemaStyleChampListe.seChampListe_Texte
                         .RbtnVisible = Not String.IsNullOrEmpty(v_dbDescFormatFields.JoinTable)
                 End Select
 
@@ -146,7 +146,7 @@ Partial Public Class frmListe
         With _tab_txt_Filtre(p_Index)
 
             ' Date filters are shown without the "#" delimiters, e.g. "#x#" shows as "x".
-            If .ColumnType = eFilterTextBoxColumnType.Date Then
+            If .ColumnType = eFilterTextBoxColumnType.DateOnly Then
                 ' Si c'est une date, on vire les "#"
                 .BoxText = p_New_Filter.Replace("#", "")
             ElseIf .ColumnType = eFilterTextBoxColumnType.Boolean Then
@@ -185,7 +185,7 @@ Partial Public Class frmListe
         Dim v_TableName As String
         Dim v_TableJointe As Boolean = False
         ' Booleans have no join table; a fixed name lets them pass the empty table check below.
-        If v_ChampRef.id_Style = eSchemaStyleChampListe.Boolean Then
+        If v_ChampRef.id_Style = eSchemaStyleChampListe.Booleen Then
             v_TableName = "boolean"
         Else
             v_TableName = v_ChampRef.JoinTable
@@ -194,11 +194,11 @@ Partial Public Class frmListe
         Select Case v_ChampRef.id_Style
 
             ' Date fields open the calendar; styles not listed here open nothing.
-            Case eSchemaStyleChampListe.date_, eSchemaStyleChampListe.datetime_
+            Case eSchemaStyleChampListe.seChampListe_Calend, eSchemaStyleChampListe.seChampListe_DateHeure
 
                 Filtres_Ouvrir_Picker_Date(p_IndexFiltre)
 
-            Case eSchemaStyleChampListe.Generique, eSchemaStyleChampListe.String_, eSchemaStyleChampListe.Boolean
+            Case eSchemaStyleChampListe.seChampListe_Texte, eSchemaStyleChampListe.seChampListe_Texte, eSchemaStyleChampListe.Booleen
 
                 If String.IsNullOrEmpty(v_TableName) Then
                     Exit Sub
@@ -276,7 +276,7 @@ Partial Public Class frmListe
             ._FiltreGrille = p_filtre_picker
 
             ' The boolean list is built locally, single choice, with the code column hidden.
-            If p_ChampRef.id_Style = eSchemaStyleChampListe.Boolean Then
+            If p_ChampRef.id_Style = eSchemaStyleChampListe.Booleen Then
                 ' Picker of boolean
                 Filtres_Remplir_Liste_CodeLibelle_Boolean(.ds_ListeCodes)
 
@@ -306,7 +306,7 @@ Partial Public Class frmListe
             End If
             'Best guess at automatically determining current data type
             If p_ChampRef.FieldName.StartsWith("id") Then
-                ._Type_Colonne_Code = eTextBoxColumnType.Other
+                ._Type_Colonne_Code = eTextBoxColumnType.Text
             End If
             Select Case ._DataTableName
                 Case "crmk_produit"
@@ -565,10 +565,10 @@ Partial Public Class frmListe
         ElseIf p_ChampRef.FieldName.ToLower.Contains("lib_naf_division") Then
             p_FilterTextBox.ColumnName = "lib_naf_division"
             p_FilterTextBox.TableAlias = "t19"
-        ElseIf (_Contexte_TypeCube = eTypeCube.eStructure_PROSPECT) AndAlso p_ChampRef.FieldName.ToLower.Contains("cod_naf") Then
+        ElseIf (_Contexte_TypeCube = eTypeCube.Devis) AndAlso p_ChampRef.FieldName.ToLower.Contains("cod_naf") Then
             p_FilterTextBox.ColumnName = "cod_naf"
             p_FilterTextBox.TableAlias = "t18"
-        ElseIf (_Contexte_TypeCube = eTypeCube.eStructure_PROSPECT) AndAlso p_ChampRef.FieldName.ToLower.Contains("lib_naf") Then
+        ElseIf (_Contexte_TypeCube = eTypeCube.Devis) AndAlso p_ChampRef.FieldName.ToLower.Contains("lib_naf") Then
             p_FilterTextBox.ColumnName = "lib_naf"
             p_FilterTextBox.TableAlias = "t18"
         ElseIf p_ChampRef.FieldName.ToLower.Contains("id_produit_serv_") Then
@@ -618,16 +618,16 @@ Partial Public Class frmListe
 
         v_Critere_commercial = ""
 
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Suspects.Checked, "so.id_type_relation", eTypeRelation.Suspect)
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Prospects.Checked, "so.id_type_relation", eTypeRelation.Prospect)
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Clients.Checked, "so.id_type_relation", eTypeRelation.Client)
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Fournisseurs.Checked, "so.id_type_relation", eTypeRelation.Fournisseur)
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Partenaires.Checked, "so.id_type_relation", eTypeRelation.Partenaire)
-        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Concurrents.Checked, "so.id_type_relation", eTypeRelation.Concurrent)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Suspects.Checked, "so.id_type_relation", eSchemaTypeRelation.Suspect)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Prospects.Checked, "so.id_type_relation", eSchemaTypeRelation.Prospect)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Clients.Checked, "so.id_type_relation", eSchemaTypeRelation.Client)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Fournisseurs.Checked, "so.id_type_relation", eSchemaTypeRelation.Fournisseur)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Partenaires.Checked, "so.id_type_relation", eSchemaTypeRelation.Partenaire)
+        addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Concurrents.Checked, "so.id_type_relation", eSchemaTypeRelation.Concurrent)
 
         ' The no-company option applies only to person lists.
-        If _Contexte_TableListe = eSchemaTable.Individu Then
-            addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Sans_Societe.Checked, "co.id_societe", eFiltreTypeRelation_IsNull.Normal)
+        If _Contexte_TableListe = eSchemaTable.crmd_contact Then
+            addCheckedFilter(v_Critere_commercial, v_Critere_commercial_societe, chk_Sans_Societe.Checked, "co.id_societe", 0)
         End If
 
         ' The two criteria are added separately.
@@ -680,9 +680,9 @@ Partial Public Class frmListe
             v_AliasTableEtape = "opv"
         End If
 
-        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Bas.Checked, v_AliasTableOpportunite & ".id_priorite", eTypePriorite.Basse)
-        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Normal.Checked, v_AliasTableOpportunite & ".id_priorite", eTypePriorite.Normale)
-        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Haut.Checked, v_AliasTableOpportunite & ".id_priorite", eTypePriorite.Haute)
+        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Bas.Checked, v_AliasTableOpportunite & ".id_priorite", 0)
+        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Normal.Checked, v_AliasTableOpportunite & ".id_priorite", 1)
+        addCheckedFilter(v_Critere_opport_priorite_tmp, v_Critere_opport_etat_tmp, chk_FiltreOpport_Haut.Checked, v_AliasTableOpportunite & ".id_priorite", 2)
 
         addAnd(v_Critere_opport_priorite, v_Critere_opport_priorite_tmp)
         addAnd(v_Critere_opport_priorite, v_Critere_opport_etat_tmp)

@@ -40,30 +40,30 @@ Partial Public Class frmListe
         '-----------------------------
         'Etat Action
         '-----------
-        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat0.Checked, "ac.id_etat_action", CInt(e_E.enCours))
-        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat1.Checked, "ac.id_etat_action", CInt(e_E.réalisé))
-        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat2.Checked, "ac.id_etat_action", CInt(e_E.différé))
-        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat3.Checked, "ac.id_etat_action", CInt(e_E.annulé))
+        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat0.Checked, "ac.id_etat_action", 0)
+        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat1.Checked, "ac.id_etat_action", 1)
+        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat2.Checked, "ac.id_etat_action", 2)
+        addCheckedFilter(tab_Sql_Brut(0), tab_Sql_Acro(0), chk_FiltreAction_Etat3.Checked, "ac.id_etat_action", 3)
 
 
         'Famille d'Action
         '-----------------
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille1.Checked, "ac.id_famille_action", CInt(e_FA.tâche))
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille2.Checked, "ac.id_famille_action", CInt(e_FA.rendez_vous))
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille3.Checked, "ac.id_famille_action", CInt(e_FA.réunion))
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille4.Checked, "ac.id_famille_action", CInt(e_FA.téléphonie))
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille5.Checked, "ac.id_famille_action", CInt(e_FA.mailing))
-        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille6.Checked, "ac.id_famille_action", CInt(e_FA.autre))
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille1.Checked, "ac.id_famille_action", 1)
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille2.Checked, "ac.id_famille_action", 2)
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille3.Checked, "ac.id_famille_action", 3)
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille4.Checked, "ac.id_famille_action", 4)
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille5.Checked, "ac.id_famille_action", 5)
+        addCheckedFilter(tab_Sql_Brut(1), tab_Sql_Acro(1), chk_FiltreAction_Famille6.Checked, "ac.id_famille_action", 6)
 
 
         'Type de relation entre Société et Action
         '----------------------------------------
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Suspects.Checked, "so.id_type_relation", CInt(e_T_So_Ac.suspect))
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Prospects.Checked, "so.id_type_relation", CInt(e_T_So_Ac.prospect))
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Clients.Checked, "so.id_type_relation", CInt(e_T_So_Ac.client))
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Fournisseurs.Checked, "so.id_type_relation", CInt(e_T_So_Ac.fournisseur))
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Partenaires.Checked, "so.id_type_relation", CInt(e_T_So_Ac.partenaire))
-        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Concurrents.Checked, "so.id_type_relation", CInt(e_T_So_Ac.concurrent))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Suspects.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Suspect))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Prospects.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Prospect))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Clients.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Client))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Fournisseurs.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Fournisseur))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Partenaires.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Partenaire))
+        addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Concurrents.Checked, "so.id_type_relation", CInt(eSchemaTypeRelation.Concurrent))
         ' "No company" sits in the relation group but tests a different column: it matches
         ' actions whose ac.id_societe is 0.
         addCheckedFilter(tab_Sql_Brut(2), tab_Sql_Acro(2), chk_Action_Sans_Societe.Checked, "ac.id_societe", 0)

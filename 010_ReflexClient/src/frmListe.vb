@@ -220,7 +220,7 @@ InitializeComponent()
         End With
 
         With _oBag.UserGlobalSettings
-            If .Tableur = eLogiciel.Microsoft_Office Then
+            If .Tableur = eLogiciel.Excel Then
                 ' The same text key is used for both spreadsheet programs; %1 receives the
                 ' product name.
                 btn_ts_Actions_ExportTableur.Text = g_Local.GetText("_#1031", "Export %1", "Excel")

@@ -222,7 +222,7 @@ Partial Public Class frmMain
         Next
 
         ' Column 9 is set up as the boolean "principal" column.
-        oTextBoxColumn(9).ColumnType = eTextBoxColumnType.vsBoolean
+        oTextBoxColumn(9).ColumnType = eTextBoxColumnType.Boolean
 
         With gri_ListeContact
             .CaptionText = g_Local.GetText("_#0024", "Liste des contacts")
@@ -350,7 +350,7 @@ Partial Public Class frmMain
 
         ' Favourites are drawn in blue except on selected rows, which keep the brushes from
         ' SetRowBrushes.
-        If gri_ListeContact.Item(e.Row, 1) = True AndAlso e.RowState <> CalreVo.Controls.eDataGridRowState.vsGridRow_Selected Then
+        If gri_ListeContact.Item(e.Row, 1) = True AndAlso e.RowState <> CalreVo.Controls.eDataGridRowState.Selected Then
             e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
         End If
     End Sub

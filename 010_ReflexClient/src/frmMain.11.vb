@@ -195,7 +195,7 @@ Partial Public Class frmMain
         If (gri_ListeGroupe.Item(e.Row, 1) = True) Then
             ' Selected rows keep the selection colours. Only unselected favourite rows are drawn
             ' in blue.
-            If (e.RowState <> eDataGridRowState.gDGSelected) Then e.ForeBrush = New System.Drawing.SolidBrush(Color.Blue)
+            If (e.RowState <> eDataGridRowState.Selected) Then e.ForeBrush = New System.Drawing.SolidBrush(Color.Blue)
         End If
 
     End Sub
@@ -661,9 +661,9 @@ Partial Public Class frmMain
         With oColStyle(1)
             .HeaderText = "%"
             .MappingName = "probabilite"
-            .ColumnType = eTextBoxColumnType.gTBDecimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = eTextBoxZero.gZeroNotAllowed
+            .ZeroValue = eTextBoxZero.Display_EmptyString
             .RightUnit = "%"
             .Width = 35
         End With
@@ -713,7 +713,7 @@ Partial Public Class frmMain
         With oColStyle(6)
             .HeaderText = g_Local.GetText("_#0165", "Montant")
             .MappingName = "montant"
-            .ColumnType = eTextBoxColumnType.gTBDecimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .ThousandsVisible = True
             .Width = 70
@@ -725,7 +725,7 @@ Partial Public Class frmMain
         With oColStyle(7)
             .HeaderText = g_Local.GetText("_#0131", "Mt pondéré")
             .MappingName = "montant_pondere"
-            .ColumnType = eTextBoxColumnType.gTBDecimal
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
             .ThousandsVisible = True
             .Width = 70
@@ -756,7 +756,7 @@ Partial Public Class frmMain
         With oColStyle(10)
             .HeaderText = g_Local.GetText("_#0133", "Signature")
             .MappingName = "date_sign_prevue"
-            .ColumnType = eTextBoxColumnType.gTBDate
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 

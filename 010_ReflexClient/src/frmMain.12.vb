@@ -108,7 +108,7 @@ Partial Public Class frmMain
             ' dialog returns OK.
             ._Id_Choisi = -1
             ._Item0Text = "<" & g_Local.GetText("_#0515", "Tous") & ">"
-            .Formulaire_Configurer(_oBag, eSchemaTable.crmd_projet_info)
+            .Formulaire_Configurer(_oBag, eSchemaTable.crmd_projet)
             .StartPosition = FormStartPosition.CenterParent
 
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -197,37 +197,37 @@ Partial Public Class frmMain
             ' Recents, Deleted or with no view chosen, the salesperson choice is ignored. Deleted
             ' is the only view that shows annule = 1 rows.
             Select Case CType(cbo_VoirOpport.SelectedValueMember, Short)
-                Case eRecordFilter.All
+                Case _iVoirOpport_Tous
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = True
 
-                Case eRecordFilter.Societe_Equipe
+                Case _iVoirOpport_SocieteEquipe
                     addAnd(sFilter, " filtre_societeequipe = true")
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = True
 
-                Case eRecordFilter.Equipe
+                Case _iVoirOpport_Equipe
                     addAnd(sFilter, " filtre_equipe = true")
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = True
 
-                Case eRecordFilter.Further_Societes
+                Case _iVoirOpport_MesSocietes
                     addAnd(sFilter, " filtre_messocietes = true")
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = True
 
-                Case eRecordFilter.Mine
+                Case _iVoirOpport_Mes
                     addAnd(sFilter, " filtre_mes = true")
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = False
 
-                Case eRecordFilter.Recents
+                Case _iVoirOpport_Recents
                     addAnd(sFilter, " filtre_visible = true ")
                     addAnd(sFilter, " recent = true")
                     addAnd(sFilter, " annule = 0 ")
                     cbo_Opport_Commercial.Visible = False
 
-                Case eRecordFilter.Deleted
+                Case _iVoirOpport_Annules
                     addAnd(sFilter, " filtre_visible = true ")
                     addAnd(sFilter, " annule = 1 ")
                     cbo_Opport_Commercial.Visible = False

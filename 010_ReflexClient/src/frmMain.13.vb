@@ -138,7 +138,7 @@ Partial Public Class frmMain
             .HeaderText = g_Local.GetText("_#0338", "A faire le")
             .MappingName = "date_action"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Format = "dd/MM/yy ddd"
 
         End With
@@ -147,7 +147,7 @@ Partial Public Class frmMain
             .HeaderText = g_Local.GetText("_#0339", "Echéance le")
             .MappingName = "date_echeance"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Format = "dd/MM/yy ddd"
         End With
 
@@ -287,7 +287,7 @@ Partial Public Class frmMain
             .HeaderText = g_Local.GetText("_#0338", "A faire le")
             .MappingName = "date_action"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Format = "dd/MM/yy ddd"
         End With
 
@@ -295,7 +295,7 @@ Partial Public Class frmMain
             .HeaderText = g_Local.GetText("_#0339", "Echéance le")
             .MappingName = "date_echeance"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Format = "dd/MM/yy ddd"
         End With
 

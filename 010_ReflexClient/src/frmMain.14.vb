@@ -129,7 +129,7 @@ Partial Public Class frmMain
 			.HeaderText = g_Local.GetText("_#0338", "A faire le")
 			.MappingName = "date_action"
 			.Width = 80
-			.ColumnType = eTextBoxColumnType.ColDateTime
+			.ColumnType = eTextBoxColumnType.DateTime
 			.Format = "dd/MM/yy ddd"
 		End With
 
@@ -138,7 +138,7 @@ Partial Public Class frmMain
 			.HeaderText = g_Local.GetText("_#0339", "Echéance le")
 			.MappingName = "date_echeance"
 			.Width = 80
-			.ColumnType = eTextBoxColumnType.ColDateTime
+			.ColumnType = eTextBoxColumnType.DateTime
 			.Format = "dd/MM/yy ddd"
 		End With
 
@@ -168,7 +168,7 @@ Partial Public Class frmMain
 			.HeaderText = g_Local.GetText("_#0274", "Créée le")
 			.MappingName = "date_creation"
 			.Width = 80
-			.ColumnType = eTextBoxColumnType.ColDateTime
+			.ColumnType = eTextBoxColumnType.DateTime
 			.Format = "dd/MM/yy ddd"
 		End With
 
@@ -184,7 +184,7 @@ Partial Public Class frmMain
 			.HeaderText = g_Local.GetText("_#0343", "Cloturée le")
 			.MappingName = "date_cloture"
 			.Width = 80
-			.ColumnType = eTextBoxColumnType.ColDateTime
+			.ColumnType = eTextBoxColumnType.DateTime
 			.Format = "dd/MM/yy ddd"
 		End With
 
@@ -243,14 +243,14 @@ Partial Public Class frmMain
 
         ' Mettre en rouge si retard
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
-            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.DarkSelected, New SolidBrush(LightPink), New SolidBrush(Orange))
+            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(LightPink), New SolidBrush(Orange))
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
-            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.DarkSelected, New SolidBrush(LightPink), New SolidBrush(Red))
+            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(LightPink), New SolidBrush(Red))
         End If
     End Sub
 
     Public Sub Action_Charger_Liste_Accueil()
-        Dim oAction As New claAppAction(_oBag, eSchemaContexteAction.Accueil)
+        Dim oAction As New claAppAction(_oBag, eSchemaContexteAction.utilisateur)
 
         ' The grids are detached before the dataset is refilled, so they are not bound while
         ' Fill_Liste_Action rewrites it.
@@ -286,7 +286,7 @@ Partial Public Class frmMain
 		' A new dataset is created on each load, so rows from the previous load are not carried
 		' over.
 		ds_ListeAction_General = New StorageArea.dsAction1()
-		oAction = New claAppAction(_oBag, eSchemaContexteAction.Global)
+		oAction = New claAppAction(_oBag, eSchemaContexteAction.outsider)
         With oAction
             ' With a preference of 30 days, the list starts 31 days before today.
             dtmDateActionMini = Today.AddDays(-g_WinUser.Pref_Action_NbJoursListe - 1)

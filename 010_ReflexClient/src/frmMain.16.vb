@@ -25,7 +25,7 @@ Partial Public Class frmMain
 
     Private Function ListeNotes_Charger_ComboBox() As Boolean
 
-        _Win_Memo_Notes = New claWinMemo(_oBag)
+        _Win_Memo_Notes = New claWinMemo(_oBag, StorageArea.eSchemaTable.crmd_memo)
 
         With _Win_Memo_Notes
             .Init_Combobox_Categorie(cbo_ListeNotes_Categorie)
@@ -152,28 +152,28 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.date_creation)
             .HeaderText = g_Local.GetText("_#1160", "Créé le")
             .MappingName = "date_creation"
-            .ColumnType = eTextBoxColumnType.TypeDateShort
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 
         With t_Cols(eModLstNote.id_user_creation)
             .HeaderText = g_Local.GetText("_#1161", "Créé par")
             .MappingName = "crmp_user_crea.nom_prenom_user"
-            .ColumnType = eTextBoxColumnType.TypeString
+            .ColumnType = eTextBoxColumnType.Text
             .Width = 130
         End With
 
         With t_Cols(eModLstNote.date_modif)
             .HeaderText = g_Local.GetText("_#1162", "Modifié le")
             .MappingName = "date_modif"
-            .ColumnType = eTextBoxColumnType.TypeDateShort
+            .ColumnType = eTextBoxColumnType.DateOnly
             .Width = 70
         End With
 
         With t_Cols(eModLstNote.id_user_modif)
             .HeaderText = g_Local.GetText("_#1163", "Modifié par")
             .MappingName = "crmp_user_modif.nom_prenom_user"
-            .ColumnType = eTextBoxColumnType.TypeString
+            .ColumnType = eTextBoxColumnType.Text
             .Width = 130
         End With
 
@@ -189,7 +189,7 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.id_objet_concerne)
             .HeaderText = g_Local.GetText("_#1164", "Objet  concerné")
             .MappingName = "objet_concerne"
-            .ColumnType = eTextBoxColumnType.TypeString
+            .ColumnType = eTextBoxColumnType.Text
             .Width = 200
             .Autosize = True
         End With
@@ -197,7 +197,7 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.premiere_ligne)
             .HeaderText = g_Local.GetText("_#1165", "Notes")
             .MappingName = "premiere_ligne"
-            .ColumnType = eTextBoxColumnType.TypeString
+            .ColumnType = eTextBoxColumnType.Text
             .Width = 200
             .Autosize = True
         End With
@@ -215,7 +215,7 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.id_categorie)
             .HeaderText = g_Local.GetText("_#0277", "Catégorie")
             .MappingName = "id_categorie_memo"
-            .ColumnType = eTextBoxColumnType.TypeString
+            .ColumnType = eTextBoxColumnType.Text
             .Width = 130
         End With
 
@@ -225,7 +225,7 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.id_memo)
             .HeaderText = ""
             .MappingName = "id_memo"
-            .ColumnType = eTextBoxColumnType.TypeInteger
+            .ColumnType = eTextBoxColumnType.Integer
             .Width = 0
         End With
 
@@ -233,7 +233,7 @@ Partial Public Class frmMain
         With t_Cols(eModLstNote.id_cle_table)
             .HeaderText = ""
             .MappingName = "id_cle_table"
-            .ColumnType = eTextBoxColumnType.TypeInteger
+            .ColumnType = eTextBoxColumnType.Integer
             .Width = 0
         End With
 
@@ -302,7 +302,7 @@ Partial Public Class frmMain
         Dim _strFilter As String = ""
 
         If chk_ListeNotes_Filtre_Action.Checked Then
-            _strObjets = eSchemaTable.ACTION
+            _strObjets = eSchemaTable.crmd_action
             _blnPremier = True
         End If
 
@@ -310,7 +310,7 @@ Partial Public Class frmMain
             If _blnPremier Then
                 _strObjets &= ","
             End If
-            _strObjets &= eSchemaTable.CONTACT
+            _strObjets &= eSchemaTable.crmd_contact
             _blnPremier = True
         End If
 
@@ -318,7 +318,7 @@ Partial Public Class frmMain
             If _blnPremier Then
                 _strObjets &= ","
             End If
-            _strObjets &= eSchemaTable.GROUPE
+            _strObjets &= eSchemaTable.crmd_groupe
             _blnPremier = True
         End If
 
@@ -327,7 +327,7 @@ Partial Public Class frmMain
                 _strObjets &= ","
             End If
             ' The company box covers both companies and their branches.
-            _strObjets &= eSchemaTable.SOCIETE & "," & eSchemaTable.ETABLISSEMENT
+            _strObjets &= eSchemaTable.crmd_societe & "," & eSchemaTable.crmd_etablissement
             _blnPremier = True
         End If
 
@@ -335,7 +335,7 @@ Partial Public Class frmMain
             If _blnPremier Then
                 _strObjets &= ","
             End If
-            _strObjets &= eSchemaTable.OPPORT
+            _strObjets &= eSchemaTable.crmd_opport_info
             _blnPremier = True
         End If
 
@@ -447,22 +447,22 @@ Partial Public Class frmMain
                 ' An id_table value not listed here leaves the image index unchanged.
                 Select Case gri_ListeNotes.Item(e.Row, eModLstNote.id_table)
 
-                    Case eSchemaTable.ACTION
+                    Case eSchemaTable.crmd_action
                         e.ImageIndex = eImageType.ACT
 
-                    Case eSchemaTable.OPPORT
+                    Case eSchemaTable.crmd_opport_info
                         e.ImageIndex = eImageType.OP
 
-                    Case eSchemaTable.SOCIETE
+                    Case eSchemaTable.crmd_societe
                         e.ImageIndex = eImageType.HQ
 
-                    Case eSchemaTable.ETABLISSEMENT
+                    Case eSchemaTable.crmd_etablissement
                         e.ImageIndex = eImageType.ET
 
-                    Case eSchemaTable.GROUPE
+                    Case eSchemaTable.crmd_groupe
                         e.ImageIndex = eImageType.GRP
 
-                    Case eSchemaTable.CONTACT
+                    Case eSchemaTable.crmd_contact
                         e.ImageIndex = eImageType.CTC
 
                 End Select
@@ -489,7 +489,7 @@ Partial Public Class frmMain
     Private Sub ListeNotes_VoirObjet(ByVal p_TypeObjet As Integer, ByVal p_IdObjet As Integer)
         Select Case p_TypeObjet
 
-            Case eSchemaTable.SOCIETE, eSchemaTable.ETABLISSEMENT
+            Case eSchemaTable.crmd_societe, eSchemaTable.crmd_etablissement
                 ' With no company detail form instance, the double-click does nothing.
                 If frmDetailSociete.DefInstance Is Nothing Then Return
                 Societe_plug_formulaire_detail()
@@ -498,11 +498,11 @@ Partial Public Class frmMain
                     ' chosen object.
                     ._oNavigation.Reset(eNavigation.ePosition.UNIQUE)
                     ._oNavigation.Add(p_IdObjet)
-                    .Formulaire_Configurer(eModeSaisie.Consultation, eSchemaTypeRelation.ETAB_DE_SOC, False)
+                    .Formulaire_Configurer(eModeSaisie.Consultation, eSchemaTypeRelation.Aucun, False)
                     Societe_show_formulaire_detail()
                 End With
 
-            Case eSchemaTable.ACTION
+            Case eSchemaTable.crmd_action
                 Action_plug_formulaire_detail()
                 With frmDetailAction.DefInstance
                     ._oNavigation.Reset(eNavigation.ePosition.UNIQUE)
@@ -519,7 +519,7 @@ Partial Public Class frmMain
                 End With
                 Action_show_formulaire_detail()
 
-            Case eSchemaTable.OPPORT
+            Case eSchemaTable.crmd_opport_info
                 Opport_plug_formulaire_detail()
                 With frmDetailOpport.DefInstance
                     ._oNavigation.Reset(eNavigation.ePosition.UNIQUE)
@@ -532,7 +532,7 @@ Partial Public Class frmMain
                 End With
                 Opport_show_formulaire_detail()
 
-            Case eSchemaTable.GROUPE
+            Case eSchemaTable.crmd_groupe
                 Groupe_plug_formulaire_detail()
                 With frmDetailGroupe.DefInstance
                     ._oNavigation.Reset(eNavigation.ePosition.UNIQUE)
@@ -542,7 +542,7 @@ Partial Public Class frmMain
                 End With
                 Groupe_show_formulaire_detail()
 
-            Case eSchemaTable.CONTACT
+            Case eSchemaTable.crmd_contact
                 Contact_plug_formulaire_detail()
                 With frmDetailContact.DefInstance
                     ._oNavigation.Reset(eNavigation.ePosition.UNIQUE)

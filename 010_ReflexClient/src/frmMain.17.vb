@@ -27,17 +27,17 @@ Partial Public Class frmMain
             ' shown as a localized type name rather than as the raw number.
             If e.Column = 4 Then
                 Select Case gri_ListeNotes.Item(e.Row, e.Column)
-                    Case eSchemaTable.ListeActions
+                    Case eSchemaTable.crmd_action
                         l_TextInfo = g_Local.GetText("_#0252", "Action")
-                    Case eSchemaTable.Societe
+                    Case eSchemaTable.crmd_societe
                         l_TextInfo = g_Local.GetText("_#0026", "Société")
-                    Case eSchemaTable.Contact
+                    Case eSchemaTable.crmd_contact
                         l_TextInfo = g_Local.GetText("_#0041", "Contact")
-                    Case eSchemaTable.Groupe
+                    Case eSchemaTable.crmd_groupe
                         l_TextInfo = g_Local.GetText("_#0016", "Groupe")
-                    Case eSchemaTable.Etablissement
+                    Case eSchemaTable.crmd_etablissement
                         l_TextInfo = g_Local.GetText("_#0047", "Etablissement")
-                    Case eSchemaTable.Opportunite
+                    Case eSchemaTable.crmd_opport_info
                         l_TextInfo = g_Local.GetText("_#0125", "Opportunité")
 
                     ' An unknown code gives an empty first line, but the two double-click hints
@@ -265,7 +265,7 @@ Partial Public Class frmMain
         ' From here to the final assignment, re-entrant calls from control events raised during
         ' the rebuild are ignored.
         _EcranCourant = 0
-        _Contexte_TableListe = eSchemaTable.NULL
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         ongr_Main.Visible = False
@@ -288,7 +288,7 @@ Partial Public Class frmMain
         If _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
-        _Contexte_TableListe = eSchemaTable.NULL
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         ChangementAffichage_Init()
@@ -333,7 +333,7 @@ Partial Public Class frmMain
         If _EcranCourant = 0 Then Exit Sub
 
         _EcranCourant = 0
-        _Contexte_TableListe = eSchemaTable.NULL
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         'ON LIMITE LA CONSOMMATION DE RESSOURCES SI L'ON A PAS LES DROIT D'ACCES AU CRM
@@ -371,7 +371,7 @@ Partial Public Class frmMain
         Contact_Filtrer_Liste()
 
         _Contexte_TypeCube = eTypeCube.NULL
-        _Contexte_TableListe = eSchemaTable.Contact
+        _Contexte_TableListe = eSchemaTable.crmd_contact
         lbl_ts_ListeParam.Text = g_Local.GetText("_#1320", "Listes des contacts")
 
         ' activation des param¨ tres de tri
@@ -416,12 +416,12 @@ Partial Public Class frmMain
         ong_ListeSocietes.Text = g_Local.GetText("_#0120", "Sociétés")
         gri_ListeSociete.CaptionText = g_Local.GetText("_#0013", "Liste des sociétés")
 
-        Formulaire_Agencer_Filtres(eTab.ListeSocietes)
-        Societe_AgencerGrille(eTab.ListeSocietes)
-        Societe_Filtrer_Liste(eTab.ListeSocietes)
+        Formulaire_Agencer_Filtres(ECRAN_SOCIETES)
+        Societe_AgencerGrille(ECRAN_SOCIETES)
+        Societe_Filtrer_Liste(ECRAN_SOCIETES)
 
         _Contexte_TypeCube = eTypeCube.NULL
-        _Contexte_TableListe = eSchemaTable.Societe
+        _Contexte_TableListe = eSchemaTable.crmd_societe
 
         ' activation des param¨ tres de tri
         lbl_ts_ListeParam.Text = g_Local.GetText("_#0613", "Listes des sociétés")
@@ -480,7 +480,7 @@ Partial Public Class frmMain
 
         ' Groups have no list context and no ListeParam tab, so no sort parameter files are
         ' reloaded here.
-        _Contexte_TableListe = eSchemaTable.Null
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         With ongr_Main
@@ -517,7 +517,7 @@ Partial Public Class frmMain
         Opport_Filtrer_Liste()
 
         _Contexte_TypeCube = eTypeCube.NULL
-        _Contexte_TableListe = eSchemaTable.Opportunite
+        _Contexte_TableListe = eSchemaTable.crmd_opport_info
         lbl_ts_ListeParam.Text = g_Local.GetText("_#1323", "Listes des opportunités")
 
         ' activation des param¨ tres de tri
@@ -558,7 +558,7 @@ Partial Public Class frmMain
         Action_Filtrer_Liste()
 
         _Contexte_TypeCube = eTypeCube.NULL
-        _Contexte_TableListe = eSchemaTable.ListeActions
+        _Contexte_TableListe = eSchemaTable.crmd_action
         lbl_ts_ListeParam.Text = g_Local.GetText("_#0614", "Listes des actions")
 
         ' activation des param¨ tres de tri
@@ -597,14 +597,14 @@ Partial Public Class frmMain
         '=================================================
         _EcranCourant = 0
         ' Partners, competitors and suppliers keep a NULL list context and show no ListeParam tab.
-        _Contexte_TableListe = eSchemaTable.NULL
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         ong_ListeSocietes.Text = g_Local.GetText("_#0109", "Partenaires")
         gri_ListeSociete.CaptionText = g_Local.GetText("_#0121", "Liste de nos partenaires")
-        Formulaire_Agencer_Filtres(eTab.ListePartenaires)
-        Societe_AgencerGrille(eTab.ListePartenaires)
-        Societe_Filtrer_Liste(eTab.ListePartenaires)
+        Formulaire_Agencer_Filtres(ECRAN_PARTENAIRES)
+        Societe_AgencerGrille(ECRAN_PARTENAIRES)
+        Societe_Filtrer_Liste(ECRAN_PARTENAIRES)
 
         With ongr_Main
             .SuspendLayout()
@@ -651,14 +651,14 @@ Partial Public Class frmMain
 
         '=================================================
         _EcranCourant = 0
-        _Contexte_TableListe = eSchemaTable.Null
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         ong_ListeSocietes.Text = g_Local.GetText("_#0111", "Concurrents")
         gri_ListeSociete.CaptionText = g_Local.GetText("_#0122", "Liste de nos concurrents")
-        Formulaire_Agencer_Filtres(eTab.ListeConcurrents)
-        Societe_AgencerGrille(eTab.ListeConcurrents)
-        Societe_Filtrer_Liste(eTab.ListeConcurrents)
+        Formulaire_Agencer_Filtres(ECRAN_CONCURRENTS)
+        Societe_AgencerGrille(ECRAN_CONCURRENTS)
+        Societe_Filtrer_Liste(ECRAN_CONCURRENTS)
 
         With ongr_Main
             .SuspendLayout()
@@ -703,14 +703,14 @@ Partial Public Class frmMain
 
         '=================================================
         _EcranCourant = 0
-        _Contexte_TableListe = eSchemaTable.Null
+        _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
         ong_ListeSocietes.Text = g_Local.GetText("_#0123", "Fournisseurs")
         gri_ListeSociete.CaptionText = g_Local.GetText("_#0124", "Liste de nos fournisseurs")
-        Formulaire_Agencer_Filtres(eTab.ListeFournisseurs)
-        Societe_AgencerGrille(eTab.ListeFournisseurs)
-        Societe_Filtrer_Liste(eTab.ListeFournisseurs)
+        Formulaire_Agencer_Filtres(ECRAN_FOURNISSEURS)
+        Societe_AgencerGrille(ECRAN_FOURNISSEURS)
+        Societe_Filtrer_Liste(ECRAN_FOURNISSEURS)
 
         With ongr_Main
             .SuspendLayout()
@@ -757,7 +757,7 @@ Partial Public Class frmMain
         _EcranCourant = 0
 
         _Contexte_TypeCube = eTypeCube.NULL 'pas de cube associ¨ ¨  une note
-        _Contexte_TableListe = eSchemaTable.Note
+        _Contexte_TableListe = eSchemaTable.crmd_memo
         ' activation des param¨ tres de tri
         lbl_ts_ListeParam.Text = g_Local.GetText("_#1187", "Listes des notes")
         ListeParam_Recharger_Liste_Fichiers()

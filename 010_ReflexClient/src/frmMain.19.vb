@@ -224,23 +224,23 @@ Partial Public Class frmMain
         _Win_Print.NewPage()
 
         Select Case _EcranCourant
-            Case Ecran.EcranAccueil
+            Case ECRAN_ACCUEIL
                 Impression_Accueil(e)
 
             ' All four company screens print the same company grid.
-            Case Ecran.EcranSocieteSaisie, Ecran.EcranSocieteVue, Ecran.EcranSocieteCommercial, Ecran.EcranSocieteClientFournisseurPartenaire
+            Case ECRAN_SOCIETES, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                 gri_ListeSociete.PrintPage(e)
 
-            Case Ecran.EcranContactVue
+            Case ECRAN_CONTACTS
                 gri_ListeContact.PrintPage(e)
 
-            Case Ecran.EcranGroupeVue
+            Case ECRAN_GROUPES
                 gri_ListeGroupe.PrintPage(e)
 
-            Case Ecran.EcranOpportuniteVue
+            Case ECRAN_OPPORTUNITES
                 Impression_ListeOpport(e)
 
-            Case Ecran.EcranActionVue
+            Case ECRAN_ACTIONS
                 Impression_ListeAction(e)
         End Select
 
@@ -249,22 +249,22 @@ Partial Public Class frmMain
 
     Private Sub Impression_Init()
         Select Case _EcranCourant
-            Case Ecran.EcranAccueil
+            Case ECRAN_ACCUEIL
                 gri_ListeAction.InitPrint()
 
-            Case Ecran.EcranSocieteSaisie, Ecran.EcranSocieteVue, Ecran.EcranSocieteCommercial, Ecran.EcranSocieteClientFournisseurPartenaire
+            Case ECRAN_SOCIETES, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                 gri_ListeSociete.InitPrint()
 
-            Case Ecran.EcranContactVue
+            Case ECRAN_CONTACTS
                 gri_ListeContact.InitPrint()
 
-            Case Ecran.EcranGroupeVue
+            Case ECRAN_GROUPES
                 gri_ListeGroupe.InitPrint()
 
-            Case Ecran.EcranOpportuniteVue
+            Case ECRAN_OPPORTUNITES
                 gri_ListeOpport.InitPrint()
 
-            Case Ecran.EcranActionVue
+            Case ECRAN_ACTIONS
                 gri_ListeAction.InitPrint()
         End Select
     End Sub

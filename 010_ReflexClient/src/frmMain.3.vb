@@ -47,7 +47,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Touche F5 = Actualiser
         If e.KeyCode = Keys.F5 Then
             ' _EcranCourant is -1 until a screen is chosen, so F5 then matches no case and does
@@ -87,7 +87,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If _oBag.GlobalInfo.ModeTrace Then
             _oBag.Trace.AjouterInfo("Début Evénement : Load")
@@ -255,7 +255,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         ' In batch mode the Load handler has already called Terminer, so nothing is closed,
         ' synchronised or saved here.

@@ -440,7 +440,7 @@ Partial Public Class frmMain
         Dim msg_Fichier As String = ""
 
         Select Case _EcranCourant
-            Case enuEcran.Fichier
+            Case ECRAN_ACCUEIL
                 ' IIf evaluates both branches, so ToString("g") runs even when no sync has
                 ' happened. Nothing for a Date compares equal to Date.MinValue, which is what
                 ' marks a station that has never been synced.
@@ -450,20 +450,20 @@ Partial Public Class frmMain
 
             ' All these screens count the same company view, so it must be set before the status
             ' bar is refreshed on any of them.
-            Case enuEcran.FAVORIS _
-               , enuEcran.Societe _
-               , enuEcran.Societe_Maj _
-               , enuEcran.Societe_CFP
+            Case ECRAN_SOCIETES _
+               , ECRAN_PARTENAIRES _
+               , ECRAN_CONCURRENTS _
+               , ECRAN_FOURNISSEURS
                 ' le datagrid de la fiche société existe ?
                 nb_Items = dv_ListeSociete.Count()
 
-            Case enuEcran.Contact
+            Case ECRAN_CONTACTS
                 nb_Items = dv_ListeContact.Count()
 
-            Case enuEcran.Groupe
+            Case ECRAN_GROUPES
                 nb_Items = dv_ListeGroupe.Count()
 
-            Case enuEcran.Opport
+            Case ECRAN_OPPORTUNITES
                 nb_Items = dv_ListeOpport.Count()
                 ' "#,0" rounds to whole units and uses the current culture's group separator, for
                 ' example 1234567 gives "1 234 567" under a French culture. %3 is the currency
@@ -474,7 +474,7 @@ Partial Public Class frmMain
                               g_Local.GetText("_#0332", "Sélection: %1 %3 (pondéré: %2 %3)", _
                                               Format(_MtOpport_Selection, "#,0"), Format(_MtOpport_Pondere_Selection, "#,0"), g_AppLayer.Symb_Devise)
 
-            Case enuEcran.Action
+            Case ECRAN_ACTIONS
                 nb_Items = dv_ListeAction_General.Count()
                 ' Zero or a negative count leaves the message empty. Exactly 1 uses the singular
                 ' text and anything above 1 the plural.
@@ -484,7 +484,7 @@ Partial Public Class frmMain
                     msg_Fichier = g_Local.GetText("_#0334", "%1 actions en retard", CType(_Nb_Actions_Retard, String))
                 End If
 
-            Case enuEcran.Note
+            Case ECRAN_NOTES
                 nb_Items = dv_ListeNotes.Count()
 
         End Select

@@ -26,19 +26,19 @@ Partial Public Class frmMain
             ' 30/01/2014 - N°45 - Prise en compte de la sécurité pour les différents personnalités
             ' Otient les autorisation de saisitie pour les suspects, clients/prospects et contact sans société
             Select Case _EcranCourant
-                Case VI.TypeObjetEnum.ObjetSociete
+                Case ECRAN_SOCIETES
                     ' Or, not OrElse, so all three keys are tested. Any one of the suspect,
                     ' prospect or client rights is enough to allow creation on the company screen.
                     bAutorisationSaisie = g_AppProfil.TestRegistre("autorisation_saisie_suspect") Or _
                                         g_AppProfil.TestRegistre("autorisation_saisie_prospect") Or _
                                         g_AppProfil.TestRegistre("autorisation_saisie_client")
-                Case VI.TypeObjetEnum.ObjetPartenaire
+                Case ECRAN_PARTENAIRES
                     ' Otient les autorisation de saisie pour les partenaires
                     bAutorisationSaisie = g_AppProfil.TestRegistre("autorisation_saisie_partenaire")
-                Case VI.TypeObjetEnum.ObjetConcurrent
+                Case ECRAN_CONCURRENTS
                     ' Otient les autorisation de saisie pour les concurrents
                     bAutorisationSaisie = g_AppProfil.TestRegistre("autorisation_saisie_concurrent")
-                Case VI.TypeObjetEnum.ObjetFournisseur
+                Case ECRAN_FOURNISSEURS
                     ' Otient les autorisation de saisie pour les fournisseurs
                     bAutorisationSaisie = g_AppProfil.TestRegistre("autorisation_saisie_fournisseur")
                 ' Screens without a per-type right rely only on bSaisieAutorisee.
@@ -53,12 +53,12 @@ Partial Public Class frmMain
 
         Select Case _EcranCourant
 
-            Case VI.TypeObjetEnum.ObjetSociete _
-            , VI.TypeObjetEnum.ObjetPartenaire _
-            , VI.TypeObjetEnum.ObjetConcurrent _
-            , VI.TypeObjetEnum.ObjetFournisseur
+            Case ECRAN_SOCIETES _
+            , ECRAN_PARTENAIRES _
+            , ECRAN_CONCURRENTS _
+            , ECRAN_FOURNISSEURS
 
-                If _EcranCourant = VI.TypeObjetEnum.ObjetSociete Then
+                If _EcranCourant = ECRAN_SOCIETES Then
                     ' The company screen reads cbo_VoirSociete. Partner, competitor and supplier
                     ' share cbo_VoirSociete_CFP. Filter value 5 disables the commands below and
                     ' any other value enables them.
@@ -96,7 +96,7 @@ Partial Public Class frmMain
                 mnu_RetirerFavorisSociete.Enabled = bDoitAfficher
                 pop_ts_RetirerFavorisSociete.Enabled = bDoitAfficher
 
-            Case VI.TypeObjetEnum.ObjetContact
+            Case ECRAN_CONTACTS
 
                 bDoitAfficher = CBool(cbo_VoirContact.SelectedValueMember <> CShort(5))
                 ' 18/02/2014 - Gestion des droits sur les fiches contacts
@@ -119,7 +119,7 @@ Partial Public Class frmMain
                 mnu_RetirerFavorisContact.Enabled = bDoitAfficher
                 pop_ts_RetirerFavorisContact.Enabled = bDoitAfficher
 
-            Case VI.TypeObjetEnum.ObjetGroupe
+            Case ECRAN_GROUPES
 
                 bDoitAfficher = CBool(cbo_VoirGroupe.SelectedValueMember <> CShort(5))
                 If bSaisieAutorisee Then
@@ -139,7 +139,7 @@ Partial Public Class frmMain
                 mnu_RetirerFavorisGroupe.Enabled = bDoitAfficher
                 pop_ts_RetirerFavorisGroupe.Enabled = bDoitAfficher
 
-            Case VI.TypeObjetEnum.ObjetOpportunite
+            Case ECRAN_OPPORTUNITES
                 ' 18/02/2014 - Gestion des droits sur les fiches opportunités
                 If bSaisieAutorisee Then
                     ' Opportunities use filter value 6, not 5. The value is read only when
@@ -155,7 +155,7 @@ Partial Public Class frmMain
                     pop_ts_SupprimerOpport.Enabled = bDoitAfficher
                 End If
 
-            Case VI.TypeObjetEnum.ObjetAction
+            Case ECRAN_ACTIONS
                 ' 18/02/2014 - Gestion des droits sur les fiches actions
                 If bSaisieAutorisee Then
                     bDoitAfficher = CBool(cbo_VoirAction.SelectedValueMember <> CShort(5))
@@ -181,7 +181,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub Formulaire_Agencer_Filtres(ByVal p_Ecran As Short)
 
-        Dim bVisibilite As Boolean = CBool(p_Ecran = VI.TypeObjetEnum.ObjetSociete)
+        Dim bVisibilite As Boolean = CBool(p_Ecran = ECRAN_SOCIETES)
 
         '-- Visibilité des cases à cocher de filtre / état "supprimé" :
         chk_FiltreSociete_Suspects.Visible = bVisibilite
@@ -194,14 +194,14 @@ Partial Public Class frmMain
         '-- Visibilité du contrôle contenant la liste des valeurs de filtre :
         Select Case p_Ecran
 
-            Case VI.TypeObjetEnum.ObjetSociete
+            Case ECRAN_SOCIETES
                 cbo_VoirSociete.Visible = True
                 cbo_VoirSociete_CFP.Visible = False
                 ' Reapplies the check states remembered for the currently selected filter value.
                 ' That value must be a valid index into _EtatCheckBoxesSociete.
                 EtatCheckBoxesSociete_Restaurer(CShort(cbo_VoirSociete.SelectedValueMember))
 
-            Case VI.TypeObjetEnum.ObjetConcurrent
+            Case ECRAN_CONCURRENTS
                 cbo_VoirSociete.Visible = False
                 cbo_VoirSociete_CFP.Visible = True
                 chk_FiltreSociete_Suspects.Checked = False
@@ -211,7 +211,7 @@ Partial Public Class frmMain
                 chk_FiltreSociete_Partenaires.Checked = False
                 chk_FiltreSociete_Fournisseurs.Checked = False
 
-            Case VI.TypeObjetEnum.ObjetPartenaire
+            Case ECRAN_PARTENAIRES
                 cbo_VoirSociete.Visible = False
                 cbo_VoirSociete_CFP.Visible = True
                 chk_FiltreSociete_Suspects.Checked = False
@@ -221,7 +221,7 @@ Partial Public Class frmMain
                 chk_FiltreSociete_Partenaires.Checked = True
                 chk_FiltreSociete_Fournisseurs.Checked = False
 
-            Case VI.TypeObjetEnum.ObjetFournisseur
+            Case ECRAN_FOURNISSEURS
                 cbo_VoirSociete.Visible = False
                 cbo_VoirSociete_CFP.Visible = True
                 chk_FiltreSociete_Suspects.Checked = False

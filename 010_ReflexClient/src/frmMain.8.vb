@@ -270,7 +270,7 @@ xSuite_Doc:
         '--- Gestion du formulaire de progression de la synchronisation
         '----------------------------------------------------------------------------------------------
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         _AppSynchro.PhaseProgression = g_Local.GetText("_#0522", "Phase %1 :", 1)
         _frmProg = New frmProgression
         _frmProg.Titre = g_Local.GetText("_#1153", "Epuration des pièces jointes")
@@ -304,7 +304,7 @@ xSuite_Doc:
     Private Sub Synchro_Charger_Bases_ERP_Serveur(ByRef p_ds_ListeBaseERP As dsBase0, ByRef p_Etat As sEtatSynchro)
         '--------------------------------------------------------------------------
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         ' This step does not increment the phase counter, so the first ERP base or the server pass
         ' shows the same phase number.
         _AppSynchro.PhaseProgression = g_Local.GetText("_#0522", "Phase %1 :", p_Etat.Num_Phase_Progression)
@@ -327,7 +327,7 @@ xSuite_Doc:
 
     Private Sub Synchro_Locale_Serveur(ByRef p_Etat As sEtatSynchro)
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+        _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         _AppSynchro.PhaseProgression = g_Local.GetText("_#0522", "Phase %1 :", p_Etat.Num_Phase_Progression)
         p_Etat.Num_Phase_Progression += 1
         AddHandler _AppSynchro.RafraichirFenetreProgression, AddressOf Synchro_Rafraichir_Fenetre_Progression
@@ -378,7 +378,7 @@ xSuite_Doc:
             '----------------------------------------------------------------------------------------------
             If g_AppLayer.Connexion_Base_ERP(l_dr_BaseERP, False, False) = True Then
                 _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-                _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+                _AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
                 _AppSynchro.Flag_BaseCliente_ERP = True
                 _AppSynchro.TypeClient = l_dr_BaseERP.type_client
                 _AppSynchro.PhaseProgression = g_Local.GetText("_#0522", "Phase %1 :", p_Etat.Num_Phase_Progression)
@@ -416,7 +416,7 @@ xSuite_Doc:
     Private Sub Synchro_Bases_Documents(ByRef p_Etat As sEtatSynchro, ByVal p_Niveau As Short)
         _AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
         With _AppSynchro
-            .SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+            .SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
             .PhaseProgression = g_Local.GetText("_#0522", "Phase %1 :", p_Etat.Num_Phase_Progression)
             ' The level is shown only in batch mode, where it may come from the batch settings
             ' instead of the user preference.
@@ -475,7 +475,7 @@ xSuite_Doc:
         Dim l_AppSynchro As claAppSynchro
         Dim l_Connexion As Boolean
         l_AppSynchro = New claAppSynchro(_oBag, g_WinUser.Option_CRM_Acceder)
-        l_AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.WORKGROUP_ADM_LOCAL)
+        l_AppSynchro.SuperUser = _oBag.UserProfile.Privilege.Get(ePrivilege.SuperUser)
         l_Connexion = l_AppSynchro.TesterConnexionServeur(True, False)
         l_AppSynchro = Nothing
         Return l_Connexion
@@ -542,23 +542,23 @@ xSuite_Doc:
         ' The end index is Count - 1, e.g. 25 rows select 0 to 24. An empty view passes 0 to -1.
         Select Case _EcranCourant
             ' The four company screens share one grid and one view.
-            Case gc_Ecran_Societe_LISTE_SOC, gc_Ecran_Societe_LISTE_CLI, gc_Ecran_Societe_LISTE_FOU, gc_Ecran_Societe_LISTE_AFF
+            Case ECRAN_SOCIETES, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                 l_NbRows = dv_ListeSociete.Count
                 gri_ListeSociete.SelectRange(0, l_NbRows - 1)
 
-            Case gc_Ecran_Contact_LISTE
+            Case ECRAN_CONTACTS
                 l_NbRows = dv_ListeContact.Count
                 gri_ListeContact.SelectRange(0, l_NbRows - 1)
 
-            Case gc_Ecran_Groupe_LISTE
+            Case ECRAN_GROUPES
                 l_NbRows = dv_ListeGroupe.Count
                 gri_ListeGroupe.SelectRange(0, l_NbRows - 1)
 
-            Case gc_Ecran_Opport_LISTE
+            Case ECRAN_OPPORTUNITES
                 l_NbRows = dv_ListeOpport.Count
                 gri_ListeOpport.SelectRange(0, l_NbRows - 1)
 
-            Case gc_Ecran_Action_LISTE
+            Case ECRAN_ACTIONS
                 l_NbRows = dv_ListeAction_General.Count
                 gri_ListeAction.SelectRange(0, l_NbRows - 1)
 
@@ -567,21 +567,21 @@ xSuite_Doc:
 
     Private Sub Element_Creer()
         Select Case _EcranCourant
-            Case gc_Ecran_Societe_LISTE_SOC
-                Societe_Nouveau(eSchemaTypeRelation.SOC_STANDARD, 0)
-            Case gc_Ecran_Societe_LISTE_CLI
-                Societe_Nouveau(eSchemaTypeRelation.CLIENTS, 0)
-            Case gc_Ecran_Societe_LISTE_FOU
-                Societe_Nouveau(eSchemaTypeRelation.FOURNISSEURS, 0)
-            Case gc_Ecran_Societe_LISTE_AFF
-                Societe_Nouveau(eSchemaTypeRelation.AFFAIRE, 0)
-            Case gc_Ecran_Contact_LISTE
+            Case ECRAN_SOCIETES
+                Societe_Nouveau(eSchemaTypeRelation.Prospect, 0)
+            Case ECRAN_PARTENAIRES
+                Societe_Nouveau(eSchemaTypeRelation.Partenaire, 0)
+            Case ECRAN_CONCURRENTS
+                Societe_Nouveau(eSchemaTypeRelation.Concurrent, 0)
+            Case ECRAN_FOURNISSEURS
+                Societe_Nouveau(eSchemaTypeRelation.Fournisseur, 0)
+            Case ECRAN_CONTACTS
                 Contact_Nouveau(0, 0, "")
-            Case gc_Ecran_Groupe_LISTE
+            Case ECRAN_GROUPES
                 Groupe_Nouveau()
-            Case gc_Ecran_Opport_LISTE
+            Case ECRAN_OPPORTUNITES
                 Opport_Nouveau()
-            Case gc_Ecran_Action_LISTE
+            Case ECRAN_ACTIONS
                 Action_Nouveau(0, 0, 0, 0)
             Case Else
                 MsgBox("Création d'un élément ... en cours de developpement")
@@ -590,30 +590,30 @@ xSuite_Doc:
 
     Private Sub Element_Modifier()
         Select Case _EcranCourant
-            Case gc_Ecran_Societe_LISTE_SOC, gc_Ecran_Societe_LISTE_CLI, gc_Ecran_Societe_LISTE_FOU, gc_Ecran_Societe_LISTE_AFF
+            Case ECRAN_SOCIETES, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                 Call Societe_Modifier(gri_ListeSociete)
-            Case gc_Ecran_Contact_LISTE
+            Case ECRAN_CONTACTS
                 Contact_Modifier(gri_ListeContact)
-            Case gc_Ecran_Groupe_LISTE
+            Case ECRAN_GROUPES
                 Groupe_Modifier()
-            Case gc_Ecran_Opport_LISTE
+            Case ECRAN_OPPORTUNITES
                 Opport_Modifier(gri_ListeOpport)
-            Case gc_Ecran_Action_LISTE
+            Case ECRAN_ACTIONS
                 Action_Modifier(gri_ListeAction)
         End Select
     End Sub
 
     Private Sub Element_Supprimer()
         Select Case _EcranCourant
-            Case gc_Ecran_Societe_LISTE_SOC, gc_Ecran_Societe_LISTE_CLI, gc_Ecran_Societe_LISTE_FOU, gc_Ecran_Societe_LISTE_AFF
+            Case ECRAN_SOCIETES, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                 Call Societe_Supprimer(gri_ListeSociete)
-            Case gc_Ecran_Contact_LISTE
+            Case ECRAN_CONTACTS
                 Contact_Supprimer(gri_ListeContact)
-            Case gc_Ecran_Groupe_LISTE
+            Case ECRAN_GROUPES
                 Groupe_Supprimer()
-            Case gc_Ecran_Opport_LISTE
+            Case ECRAN_OPPORTUNITES
                 Opport_Supprimer()
-            Case gc_Ecran_Action_LISTE
+            Case ECRAN_ACTIONS
                 Action_Supprimer(gri_ListeAction)
         End Select
     End Sub

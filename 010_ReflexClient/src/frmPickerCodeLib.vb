@@ -17,7 +17,7 @@ Public Class frmPickerCodeLib
     Public _Titre_Colonne_Code As String = ""
     Public _Titre_Colonne_Libelle As String = ""
     Public _Largeur_Colonne_Code As Integer = 70
-    Public _Type_Colonne_Code As eTextBoxColumnType = eTextBoxColumnType.ctString
+    Public _Type_Colonne_Code As eTextBoxColumnType = eTextBoxColumnType.Text
 
     Public _Code_Choisi() As String
     Public _Libelle_Choisi() As String
@@ -231,7 +231,7 @@ Public Class frmPickerCodeLib
             .ReadOnly = True
             .Width = 40
 
-            .ColumnType = eTextBoxColumnType.ctBoolean
+            .ColumnType = eTextBoxColumnType.Boolean
             .FilterVisible = False
         End With
 
@@ -246,7 +246,7 @@ Public Class frmPickerCodeLib
             .ReadOnly = True
             .Width = _Largeur_Colonne_Code
             .ColumnType = _Type_Colonne_Code
-            .ZeroValue = eTextBoxZero.ZeroValue_AccepterSeul
+            .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
         End With
 
 

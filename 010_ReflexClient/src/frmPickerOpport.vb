@@ -45,7 +45,7 @@ Public Class frmPickerOpport
         If _Id_Societe_Filtre > 0 Then
             chk_Filtre_Societe.Checked = True
             chk_Filtre_Societe.Visible = True
-            chk_Filtre_Societe.Text = Global.g_Local.GetText("_#0411", "Voir seulement les opportunités de : %1", New String() {_Lib_Societe_Filtre})
+            chk_Filtre_Societe.Text = [Global].g_Local.GetText("_#0411", "Voir seulement les opportunités de : %1", New String() {_Lib_Societe_Filtre})
         Else
             chk_Filtre_Societe.Checked = False
             chk_Filtre_Societe.Visible = False
@@ -186,7 +186,7 @@ Public Class frmPickerOpport
 
         'initialisation de la colonne des images
         With myDgTc(1)
-            .HeaderText = Global.g_Local.GetText("_#0014", "Rang")
+            .HeaderText = [Global].g_Local.GetText("_#0014", "Rang")
             .MappingName = "rang"
             ' Width 0 hides the rank column until a search is run.
             .Width = 0
@@ -196,7 +196,7 @@ Public Class frmPickerOpport
 
         'initialisation de la colonne Objet
         With myDgTc(2)
-            .HeaderText = Global.g_Local.GetText("_#0129", "Objet")
+            .HeaderText = [Global].g_Local.GetText("_#0129", "Objet")
             .MappingName = "objet"
             .ReadOnly = True
             .Width = 160
@@ -204,7 +204,7 @@ Public Class frmPickerOpport
 
         'initialisation de la colonne Libelle société
         With myDgTc(3)
-            .HeaderText = Global.g_Local.GetText("_#0026", "Société")
+            .HeaderText = [Global].g_Local.GetText("_#0026", "Société")
             .MappingName = "lib_societe"
             .ReadOnly = True
             .Width = 160

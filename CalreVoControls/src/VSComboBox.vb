@@ -10,7 +10,7 @@ Public Class VSComboBox
     Private _DisplayMember As String = ""
     Private _ValueMember As String = ""
     Private _Item0Text As String = ""
-    Private _Keys As New List(Of Object)
+    Private _Keys As New List(Of String)
     Private _Item0ForeColor As Color = SystemColors.WindowText
     Private _ImageItemVisible As Boolean = False
 
@@ -104,7 +104,7 @@ Public Class VSComboBox
     End Property
 
     ''' <summary>Adds an entry with a key (SelectedKey).</summary>
-    Public Sub AddKey(ByVal p_Text As String, ByVal p_Key As Object)
+    Public Sub AddKey(ByVal p_Text As String, ByVal p_Key As String)
         If _Combo.Items.Count = 0 Then _Keys.Clear()
         While _Keys.Count < _Combo.Items.Count
             _Keys.Add(Nothing)
@@ -151,7 +151,7 @@ Public Class VSComboBox
             If value Is Nothing OrElse IsDBNull(value) Then
                 _Combo.SelectedIndex = -1
             ElseIf _Combo.DataSource Is Nothing Then
-                Me.SelectedKey = value
+                Me.SelectedKey = CStr(value)
             Else
                 _Combo.SelectedValue = value
             End If
@@ -175,15 +175,15 @@ Public Class VSComboBox
     End Property
 
     ''' <summary>Key of the selected entry (AddKey); setting it selects the entry.</summary>
-    Public Property SelectedKey() As Object
+    Public Property SelectedKey() As String
         Get
             Dim i As Integer = _Combo.SelectedIndex
             If i < 0 OrElse i >= _Keys.Count Then Return Nothing
             Return _Keys(i)
         End Get
-        Set(ByVal value As Object)
+        Set(ByVal value As String)
             For i As Integer = 0 To _Keys.Count - 1
-                If _Keys(i) IsNot Nothing AndAlso value IsNot Nothing AndAlso CStr(_Keys(i)) = CStr(value) Then
+                If _Keys(i) IsNot Nothing AndAlso value IsNot Nothing AndAlso _Keys(i) = value Then
                     _Combo.SelectedIndex = i
                     Return
                 End If

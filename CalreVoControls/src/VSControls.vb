@@ -417,10 +417,14 @@ Public Class VSTreeView
 
     Public Property EnableMultiSelection() As Boolean = False
 
-    Public ReadOnly Property SelectedNodesList() As List(Of TreeNode)
+    ''' <summary>Selected nodes; setting Nothing (a designer resource the form lacks) leaves the list empty.</summary>
+    Public Property SelectedNodesList() As List(Of TreeNode)
         Get
             Return _Selected
         End Get
+        Set(ByVal value As List(Of TreeNode))
+            _Selected = If(value, New List(Of TreeNode))
+        End Set
     End Property
 
     Protected Overrides Sub OnNodeMouseClick(ByVal e As TreeNodeMouseClickEventArgs)
@@ -508,11 +512,78 @@ Public Class VSTriStateTreeview
     End Sub
 End Class
 
-''' <summary>Menu entry choosing an area of the cube (Area, AreaIndex, DefaultIndex).</summary>
+''' <summary>Area of a VSToolStripAreaMenuItem: an image and a text drawn at the right of the entry.</summary>
+Public Class VSToolStripArea
+    Public Property Image() As Image
+    Public Property Text() As String = ""
+End Class
+
+''' <summary>
+''' Menu entry with areas (Area(i)) drawn at its right, such as Asc and Desc. A click sets AreaIndex
+''' to the area clicked, or to DefaultIndex when the click falls outside the areas, before Click.
+''' </summary>
 Public Class VSToolStripAreaMenuItem
     Inherits ToolStripMenuItem
 
-    Public Property Area() As String = ""
-    Public Property AreaIndex() As Integer
+    Private _Areas As New List(Of VSToolStripArea)
+    Private _MouseDown As Point? = Nothing
+
+    ''' <summary>Area shown as chosen (-1: none), then the area of the last click.</summary>
+    Public Property AreaIndex() As Integer = -1
     Public Property DefaultIndex() As Integer
+
+    Public ReadOnly Property Area(ByVal p_Index As Integer) As VSToolStripArea
+        Get
+            While _Areas.Count <= p_Index
+                _Areas.Add(New VSToolStripArea)
+            End While
+            Return _Areas(p_Index)
+        End Get
+    End Property
+
+    ''' <summary>Rectangles of the areas, side by side at the right of the entry.</summary>
+    Private Function AreaBounds() As List(Of Rectangle)
+        Dim l_Bounds As New List(Of Rectangle)
+        Dim x As Integer = Me.Width - 8
+        For i As Integer = _Areas.Count - 1 To 0 Step -1
+            Dim w As Integer = 20 + TextRenderer.MeasureText(_Areas(i).Text, Me.Font).Width
+            x -= w
+            l_Bounds.Insert(0, New Rectangle(x, 1, w, Me.Height - 2))
+        Next
+        Return l_Bounds
+    End Function
+
+    ''' <summary>Index of the area under p_Point, DefaultIndex when none.</summary>
+    Private Function HitArea(ByVal p_Point As Point) As Integer
+        Dim l_Bounds As List(Of Rectangle) = AreaBounds()
+        For i As Integer = 0 To l_Bounds.Count - 1
+            If l_Bounds(i).Contains(p_Point) Then Return i
+        Next
+        Return DefaultIndex
+    End Function
+
+    Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        _MouseDown = e.Location
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    Protected Overrides Sub OnClick(ByVal e As EventArgs)
+        AreaIndex = If(_MouseDown.HasValue, HitArea(_MouseDown.Value), DefaultIndex)
+        _MouseDown = Nothing
+        MyBase.OnClick(e)
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        Dim l_Bounds As List(Of Rectangle) = AreaBounds()
+        For i As Integer = 0 To l_Bounds.Count - 1
+            Dim r As Rectangle = l_Bounds(i)
+            If i = AreaIndex AndAlso Me.Checked Then
+                e.Graphics.FillRectangle(SystemBrushes.ControlLight, r)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+            End If
+            If _Areas(i).Image IsNot Nothing Then e.Graphics.DrawImage(_Areas(i).Image, r.X + 2, r.Y + (r.Height - 16) \ 2, 16, 16)
+            TextRenderer.DrawText(e.Graphics, _Areas(i).Text, Me.Font, New Rectangle(r.X + 18, r.Y, r.Width - 18, r.Height), Me.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+        Next
+    End Sub
 End Class

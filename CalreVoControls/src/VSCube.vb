@@ -61,7 +61,8 @@ Public Class VSCubeStyle
     Public Property RightUnit() As String = ""
     Public Property Sign() As eCubeSign = eCubeSign.Signed
     Public Property Zero() As eCubeZero = eCubeZero.Smart
-    Public Property Colorization() As Boolean
+    ''' <summary>Colouring of the values by sign: 1 normal, -1 inverted, 0 none (as the cube datasets hold it).</summary>
+    Public Property Colorization() As Integer
 
     Public Function Clone() As Object Implements ICloneable.Clone
         Return Me.MemberwiseClone()

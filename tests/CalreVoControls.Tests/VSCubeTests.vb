@@ -37,4 +37,26 @@ Public Class VSCubeTests
         Assert.False(cube.Build())
     End Sub
 
+    Private Class MenuTri
+        Inherits VSToolStripAreaMenuItem
+        Public Sub Cliquer(ByVal p_X As Integer)
+            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, p_X, 10, 0))
+            OnClick(EventArgs.Empty)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Menu_De_Tri_Donne_La_Zone_Cliquee_Sinon_La_Zone_Par_Defaut()
+        Dim mnu As New MenuTri With {.AutoSize = False, .Size = New Size(300, 22), .DefaultIndex = 1}
+        mnu.Area(0).Text = "Asc"
+        mnu.Area(1).Text = "Desc"
+        Dim zones As New List(Of Integer)
+        AddHandler mnu.Click, Sub() zones.Add(mnu.AreaIndex)
+        mnu.Cliquer(220)  ' Asc
+        mnu.Cliquer(10)   ' libellé : zone par défaut
+        mnu.DefaultIndex = 0
+        mnu.Cliquer(285)  ' Desc, à droite
+        Assert.Equal(New Integer() {0, 1, 1}, zones.ToArray)
+    End Sub
+
 End Class

@@ -16,6 +16,10 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
+            ' The windows layer runs the trace, licence, base and login steps from frmMain's Load,
+            ' and shows the errors nothing else catches.
+            g_WinLayer = New Global.ReflexClient.ClaWin1Layer
+            AddHandler System.Windows.Forms.Application.ThreadException, AddressOf g_WinLayer.OnApplicationError
             ' My.Forms creates the default frmMain instance on first access.
             Me.MainForm = My.Forms.frmMain
         End Sub
