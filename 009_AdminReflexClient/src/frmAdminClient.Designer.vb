@@ -304,7 +304,7 @@ Partial Class frmAdminClient
         '
         'txt_InfoSize
         '
-        Me.txt_InfoSize.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoSize.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_InfoSize.DecimalDigits = 3
         resources.ApplyResources(Me.txt_InfoSize, "txt_InfoSize")
         Me.txt_InfoSize.MinValue = -2147483648
@@ -312,7 +312,7 @@ Partial Class frmAdminClient
         Me.txt_InfoSize.ReadOnly = True
         Me.txt_InfoSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize.ThousandsVisible = True
-        Me.txt_InfoSize.ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+        Me.txt_InfoSize.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'lbl_Fichiers
         '
@@ -323,7 +323,7 @@ Partial Class frmAdminClient
         '
         resources.ApplyResources(Me.VsLine5, "VsLine5")
         Me.VsLine5.Name = "VsLine5"
-        Me.VsLine5.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine5.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine5.TabStop = False
         '
         'VsLine6
@@ -331,14 +331,14 @@ Partial Class frmAdminClient
         resources.ApplyResources(Me.VsLine6, "VsLine6")
         Me.VsLine6.Name = "VsLine6"
         Me.VsLine6.Orientation = System.Windows.Forms.Orientation.Vertical
-        Me.VsLine6.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine6.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine6.TabStop = False
         '
         'VsLine2
         '
         resources.ApplyResources(Me.VsLine2, "VsLine2")
         Me.VsLine2.Name = "VsLine2"
-        Me.VsLine2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine2.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine2.TabStop = False
         '
         'VsLine4
@@ -346,19 +346,19 @@ Partial Class frmAdminClient
         resources.ApplyResources(Me.VsLine4, "VsLine4")
         Me.VsLine4.Name = "VsLine4"
         Me.VsLine4.Orientation = System.Windows.Forms.Orientation.Vertical
-        Me.VsLine4.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine4.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine4.TabStop = False
         '
         'VsLine1
         '
         resources.ApplyResources(Me.VsLine1, "VsLine1")
         Me.VsLine1.Name = "VsLine1"
-        Me.VsLine1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine1.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine1.TabStop = False
         '
         'txt_InfoUnused
         '
-        Me.txt_InfoUnused.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoUnused.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_InfoUnused, "txt_InfoUnused")
         Me.txt_InfoUnused.MinValue = -2147483648
         Me.txt_InfoUnused.Name = "txt_InfoUnused"
@@ -368,7 +368,7 @@ Partial Class frmAdminClient
         '
         'txt_InfoUnallocated
         '
-        Me.txt_InfoUnallocated.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoUnallocated.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_InfoUnallocated.DecimalDigits = 3
         resources.ApplyResources(Me.txt_InfoUnallocated, "txt_InfoUnallocated")
         Me.txt_InfoUnallocated.MinValue = -2147483648
@@ -379,29 +379,29 @@ Partial Class frmAdminClient
         '
         'txt_InfoSize_Index
         '
-        Me.txt_InfoSize_Index.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoSize_Index.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_InfoSize_Index, "txt_InfoSize_Index")
         Me.txt_InfoSize_Index.MinValue = -2147483648
         Me.txt_InfoSize_Index.Name = "txt_InfoSize_Index"
         Me.txt_InfoSize_Index.ReadOnly = True
         Me.txt_InfoSize_Index.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize_Index.ThousandsVisible = True
-        Me.txt_InfoSize_Index.ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+        Me.txt_InfoSize_Index.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoSize_Data
         '
-        Me.txt_InfoSize_Data.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoSize_Data.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_InfoSize_Data, "txt_InfoSize_Data")
         Me.txt_InfoSize_Data.MinValue = -2147483648
         Me.txt_InfoSize_Data.Name = "txt_InfoSize_Data"
         Me.txt_InfoSize_Data.ReadOnly = True
         Me.txt_InfoSize_Data.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize_Data.ThousandsVisible = True
-        Me.txt_InfoSize_Data.ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+        Me.txt_InfoSize_Data.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoReserved
         '
-        Me.txt_InfoReserved.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoReserved.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         Me.txt_InfoReserved.BoxText = "0"
         resources.ApplyResources(Me.txt_InfoReserved, "txt_InfoReserved")
         Me.txt_InfoReserved.MinValue = -2147483648
@@ -409,11 +409,11 @@ Partial Class frmAdminClient
         Me.txt_InfoReserved.ReadOnly = True
         Me.txt_InfoReserved.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoReserved.ThousandsVisible = True
-        Me.txt_InfoReserved.ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+        Me.txt_InfoReserved.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoFileData
         '
-        Me.txt_InfoFileData.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoFileData.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_InfoFileData, "txt_InfoFileData")
         Me.txt_InfoFileData.MinValue = -2147483648
         Me.txt_InfoFileData.Name = "txt_InfoFileData"
@@ -423,7 +423,7 @@ Partial Class frmAdminClient
         '
         'txt_InfoFileLog
         '
-        Me.txt_InfoFileLog.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_InfoFileLog.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_InfoFileLog, "txt_InfoFileLog")
         Me.txt_InfoFileLog.MinValue = -2147483648
         Me.txt_InfoFileLog.Name = "txt_InfoFileLog"
@@ -436,7 +436,7 @@ Partial Class frmAdminClient
         resources.ApplyResources(Me.VsLine3, "VsLine3")
         Me.VsLine3.Name = "VsLine3"
         Me.VsLine3.Orientation = System.Windows.Forms.Orientation.Vertical
-        Me.VsLine3.Style = CalreVo.Controls.VSLine.VSLine_STYLE.VSLine_STYLE_ETCHED_OUT
+        Me.VsLine3.Style = CalreVo.Controls.VSLine.VSLine_STYLE.Sunken
         Me.VsLine3.TabStop = False
         '
         'ong_Tables
@@ -578,7 +578,7 @@ Partial Class frmAdminClient
         '
         'txt_FiltreModifCleTable
         '
-        Me.txt_FiltreModifCleTable.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numerique
+        Me.txt_FiltreModifCleTable.BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
         resources.ApplyResources(Me.txt_FiltreModifCleTable, "txt_FiltreModifCleTable")
         Me.txt_FiltreModifCleTable.LabelUnderLine = False
         Me.txt_FiltreModifCleTable.MaxLength = 99

@@ -391,7 +391,9 @@ Public Class frmAdminClient
             AddHandler l_txtcol_d(i).CellFormat, AddressOf Modif_FormatterCellules
         Next
 
-        'Configurer la grille
+        'Configurer la grille (noms provisoires distincts : Mono refuse deux styles au même nom, même vide)
+        l_DataGridTableStyle_e.MappingName = "crms_modif_e"
+        l_DataGridTableStyle_d.MappingName = "crms_modif_d"
         With Me.gri_ListeModif
             .TableStyles.Add(l_DataGridTableStyle_e)
             .TableStyles.Add(l_DataGridTableStyle_d)
@@ -427,7 +429,7 @@ Public Class frmAdminClient
             .HeaderText = g_Local.GetText("_#0007", "Table")
             .MappingName = "lib_table"
             .Width = 120
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.SimpleText
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Text
         End With
         With l_txtcol_e(1)
             .HeaderText = g_Local.GetText("_#0008", "Id Clé Table")
@@ -456,7 +458,7 @@ Public Class frmAdminClient
             .HeaderText = g_Local.GetText("_#0011", "Colonne")
             .MappingName = "lib_colonne"
             .Width = 120
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.SimpleText
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Text
         End With
         With l_txtcol_d(2)
             .HeaderText = g_Local.GetText("_#0012", "Valeur avant modif")
@@ -469,7 +471,7 @@ Public Class frmAdminClient
             .HeaderText = g_Local.GetText("_#0013", "date modif")
             .MappingName = "date_modif"
             .Width = 120
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.DateHeure
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.DateTime
             ' Modification dates are shown to the minute, with no seconds.
             .Format = "yyyy-MM-dd HH:mm"
         End With
@@ -642,7 +644,7 @@ Public Class frmAdminClient
             .HeaderText = g_Local.GetText("_#0007", "Table")
             .MappingName = "lib_table"
             .Width = 120
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.SimpleText
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Text
             .Autosize = True
         End With
         With l_txtcol_ref(1)
@@ -656,7 +658,7 @@ Public Class frmAdminClient
             .HeaderText = g_Local.GetText("_#0011", "Colonne")
             .MappingName = "lib_colonne"
             .Width = 120
-            .ColumnType = CalreVo.Controls.eTextBoxColumnType.SimpleText
+            .ColumnType = CalreVo.Controls.eTextBoxColumnType.Text
             .Autosize = True
         End With
         With l_txtcol_ref(3)
@@ -748,7 +750,7 @@ Public Class frmAdminClient
             .Width = 90
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
             .Autosize = True
         End With
@@ -767,7 +769,7 @@ Public Class frmAdminClient
             .Width = 90
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
         End With
         gri_ListeFichiers.CalcAutosize()
@@ -881,7 +883,7 @@ Public Class frmAdminClient
             .Width = 140
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .Autosize = True
         End With
         With l_txtcol_table(2)
@@ -890,7 +892,7 @@ Public Class frmAdminClient
             .Width = 120
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
         End With
         With l_txtcol_table(3)
@@ -899,7 +901,7 @@ Public Class frmAdminClient
             .Width = 120
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
         End With
         With l_txtcol_table(4)
@@ -908,7 +910,7 @@ Public Class frmAdminClient
             .Width = 120
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
         End With
         With l_txtcol_table(5)
@@ -917,7 +919,7 @@ Public Class frmAdminClient
             .Width = 120
             .ColumnType = CalreVo.Controls.eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = CalreVo.Controls.eTextBoxZero.Laisser_Zero
+            .ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
             .ThousandsVisible = True
         End With
 

@@ -398,7 +398,7 @@ Partial Public Class frmAdminServeur
         Me.txt_NbJours_Password.MaxValue = 365
         Me.txt_NbJours_Password.Name = "txt_NbJours_Password"
         Me.txt_NbJours_Password.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_NbJours_Password.ZeroValue = CalreVo.Controls.eTextBoxZero.Allowed
+        Me.txt_NbJours_Password.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'VsLine_Pref5
         '
@@ -461,7 +461,7 @@ Partial Public Class frmAdminServeur
         Me.txt_NbJours_Alerte.MaxValue = 365
         Me.txt_NbJours_Alerte.Name = "txt_NbJours_Alerte"
         Me.txt_NbJours_Alerte.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_NbJours_Alerte.ZeroValue = CalreVo.Controls.eTextBoxZero.Allowed
+        Me.txt_NbJours_Alerte.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_Symb_Devise
         '
@@ -734,7 +734,7 @@ Partial Public Class frmAdminServeur
         Me.txt_InfoSize.ReadOnly = True
         Me.txt_InfoSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize.ThousandsVisible = True
-        Me.txt_InfoSize.ZeroValue = CalreVo.Controls.eTextBoxZero.Display
+        Me.txt_InfoSize.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'lbl_Fichiers
         '
@@ -811,7 +811,7 @@ Partial Public Class frmAdminServeur
         Me.txt_InfoSize_Index.ReadOnly = True
         Me.txt_InfoSize_Index.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize_Index.ThousandsVisible = True
-        Me.txt_InfoSize_Index.ZeroValue = CalreVo.Controls.eTextBoxZero.Display
+        Me.txt_InfoSize_Index.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoSize_Data
         '
@@ -823,7 +823,7 @@ Partial Public Class frmAdminServeur
         Me.txt_InfoSize_Data.ReadOnly = True
         Me.txt_InfoSize_Data.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoSize_Data.ThousandsVisible = True
-        Me.txt_InfoSize_Data.ZeroValue = CalreVo.Controls.eTextBoxZero.Display
+        Me.txt_InfoSize_Data.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoReserved
         '
@@ -836,7 +836,7 @@ Partial Public Class frmAdminServeur
         Me.txt_InfoReserved.ReadOnly = True
         Me.txt_InfoReserved.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.txt_InfoReserved.ThousandsVisible = True
-        Me.txt_InfoReserved.ZeroValue = CalreVo.Controls.eTextBoxZero.Display
+        Me.txt_InfoReserved.ZeroValue = CalreVo.Controls.eTextBoxZero.Afficher_0_comme_une_valeur
         '
         'txt_InfoFileData
         '

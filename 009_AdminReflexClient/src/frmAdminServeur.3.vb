@@ -294,32 +294,32 @@ Partial Public Class frmAdminServeur
         row = dt_Opport_Unite.NewRow()
         ' Format "d" gives the enum's numeric value as a decimal string, which the Int32 column
         ' converts on assignment. The combo therefore holds the enum numbers as values.
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Poids_kg, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_poids_kg, "d")
         row.Item("Libelle") = g_Local.GetText("_#0252", "Poids (en Kg)")
         dt_Opport_Unite.Rows.Add(row)
 
         row = dt_Opport_Unite.NewRow()
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Poids_ton, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_poids_tonnes, "d")
         row.Item("Libelle") = g_Local.GetText("_#0253", "Poids (en Tonnes)")
         dt_Opport_Unite.Rows.Add(row)
 
         row = dt_Opport_Unite.NewRow()
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Surface, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_surface, "d")
         row.Item("Libelle") = g_Local.GetText("_#0254", "Surface")
         dt_Opport_Unite.Rows.Add(row)
 
         row = dt_Opport_Unite.NewRow()
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Heure, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_heures, "d")
         row.Item("Libelle") = g_Local.GetText("_#0166", "Heures")
         dt_Opport_Unite.Rows.Add(row)
 
         row = dt_Opport_Unite.NewRow()
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Jour, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_jours, "d")
         row.Item("Libelle") = g_Local.GetText("_#0255", "Jours")
         dt_Opport_Unite.Rows.Add(row)
 
         row = dt_Opport_Unite.NewRow()
-        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.Quantite, "d")
+        row.Item("Id") = System.Enum.Format(GetType(eCubeStyleMesure), eCubeStyleMesure.mesure_quantite, "d")
         row.Item("Libelle") = g_Local.GetText("_#0000", "Quantité (pas d'unité)")
         dt_Opport_Unite.Rows.Add(row)
 

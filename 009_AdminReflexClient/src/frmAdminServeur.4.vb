@@ -258,7 +258,7 @@ Partial Public Class frmAdminServeur
             .HeaderText = g_Local.GetText("_#0041", "Id Base")
             .MappingName = "id_base"
             .Width = 40
-            .ColumnType = eTextBoxColumnType.RightAlign
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
         End With
         With oGridColumn(1)
@@ -303,14 +303,14 @@ Partial Public Class frmAdminServeur
             .HeaderText = g_Local.GetText("_#0047", "Id dern.session")
             .MappingName = "id_session_sync"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.RightAlign
+            .ColumnType = eTextBoxColumnType.Numeric
             .TextAlignment = StringAlignment.Far
         End With
         With oGridColumn(8)
             .HeaderText = g_Local.GetText("_#0048", "Date dern.session")
             .MappingName = "date_session_sync"
             .Width = 80
-            .ColumnType = eTextBoxColumnType.Date
+            .ColumnType = eTextBoxColumnType.DateOnly
         End With
 
         gri_ListeBases.CalcAutosize()

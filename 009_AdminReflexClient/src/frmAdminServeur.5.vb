@@ -152,7 +152,7 @@ Partial Public Class frmAdminServeur
             .Width = 40
             .ColumnType = eTextBoxColumnType.Integer
             .TextAlignment = StringAlignment.Far
-            .ZeroValue = eTextBoxZero.Number
+            .ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
             .RightUnit = "s"
         End With
 
@@ -384,6 +384,9 @@ Partial Public Class frmAdminServeur
             AddHandler lst_ColChamp(i).CellFormat, AddressOf Me.ModifHisto_FormatterCellules
         Next 'i
 
+        ' Provisional names, distinct: Mono refuses two styles under the same name, even empty.
+        col_Style.MappingName = "crmx_modif_histo_e"
+        col_StyleEnfant.MappingName = "crmx_modif_histo_d"
         With Me.gri_ListeModifHisto
             ' Style order matters: TableStyles(0) is the parent level and TableStyles(1) the child
             ' level, both in the navigation handler and in ModifHisto_Charger_liste.
@@ -396,8 +399,7 @@ Partial Public Class frmAdminServeur
 
         ' Propriétés de la table
         With col_Style
-            ' No MappingName is set here. ModifHisto_Charger_liste sets both after renaming the
-            ' tables.
+            ' ModifHisto_Charger_liste sets both final MappingNames after renaming the tables.
             .GridColumnStyles.AddRange(lst_ColEnreg)
             .GridLineStyle = DataGridLineStyle.None
             .HeaderForeColor = SystemColors.ControlText

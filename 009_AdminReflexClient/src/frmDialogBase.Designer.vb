@@ -108,7 +108,7 @@ Partial Class frmDialogBase
         '
         'dat_date_session_sync
         '
-        Me.dat_date_session_sync.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.StandardDateBox
+        Me.dat_date_session_sync.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_date_session_sync.LabelText = "Date dernière session"
         Me.dat_date_session_sync.Location = New System.Drawing.Point(8, 200)
         Me.dat_date_session_sync.Name = "dat_date_session_sync"

@@ -98,7 +98,7 @@ Partial Class frmDialogBaseERP
         'txt_Id_session_sync
         '
         Me.txt_Id_session_sync.Autoscaling = True
-        Me.txt_Id_session_sync.BoxDataType = CalreVo.Controls.eTextBoxDataType.BoxDataLong
+        Me.txt_Id_session_sync.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_Id_session_sync.BoxWidth = 140
         Me.txt_Id_session_sync.LabelText = "Id dernière session"
         Me.txt_Id_session_sync.Location = New System.Drawing.Point(8, 200)
@@ -131,7 +131,7 @@ Partial Class frmDialogBaseERP
         '
         'dat_date_session_sync
         '
-        Me.dat_date_session_sync.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.BoxDataDate
+        Me.dat_date_session_sync.BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
         Me.dat_date_session_sync.LabelText = "Date dernière session"
         Me.dat_date_session_sync.Location = New System.Drawing.Point(8, 232)
         Me.dat_date_session_sync.Name = "dat_date_session_sync"

@@ -65,7 +65,7 @@ Partial Class frmDialogSession
         'txt_Id_base
         '
         Me.txt_Id_base.Autoscaling = True
-        Me.txt_Id_base.BoxDataType = CalreVo.Controls.eTextBoxDataType.LONGINT
+        Me.txt_Id_base.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_Id_base.BoxWidth = 140
         Me.txt_Id_base.LabelText = "Id base"
         Me.txt_Id_base.Location = New System.Drawing.Point(8, 8)
@@ -124,7 +124,7 @@ Partial Class frmDialogSession
         'txt_nb_modifs_in
         '
         Me.txt_nb_modifs_in.Autoscaling = True
-        Me.txt_nb_modifs_in.BoxDataType = CalreVo.Controls.eTextBoxDataType.LONGINT
+        Me.txt_nb_modifs_in.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_nb_modifs_in.BoxWidth = 140
         Me.txt_nb_modifs_in.LabelText = "Serveur --> Client"
         Me.txt_nb_modifs_in.Location = New System.Drawing.Point(320, 40)
@@ -139,7 +139,7 @@ Partial Class frmDialogSession
         'txt_nb_modifs_out
         '
         Me.txt_nb_modifs_out.Autoscaling = True
-        Me.txt_nb_modifs_out.BoxDataType = CalreVo.Controls.eTextBoxDataType.LONGINT
+        Me.txt_nb_modifs_out.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_nb_modifs_out.BoxWidth = 140
         Me.txt_nb_modifs_out.LabelText = "Client --> Serveur"
         Me.txt_nb_modifs_out.Location = New System.Drawing.Point(320, 8)
@@ -164,7 +164,7 @@ Partial Class frmDialogSession
         'txt_duree
         '
         Me.txt_duree.Autoscaling = True
-        Me.txt_duree.BoxDataType = CalreVo.Controls.eTextBoxDataType.LONGINT
+        Me.txt_duree.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_duree.BoxWidth = 140
         Me.txt_duree.LabelText = "Durée"
         Me.txt_duree.Location = New System.Drawing.Point(320, 136)
@@ -175,12 +175,12 @@ Partial Class frmDialogSession
         Me.txt_duree.Size = New System.Drawing.Size(296, 20)
         Me.txt_duree.TabIndex = 1
         Me.txt_duree.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_duree.ZeroValue = CalreVo.Controls.eTextBoxZero.ZEROINACTIVE
+        Me.txt_duree.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'txt_nb_erreurs
         '
         Me.txt_nb_erreurs.Autoscaling = True
-        Me.txt_nb_erreurs.BoxDataType = CalreVo.Controls.eTextBoxDataType.LONGINT
+        Me.txt_nb_erreurs.BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
         Me.txt_nb_erreurs.BoxWidth = 140
         Me.txt_nb_erreurs.LabelText = "Nombre d'erreurs"
         Me.txt_nb_erreurs.Location = New System.Drawing.Point(8, 168)
@@ -190,7 +190,7 @@ Partial Class frmDialogSession
         Me.txt_nb_erreurs.Size = New System.Drawing.Size(296, 20)
         Me.txt_nb_erreurs.TabIndex = 1
         Me.txt_nb_erreurs.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txt_nb_erreurs.ZeroValue = CalreVo.Controls.eTextBoxZero.ZEROINACTIVE
+        Me.txt_nb_erreurs.ZeroValue = CalreVo.Controls.eTextBoxZero.Display_EmptyString
         '
         'txt_message_erreur
         '

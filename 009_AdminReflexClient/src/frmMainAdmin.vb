@@ -67,9 +67,12 @@ Public Class frmMainAdmin
     ' *********************************************************************************
 
     Public Sub Formulaire_Initialiser()
+        ' Instance lue par claWin2Layer et bag de l'application, avant le Load
+        _DefInstance = Me
+        _oBag = New claBag
     End Sub
 
-    Private Sub frmMainAdmin_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmMainAdmin_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' End stops the process at once. No form is shown if the application layer cannot start.
         If Not g_WinLayer.Initialiser_Application(_oBag) Then End
 
@@ -120,7 +123,7 @@ Public Class frmMainAdmin
         ' items by index, and those indexes must already match Liste_Cube_Licence.
         Cubes_Initialiser_CheckListes()
 
-        ActualiserListeBases(eConnexion.eClient)
+        ActualiserListeBases(eConnexion.cnxCliente)
         ' Host name shown for the local server. If the instance is given as ".\NAME", Substring(1)
         ' keeps "\NAME". For example, machine PC01 with instance ".\SQLEXPRESS" gives
         ' "PC01\SQLEXPRESS". This value is later used as the server host when declaring, where a
@@ -145,7 +148,7 @@ Public Class frmMainAdmin
         End If
     End Sub
 
-    Private Sub frmMainAdmin_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMainAdmin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Activated fires every time the form gets focus again. CreerDataBase_Demo clears
         ' g_ArgCde_BaseDemo first, so the demo is started only once.
         If g_ArgCde_BaseDemo Then
@@ -154,7 +157,7 @@ Public Class frmMainAdmin
             CreerDataBase_Demo()
         End If
     End Sub
-    Private Sub frmMainAdmin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMainAdmin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Keeps the base list file in step with the databases present when the tool closes.
         If Not _FermetureForcee Then
@@ -259,7 +262,7 @@ Public Class frmMainAdmin
             l_Nom_BaseServeur = CStr(lst_Serveur_BasesLocales.SelectedItem)
         End If
         If _BaseJustCreated.Length > 0 Then
-            If p_vue = eConnexion.eClient Then
+            If p_vue = eConnexion.cnxCliente Then
                 l_Nom_BaseClient = _BaseJustCreated
             Else
                 l_Nom_BaseServeur = _BaseJustCreated
@@ -648,7 +651,7 @@ Public Class frmMainAdmin
 
         'create data base
         SetWaitCursor()
-        If Not g_AppLayer.CreateDataBase(eConnexion.eClient) Then
+        If Not g_AppLayer.CreateDataBase(eConnexion.cnxCliente) Then
             'problème de création de la base
             SetDefaultCursor()
             l_msg = g_Local.GetText("_#0096", "La création de la base %1 de données a échoué.", g_AppLayer.Nom_BaseCree) & ControlChars.CrLf
@@ -680,7 +683,7 @@ Public Class frmMainAdmin
         ' In automatic mode the list is not refreshed here; the demo chain calls
         ' ActualiserListeBases_Demo itself.
         If p_ModeExecution = _eModeExecution.Manuel Then
-            ActualiserListeBases(eConnexion.eClient)
+            ActualiserListeBases(eConnexion.cnxCliente)
             txt_SrvBase.Focus()
         End If
 
@@ -747,7 +750,7 @@ Public Class frmMainAdmin
         MsgBox(g_Local.GetText("_#0100", "La mise à jour de la base a été réalisée avec succès."), MsgBoxStyle.Information, "ReflexClient")
         Me.Refresh()
         SetDefaultCursor()
-        ActualiserListeBases(eConnexion.eClient)
+        ActualiserListeBases(eConnexion.cnxCliente)
         txt_SrvHost.Focus()
 
 
@@ -824,7 +827,7 @@ Public Class frmMainAdmin
         End If
 
         ' Automatic mode skips the super-user password.
-        If p_ModeExecution = _eModeExecution.Manuel AndAlso Not SaisiePassword_SuperUser(eConnexion.eserveur) Then
+        If p_ModeExecution = _eModeExecution.Manuel AndAlso Not SaisiePassword_SuperUser(eConnexion.cnxServeur) Then
             _AppSynchro.Termine_DeclarationBaseCliente()
             _AppSynchro = Nothing
             AfficherInfoBase()
@@ -1106,7 +1109,7 @@ Public Class frmMainAdmin
                 ' settings file removed. ActualiserListeBases then clears _ChargementListeEnCours.
                 g_AppLayer.SupprimerDossiersMesDocuments(l_nom_base)
                 g_AppLayer.UserBaseSettings.Kill_File_Of_Base(l_nom_base)
-                ActualiserListeBases(eConnexion.eClient)
+                ActualiserListeBases(eConnexion.cnxCliente)
                 txt_SrvHost.Focus()
                 MsgBox(g_Local.GetText("_#0006", "La base %1 a été détruite avec succès.", l_nom_base), MsgBoxStyle.Information, "ReflexClient")
             End If
@@ -1148,7 +1151,7 @@ Public Class frmMainAdmin
             Exit Sub
         End If
 
-        If Not SaisiePassword_SuperUser(eConnexion.eClient) Then Exit Sub
+        If Not SaisiePassword_SuperUser(eConnexion.cnxCliente) Then Exit Sub
 
         l_frmAdminClient = New frmAdminClient
         With l_frmAdminClient
@@ -1156,7 +1159,7 @@ Public Class frmMainAdmin
                 .ShowDialog()
                 Me.Refresh()
                 If .Flag_Base_droppee Then
-                    ActualiserListeBases(eConnexion.eClient)
+                    ActualiserListeBases(eConnexion.cnxCliente)
                     Me.Refresh()
                 End If
                 AfficherInfoBase()
@@ -1190,7 +1193,7 @@ Public Class frmMainAdmin
                 .Dispose()
                 Exit Sub
             End If
-            If Not SaisiePassword_SuperUser(eConnexion.eserveur) Then
+            If Not SaisiePassword_SuperUser(eConnexion.cnxServeur) Then
                 .Dispose()
                 Exit Sub
             End If
@@ -1198,7 +1201,7 @@ Public Class frmMainAdmin
             .ShowDialog()
             Me.Refresh()
             If .Flag_Base_droppee Then
-                ActualiserListeBases(eConnexion.eClient)
+                ActualiserListeBases(eConnexion.cnxCliente)
                 Me.Refresh()
             End If
             If p_Serveur_Local AndAlso g_Option_AdminCreationServeur Then
@@ -1360,7 +1363,7 @@ Public Class frmMainAdmin
 
         'create data base
         SetWaitCursor()
-        If Not g_AppLayer.CreateDataBase(eConnexion.eserveur) Then
+        If Not g_AppLayer.CreateDataBase(eConnexion.cnxServeur) Then
             'problème de création de la base
             SetDefaultCursor()
             l_msg = g_Local.GetText("_#0096", "La création de la base %1 de données a échoué.", g_AppLayer.Nom_BaseCree) & ControlChars.CrLf
@@ -1389,7 +1392,7 @@ Public Class frmMainAdmin
 
 
         If p_ModeExecution = _eModeExecution.Manuel Then
-            ActualiserListeBases(eConnexion.eserveur)
+            ActualiserListeBases(eConnexion.cnxServeur)
             txt_Serveur_Host.Focus()
         End If
 
@@ -1484,7 +1487,7 @@ Public Class frmMainAdmin
         MsgBox(g_Local.GetText("_#0100", "La mise à jour de la base a été réalisée avec succès."), MsgBoxStyle.Information, "ReflexClient")
         Me.Refresh()
         SetDefaultCursor()
-        ActualiserListeBases(eConnexion.eserveur)
+        ActualiserListeBases(eConnexion.cnxServeur)
         txt_Serveur_Host.Focus()
     End Sub
 
@@ -1621,7 +1624,7 @@ Public Class frmMainAdmin
                     Exit Sub
                 End If
             Else
-                ActualiserListeBases(eConnexion.eserveur)
+                ActualiserListeBases(eConnexion.cnxServeur)
                 txt_Serveur_Host.Focus()
                 MsgBox(g_Local.GetText("_#0006", "La base %1 a été détruite avec succès.", l_Nom_BaseLocale), MsgBoxStyle.Information, "ReflexClient")
             End If
@@ -2009,7 +2012,7 @@ Public Class frmMainAdmin
         Dim l_formLogin As frmLoginUser
         Dim l_title, l_msg As String
 
-        If p_Connexion = eConnexion.eClient Then
+        If p_Connexion = eConnexion.cnxCliente Then
             g_AppUser = New claAppUser(_oBag)
         Else
             g_AppUser = New claAppUser(_oBag, 2)

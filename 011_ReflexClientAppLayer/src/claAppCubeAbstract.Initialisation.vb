@@ -104,6 +104,7 @@ Partial Public MustInherit Class claAppCubeAbstract
             If Not String.IsNullOrEmpty(NomChampAxeTemporel) Then .Def_Time_FieldName = NomChampAxeTemporel
         End With
         _dsCubeSchema.dtCubeInfo.AdddtCubeInfoRow(l_rowInfo)
+        _rowCubeInfo = l_rowInfo
     End Sub
 
     ''' <summary>
@@ -205,7 +206,7 @@ Partial Public MustInherit Class claAppCubeAbstract
     End Property
     Public ReadOnly Property Info() As dsCubeSchema.dtCubeInfoRow
         Get
-            Return CType(_dsCubeSchema.dtCubeInfo.Rows(0), dsCubeSchema.dtCubeInfoRow)
+            Return _rowCubeInfo
         End Get
     End Property
     Public ReadOnly Property ErrorMsg() As String

@@ -155,7 +155,7 @@ Public Class claDataUser
         '
         With _DataAdapter_Detail_User
 
-            .SelectParameters("@login").Value = p_login
+            .SelectParameters("@login") = p_login
 
             If Not .Fill(ds) Then
                 f_Catch_Error(.ErrorMsg, "Fill_Detail_User")

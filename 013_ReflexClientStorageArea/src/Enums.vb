@@ -272,3 +272,33 @@ End Enum
 Public Enum eModeEnregistrement As Short
     Physique = 1
 End Enum
+
+''' <summary>
+''' Rôles donnés à l'utilisateur principal dans le même masque que ePrivilege (claUserPrivilege.SetToRole) :
+''' Admin est le bit du super utilisateur, les autres suivent les privilèges de ePrivilege.
+''' </summary>
+Public Enum eTypeRole As Short
+    Admin = ePrivilege.SuperUser
+    CreationObjet = 18
+    EditionSynthese = 19
+    CreationCube = 20
+    AffichageCube = 21
+    ControleIntegrite = 22
+    GestionUtilisateurs = 23
+    MajDataCube = 24
+    Facturation = 25
+    Commercial = 26
+    SuiviAffaire = 27
+    AdminCommerciale = 28
+    DroitCalculFichePaie = 29
+    Encadrement = 30
+    DevisWorkflowCreation = 31
+    DevisWorkflowSaisieCommande = 32
+    DevisWorkflowValidEtude = 33
+    FactureWorkflow = 34
+End Enum
+
+''' <summary>Environnement (crmp_env.id_env) de l'utilisateur principal.</summary>
+Public Enum eTypeEnvironnement
+    Etude = 1
+End Enum
