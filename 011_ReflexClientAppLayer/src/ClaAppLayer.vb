@@ -17,6 +17,7 @@ Public Class ClaAppLayer
 
     Private _Nom_BaseClient As String = ""
     Private _Nom_BaseLocale As String = ""
+    Private _ListeBases, _ListeBasesServeur As ArrayList ' gardées d'une connexion à l'autre
     Private _Base_ERP_Connectee As Boolean = False
     Private _Proposer_MAJ_base As Boolean = False
     Private _ErrorMsg As String = ""
@@ -136,12 +137,12 @@ Public Class ClaAppLayer
     End Property
     Public ReadOnly Property ListeBases() As ArrayList
         Get
-            Return g_DataLayer.ListeBases
+            Return _ListeBases
         End Get
     End Property
     Public ReadOnly Property ListeBasesServeur() As ArrayList
         Get
-            Return g_DataLayer.ListeBasesServeur
+            Return _ListeBasesServeur
         End Get
     End Property
     Public ReadOnly Property PourcentageProgression() As Integer
@@ -534,7 +535,7 @@ Public Class ClaAppLayer
     Public Function Fill_Liste_SQLServer_Bases() As Boolean
         _ErrorMsg = ""
         Try
-            If g_DataLayer.Fill_Liste_SQLServer_Bases() Then Return True
+            If g_DataLayer.Fill_Liste_SQLServer_Bases() Then _ListeBases = g_DataLayer.ListeBases : _ListeBasesServeur = g_DataLayer.ListeBasesServeur : Return True
         Catch ex As Exception
         End Try
         _ErrorMsg = g_DataLayer.ErrorMsg
