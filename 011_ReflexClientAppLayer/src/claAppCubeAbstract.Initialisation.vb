@@ -108,6 +108,48 @@ Partial Public MustInherit Class claAppCubeAbstract
     End Sub
 
     ''' <summary>
+    ''' Champs standards du cube : les colonnes de sa table dans la base, hors colonnes techniques.
+    ''' Une date est un axe temporel, un nombre décimal une mesure, le reste une catégorie ; la
+    ''' première date et la première mesure sont celles du cube par défaut.
+    ''' </summary>
+    Private Sub f_Schema_Ajouter_Champs_Table()
+        Dim l_ds As New DataSet
+        Dim l_Position As Integer = 0
+
+        If Not _DataCube.Fill_Colonnes_TableCube(l_ds) Then Exit Sub
+        For Each l_Col As DataColumn In l_ds.Tables(0).Columns
+            Dim l_Nom As String = l_Col.ColumnName.ToLower
+            If l_Nom = "id_env" OrElse l_Nom = "num_bloc_data" OrElse l_Nom = "date_maj_record" Then Continue For
+            l_Position += 1
+            Dim l_Row As dsCubeSchema.dtCubeChampRow = _dsCubeSchema.dtCubeChamp.AddNewRow(l_Nom, l_Position)
+            l_Row.ShortName = l_Nom
+            l_Row.Cube_LongName = l_Nom
+            l_Row.List_LongName = l_Nom
+            l_Row.List_Field = True
+            l_Row.List_GridEnabled = True
+            l_Row.List_FilterEnabled = True
+            Select Case Type.GetTypeCode(l_Col.DataType)
+                Case TypeCode.DateTime
+                    l_Row.Cube_Axis = eCubeAxe.eAxeTemporel
+                    l_Row.Cube_CatStyle = eCubeCatStyle.eDate
+                    If _rowCubeInfo.Def_Time_FieldName.Trim = "" Then _rowCubeInfo.Def_Time_FieldName = l_Nom
+                Case TypeCode.Decimal, TypeCode.Double, TypeCode.Single
+                    l_Row.Cube_Axis = eCubeAxe.eMesure
+                    l_Row.GroupName = "mes"
+                    l_Row.Cube_MeasureStyle = eCubeStyleMesure.mesure_montant
+                    l_Row.List_Id_Style = ListParam_Convert_CubeStyle_to_ListStyle(l_Row.Cube_MeasureStyle, l_Row.List_DecimalDigits)
+                    l_Row.List_SumVisible = True
+                    If _rowCubeInfo.Def_Measure_FieldName.Trim = "" Then _rowCubeInfo.Def_Measure_FieldName = l_Nom
+                Case TypeCode.String
+                    l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                Case Else
+                    l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                    l_Row.Cube_CatStyle = eCubeCatStyle.Categorie_Nombre
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Seule la fiche Info est construite : le fournisseur de cubes la lit pour la licence.
     ''' </summary>
     Protected Sub Scanner_Cube()
@@ -122,6 +164,7 @@ Partial Public MustInherit Class claAppCubeAbstract
     Protected Sub Initialiser_Cube()
         f_Creer_Schema()
         _DataCube = New claDataCube(_Id_env, _dsCubeSchema, _NomTableCube)
+        f_Schema_Ajouter_Champs_Table()
         _AppCache = New claAppCache(_Id_env, _oBag.UserProfile.Id_User, True)
         _Confidentiel_Autorise = _oBag.UserProfile.Privilege.VoirConfidentiel(_TypeCube)
 

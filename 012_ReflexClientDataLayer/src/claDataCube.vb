@@ -419,6 +419,20 @@ Public Class claDataCube
         Return True
 
     End Function
+    ''' <summary>Colonnes de la table du cube, avec leur type et sans ligne : le schéma du cube en est fait.</summary>
+    Public Function Fill_Colonnes_TableCube(ByVal ds As DataSet) As Boolean
+        Dim _da As claDataAdapter = _DataObjectProvider.NewFillAdapter()
+        f_Raz_Result()
+        With _da
+            .SelectText = "SELECT * FROM " & _NomTableBase & " WHERE 1 = 0"
+            .AddTableMappings(_NomTableBase)
+            If Not .Fill(ds) Then
+                f_Catch_Error(.ErrorMsg, "Fill_Colonnes_TableCube")
+                Return False
+            End If
+        End With
+        Return True
+    End Function
     Public Function Fill_Liste_Bloc_TableCube(ByVal ds As DataSet) As Boolean
 
         Dim _da As claDataAdapter

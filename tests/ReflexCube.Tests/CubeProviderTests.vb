@@ -30,6 +30,17 @@ Public Class CubeProviderTests
     End Sub
 
     ''' <summary>
+    ''' As frmCube builds a cube: the invoice cube, made by the provider on a client base of the
+    ''' stand-in, takes its fields from its table, writes rows as the update does, then sums its
+    ''' default measure by salesperson, with no filter, an advanced filter, then the salespeople
+    ''' that its settings restrict it to.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Facture_Somme_Les_Lignes_De_La_Base()
+        Assert.Equal({"date_facture prix_vente_dev", "C1=30 C2=5", "C2=5", "C1=30"}, _Programme.Construire_Cube_Facture())
+    End Sub
+
+    ''' <summary>
     ''' Runs the provider in a domain whose base is the tests' folder written as a program's is,
     ''' with its final separator (xunit's own domain leaves it out under Mono): the provider adds
     ''' cube\ to it.
@@ -80,6 +91,48 @@ Public Class CubeProviderTests
             With l_Cube.Info
                 Return {l_Cube.GetType.Name, .TypeCube.ToString, .NomTableCube, .PrimaryKeyTableCube, .TypeCubeParent.ToString, l_Cube.Config_MesuresERP.ToString}
             End With
+        End Function
+
+        Public Function Construire_Cube_Facture() As String()
+            Return f_Sans_Message(AddressOf f_Cube_Facture)
+        End Function
+
+        Private Function f_Cube_Facture() As String()
+            Using l_Base As New BaseFixture
+                Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(l_Base.Bag, eTypeCube.Facture, False, False)
+                Dim l_ds As New DataSet
+                l_ds.Tables.Add("crmk_facture")
+                Dim l_App As New claAppGenerique(1, 1)
+                l_App.Fill_Liste_Generique_Triee(l_ds, "num_facture")
+                For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D}, New Object() {"F2", "C1", 20D}, New Object() {"F3", "C2", 5D}}
+                    Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                    l_Row("num_facture") = l_Ligne(0)
+                    l_Row("cod_commercial") = l_Ligne(1)
+                    l_Row("prix_vente_dev") = l_Ligne(2)
+                Next
+                Assert.True(l_Cube.Ecriture_Dataset(l_ds, "crmk_facture"), l_Cube.ErrorMsg)
+
+                l_Cube.ListeCat = New ArrayList From {"cod_commercial"}
+                l_Cube.ListeMesures = New Hashtable From {{"mes00", l_Cube.Info.Def_Measure_FieldName}}
+                l_Cube.NomMesureDefaut = l_Cube.Info.Def_Measure_FieldName
+                l_Cube.NomChampAxeTemporel = l_Cube.Info.Def_Time_FieldName
+                ' Date filters left empty, as frmCube leaves them without a date filter.
+                l_Cube.FiltreCategorie_AnneeDeb = "" : l_Cube.FiltreCategorie_AnneeFin = "" : l_Cube.FiltreCategorie_TrimestreDeb = "" : l_Cube.FiltreCategorie_TrimestreFin = ""
+                l_Cube.FiltreCategorie_MoisDeb = "" : l_Cube.FiltreCategorie_MoisFin = "" : l_Cube.FiltreCategorie_JourAnDeb = "" : l_Cube.FiltreCategorie_JourAnFin = ""
+                l_Cube.FiltreCategorie_JourMoisDeb = "" : l_Cube.FiltreCategorie_JourMoisFin = "" : l_Cube.FiltreCategorie_DateFin = Date.MaxValue
+                Dim l_Resultat As New List(Of String) From {l_Cube.Info.Def_Time_FieldName & " " & l_Cube.Info.Def_Measure_FieldName}
+                For Each l_Filtre As String() In {({"", ""}), ({"cub.cod_commercial = 'C2'", ""}), ({"", "C1"})}
+                    l_Cube.Filtre_Avance = l_Filtre(0)
+                    ' The salespeople that the cube's settings restrict it to, read again as after frmCubeConfig.
+                    l_Cube.Registre_WriteKey(l_Cube.CleReg_RestrictionCodesERP, l_Filtre(1))
+                    l_Cube.MiseAJour_Actualiser_Parametres_Configuration()
+                    Dim l_Cumul As New DataSet
+                    l_Cube.Fill_Cube(l_Cumul, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                    Assert.True(l_Cumul.Tables.Count = 1, l_Cube.ErrorMsg & " " & l_Cube.LastRequest)
+                    l_Resultat.Add(String.Join(" ", From l_Row As DataRow In l_Cumul.Tables(0).Rows Order By l_Row("cod_commercial") Select l_Row("cod_commercial") & "=" & CDec(l_Row("mes00")).ToString("0")))
+                Next
+                Return l_Resultat.ToArray
+            End Using
         End Function
 
         Public Function Autoriser_Toutes_Options() As String()
