@@ -955,6 +955,8 @@ Partial Public Class frmDetailAction
             ' Layout is suspended so the tab control is laid out once, after all pages are added,
             ' rather than after each change.
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Detail)

@@ -194,7 +194,7 @@ Partial Public Class frmDetailEtablis
     ''' loop from 0 To this value also visits all three.
     ''' </summary>
     Private Const _NbVoirOpport As Short = 2
-    Private _LibelleVoirOpport() As String
+    Private _LibelleVoirOpport(_NbVoirOpport) As String
     Private _dt_VoirOpport As DataTable
 
     ''' <summary>
@@ -216,20 +216,20 @@ Partial Public Class frmDetailEtablis
     ''' 2.
     ''' </summary>
     Private Const _NbVoirAction As Short = 2
-    Private _LibelleVoirAction() As String
+    Private _LibelleVoirAction(_NbVoirAction) As String
     Private _dt_VoirAction As DataTable
 
     ' Compteur du nombre d'actions en retard
     Private _Nb_Actions_Retard As Integer
 
     'Etat des checkBox d'action
-    Private _EtatCheckBoxesAction() As sEtatCheckBoxesAction
+    Private _EtatCheckBoxesAction(_NbVoirAction) As sEtatCheckBoxesAction
 
     ' Constantes de la liste des communes
     Private Const _cListeCommune_NbLignes As Short = 9
 
     ' ToolTip
-    Private _ToolTip As ToolTip
+    Private _ToolTip As New ToolTip
 
     ' Couche Application
     Private _claHab As claAppProfilChampEtablissement

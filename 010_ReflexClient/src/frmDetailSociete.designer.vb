@@ -1471,7 +1471,6 @@ Partial Class frmDetailSociete
         Me.gri_ListePart.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListePart.CaptionVisible = False
         Me.gri_ListePart.ContextMenuStrip = Me.popr_ts_ListePartenaire
-        Me.gri_ListePart.DataMember = "liste"
         Me.gri_ListePart.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListePart.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListePart.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1538,7 +1537,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeConc.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeConc.CaptionVisible = False
         Me.gri_ListeConc.ContextMenuStrip = Me.popr_ts_ListeConcurrent
-        Me.gri_ListeConc.DataMember = "liste"
         Me.gri_ListeConc.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeConc.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeConc.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1668,7 +1666,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeMemo.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeMemo.CaptionVisible = False
         Me.gri_ListeMemo.ContextMenuStrip = Me.popr_ts_ListeMemo
-        Me.gri_ListeMemo.DataMember = "liste"
         Me.gri_ListeMemo.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeMemo.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeMemo.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1763,7 +1760,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeEtablis.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeEtablis.CaptionVisible = False
         Me.gri_ListeEtablis.ContextMenuStrip = Me.popr_ts_ListeEtablis
-        Me.gri_ListeEtablis.DataMember = "liste"
         Me.gri_ListeEtablis.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeEtablis.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeEtablis.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -1969,7 +1965,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeContact.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeContact.CaptionVisible = False
         Me.gri_ListeContact.ContextMenuStrip = Me.popr_ts_ListeContact
-        Me.gri_ListeContact.DataMember = "liste"
         Me.gri_ListeContact.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeContact.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeContact.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -2100,7 +2095,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeOpport.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeOpport.CaptionVisible = False
         Me.gri_ListeOpport.ContextMenuStrip = Me.popr_ts_ListeOpport
-        Me.gri_ListeOpport.DataMember = "liste"
         Me.gri_ListeOpport.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeOpport.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeOpport.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"
@@ -2239,7 +2233,6 @@ Partial Class frmDetailSociete
         Me.gri_ListeAction.CaptionForeColor = System.Drawing.SystemColors.WindowText
         Me.gri_ListeAction.CaptionVisible = False
         Me.gri_ListeAction.ContextMenuStrip = Me.popr_ts_ListeAction
-        Me.gri_ListeAction.DataMember = "liste"
         Me.gri_ListeAction.ExportLinesStepMessage = "Transfert des lignes #1 à #2"
         Me.gri_ListeAction.ExportStartStepMessage = "Ouverture du tableur"
         Me.gri_ListeAction.ExportWriteStepMessage = "Enregistrement du fichier sur disque dur"

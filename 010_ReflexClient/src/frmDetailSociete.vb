@@ -210,9 +210,9 @@ Imports CalreVo.Controls
 	''' </summary>
 	Const _NbVoirOpport As Short = 2
 	''' <summary>
-	''' Label array and backing table for the opportunity choices. Both are Nothing until filled.
+	''' Label array and backing table for the opportunity choices. The table is Nothing until filled.
 	''' </summary>
-	Private _LibelleVoirOpport() As String
+	Private _LibelleVoirOpport(_NbVoirOpport) As String
 	Private _dt_VoirOpport As System.Data.DataTable
 	''' <summary>
 	''' Whole-number amounts held in Int32, so any fractional part is not kept, and the range ends
@@ -237,9 +237,9 @@ Imports CalreVo.Controls
 	''' </summary>
 	Const _NbVoirAction As Short = 2
 	''' <summary>
-	''' Label array and backing table for the action choices. Both are Nothing until filled.
+	''' Label array and backing table for the action choices. The table is Nothing until filled.
 	''' </summary>
-	Private _LibelleVoirAction() As String
+	Private _LibelleVoirAction(_NbVoirAction) As String
 	Private _dt_VoirAction As System.Data.DataTable
 	''' <summary>
 	''' Int32 counter that starts at 0.
@@ -247,9 +247,9 @@ Imports CalreVo.Controls
 	Private _Nb_Actions_Retard As Int32
 
 	''' <summary>
-	''' Array that is Nothing until sized.
+	''' One filter state per action choice.
 	''' </summary>
-	Private _EtatCheckBoxesAction() As sEtatCheckBoxesAction
+	Private _EtatCheckBoxesAction(_NbVoirAction) As sEtatCheckBoxesAction
 
 
 	''' <summary>
@@ -263,6 +263,6 @@ Imports CalreVo.Controls
 	Const _cId_link_groupe As Int32 = -9
 	Const _cIdx_image_groupe As Int32 = 9
 
-	Private _ToolTip As ToolTip
+	Private _ToolTip As New ToolTip
 
 End Class

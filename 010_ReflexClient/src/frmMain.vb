@@ -324,10 +324,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Const _iMaxVoirContact As Short = 5
     ''' <summary>
-    ''' Declared without bounds, so the field is Nothing until it is sized. Reading an entry before
-    ''' then throws NullReferenceException.
+    ''' One label per contact mode, 0 to _iMaxVoirContact.
     ''' </summary>
-    Private _LibelleVoirContact() As String
+    Private _LibelleVoirContact(_iMaxVoirContact) As String
 
     ' Voir Contact
 
@@ -335,7 +334,7 @@ Partial Public Class frmMain
 
     ' Gestion des états des cases à cocher liés au Vues contact
 
-    Private _EtatCheckBoxesContact() As sEtatCheckBoxesContact
+    Private _EtatCheckBoxesContact(_iMaxVoirContact) As sEtatCheckBoxesContact
 
     ' Voir Société  
 
@@ -355,14 +354,14 @@ Partial Public Class frmMain
     Private Const _iMaxVoirSociete As Short = 5
 
     ' Création d'un tableau de libelle
-    Private _LibelleVoirSociete() As String
+    Private _LibelleVoirSociete(_iMaxVoirSociete) As String
 
     ' Création d'un datatable mode voir
     Private _dt_VoirSociete As DataTable
     Private _dt_VoirSociete_CFP As DataTable
 
     ' Création d'un tableau d'objet pour la gestion des états des cases à cocher liés au Vues sociétés
-    Private _EtatCheckBoxesSociete() As sEtatCheckBoxesSociete
+    Private _EtatCheckBoxesSociete(_iMaxVoirSociete) As sEtatCheckBoxesSociete
 
     ' Gestion Voir Groupe
 
@@ -382,7 +381,7 @@ Partial Public Class frmMain
     Private Const _iMaxVoirGroupe As Short = 5
 
     ' Création d'un tableau de libelle
-    Private _LibelleVoirGroupe() As String
+    Private _LibelleVoirGroupe(_iMaxVoirGroupe) As String
 
     ' Création d'un datatable mode voir
     Private _dt_VoirGroupe As DataTable
@@ -411,7 +410,7 @@ Partial Public Class frmMain
     Private Const _iMaxVoirOpport As Short = 6
 
     ' Création d'un tableau de libelle
-    Private _LibelleVoirOpport() As String
+    Private _LibelleVoirOpport(_iMaxVoirOpport) As String
 
     ' Création d'un datatable mode voir
     Private _dt_VoirOpport As DataTable
@@ -420,7 +419,7 @@ Partial Public Class frmMain
     Private _IndexDepart_VoirOpport As Integer
 
     ' Création d'un tableau d'objet pour la gestion des états des cases à cocher liés au Vues opportunités
-    Private _EtatCheckBoxesOpport() As sEtatCheckBoxesOpport
+    Private _EtatCheckBoxesOpport(_iMaxVoirOpport) As sEtatCheckBoxesOpport
 
     ' Gestion Voir Action
 
@@ -440,7 +439,7 @@ Partial Public Class frmMain
     Private Const _iMaxVoirAction As Short = 5
 
     ' Création d'un tableau de libelle
-    Private _LibelleVoirAction() As String
+    Private _LibelleVoirAction(_iMaxVoirAction) As String
 
     ' Création d'un datatable mode voir
     Private _dt_VoirAction As DataTable

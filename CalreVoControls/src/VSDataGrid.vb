@@ -143,6 +143,11 @@ Public Class VSDataGrid
         RaiseEvent SelectionChanged(Me, EventArgs.Empty)
     End Sub
 
+    ''' <summary>Selects a row; the forms select row 0 of a list that may be empty, where Mono's grid has no row.</summary>
+    Public Shadows Sub [Select](ByVal p_Row As Integer)
+        If p_Row >= 0 AndAlso p_Row < Me.RowCount Then MyBase.Select(p_Row)
+    End Sub
+
     ''' <summary>Takes away from the selection the row that has just been deleted.</summary>
     Public Sub UnselectRemovedRow(ByVal p_Row As Integer)
         If p_Row >= 0 AndAlso p_Row < Me.RowCount AndAlso Me.IsSelected(p_Row) Then Me.UnSelect(p_Row)

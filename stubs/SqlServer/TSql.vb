@@ -93,7 +93,11 @@ Public Class claTSql
                 l_Jetons.Add(j)
             ElseIf Char.IsDigit(c) OrElse (c = "."c AndAlso i + 1 < n AndAlso Char.IsDigit(p_Sql(i + 1))) Then
                 Dim d As Integer = i
-                While i < n AndAlso (Char.IsLetterOrDigit(p_Sql(i)) OrElse p_Sql(i) = "."c OrElse ((p_Sql(i) = "+"c OrElse p_Sql(i) = "-"c) AndAlso (p_Sql(i - 1) = "e"c OrElse p_Sql(i - 1) = "E"c) AndAlso Not p_Sql.Substring(d, i - d).StartsWith("0x"))) : i += 1 : End While
+                ' As SQL Server reads it, a number ends at a letter (« 1AND ») other than 0x's hex digits and an exponent.
+                While i < n AndAlso (Char.IsDigit(p_Sql(i)) OrElse p_Sql(i) = "."c OrElse (i = d + 1 AndAlso p_Sql(d) = "0"c AndAlso Char.ToLower(p_Sql(i)) = "x"c) OrElse
+                                     If(p_Sql.Substring(d, i - d).StartsWith("0x", StringComparison.OrdinalIgnoreCase), Uri.IsHexDigit(p_Sql(i)),
+                                        (Char.ToLower(p_Sql(i)) = "e"c AndAlso i + 1 < n AndAlso (Char.IsDigit(p_Sql(i + 1)) OrElse p_Sql(i + 1) = "+"c OrElse p_Sql(i + 1) = "-"c)) OrElse
+                                        ((p_Sql(i) = "+"c OrElse p_Sql(i) = "-"c) AndAlso Char.ToLower(p_Sql(i - 1)) = "e"c))) : i += 1 : End While
                 Dim s As String = p_Sql.Substring(d, i - d)
                 l_Jetons.Add(New claJeton(eGenreJeton.Nombre, If(s.StartsWith("0x", StringComparison.OrdinalIgnoreCase), "X'" & s.Substring(2) & "'", s), s))
             ElseIf Char.IsLetter(c) OrElse c = "_"c OrElse c = "@"c OrElse c = "#"c Then

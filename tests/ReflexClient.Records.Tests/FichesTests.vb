@@ -1,0 +1,133 @@
+''' <summary>
+''' Les fiches ouvertes comme frmMain les branche (…_plug_formulaire_detail puis …_Nouveau), saisies
+''' comme un utilisateur et enregistrées par leur menu Enregistrer, sur la base du ProgrammeFixture.
+''' </summary>
+<Collection("Programme")>
+Public Class FichesTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    ''' <summary>Le champ a le focus, reçoit le texte, puis est validé.</summary>
+    Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
+        Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
+        l_Box.Select()
+        l_Box.BoxText = p_Texte
+        Assert.True(p_Form.SelectNextControl(l_Box, True, True, True, True)) ' le focus quitte le champ, qui est validé
+        Return l_Box
+    End Function
+
+    <Fact>
+    Public Sub Societe_Nouvelle_Enregistree_Par_Sa_Fiche()
+        Dim frm As ReflexClient.frmDetailSociete = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Nouveau(eSchemaTypeRelation.Prospect, 0)
+                           frm = ReflexClient.frmDetailSociete.DefInstance
+                           f_Saisir(frm, "txt_Societe", "Tissages Durand")
+                           CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsSociete0
+        Call New claAppSociete(F.Bag).Fill_Detail_Societe(ds, New dsMetaData0, CType(Champ(frm, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe)
+        Assert.Equal("Tissages Durand", ds.crmd_societe(0).lib_societe)
+        Assert.NotNull(F.Main.ds_ListeSociete.crmd_societe.FindByid_societe(ds.crmd_societe(0).id_societe))
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    ' Le nom saisi ressemble (soundex de claSoundex) à une société de la liste : il passe au rouge.
+    <Fact>
+    Public Sub Societe_Homonyme_Signalee_A_La_Saisie()
+        Dim l_Box As CalreVo.Controls.VSTextBox = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Nouveau(eSchemaTypeRelation.Prospect, 0)
+                           l_Box = f_Saisir(ReflexClient.frmDetailSociete.DefInstance, "txt_Societe", "Meuneries Peti")
+                       End Sub)
+        Assert.Equal(Drawing.Color.Red, l_Box.BoxForeColor)
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    <Fact>
+    Public Sub Contact_Nouveau_Enregistre_Par_Sa_Fiche()
+        Dim frm As ReflexClient.frmDetailContact = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Contact_Nouveau(0, 0, "")
+                           frm = ReflexClient.frmDetailContact.DefInstance
+                           f_Saisir(frm, "txt_Nom", "Durand")
+                           CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsContact0
+        Call New claAppContact(F.Bag).Fill_Detail_Contact(ds, New dsMetaData0, CType(Champ(frm, "ds_DetailContact"), dsContact0).crmd_contact(0).id_contact)
+        Assert.Equal("Durand", ds.crmd_contact(0).nom)
+        ReflexClient.frmDetailContact.UnloadDefInstance()
+    End Sub
+
+    ' Le choix du type d'action qu'une nouvelle action ouvre : double-clic sur le premier type émis.
+    Private Shared Function f_Choisir_Type(ByVal p_Form As Form) As Boolean
+        If Not TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then Return False
+        p_Form.GetType.GetMethod("gri_emis_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub Action_Nouvelle_Enregistree_Par_Sa_Fiche()
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Action_Nouveau(0, 0, 0, 0)
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           f_Saisir(frm, "txt_Objet", "Rappeler M. Durand")
+                           CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                       End Sub, Function(p_Form) f_Choisir_Type(p_Form))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action)
+        Assert.Equal("Rappeler M. Durand", ds.crmd_action(0).objet)
+        ' La page d'accueil, rechargée par la fiche, tient la nouvelle action de l'utilisateur
+        Assert.NotNull(F.Main.ds_ListeAction_Accueil.crmd_action.FindByid_action(ds.crmd_action(0).id_action))
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
+    ' Répond Oui à la confirmation que la suppression demande.
+    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
+        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
+        If l_Oui Is Nothing Then Return False
+        l_Oui.PerformClick()
+        Return True
+    End Function
+
+    ' Supprimer, depuis la liste des sociétés de la fenêtre principale, la ligne choisie.
+    <Fact>
+    Public Sub Societe_Supprimee_Depuis_La_Liste()
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Filature Martin"
+        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Dim l_Id As Integer = ds.crmd_societe(0).id_societe
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+        F.Sans_Message(Sub()
+                           CType(Champ(F.Main, "_mnu_AllerSocietes"), ToolStripMenuItem).PerformClick()
+                           ' La vue « toutes » de tous les types de relation, quelles que soient les préférences gardées
+                           Champ(F.Main, "_cbo_VoirSociete").SelectedIndex = 0
+                           For Each l_Type As String In {"Suspects", "Prospects", "Clients", "Fournisseurs", "Partenaires", "Concurrents"}
+                               Champ(F.Main, "_chk_FiltreSociete_" & l_Type).Checked = True
+                           Next
+                           F.Main.Societe_Charger_Liste()
+                           Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.Select(Enumerable.Range(0, l_Vue.Count).Single(Function(i) CInt(l_Vue(i)("id_societe")) = l_Id))
+                           F.Main.Societe_Supprimer(l_Grille)
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        l_App.Fill_Detail_Societe(ds, dsMeta, l_Id)
+        Assert.True(ds.crmd_societe(0).annule)
+    End Sub
+
+End Class

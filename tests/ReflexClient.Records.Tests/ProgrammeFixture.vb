@@ -1,0 +1,199 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>
+''' Le programme derrière sa licence : une base cliente sur le remplaçant de SQL Server
+''' (comme tests/ReflexClientAppLayer.Tests/BaseFixture.vb), les globales de Global.vb posées
+''' comme claWin1Layer et le login les posent, puis la fenêtre principale chargée par
+''' Formulaire_Init_User. Un chien de garde ferme les boîtes modales et arrête tout au bout de 2 min.
+''' </summary>
+Public Class ProgrammeFixture
+    Implements IDisposable
+
+    Public ReadOnly Bag As claBag = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claBag)), claBag)
+    Public AppLayer As ClaAppLayer
+    Public Main As ReflexClient.frmMain
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly _Serveur As Process
+    Private ReadOnly _Dossier As String = Path.Combine(Path.GetTempPath(), "recordsTests_" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly _Garde As Threading.Timer
+    Private ReadOnly _Port As Integer
+
+    Public Sub New()
+        Dim l_Ecoute As New TcpListener(IPAddress.Loopback, 0)
+        l_Ecoute.Start()
+        _Port = CType(l_Ecoute.LocalEndpoint, IPEndPoint).Port
+        l_Ecoute.Stop()
+        _Serveur = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & _Port & " """ & _Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        _Garde = New Threading.Timer(Sub()
+                                         If Not _Serveur.HasExited Then _Serveur.Kill()
+                                         Environment.Exit(3)
+                                     End Sub, Nothing, 120000, Threading.Timeout.Infinite)
+        _Serveur.StandardOutput.ReadLine()
+        Try
+            f_Demarrer()
+        Catch
+            Dispose() ' xunit ne libère pas une fixture dont le constructeur échoue
+            Throw
+        End Try
+    End Sub
+
+    Private Sub f_Demarrer()
+        Bag.GlobalInfo = New claGlobalInfo
+        Bag.UserProfile = New claUserProfile
+        Bag.UserProfile.Id_Env = 1
+        Bag.UserProfile.Id_User = 1
+        AppLayer = New ClaAppLayer(Bag)
+        Assert.True(AppLayer.Connexion_Base_ERP(f_Ligne_Base(_Port, "master"), True, False), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.CreateDataBase(eConnexion.cnxCliente), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.Connexion_Base_ERP(f_Ligne_Base(_Port, AppLayer.Nom_BaseCree), True, False), AppLayer.ErrorMsg)
+        AppLayer.CreateDataBaseWriteRegistry()
+        AppLayer.SauvegarderIDBase(1)
+        f_Ligne("crmp_env", 1)
+        f_Ligne("crmp_pays", "FR")
+        f_Ligne("crmp_naf_division", "")
+        f_Ligne("crmp_region_fr", "0")
+        f_Ligne("crmp_departem_fr", "0")
+        For Each l_Table As String In ("crmp_ambiance crmp_categorie crmp_equipecom crmp_commercial crmp_dern_etat crmp_forme_juridi " & _
+                                      "crmp_nationalite crmd_groupe crmp_naf crmp_origine crmp_score crmp_sect_activite crmp_sect_geo " & _
+                                      "crmp_suivi_affaire crmp_echeance crmp_mode_reglem crmp_validite crmd_societe crmp_civilite crmp_type_etablis " & _
+                                      "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_etape_vente crmp_motif_cloture crmp_scenario_vent " & _
+                                      "crmp_fam_opport crmd_projet crmd_opport_info crmp_type_action crmp_profil crmp_user").Split(" "c)
+            f_Ligne(l_Table, 0)
+        Next
+        f_Ligne("crmp_user", 1)
+        f_Ligne("crmp_type_action", 1)
+        f_Ligne("crmp_type_action", 2)
+
+        ' Ce que claWin1Layer et le login (claWinUser, login « martin ») posent avant la fenêtre principale
+        Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
+        l_Global.GetField("g_AppLayer").SetValue(Nothing, AppLayer)
+        Dim l_User As New ReflexClient.claWinUser(Bag)
+        GetType(ReflexClient.claWinUser).GetField("_SaisieLogin_Login", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(l_User, "martin")
+        l_Global.GetField("g_WinUser").SetValue(Nothing, l_User)
+        Assert.True(l_User.RechargerUser_Interactif())
+
+        ' Ce que frmMain.Formulaire_Init_User pose avant d'ouvrir une fiche
+        l_Global.GetField("g_AppCache").SetValue(Nothing, New claAppCache(1, 1, True))
+        CType(l_Global.GetField("g_AppCache").GetValue(Nothing), claAppCache).Fill_Listes_frontales()
+
+        ' frmMain sans son constructeur, qui crée le sac et donc le gestionnaire de licence :
+        ' le reste de ce qu'il fait, puis le chargement qui suit le login.
+        Dim l_Type As Type = GetType(ReflexClient.frmMain)
+        Main = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(l_Type), ReflexClient.frmMain)
+        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+        For Each l_Champ As FieldInfo In l_Type.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If l_Champ.FieldType.IsArray AndAlso (l_Champ.Name.StartsWith("_LibelleVoir") OrElse l_Champ.Name.StartsWith("_EtatCheckBoxes")) Then
+                Dim l_Max As Short = CShort(l_Type.GetField("_iMaxVoir" & l_Champ.Name.Replace("_LibelleVoir", "").Replace("_EtatCheckBoxes", ""), BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+                l_Champ.SetValue(Main, Array.CreateInstance(l_Champ.FieldType.GetElementType, l_Max + 1))
+            End If
+        Next
+        l_Type.GetField("s_DefInstance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Main)
+        l_Type.GetField("_oBag", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, Bag)
+        l_Type.GetMethod("InitializeComponent", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
+        l_Type.GetField("_ToolTip", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, New ToolTip)
+        Main.Formulaire_Initialiser()
+        Main.Show() ' sans son constructeur, son Load (qui contrôle la licence) n'est pas branché
+        ' Une société déjà dans la liste, que la saisie d'un homonyme retrouve
+        Dim l_Societe As New claAppSociete(Bag), l_ds As New dsSociete0, l_dsMeta As New dsMetaData0
+        l_Societe.New_Detail_Societe(l_ds, l_dsMeta)
+        l_ds.crmd_societe(0).lib_societe = "Meunerie Petit"
+        Assert.True(l_Societe.Add_Detail_Societe(l_ds, l_dsMeta), l_Societe.ErrorMsg)
+
+        ' Formulaire_Init_User sans sa fenêtre de chargement (frmChargementAppli n'a pas encore ses ressources)
+        Sans_Message(Sub()
+                         For Each l_Etape As String In ("Formulaire_Charger_Liste_Users Formulaire_Charger_ComboBox Favoris_Charger_Liste " &
+                                                        "Recents_Charger_Liste Formulaire_Charger_Liste Formulaire_Charger_Memo Formulaire_Init_Droits").Split(" "c)
+                             l_Type.GetMethod(l_Etape, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing, Type.EmptyTypes, Nothing).Invoke(Main, Nothing)
+                         Next
+                     End Sub)
+        Assert.Empty(Messages)
+        Dim l_Profil As New claAppProfil
+        Dim l_dsProfil As New dsProfil1
+        l_Profil.Fill_Detail_Profil(l_dsProfil, l_User.Id_Profil)
+        l_Global.GetField("g_AppProfil").SetValue(Nothing, l_Profil)
+        l_Type.GetField("_dsprofil", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, l_dsProfil)
+    End Sub
+
+    ''' <summary>Ferme les boîtes de message que le travail ouvre et les garde dans Messages.</summary>
+    Public Sub Sans_Message(ByVal p_Action As Action, Optional ByVal p_Repondre As Func(Of Form, Boolean) = Nothing)
+        Messages.Clear()
+        Using l_Minuterie As New Timer With {.Interval = 300}
+            AddHandler l_Minuterie.Tick, Sub()
+                                             For Each l_Form As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                 If l_Form.Modal AndAlso Not (p_Repondre IsNot Nothing AndAlso p_Repondre(l_Form)) Then
+                                                     Messages.Add(l_Form.GetType.Name & ": " & String.Join(" ", l_Form.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                                     l_Form.Close()
+                                                 End If
+                                             Next
+                                         End Sub
+            l_Minuterie.Start()
+            p_Action()
+        End Using
+    End Sub
+
+    Private Sub f_Ligne(ByVal p_Table As String, ByVal p_Cle As Object)
+        Dim l_App As New claAppGenerique(1, 1)
+        Dim l_AvecEnv As Boolean
+        Dim l_Cle As String = claTables.Get_PrimaryKeyTable(p_Table, l_AvecEnv)
+        Dim ds As New DataSet
+        ds.Tables.Add(p_Table)
+        l_App.Fill_Liste_Generique_Triee(ds, l_Cle)
+        Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(ds, CInt(Val(p_Cle)))
+        For Each l_Col As DataColumn In ds.Tables(0).Columns
+            If l_Col.ColumnName = "id_env" Then l_Row(l_Col) = 1
+            If l_Col.ColumnName = "cod_pays" Then l_Row(l_Col) = "FR"
+            If l_Col.ColumnName.StartsWith("code_") Then l_Row(l_Col) = "0"
+            If l_Col.ColumnName = "login" Then l_Row(l_Col) = If(p_Cle.Equals(1), "martin", "")
+            If l_Col.ColumnName = "actif" Then l_Row(l_Col) = True
+            ' Un commercial : modifier, voir les annulés, voir toutes les sociétés, opportunités et actions
+            If p_Table = "crmp_user" AndAlso l_Col.ColumnName = "roles" Then l_Row(l_Col) = (1L << 5) Or (1L << 6) Or (1L << 11) Or (1L << 13) Or (1L << 15)
+            If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "id_famille_action" Then l_Row(l_Col) = 1
+            If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "recu" Then l_Row(l_Col) = p_Cle.Equals(2)
+        Next
+        l_Row(l_Cle) = p_Cle
+        Assert.True(l_App.Update_Liste_Generique(ds), p_Table)
+    End Sub
+
+    Private Shared Function f_Ligne_Base(ByVal p_Port As Integer, ByVal p_Base As String) As dsBase0.crmx_baseRow
+        Dim l_Row As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
+        l_Row.type_moteur = "sql"
+        l_Row.datasourcename = "127.0.0.1," & p_Port
+        l_Row.databasename = p_Base
+        l_Row.login = "sa"
+        l_Row.password = ""
+        Return l_Row
+    End Function
+
+    Private Shared Function f_StandIn() As String
+        Dim l_Dossier As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While l_Dossier IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer"))
+            l_Dossier = l_Dossier.Parent
+        End While
+        Return Directory.GetFiles(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer", "bin"), "SqlServerStandIn.dll", SearchOption.AllDirectories)(0)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            If Main IsNot Nothing Then Main.Dispose()
+            If AppLayer IsNot Nothing Then AppLayer.Terminer()
+        Catch
+        End Try
+        If Not _Serveur.HasExited Then _Serveur.Kill()
+        _Serveur.WaitForExit()
+        _Garde.Dispose()
+        Try
+            Directory.Delete(_Dossier, True)
+        Catch
+        End Try
+    End Sub
+
+End Class
+
+<CollectionDefinition("Programme")>
+Public Class ProgrammeCollection
+    Implements ICollectionFixture(Of ProgrammeFixture)
+End Class
