@@ -31,6 +31,11 @@ Partial Public Class claAppSynchro
         _oBag = p_oBag
         _DataServeur = p_DataServeur
         _Flag_SynchroAvecCRM = p_Flag_SynchroAvecCRM
+        ' Les tables que la synchronisation parcourt, paramètres d'abord (1 à _NbTablesParametre)
+        Dim l_Tables As New claTables
+        _Tables = l_Tables.Tables
+        _NbTables = l_Tables.NbTables
+        _NbTablesParametre = l_Tables.NbTablesParametre
         If Global.g_DataLayer IsNot Nothing Then _NomBaseLocale = Global.g_DataLayer.NomBaseClient
         _Trait_separation_msg = StrDup(60, "-") & vbNewLine
         _ErrorMsg = ""

@@ -133,6 +133,7 @@ Public Class claDataProfil
         End If
         _DataAdapter_Profil.SelectText += " ORDER BY actif desc, lib_profil "
         _DataAdapter_Profil.AddTableMappings("crmp_profil")
+        _DataAdapter_Profil.SelectParameters("@id_profil") = 0
 
         If Not _DataAdapter_Profil.Fill(ds) Then
             f_Catch_Error(_DataAdapter_Profil.ErrorMsg, "Fill_Liste_Profil")
@@ -149,6 +150,7 @@ Public Class claDataProfil
         _DataAdapter_Profil.SelectText += " WHERE  id_profil <> 0"
         _DataAdapter_Profil.SelectText += " ORDER BY actif desc, lib_profil "
         _DataAdapter_Profil.AddTableMappings("crmp_profil")
+        _DataAdapter_Profil.SelectParameters("@id_profil") = 0
 
         If Not _DataAdapter_Profil.Fill(ds) Then
             f_Catch_Error(_DataAdapter_Profil.ErrorMsg, "Fill_Liste_Profil")
@@ -164,6 +166,7 @@ Public Class claDataProfil
         _DataAdapter_Profil.SelectText += " FROM crmp_profil "
         _DataAdapter_Profil.SelectText += " WHERE  id_profil = " & p_IdProfil.ToString
         _DataAdapter_Profil.AddTableMappings("crmp_profil")
+        _DataAdapter_Profil.SelectParameters("@id_profil") = p_IdProfil
         If Not _DataAdapter_Profil.Fill(p_ds) Then
             f_Catch_Error(_DataAdapter_Profil.ErrorMsg, "Fill_Detail_Profil")
             Return False
@@ -173,6 +176,7 @@ Public Class claDataProfil
             .SelectText += " FROM crmp_profil_champ "
             .SelectText += " WHERE  id_profil = " & p_IdProfil.ToString
             .AddTableMappings("crmp_profil_champ")
+            .SelectParameters("@id_profil_champ") = 0
             If Not .Fill(p_ds) Then
                 f_Catch_Error(.ErrorMsg, "Fill_Detail_Profil - Champ")
                 Return False
@@ -185,6 +189,7 @@ Public Class claDataProfil
             .SelectText += " FROM crmp_profil_regis "
             .SelectText += " WHERE  id_profil = " & p_IdProfil.ToString
             .AddTableMappings("crmp_profil_regis")
+            .SelectParameters("@id_profil_regis") = 0
             If Not .Fill(p_ds) Then
                 f_Catch_Error(.ErrorMsg, "Fill_Detail_Profil - Regis")
                 Return False
