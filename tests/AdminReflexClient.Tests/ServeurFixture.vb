@@ -1,9 +1,6 @@
-Imports System.Diagnostics
-Imports System.IO
-
 ''' <summary>
 ''' Une base serveur et une base cliente créées par la couche applicative sur le remplaçant de SQL
-''' Server (stubs/SqlServer, lancé ici sur un port libre de 127.0.0.1), comme l'administration les
+''' Server (tests/Commun/claServeurSqlTest.vb), comme l'administration les
 ''' crée ; la base cliente désigne la base serveur par ses lignes srv_host et srv_base.
 ''' </summary>
 Public Class ServeurFixture
@@ -15,16 +12,13 @@ Public Class ServeurFixture
     ''' </summary>
     Public ReadOnly Bag As claBag = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claBag)), claBag)
     Public AppLayer As ClaAppLayer
-    Public Port As Integer
+    Public ReadOnly Port As Integer
     Public Base_Serveur, Base_Cliente As String
     Private _Fenetre As AdminReflexClient.frmAdminServeur
-    Private ReadOnly _Serveur As Process
-    Private ReadOnly _Dossier As String = Path.Combine(Path.GetTempPath(), "adminTests_" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly _Serveur As New claServeurSqlTest
 
     Public Sub New()
-        Port = f_Port_Libre()
-        _Serveur = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & Port & " """ & _Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        _Serveur.StandardOutput.ReadLine() ' « listening » : le serveur accepte les connexions
+        Port = _Serveur.Port
         Try
             Assert.Empty(Boites(AddressOf f_Creer_Bases))
         Catch
@@ -103,41 +97,13 @@ Public Class ServeurFixture
 
     ''' <summary>La ligne de base par laquelle l'administrateur (sa) ouvre une base.</summary>
     Public Function Ligne_Base(ByVal p_Base As String) As dsBase0.crmx_baseRow
-        Dim l_Row As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
-        l_Row.type_moteur = "sql"
-        l_Row.datasourcename = "127.0.0.1," & Port
-        l_Row.databasename = p_Base
-        l_Row.login = "sa"
-        l_Row.password = ""
-        Return l_Row
-    End Function
-
-    Private Shared Function f_Port_Libre() As Integer
-        Dim l_Ecoute As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l_Ecoute.Start()
-        Dim l_Port As Integer = CType(l_Ecoute.LocalEndpoint, Net.IPEndPoint).Port
-        l_Ecoute.Stop()
-        Return l_Port
-    End Function
-
-    ''' <summary>SqlServerStandIn.dll construit sous stubs/SqlServer, en remontant depuis les tests.</summary>
-    Private Shared Function f_StandIn() As String
-        Dim l_Dossier As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not Directory.Exists(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer"))
-            l_Dossier = l_Dossier.Parent
-        End While
-        Return Directory.GetFiles(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer", "bin"), "SqlServerStandIn.dll", SearchOption.AllDirectories)(0)
+        Return _Serveur.Ligne_Base(p_Base)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If _Fenetre IsNot Nothing Then _Fenetre.Dispose()
         If AppLayer IsNot Nothing Then AppLayer.Terminer()
-        If Not _Serveur.HasExited Then _Serveur.Kill()
-        _Serveur.WaitForExit()
-        Try
-            Directory.Delete(_Dossier, True)
-        Catch
-        End Try
+        _Serveur.Dispose()
     End Sub
 
 End Class

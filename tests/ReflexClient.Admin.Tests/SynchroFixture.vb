@@ -1,9 +1,8 @@
-Imports System.Diagnostics
 Imports System.IO
 
 ''' <summary>
 ''' Une base serveur et une base cliente déclarée auprès d'elle, sur le remplaçant de SQL Server
-''' (stubs/SqlServer, port libre de 127.0.0.1), comme AdminReflexClient les crée et déclare, avec
+''' (tests/Commun/claServeurSqlTest.vb), comme AdminReflexClient les crée et déclare, avec
 ''' leurs listes de paramètres « zéro ». Les messages vont au journal (mode batch).
 ''' </summary>
 Public Class SynchroFixture
@@ -11,34 +10,30 @@ Public Class SynchroFixture
 
     Public ReadOnly Bag As claBag = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claBag)), claBag)
     Public ReadOnly AppLayer As ClaAppLayer
-    Public ReadOnly Port As Integer = f_Port_Libre()
     Public ReadOnly Base_Serveur, Base_Cliente As String
-    Private ReadOnly _Serveur As Process
-    Private ReadOnly _Dossier As String = Path.Combine(Path.GetTempPath(), "synchroTests_" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly _Serveur As New claServeurSqlTest
 
     Public Sub New()
-        _Serveur = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & Port & " """ & _Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        _Serveur.StandardOutput.ReadLine()
         Try
             Bag.GlobalInfo = New claGlobalInfo With {.ModeBatch = True}
             Bag.Batch = New claBatch
-            Bag.Batch.Journal = New claJournal(Path.Combine(_Dossier, "journal.log"))
+            Bag.Batch.Journal = New claJournal(Path.Combine(_Serveur.Dossier, "journal.log"))
             Bag.UserProfile = New claUserProfile With {.Id_Env = 1, .Id_User = 1}
             AppLayer = New ClaAppLayer(Bag)
-            Assert.True(AppLayer.Connexion_Base_ERP(Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
+            Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
             ' Le login de l'application, au mot de passe que le programme présente (celui que
             ' Create_UserReflexClient pose est une autre chaîne masquée)
-            Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & Port & ";User ID=sa;Password=")
+            Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Serveur.Port & ";User ID=sa;Password=")
                 l_Cnx.Open()
                 Call New SqlClient.SqlCommand("EXEC sp_addlogin 'reflexclient', '" & ctPasswordCRM & "'; EXEC sp_addsrvrolemember 'reflexclient', 'sysadmin'", l_Cnx).ExecuteNonQuery()
             End Using
             Base_Serveur = f_Creer_Base(eConnexion.cnxServeur)
             Base_Cliente = f_Creer_Base(eConnexion.cnxCliente)
 
-            AppLayer.SauvegarderInfoBase("127.0.0.1," & Port, Base_Serveur, "essais", False, "essais", False)
+            AppLayer.SauvegarderInfoBase("127.0.0.1," & _Serveur.Port, Base_Serveur, "essais", False, "essais", False)
             ' Le verrou de la déclaration porte l'id_base -1 du poste pas encore déclaré, que la clé
             ' étrangère de crmx_lock demande dans crmx_base : rien ne l'y crée (voir le rapport).
-            Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & Port & ";Initial Catalog=" & Base_Serveur & ";User ID=sa;Password=")
+            Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Serveur.Port & ";Initial Catalog=" & Base_Serveur & ";User ID=sa;Password=")
                 l_Cnx.Open()
                 Call New SqlClient.SqlCommand("INSERT INTO crmx_base (id_base, nom_base, nom_machine, nom_proprietaire, actif, sync_a_distance, id_session_sync, type_client, type_moteur) VALUES (-1, '', '', '', 0, 0, 0, '', '')", l_Cnx).ExecuteNonQuery()
             End Using
@@ -48,27 +43,9 @@ Public Class SynchroFixture
             AppLayer.SauvegarderIDBase(l_Synchro.ID_Base_Attribue)
             l_Synchro.Termine_DeclarationBaseCliente()
         Catch
-            _Serveur.Kill()
+            _Serveur.Dispose()
             Throw
         End Try
-    End Sub
-
-    ''' <summary>Une ligne de liste de paramètres, saisie comme les listes génériques de frmAdminParam.</summary>
-    Private Sub f_Ligne(ByVal p_Table As String, ByVal p_Cle As Object)
-        Dim l_App As New claAppGenerique(1, 1)
-        Dim l_AvecEnv As Boolean
-        Dim l_Cle As String = claTables.Get_PrimaryKeyTable(p_Table, l_AvecEnv)
-        Dim ds As New DataSet
-        ds.Tables.Add(p_Table)
-        l_App.Fill_Liste_Generique_Triee(ds, l_Cle)
-        Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(ds, CInt(Val(p_Cle)))
-        For Each l_Col As DataColumn In ds.Tables(0).Columns
-            If l_Col.ColumnName = "id_env" Then l_Row(l_Col) = 1
-            If l_Col.ColumnName = "cod_pays" Then l_Row(l_Col) = "FR"
-            If l_Col.ColumnName.StartsWith("code_") Then l_Row(l_Col) = "0"
-        Next
-        l_Row(l_Cle) = p_Cle
-        Assert.True(l_App.Update_Liste_Generique(ds), p_Table)
     End Sub
 
     ''' <summary>Synchronisation du poste comme frmMain la lance ; rend le nombre de fiches envoyées.</summary>
@@ -84,62 +61,31 @@ Public Class SynchroFixture
     End Function
 
     Private Function f_Creer_Base(ByVal p_Connexion As eConnexion) As String
-        Assert.True(AppLayer.Connexion_Base_ERP(Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
         Assert.True(AppLayer.CreateDataBase(p_Connexion), AppLayer.ErrorMsg)
         Dim l_Nom As String = AppLayer.Nom_BaseCree
-        Assert.True(AppLayer.Connexion_Base_ERP(Ligne_Base(l_Nom), True, False), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base(l_Nom), True, False), AppLayer.ErrorMsg)
         AppLayer.CreateDataBaseWriteRegistry()
         ' Les listes de paramètres et fiches « zéro » des deux bases, saisies par les listes
         ' génériques de l'administration
-        f_Ligne("crmp_env", 1)
-        f_Ligne("crmp_pays", "FR")
-        f_Ligne("crmp_naf_division", "")
-        f_Ligne("crmp_region_fr", "0")
-        f_Ligne("crmp_departem_fr", "0")
+        claListeTest.Ajouter_Ligne("crmp_env", 1)
+        claListeTest.Ajouter_Ligne("crmp_pays", "FR")
+        claListeTest.Ajouter_Ligne("crmp_naf_division", "")
+        claListeTest.Ajouter_Ligne("crmp_region_fr", "0")
+        claListeTest.Ajouter_Ligne("crmp_departem_fr", "0")
         For Each l_Table As String In ("crmp_ambiance crmp_categorie crmp_equipecom crmp_commercial crmp_dern_etat crmp_forme_juridi " & _
                                       "crmp_nationalite crmd_groupe crmp_naf crmp_origine crmp_score crmp_sect_activite crmp_sect_geo " & _
                                       "crmp_suivi_affaire crmp_echeance crmp_mode_reglem crmp_validite crmd_societe crmp_civilite crmp_type_etablis " & _
                                       "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_profil").Split(" "c)
-            f_Ligne(l_Table, 0)
+            claListeTest.Ajouter_Ligne(l_Table, 0)
         Next
         Return l_Nom
-    End Function
-
-    Public Function Ligne_Base(ByVal p_Base As String) As dsBase0.crmx_baseRow
-        Dim l_Row As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
-        l_Row.type_moteur = "sql"
-        l_Row.datasourcename = "127.0.0.1," & Port
-        l_Row.databasename = p_Base
-        l_Row.login = "sa"
-        l_Row.password = ""
-        Return l_Row
-    End Function
-
-    Private Shared Function f_Port_Libre() As Integer
-        Dim l_Ecoute As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l_Ecoute.Start()
-        Dim l_Port As Integer = CType(l_Ecoute.LocalEndpoint, Net.IPEndPoint).Port
-        l_Ecoute.Stop()
-        Return l_Port
-    End Function
-
-    Private Shared Function f_StandIn() As String
-        Dim l_Dossier As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not Directory.Exists(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer"))
-            l_Dossier = l_Dossier.Parent
-        End While
-        Return Directory.GetFiles(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer", "bin"), "SqlServerStandIn.dll", SearchOption.AllDirectories)(0)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         AppLayer.Terminer()
         Bag.Batch.Journal.Dispose()
-        If Not _Serveur.HasExited Then _Serveur.Kill()
-        _Serveur.WaitForExit()
-        Try
-            Directory.Delete(_Dossier, True)
-        Catch
-        End Try
+        _Serveur.Dispose()
     End Sub
 
 End Class

@@ -1,7 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>
@@ -17,22 +13,15 @@ Public Class ProgrammeFixture
     Public AppLayer As ClaAppLayer
     Public Main As ReflexClient.frmMain
     Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly _Serveur As Process
-    Private ReadOnly _Dossier As String = Path.Combine(Path.GetTempPath(), "recordsTests_" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly _Serveur As claServeurSqlTest
     Private ReadOnly _Garde As Threading.Timer
-    Private ReadOnly _Port As Integer
 
     Public Sub New()
-        Dim l_Ecoute As New TcpListener(IPAddress.Loopback, 0)
-        l_Ecoute.Start()
-        _Port = CType(l_Ecoute.LocalEndpoint, IPEndPoint).Port
-        l_Ecoute.Stop()
-        _Serveur = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & _Port & " """ & _Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         _Garde = New Threading.Timer(Sub()
-                                         If Not _Serveur.HasExited Then _Serveur.Kill()
+                                         If _Serveur IsNot Nothing Then _Serveur.Dispose()
                                          Environment.Exit(3)
                                      End Sub, Nothing, 120000, Threading.Timeout.Infinite)
-        _Serveur.StandardOutput.ReadLine()
+        _Serveur = New claServeurSqlTest
         Try
             f_Demarrer()
         Catch
@@ -47,9 +36,9 @@ Public Class ProgrammeFixture
         Bag.UserProfile.Id_Env = 1
         Bag.UserProfile.Id_User = 1
         AppLayer = New ClaAppLayer(Bag)
-        Assert.True(AppLayer.Connexion_Base_ERP(f_Ligne_Base(_Port, "master"), True, False), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
         Assert.True(AppLayer.CreateDataBase(eConnexion.cnxCliente), AppLayer.ErrorMsg)
-        Assert.True(AppLayer.Connexion_Base_ERP(f_Ligne_Base(_Port, AppLayer.Nom_BaseCree), True, False), AppLayer.ErrorMsg)
+        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base(AppLayer.Nom_BaseCree), True, False), AppLayer.ErrorMsg)
         AppLayer.CreateDataBaseWriteRegistry()
         AppLayer.SauvegarderIDBase(1)
         f_Ligne("crmp_env", 1)
@@ -136,45 +125,15 @@ Public Class ProgrammeFixture
     End Sub
 
     Private Sub f_Ligne(ByVal p_Table As String, ByVal p_Cle As Object)
-        Dim l_App As New claAppGenerique(1, 1)
-        Dim l_AvecEnv As Boolean
-        Dim l_Cle As String = claTables.Get_PrimaryKeyTable(p_Table, l_AvecEnv)
-        Dim ds As New DataSet
-        ds.Tables.Add(p_Table)
-        l_App.Fill_Liste_Generique_Triee(ds, l_Cle)
-        Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(ds, CInt(Val(p_Cle)))
-        For Each l_Col As DataColumn In ds.Tables(0).Columns
-            If l_Col.ColumnName = "id_env" Then l_Row(l_Col) = 1
-            If l_Col.ColumnName = "cod_pays" Then l_Row(l_Col) = "FR"
-            If l_Col.ColumnName.StartsWith("code_") Then l_Row(l_Col) = "0"
-            If l_Col.ColumnName = "login" Then l_Row(l_Col) = If(p_Cle.Equals(1), "martin", "")
-            If l_Col.ColumnName = "actif" Then l_Row(l_Col) = True
-            ' Un commercial : modifier, voir les annulés, voir toutes les sociétés, opportunités et actions
-            If p_Table = "crmp_user" AndAlso l_Col.ColumnName = "roles" Then l_Row(l_Col) = (1L << 5) Or (1L << 6) Or (1L << 11) Or (1L << 13) Or (1L << 15)
-            If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "id_famille_action" Then l_Row(l_Col) = 1
-            If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "recu" Then l_Row(l_Col) = p_Cle.Equals(2)
-        Next
-        l_Row(l_Cle) = p_Cle
-        Assert.True(l_App.Update_Liste_Generique(ds), p_Table)
+        claListeTest.Ajouter_Ligne(p_Table, p_Cle, Sub(l_Row, l_Col)
+                                                      If l_Col.ColumnName = "login" Then l_Row(l_Col) = If(p_Cle.Equals(1), "martin", "")
+                                                      If l_Col.ColumnName = "actif" Then l_Row(l_Col) = True
+                                                      ' Un commercial : modifier, voir les annulés, voir toutes les sociétés, opportunités et actions
+                                                      If p_Table = "crmp_user" AndAlso l_Col.ColumnName = "roles" Then l_Row(l_Col) = (1L << 5) Or (1L << 6) Or (1L << 11) Or (1L << 13) Or (1L << 15)
+                                                      If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "id_famille_action" Then l_Row(l_Col) = 1
+                                                      If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "recu" Then l_Row(l_Col) = p_Cle.Equals(2)
+                                                  End Sub)
     End Sub
-
-    Private Shared Function f_Ligne_Base(ByVal p_Port As Integer, ByVal p_Base As String) As dsBase0.crmx_baseRow
-        Dim l_Row As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
-        l_Row.type_moteur = "sql"
-        l_Row.datasourcename = "127.0.0.1," & p_Port
-        l_Row.databasename = p_Base
-        l_Row.login = "sa"
-        l_Row.password = ""
-        Return l_Row
-    End Function
-
-    Private Shared Function f_StandIn() As String
-        Dim l_Dossier As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While l_Dossier IsNot Nothing AndAlso Not Directory.Exists(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer"))
-            l_Dossier = l_Dossier.Parent
-        End While
-        Return Directory.GetFiles(Path.Combine(l_Dossier.FullName, "stubs", "SqlServer", "bin"), "SqlServerStandIn.dll", SearchOption.AllDirectories)(0)
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
@@ -182,13 +141,8 @@ Public Class ProgrammeFixture
             If AppLayer IsNot Nothing Then AppLayer.Terminer()
         Catch
         End Try
-        If Not _Serveur.HasExited Then _Serveur.Kill()
-        _Serveur.WaitForExit()
+        _Serveur.Dispose()
         _Garde.Dispose()
-        Try
-            Directory.Delete(_Dossier, True)
-        Catch
-        End Try
     End Sub
 
 End Class

@@ -64,18 +64,11 @@ Public Class DemarrageTests
     ''' où ClaAppLayer range l'instance que le registre nomme.
     ''' </summary>
     Private Function f_Choisir_Base() As List(Of String)
-        Dim l_Args As String = CType(GetType(BaseFixture).GetField("_Serveur", Prive).GetValue(F), Diagnostics.Process).StartInfo.Arguments
-        Dim l_Instance As String = "127.0.0.1," & l_Args.Split(" "c)(1)
+        Dim l_Instance As String = "127.0.0.1," & F.Serveur.Port
         Dim l_App As New ClaAppLayer(F.Bag)
         GetType(ClaAppLayer).GetField("_SQLServer_Instance", Prive).SetValue(l_App, l_Instance)
         If Not _Login_Cree Then
-            Dim l_Master As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
-            l_Master.type_moteur = "sql"
-            l_Master.datasourcename = l_Instance
-            l_Master.databasename = "master"
-            l_Master.login = "sa"
-            l_Master.password = ""
-            Assert.True(l_App.Connexion_Base_ERP(l_Master, True, False), l_App.ErrorMsg)
+            Assert.True(l_App.Connexion_Base_ERP(F.Serveur.Ligne_Base("master"), True, False), l_App.ErrorMsg)
             Assert.True(l_App.Create_UserReflexClient(), l_App.ErrorMsg)
             _Login_Cree = True
             ' Le mot de passe de ce login est une chaîne masquée : le test lui donne celui avec lequel

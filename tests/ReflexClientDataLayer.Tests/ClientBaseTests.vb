@@ -15,7 +15,7 @@ Public Class ClientBaseTests
 
     Private Function Ouvrir() As ClaDataLayer
         Dim dl As New ClaDataLayer
-        Assert.True(dl.Initialize(_Serveur.RowBase(_Serveur.NomBaseClient())), dl.ErrorMsg)
+        Assert.True(dl.Initialize(_Serveur.Ligne_Base(_Serveur.NomBaseClient())), dl.ErrorMsg)
         Return dl
     End Function
 

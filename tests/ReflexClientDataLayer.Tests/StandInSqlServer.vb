@@ -1,35 +1,9 @@
 ''' <summary>
-''' Starts the SQL Server stand-in of stubs/SqlServer on a free port of 127.0.0.1, with an empty
-''' data folder, for the tests that use it; building it first if it has not been built.
+''' The SQL Server stand-in (tests/Commun/claServeurSqlTest.vb) for the tests that use it, with a
+''' client base made on it once.
 ''' </summary>
 Public Class StandInSqlServer
-    Implements IDisposable
-
-    Private _Process As Process
-    Private _Dossier As String
-    Public ReadOnly Port As Integer
-
-    Public Sub New()
-        Dim l_Racine As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until IO.Directory.Exists(IO.Path.Combine(l_Racine.FullName, "stubs", "SqlServer"))
-            l_Racine = l_Racine.Parent
-        Loop
-        Dim l_Projet As String = IO.Path.Combine(l_Racine.FullName, "stubs", "SqlServer")
-        Dim l_Dll As String = IO.Path.Combine(l_Projet, "bin", "Debug", "net10.0", "SqlServerStandIn.dll")
-        If Not IO.File.Exists(l_Dll) Then
-            Process.Start(New ProcessStartInfo("dotnet", "build -nologo -v q """ & l_Projet & """") With {.UseShellExecute = False}).WaitForExit()
-        End If
-
-        Dim l_Ecoute As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l_Ecoute.Start()
-        Port = CType(l_Ecoute.LocalEndpoint, Net.IPEndPoint).Port
-        l_Ecoute.Stop()
-
-        _Dossier = IO.Path.Combine(IO.Path.GetTempPath(), "standin_" & Guid.NewGuid.ToString("N"))
-        _Process = Process.Start(New ProcessStartInfo("dotnet", """" & l_Dll & """ " & Port & " """ & _Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        ' The stand-in writes one line once it listens.
-        _Process.StandardOutput.ReadLine()
-    End Sub
+    Inherits claServeurSqlTest
 
     Private _NomBaseClient As String
 
@@ -40,12 +14,12 @@ Public Class StandInSqlServer
     Public Function NomBaseClient() As String
         If _NomBaseClient Is Nothing Then
             Dim l_Admin As New ClaDataLayer
-            Assert.True(l_Admin.InitializeAdmin(RowBase("master")), l_Admin.ErrorMsg)
+            Assert.True(l_Admin.InitializeAdmin(Ligne_Base("master")), l_Admin.ErrorMsg)
             Assert.True(l_Admin.DetermineNomBase(eConnexion.cnxCliente) AndAlso l_Admin.CreateDataBase(), l_Admin.ErrorMsg)
             l_Admin.Terminate()
             _NomBaseClient = l_Admin.NomBaseCree
             Dim dl As New ClaDataLayer
-            Assert.True(dl.Initialize(RowBase(_NomBaseClient)), dl.ErrorMsg)
+            Assert.True(dl.Initialize(Ligne_Base(_NomBaseClient)), dl.ErrorMsg)
             CreerLignesZero(dl, _NomBaseClient)
             dl.Terminate()
         End If
@@ -93,25 +67,6 @@ Public Class StandInSqlServer
             dl.Update_Dataset_Generique(ds)
         Next
         cnx.Close()
-    End Sub
-
-    Public Function RowBase(ByVal p_NomBase As String) As dsBase0.crmx_baseRow
-        Dim row As dsBase0.crmx_baseRow = New dsBase0().crmx_base.Newcrmx_baseRow
-        row.type_moteur = "sql"
-        row.datasourcename = "127.0.0.1," & Port
-        row.databasename = p_NomBase
-        row.login = "sa"
-        row.password = ""
-        Return row
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Not _Process.HasExited Then _Process.Kill()
-        _Process.WaitForExit()
-        Try
-            IO.Directory.Delete(_Dossier, True)
-        Catch
-        End Try
     End Sub
 
 End Class
