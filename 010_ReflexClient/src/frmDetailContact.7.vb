@@ -96,6 +96,8 @@ Partial Public Class frmDetailContact
         _EcranCourant = 0
         With ongr_Contact
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Meta)

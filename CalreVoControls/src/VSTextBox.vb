@@ -22,6 +22,7 @@ Public Class VSTextBox
     Private _BoxRoBackColor As Color = SystemColors.Control
     Private _BoxRoForeColor As Color = SystemColors.WindowText
     Private _Updating As Boolean = False
+    Private _Pushing As Boolean = False ' the binding is showing its row's value
 
     ''' <summary>Messages of the boxes, in the language of the program.</summary>
     Public Shared Msg_IncorrectValue As String = "Valeur incorrecte."
@@ -150,6 +151,7 @@ Public Class VSTextBox
                 ShowValue()
             End If
             RaiseEvent BoxTextChanged(Me, EventArgs.Empty)
+            _Pushing = False
         End Set
     End Property
 
@@ -234,6 +236,13 @@ Public Class VSTextBox
         If Not _Updating Then
             RaiseEvent BoxTextChanged(Me, EventArgs.Empty)
             Me.OnTextChanged(e)
+            ' What is typed or set reaches the bound row at once, but for the row's own value that the binding
+            ' shows: Mono's EndCurrentEdit, which the forms call before saving, does not pull it from the box.
+            If Not _Pushing Then
+                For Each b As Binding In Me.DataBindings
+                    b.WriteValue()
+                Next b
+            End If
         End If
     End Sub
 
@@ -415,6 +424,7 @@ Public Class VSTextBox
 
     ''' <summary>Value of the row to BoxText: null gives "", numbers the invariant text.</summary>
     Private Shared Sub Binding_Format(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        CType(CType(sender, Binding).Control, VSTextBox)._Pushing = True
         If e.Value Is Nothing OrElse IsDBNull(e.Value) Then
             e.Value = ""
         ElseIf TypeOf e.Value Is IFormattable Then

@@ -15,12 +15,11 @@ Public Class FichesTests
         Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
     End Function
 
-    ''' <summary>Le champ a le focus, reçoit le texte, puis est validé.</summary>
+    ''' <summary>Le champ a le focus et reçoit le texte ; il garde le focus, comme quand on clique ensuite un menu.</summary>
     Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
         Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
         l_Box.Select()
         l_Box.BoxText = p_Texte
-        Assert.True(p_Form.SelectNextControl(l_Box, True, True, True, True)) ' le focus quitte le champ, qui est validé
         Return l_Box
     End Function
 
@@ -48,6 +47,7 @@ Public Class FichesTests
         F.Sans_Message(Sub()
                            F.Main.Societe_Nouveau(eSchemaTypeRelation.Prospect, 0)
                            l_Box = f_Saisir(ReflexClient.frmDetailSociete.DefInstance, "txt_Societe", "Meuneries Peti")
+                           Assert.True(ReflexClient.frmDetailSociete.DefInstance.SelectNextControl(l_Box, True, True, True, True)) ' le focus quitte le champ, qui est validé
                        End Sub)
         Assert.Equal(Drawing.Color.Red, l_Box.BoxForeColor)
         ReflexClient.frmDetailSociete.UnloadDefInstance()
