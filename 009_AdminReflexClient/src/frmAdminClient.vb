@@ -91,6 +91,8 @@ Public Class frmAdminClient
             .SuspendLayout()
             ' All pages are removed and only the ones that apply are added back. The removed pages
             ' and their controls still exist, so the resize handler keeps sizing them.
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             'onglet General
             .TabPages.Add(Me.ong_General)    'client souhaitant tjrs avoir un onglet

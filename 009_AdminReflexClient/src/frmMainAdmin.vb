@@ -107,6 +107,8 @@ Public Class frmMainAdmin
         ' creation is allowed. The server admin button on the client tab follows the same option.
         With ongr_Admin
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_AdminBaseClient)
             If g_Option_AdminCreationServeur Then

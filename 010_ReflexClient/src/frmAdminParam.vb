@@ -112,6 +112,8 @@ Public Class frmAdminParam
         ' Affichage des onglets selon le privilege
         With ongr_Param
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_Param1)
             .TabPages.Add(ong_Param2)

@@ -169,6 +169,8 @@ Partial Public Class frmCubeMajAvance
         ' so selecting it is always valid.
         With ongr_principal
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             If _App_cube.Config_DepuisTablesCRM Then
                 .TabPages.Add(ong_MesuAgre)

@@ -995,6 +995,8 @@ Partial Public Class frmDetailAction
 
         With ongr_Action
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Detail)
@@ -1029,6 +1031,8 @@ Partial Public Class frmDetailAction
 
         With ongr_Action
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeContacts)
             .SelectedTab = ong_ListeContacts

@@ -132,6 +132,8 @@ Partial Public Class frmDetailContact
         _EcranCourant = 0
         With ongr_Contact
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .SelectedTab = Me.ong_General
@@ -162,6 +164,8 @@ Partial Public Class frmDetailContact
 
         With ongr_Contact
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeOpportunites)
             .SelectedTab = Me.ong_ListeOpportunites
@@ -192,6 +196,8 @@ Partial Public Class frmDetailContact
 
         With ongr_Contact
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeActions)
             .SelectedTab = Me.ong_ListeActions

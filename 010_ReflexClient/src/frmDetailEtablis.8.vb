@@ -74,6 +74,8 @@ Partial Public Class frmDetailEtablis
             'Empêcher la mise à jour partielle de la form suite à maj d'une propriété
             .SuspendLayout()
             'Suppression de tous les onglets
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             'Comme cette routine sert pour 2 onglets différents, à la fois pour l'affichage normal (Général+Notes) et affichage notes seul
             'Obligation de réouvrir l'onglet Général dans tous les cas
@@ -120,6 +122,8 @@ Partial Public Class frmDetailEtablis
             'Empêcher la mise à jour partielle de la form suite à maj d'une propriété
             .SuspendLayout()
             'Suppression de tous les onglets
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             'Affichage spécifique de l'onglet général + Notes : Affichage pleine page sans onglets
             .TabPages.Add(ong_General)
@@ -156,6 +160,8 @@ Partial Public Class frmDetailEtablis
             'Empêcher la mise à jour partielle de la form suite à maj d'une propriété
             .SuspendLayout()
             'Suppression de tous les onglets
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             ' Ajout de l'onglet contact
             .TabPages.Add(ong_ListeContacts)
@@ -195,6 +201,8 @@ Partial Public Class frmDetailEtablis
             'Empêcher la mise à jour partielle de la form suite à maj d'une propriété
             .SuspendLayout()
             'Suppression de tous les onglets
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             ' Ajout de l'onglet opportunité
             .TabPages.Add(ong_ListeOpportunites)
@@ -233,6 +241,8 @@ Partial Public Class frmDetailEtablis
             'Empêcher la mise à jour partielle de la form suite à maj d'une propriété
             .SuspendLayout()
             'Suppression de tous les onglets
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             ' Ajout de l'onglet action
             .TabPages.Add(ong_ListeActions)

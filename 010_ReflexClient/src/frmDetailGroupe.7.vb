@@ -355,6 +355,8 @@ Partial Public Class frmDetailGroupe
 
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Notes)
@@ -387,6 +389,8 @@ Partial Public Class frmDetailGroupe
 
     With ongr_Groupe
       .SuspendLayout()
+      ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+      .Select()
       .TabPages.Clear()
       .TabPages.Add(ong_General)
       .SelectedTab = ong_General
@@ -417,6 +421,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeContacts)
             .SelectedTab = ong_ListeContacts
@@ -449,6 +455,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeSocietes)
             .SelectedTab = ong_ListeSocietes
@@ -481,6 +489,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeActions)
             .SelectedTab = ong_ListeActions
@@ -513,6 +523,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeOpportunites)
             .SelectedTab = ong_ListeOpportunites
@@ -545,6 +557,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListePartenaires)
             .SelectedTab = ong_ListePartenaires
@@ -576,6 +590,8 @@ Partial Public Class frmDetailGroupe
         'set the tabs
         With ongr_Groupe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeConcurrents)
             .SelectedTab = ong_ListeConcurrents

@@ -303,6 +303,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Detail)
@@ -336,6 +338,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Detail)
@@ -364,6 +368,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeContacts)
             ' Initialisation
@@ -392,6 +398,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeActions)
             ' Initialisation
@@ -419,6 +427,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListePartenaires)
             ' Initialisation
@@ -448,6 +458,8 @@ Partial Public Class frmDetailOpport
         With ongr_Opport
             .SuspendLayout()
             ' Mise à zéro des onglets affichés
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeConcurrents)
             ' Initialisation

@@ -687,6 +687,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_General)
             .TabPages.Add(ong_Detail)
@@ -710,6 +712,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeEtablissements)
             .SelectedTab = ong_ListeEtablissements
@@ -742,6 +746,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeFiliales)
             .SelectedTab = ong_ListeFiliales
@@ -766,6 +772,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeContacts)
             .SelectedTab = ong_ListeContacts
@@ -791,6 +799,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeOpportunites)
             .SelectedTab = ong_ListeOpportunites
@@ -816,6 +826,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeActions)
             .SelectedTab = ong_ListeActions
@@ -840,6 +852,8 @@ Partial Public Class frmDetailSociete
         _EcranCourant = 0
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListePartenaires)
             .SelectedTab = ong_ListePartenaires

@@ -27,6 +27,8 @@ Partial Public Class frmDetailSociete
         oTabControl = Me.ongr_Societe
         ' Layout is suspended so the control is not laid out between the Clear and the Add.
         oTabControl.SuspendLayout()
+        ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+        oTabControl.Select()
         oTabControl.TabPages.Clear()
         oTabControl.TabPages.Add(ong_ListeConcurrents)
         oTabControl.SelectedTab = ong_ListeConcurrents
@@ -81,6 +83,8 @@ Partial Public Class frmDetailSociete
         ' AFFICHAGE TAB CONTROL
         With ongr_Societe
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_Cubes)
             .SelectedTab = ong_Cubes

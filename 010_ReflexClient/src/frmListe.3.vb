@@ -314,6 +314,8 @@ Partial Public Class frmListe
                 ' out once at ResumeLayout.
                 .SuspendLayout()
 
+                ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+                .Select()
                 .TabPages.Clear()
                 .TabPages.Add(ong_Criteres)
                 .TabPages.Add(ong_CriteresAvances)

@@ -298,6 +298,8 @@ Partial Public Class frmMain
             ' Layout is suspended while the tab set is rebuilt, so each Clear/Add pair does not
             ' trigger its own relayout.
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             ' Without CRM access only the notes tab is added and selected, so the home tab is not
             ' loaded.
@@ -339,6 +341,8 @@ Partial Public Class frmMain
         'ON LIMITE LA CONSOMMATION DE RESSOURCES SI L'ON A PAS LES DROIT D'ACCES AU CRM
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_Accueil)
             .TabPages.Add(ong_Notes)
@@ -379,6 +383,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeContact)
             .TabPages.Add(ong_ListeParam)
@@ -429,6 +435,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeSocietes)
             .TabPages.Add(ong_ListeParam)
@@ -485,6 +493,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeGroupes)
             .SelectedTab = ong_ListeGroupes
@@ -525,6 +535,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeOpportunites)
             .TabPages.Add(ong_ListeParam)
@@ -566,6 +578,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeActions)
             .TabPages.Add(ong_ListeParam)
@@ -608,6 +622,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeSocietes)
             .SelectedTab = ong_ListeSocietes
@@ -662,6 +678,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeSocietes)
             .SelectedTab = ong_ListeSocietes
@@ -714,6 +732,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeSocietes)
             .SelectedTab = ong_ListeSocietes
@@ -764,6 +784,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_ListeNotes)
             .SelectedTab = ong_ListeNotes
@@ -820,6 +842,8 @@ Partial Public Class frmMain
 
         With ongr_Main
             .SuspendLayout()
+            ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
+            .Select()
             .TabPages.Clear()
             .TabPages.Add(ong_Cubes)
             .SelectedTab = ong_Cubes
