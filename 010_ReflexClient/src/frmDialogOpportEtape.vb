@@ -611,7 +611,7 @@ Public Class frmDialogOpportEtape
 		row_DetailOpportEtape.indicateur = CInt(_Indicateur * _Indicateur_Multiplicateur)
 		' Snaps the probability down to a multiple of 5, e.g. 47 becomes 45. The track bar runs
 		' 0..100, so the value always fits in a Byte.
-		row_DetailOpportEtape.probabilite = CType(trk_Probabilite.Value \ 5 * 5, Byte)
+		row_DetailOpportEtape.probabilite = CType((trk_Probabilite.Value \ 5) * 5, Byte)
 		lbl_Probabilite.Text = row_DetailOpportEtape.probabilite.ToString & " %"
 		' Weighted amount = amount * probability / 100, truncated by Int. Example: 12345 at 45 %
 		' gives 5555.25, shown as 5555.

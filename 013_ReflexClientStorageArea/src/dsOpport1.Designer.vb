@@ -857,6 +857,7 @@ Public Class dsOpport1
             Me.columnid_commercial_2_soc.DefaultValue = CType(0,Integer)
             Me.columnid_commercial_3_soc.DefaultValue = CType(0,Integer)
             Me.columnid_suivi_affaire_soc.DefaultValue = CType(0,Integer)
+            Me.columnretard.DefaultValue = CType(0,Byte)
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Les opportunités depuis la fenêtre principale (frmDetailOpport et ses dialogues), sur la base du
-''' ProgrammeFixture, avec un scénario de vente de deux étapes et un motif de clôture.
+''' ProgrammeFixture, avec un scénario de vente de deux étapes et les listes que ses dialogues demandent.
 ''' </summary>
 <Collection("Programme")>
 Public Class OpportTests
@@ -21,7 +21,8 @@ Public Class OpportTests
         s_EcranCourant.SetValue(F.Main, CShort(-1))
         If s_Parametres Then Return
         s_Parametres = True
-        ' Ce que l'administration saisit : un scénario, ses deux étapes, un motif de clôture, un produit
+        ' Ce que l'administration saisit : un scénario et ses deux étapes, un motif de clôture, un produit,
+        ' un niveau d'intérêt et un de concurrence
         claListeTest.Ajouter_Ligne("crmp_scenario_vent", 1, Sub(r, c) If c.ColumnName = "lib_scenario_vente" Then r(c) = "Standard")
         For Each l_Etape As Integer In {1, 2}
             claListeTest.Ajouter_Ligne("crmp_etape_vente", l_Etape, Sub(r, c)
@@ -34,12 +35,17 @@ Public Class OpportTests
                                                                     End Sub)
         Next
         claListeTest.Ajouter_Ligne("crmp_motif_cloture", 1, Sub(r, c) If c.ColumnName = "lib_motif_cloture" Then r(c) = "Signée")
-        ' Une cliente, dans la liste des sociétés de la fenêtre principale
+        claListeTest.Ajouter_Ligne("crmp_produit_serv", 1, Sub(r, c) If c.ColumnName = "lib_produit_serv" Then r(c) = "Meule")
+        claListeTest.Ajouter_Ligne("crmp_niv_interet", 1, Sub(r, c) If c.ColumnName = "lib_niv_interet" Then r(c) = "Fort")
+        claListeTest.Ajouter_Ligne("crmp_niv_concur", 1, Sub(r, c) If c.ColumnName = "lib_niv_concur" Then r(c) = "Sérieux")
+        ' Une cliente et une concurrente, dans la liste des sociétés de la fenêtre principale
         Dim l_Societe As New claAppSociete(F.Bag), l_ds As New dsSociete0, l_dsMeta As New dsMetaData0
-        l_Societe.New_Detail_Societe(l_ds, l_dsMeta)
-        l_ds.crmd_societe(0).lib_societe = "Minoterie Roux"
-        l_ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
-        Assert.True(l_Societe.Add_Detail_Societe(l_ds, l_dsMeta), l_Societe.ErrorMsg)
+        For Each l_Nom As String In {"Minoterie Roux", "Farines Blanc"}
+            l_Societe.New_Detail_Societe(l_ds, l_dsMeta)
+            l_ds.crmd_societe(0).lib_societe = l_Nom
+            l_ds.crmd_societe(0).id_type_relation = If(l_Nom = "Minoterie Roux", eSchemaTypeRelation.Client, eSchemaTypeRelation.Concurrent)
+            Assert.True(l_Societe.Add_Detail_Societe(l_ds, l_dsMeta), l_Societe.ErrorMsg)
+        Next
         F.Main.Societe_Charger_Liste()
         ' Les listes rechargées comme au login
         Dim l_Cache As New claAppCache(1, 1, True)
@@ -65,43 +71,40 @@ Public Class OpportTests
         CType(GetType(CalreVo.Controls.VSBox).GetField("__Rbtn", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Box), Button).PerformClick()
     End Sub
 
+    Private Shared Sub Choisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String)
+        Dim l_Box As CalreVo.Controls.VSComboBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSComboBox)
+        l_Box.SelectedIndex = l_Box.GetIndexOf(p_Texte)
+    End Sub
+
     Private Shared Sub Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String)
         Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
         l_Box.Select()
-        l_Box.BoxText = p_Texte
+        ' Ce que la frappe met dans la zone de texte de la boîte
+        CType(GetType(CalreVo.Controls.VSTextBox).GetField("__TextBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Box), TextBox).Text = p_Texte
     End Sub
 
     ''' <summary>Un clic sur la ligne de la grille dont la colonne a la valeur donnée.</summary>
-    Private Shared Function Choisir_Ligne(ByVal p_Form As Object, ByVal p_Grille As String, ByVal p_Colonne As String, ByVal p_Valeur As Object) As CalreVo.Controls.VSDataGrid
+    Private Shared Sub Choisir_Ligne(ByVal p_Form As Object, ByVal p_Grille As String, ByVal p_Colonne As String, ByVal p_Valeur As Object)
         Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(p_Form, "_" & p_Grille), CalreVo.Controls.VSDataGrid)
         Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
         Application.DoEvents()
-        Console.WriteLine("HANDLE " & l_Grille.IsHandleCreated & l_Grille.Visible)
-        Dim cc As Control = l_Grille : While cc IsNot Nothing : Console.WriteLine("  PARENT " & cc.Name & " " & cc.Visible & " " & cc.IsHandleCreated) : cc = cc.Parent : End While
-        If TypeOf p_Form Is ReflexClient.frmMain Then Console.WriteLine("ECRAN " & CStr(Champ(p_Form, "_EcranCourant")))
-        Console.WriteLine("FILTRE " & l_Vue.RowFilter & " / " & l_Vue.Count)
         l_Grille.UnSelectAllRows()
         l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) l_Vue(i)(p_Colonne).Equals(p_Valeur))
         l_Grille.Select(l_Grille.CurrentRowIndex)
-        Return l_Grille
-    End Function
+    End Sub
 
-    ' Le sélecteur de société : la société cherchée par son nom, sa ligne choisie (la société interne vient en tête), puis OK.
-    Private Shared Function f_Choisir_Societe(ByVal p_Form As Form) As Boolean
-        Dim fi = p_Form.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If fi IsNot Nothing Then Console.WriteLine("MSG: " & CStr(fi.GetValue(p_Form)))
+    ''' <summary>Le sélecteur de société : la société cherchée par son nom, sa ligne choisie (la société interne vient en tête), OK.</summary>
+    Private Shared Function f_Choisir_Societe(ByVal p_Form As Form, ByVal p_Nom As String) As Boolean
         If Not TypeOf p_Form Is ReflexClient.frmPickerSociete Then Return False
-        CType(Champ(p_Form, "_txt_Rechercher"), CalreVo.Controls.VSTextBox).BoxText = "Minoterie"
+        CType(Champ(p_Form, "_txt_Rechercher"), CalreVo.Controls.VSTextBox).BoxText = p_Nom.Split(" "c)(0)
         CType(Champ(p_Form, "_btn_Rechercher"), Button).PerformClick()
-        Choisir_Ligne(p_Form, "gri_ListeSociete", "lib_societe", "Minoterie Roux")
+        Choisir_Ligne(p_Form, "gri_ListeSociete", "lib_societe", p_Nom)
         CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
         Return True
     End Function
 
     ' Répond Oui à la confirmation demandée.
     Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
-        Dim fi = p_Form.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If fi IsNot Nothing Then Console.WriteLine("MSG: " & CStr(fi.GetValue(p_Form)))
         Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
         If l_Oui Is Nothing Then Return False
         l_Oui.PerformClick()
@@ -109,12 +112,13 @@ Public Class OpportTests
     End Function
 
     ''' <summary>Une opportunité de la cliente écrite par l'AppLayer, la liste des opportunités rechargée et sa ligne choisie.</summary>
-    Private Function f_Opport_Dans_La_Liste(ByVal p_Objet As String) As Integer
+    Private Function f_Opport_Dans_La_Liste(ByVal p_Objet As String, Optional ByVal p_Priorite As Byte = 1) As Integer
         Dim l_App As New claAppOpport(F.Bag), ds As New dsOpport0
         l_App.New_Detail_Opport(ds)
         ds.crmd_opport_info(0).objet = p_Objet
         ds.crmd_opport_info(0).id_societe = CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Minoterie Roux'")(0), dsSociete1.crmd_societeRow).id_societe
         ds.crmd_opport_info(0).id_scenario_vente = 1
+        ds.crmd_opport_info(0).id_priorite = p_Priorite
         Assert.True(l_App.Add_Detail_Opport(ds), l_App.ErrorMsg)
         F.Sans_Message(Sub()
                            Cliquer(F.Main, "mnu_AllerOpportunites")
@@ -129,6 +133,36 @@ Public Class OpportTests
         Return ds.crmd_opport_info(0).id_opport
     End Function
 
+    ''' <summary>La fiche de l'opportunité ouverte depuis la liste, puis p_Action ; p_Dialogue répond aux dialogues.</summary>
+    Private Function f_Dans_La_Fiche(ByVal p_Objet As String, ByVal p_Action As Action(Of ReflexClient.frmDetailOpport), ByVal p_Dialogue As Func(Of Form, Boolean)) As Integer
+        Dim l_Id As Integer = f_Opport_Dans_La_Liste(p_Objet)
+        Dim l_Vus As New HashSet(Of Form)
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_ModifierOpport")
+                           Assert.Equal(l_Id, CType(Champ(ReflexClient.frmDetailOpport.DefInstance, "ds_DetailOpport"), dsOpport0).crmd_opport_info(0).id_opport)
+                           p_Action(ReflexClient.frmDetailOpport.DefInstance)
+                       End Sub, Function(p_Form)
+                                    ' Un dialogue déjà rempli attend celui qu'il a ouvert ; resté seul, il est fermé et compté
+                                    If l_Vus.Contains(p_Form) Then Return Application.OpenForms.Cast(Of Form).Last(Function(f) f.Modal) IsNot p_Form
+                                    l_Vus.Add(p_Form)
+                                    Return p_Dialogue(p_Form)
+                                End Function)
+        Return l_Id
+    End Function
+
+    ''' <summary>Le dialogue T rempli par p_Saisie puis validé par OK ; le sélecteur de société y choisit la concurrente.</summary>
+    Private Shared Function f_Dialogue(Of T As Form)(ByVal p_Saisie As Action(Of Form)) As Func(Of Form, Boolean)
+        Return Function(p_Form)
+                   If Not TypeOf p_Form Is T Then Return f_Choisir_Societe(p_Form, "Farines Blanc")
+                   ' Après la minuterie, qui ne revient pas tant qu'un sélecteur ouvert par la saisie attend
+                   p_Form.BeginInvoke(New MethodInvoker(Sub()
+                                                            p_Saisie(p_Form)
+                                                            CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+                                                        End Sub))
+                   Return True
+               End Function
+    End Function
+
     <Fact>
     Public Sub Opport_Nouvelle_Enregistree_Par_Sa_Fiche()
         Dim frm As ReflexClient.frmDetailOpport = Nothing
@@ -139,12 +173,13 @@ Public Class OpportTests
                            CType(Champ(frm, "_cbo_scenario_vente"), CalreVo.Controls.VSComboBox).SelectedValue = 1
                            Bouton_Droit(frm, "txt_Lib_Societe")
                            Cliquer(frm, "mnu_Enregistrer")
-                       End Sub, AddressOf f_Choisir_Societe)
+                       End Sub, Function(p_Form) f_Choisir_Societe(p_Form, "Minoterie Roux"))
         Assert.Empty(F.Messages)
         Dim l_Id As Integer = CType(Champ(frm, "ds_DetailOpport"), dsOpport0).crmd_opport_info(0).id_opport
         Dim ds As New dsOpport0
         Assert.Equal(eAppRetour.AppOK, New claAppOpport(F.Bag).Fill_Detail_Opport(ds, l_Id))
         Assert.Equal("Moulin neuf", ds.crmd_opport_info(0).objet)
+        ' La première étape du scénario choisi est l'étape courante
         Assert.Equal(1, ds.crmd_opport_info(0).id_etape_courante)
         Assert.NotNull(F.Main.ds_ListeOpport.crmd_opport_info.FindByid_opport(l_Id))
         ReflexClient.frmDetailOpport.UnloadDefInstance()
@@ -169,12 +204,89 @@ Public Class OpportTests
 
     <Fact>
     Public Sub Opport_Supprimee_Depuis_La_Liste()
-        Dim l_Id As Integer = f_Opport_Dans_La_Liste("Meules")
+        ' Haute priorité : en tête de liste (la grille de Mono perd sa ligne courante quand la dernière ligne, courante, quitte la vue)
+        Dim l_Id As Integer = f_Opport_Dans_La_Liste("Meules", 2)
         F.Sans_Message(Sub() Cliquer(F.Main, "mnu_SupprimerOpport"), AddressOf f_Oui)
         Assert.Empty(F.Messages)
         Dim ds As New dsOpport0
         Assert.Equal(eAppRetour.AppOK, New claAppOpport(F.Bag).Fill_Detail_Opport(ds, l_Id))
         Assert.True(ds.crmd_opport_info(0).annule)
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
+    ' L'étape 2 du scénario désignée courante : son dialogue s'ouvre en création, le montant saisi y est pondéré
+    ' par la probabilité reprise de l'étape 1 (10 %).
+    <Fact>
+    Public Sub Opport_Etape_Suivante_Designee_Courante()
+        Dim l_Id As Integer = f_Dans_La_Fiche("Bluterie", Sub(frm)
+                                                              Choisir_Ligne(frm, "gri_ListeOpportEtape", "id_etape_vente", 2)
+                                                              Cliquer(frm, "btn_ts_EtapeVente_Courante")
+                                                          End Sub, f_Dialogue(Of ReflexClient.frmDialogOpportEtape)(Sub(d) Saisir(d, "txt_Montant", "12000")))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsOpport0
+        Assert.Equal(eAppRetour.AppOK, New claAppOpport(F.Bag).Fill_Detail_Opport(ds, l_Id))
+        Assert.Equal(2, ds.crmd_opport_info(0).id_etape_courante)
+        Dim l_Ligne As dsOpport1.crmd_opport_infoRow = F.Main.ds_ListeOpport.crmd_opport_info.FindByid_opport(l_Id)
+        Assert.Equal("Etape 2", l_Ligne.lib_etape_vente)
+        Assert.Equal(1200, l_Ligne.montant_pondere)
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
+    <Fact>
+    Public Sub Opport_Produit_Ajoute()
+        Dim l_Id As Integer = f_Dans_La_Fiche("Turbine", Sub(frm) Cliquer(frm, "btn_ts_Produit_Nouveau"),
+                                              f_Dialogue(Of ReflexClient.frmDialogOpportProd)(Sub(d) Choisir(d, "cbo_Niv_interet", "Fort")))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsOpportProd1
+        Call New claAppOpportProd(1, 1).Fill_Liste_opport_prod(ds, l_Id)
+        Assert.Equal(1, ds.crmd_opport_prod.Count)
+        Assert.Equal("Meule", ds.crmd_opport_prod(0).lib_produit_serv)
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
+    <Fact>
+    Public Sub Opport_Concurrent_Ajoute()
+        Dim l_Id As Integer = f_Dans_La_Fiche("Tamis", Sub(frm)
+                                                           Cliquer(frm, "mnu_AllerConcurrents")
+                                                           Cliquer(frm, "btn_ts_Concurrent_Nouveau")
+                                                       End Sub, f_Dialogue(Of ReflexClient.frmDialogOpportConc)(Sub(d)
+                                                                                                                    Bouton_Droit(d, "txt_Lib_Societe")
+                                                                                                                    Choisir(d, "cbo_Niv_concur", "Sérieux")
+                                                                                                                End Sub))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsOpportConc1
+        Call New claAppOpportConc(1, 1).Fill_Liste_Opport_Conc(ds, l_Id)
+        Assert.Equal(1, ds.crmd_opport_conc.Count)
+        Assert.Equal("Farines Blanc", ds.crmd_opport_conc(0).lib_societe)
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
+    <Fact>
+    Public Sub Opport_Partenaire_Ajoute()
+        Dim l_Id As Integer = f_Dans_La_Fiche("Trémie", Sub(frm)
+                                                            Cliquer(frm, "mnu_AllerPartenaires")
+                                                            Cliquer(frm, "btn_ts_Partenaire_Nouveau")
+                                                        End Sub, f_Dialogue(Of ReflexClient.frmDialogOpportPart)(Sub(d) Bouton_Droit(d, "txt_Lib_Societe")))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsOpportPart1
+        Call New claAppOpportPart(1, 1).Fill_Liste_Opport_Part(ds, l_Id)
+        Assert.Equal(1, ds.crmd_opport_part.Count)
+        Assert.Equal("Farines Blanc", ds.crmd_opport_part(0).lib_societe)
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
+    ' La clôture : l'état proposé (5) et le motif choisi, écrits dans la base ; la liste ne montre plus que les ouvertes.
+    <Fact>
+    Public Sub Opport_Cloturee()
+        Dim l_Id As Integer = f_Dans_La_Fiche("Crible", Sub(frm) Bouton_Droit(frm, "txt_Etat_Opport"),
+                                              f_Dialogue(Of ReflexClient.frmDialogOpportCloture)(Sub(d) Choisir(d, "cbo_Motif_cloture", "Signée")))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsOpport0
+        Assert.Equal(eAppRetour.AppOK, New claAppOpport(F.Bag).Fill_Detail_Opport(ds, l_Id))
+        Assert.Equal(CByte(5), ds.crmd_opport_info(0).id_etat_opport)
+        Assert.Equal(CByte(1), ds.crmd_opport_info(0).id_motif_cloture)
+        Dim l_Vue As DataView = CType(CType(Champ(F.Main, "_gri_ListeOpport"), CalreVo.Controls.VSDataGrid).DataSource, DataView)
+        Assert.DoesNotContain(l_Vue.Cast(Of DataRowView), Function(v) CInt(v("id_opport")) = l_Id)
         ReflexClient.frmDetailOpport.UnloadDefInstance()
     End Sub
 
