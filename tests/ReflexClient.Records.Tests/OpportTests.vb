@@ -214,6 +214,54 @@ Public Class OpportTests
         ReflexClient.frmDetailOpport.UnloadDefInstance()
     End Sub
 
+    ' La recherche de la liste : le début de l'objet, puis « #n° ».
+    <Fact>
+    Public Sub Opport_Recherchee_Dans_La_Liste()
+        Dim l_Id As Integer = f_Opport_Dans_La_Liste("Broyeur")
+        Dim l_Vue As DataView = Nothing
+        F.Sans_Message(Sub()
+                           CType(Champ(F.Main, "_txt_RechercherOpport"), CalreVo.Controls.VSTextBox).BoxText = "broy"
+                           CType(Champ(F.Main, "_btn_RechercherOpport"), Button).PerformClick()
+                           l_Vue = CType(CType(Champ(F.Main, "_gri_ListeOpport"), CalreVo.Controls.VSDataGrid).DataSource, DataView)
+                           Assert.Equal({l_Id}, l_Vue.Cast(Of DataRowView).Select(Function(v) CInt(v("id_opport"))).ToArray)
+                           CType(Champ(F.Main, "_txt_RechercherOpport"), CalreVo.Controls.VSTextBox).BoxText = "#" & l_Id
+                           CType(Champ(F.Main, "_btn_RechercherOpport"), Button).PerformClick()
+                           Assert.Equal({l_Id}, l_Vue.Cast(Of DataRowView).Select(Function(v) CInt(v("id_opport"))).ToArray)
+                           CType(Champ(F.Main, "_btn_InitRechercherOpport"), Button).PerformClick()
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Assert.True(l_Vue.Count > 1)
+    End Sub
+
+    ' Le sélecteur d'opportunités d'une nouvelle action : l'opportunité cherchée y donne aussi la société à l'action.
+    <Fact>
+    Public Sub Opport_Choisie_Pour_Une_Action()
+        Dim l_Id As Integer = f_Opport_Dans_La_Liste("Convoyeur")
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Action_Nouveau(0, 0, 0, 0)
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           Bouton_Droit(frm, "txt_Lib_opport")
+                       End Sub, Function(p_Form)
+                                    If TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then
+                                        p_Form.GetType.GetMethod("gri_emis_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
+                                        Return True
+                                    End If
+                                    If Not TypeOf p_Form Is ReflexClient.frmPickerOpport Then Return False
+                                    CType(Champ(p_Form, "_txt_Rechercher"), CalreVo.Controls.VSTextBox).BoxText = "Convoy"
+                                    CType(Champ(p_Form, "_btn_Rechercher"), Button).PerformClick()
+                                    Choisir_Ligne(p_Form, "gri_ListeOpport", "id_opport", l_Id)
+                                    CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+                                    Return True
+                                End Function)
+        Assert.Empty(F.Messages)
+        Dim l_Action As dsAction0.crmd_actionRow = CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0)
+        Assert.Equal(l_Id, l_Action.id_opport)
+        Assert.Equal("Convoyeur", CType(Champ(frm, "_txt_Lib_opport"), CalreVo.Controls.VSTextBox).BoxText)
+        Assert.Equal(CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Minoterie Roux'")(0), dsSociete1.crmd_societeRow).id_societe, l_Action.id_societe)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
     ' L'étape 2 du scénario désignée courante : son dialogue s'ouvre en création, le montant saisi y est pondéré
     ' par la probabilité reprise de l'étape 1 (10 %).
     <Fact>
