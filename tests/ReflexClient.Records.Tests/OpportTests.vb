@@ -262,6 +262,42 @@ Public Class OpportTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
+    ' Les règles de la création : une société et un scénario qui a des étapes, sans quoi rien n'est écrit.
+    <Fact>
+    Public Sub Opport_Refusee_Sans_Societe_Ni_Scenario()
+        Dim l_App As New claAppOpport(F.Bag), ds As New dsOpport0
+        l_App.New_Detail_Opport(ds)
+        ds.crmd_opport_info(0).id_scenario_vente = 1
+        Assert.False(l_App.Add_Detail_Opport(ds))
+        Assert.Contains("société", l_App.ErrorMsg)
+        ds.crmd_opport_info(0).id_societe = CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Minoterie Roux'")(0), dsSociete1.crmd_societeRow).id_societe
+        ds.crmd_opport_info(0).id_scenario_vente = 0
+        Assert.False(l_App.Add_Detail_Opport(ds))
+        Assert.Contains("scénario", l_App.ErrorMsg)
+        Assert.Equal(eAppRetour.AppNoData, l_App.Fill_Detail_Opport(New dsOpport0, ds.crmd_opport_info(0).id_opport))
+    End Sub
+
+    ' Les règles de la concurrence : ni la société de l'opportunité, ni une société déjà partenaire.
+    <Fact>
+    Public Sub Opport_Concurrent_Refuse()
+        Dim l_Id As Integer = f_Opport_Dans_La_Liste("Cribleur")
+        Dim l_Part As New claAppOpportPart(1, 1), dsPart As New dsOpportPart0
+        l_Part.New_Detail_Opport_Part(dsPart, l_Id)
+        dsPart.crmd_opport_part(0).id_societe = CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Farines Blanc'")(0), dsSociete1.crmd_societeRow).id_societe
+        Assert.True(l_Part.Add_Detail_Opport_Part(dsPart), l_Part.ErrorMsg)
+        Dim l_Conc As New claAppOpportConc(1, 1), dsConc As New dsOpportConc0
+        For Each l_Societe As String In {"Minoterie Roux", "Farines Blanc"}
+            l_Conc.New_Detail_opport_conc(dsConc, l_Id)
+            dsConc.crmd_opport_conc(0).id_niv_concur = 1
+            dsConc.crmd_opport_conc(0).id_societe = CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = '" & l_Societe & "'")(0), dsSociete1.crmd_societeRow).id_societe
+            Assert.False(l_Conc.Add_Detail_opport_conc(dsConc), l_Societe)
+            Assert.NotEmpty(l_Conc.ErrorMsg)
+        Next
+        Dim ds As New dsOpportConc1
+        l_Conc.Fill_Liste_Opport_Conc(ds, l_Id)
+        Assert.Equal(0, ds.crmd_opport_conc.Count)
+    End Sub
+
     ' L'étape 2 du scénario désignée courante : son dialogue s'ouvre en création, le montant saisi y est pondéré
     ' par la probabilité reprise de l'étape 1 (10 %).
     <Fact>
