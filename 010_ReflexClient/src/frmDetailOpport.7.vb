@@ -47,12 +47,12 @@ Partial Public Class frmDetailOpport
 	End Sub
 
 
-	Private Sub btn_ts_Contact_Favoris_Ajouter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ts_Contact_Favoris_Ajouter.Click
+	Private Sub btn_ts_Contact_Favoris_Ajouter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ts_Contact_Favoris_Ajouter.Click, mnu_AjouterFavorisContact.Click, pop_ts_AjouterFavorisContact.Click
 		frmMain.DefInstance.Favoris_BasculerContact(gri_ListeContact, True)
 	End Sub
 
 
-	Private Sub btn_ts_Contact_Favoris_Retirer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ts_Contact_Favoris_Retirer.Click
+	Private Sub btn_ts_Contact_Favoris_Retirer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_ts_Contact_Favoris_Retirer.Click, mnu_RetirerFavorisContact.Click, pop_ts_RetirerFavorisContact.Click
 		frmMain.DefInstance.Favoris_BasculerContact(gri_ListeContact, False)
 	End Sub
 
