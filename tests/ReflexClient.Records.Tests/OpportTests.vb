@@ -233,7 +233,8 @@ Public Class OpportTests
         Assert.True(l_Vue.Count > 1)
     End Sub
 
-    ' Le sélecteur d'opportunités d'une nouvelle action : l'opportunité cherchée y donne aussi la société à l'action.
+    ' Le sélecteur d'opportunités d'une nouvelle action : l'opportunité cherchée y donne aussi la société à l'action,
+    ' et l'action enregistrée empêche la suppression de l'opportunité.
     <Fact>
     Public Sub Opport_Choisie_Pour_Une_Action()
         Dim l_Id As Integer = f_Opport_Dans_La_Liste("Convoyeur")
@@ -242,6 +243,7 @@ Public Class OpportTests
                            F.Main.Action_Nouveau(0, 0, 0, 0)
                            frm = ReflexClient.frmDetailAction.DefInstance
                            Bouton_Droit(frm, "txt_Lib_opport")
+                           Cliquer(frm, "mnu_Enregistrer")
                        End Sub, Function(p_Form)
                                     If TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then
                                         p_Form.GetType.GetMethod("gri_emis_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
@@ -259,6 +261,13 @@ Public Class OpportTests
         Assert.Equal(l_Id, l_Action.id_opport)
         Assert.Equal("Convoyeur", CType(Champ(frm, "_txt_Lib_opport"), CalreVo.Controls.VSTextBox).BoxText)
         Assert.Equal(CType(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Minoterie Roux'")(0), dsSociete1.crmd_societeRow).id_societe, l_Action.id_societe)
+        ' L'action enregistrée retient l'opportunité, qui ne peut plus être supprimée
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Action.id_action)
+        Assert.Equal(l_Id, ds.crmd_action(0).id_opport)
+        Dim l_App As New claAppOpport(F.Bag)
+        Assert.False(l_App.Remove_opport(l_Id))
+        Assert.Contains("1 Action", l_App.ErrorMsg)
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
