@@ -121,8 +121,11 @@ Public Class VSDataGridTextBoxColumn
 
     Protected Overloads Overrides Sub Paint(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal source As CurrencyManager, ByVal rowNum As Integer, _
                                             ByVal backBrush As Brush, ByVal foreBrush As Brush, ByVal alignToRight As Boolean)
-        ' While its list changes, Mono's grid may still paint a row that the list no longer holds.
-        If rowNum >= source.Count Then Return
+        ' While its list changes, Mono's grid may still paint a row that the list no longer holds: no CellFormat for it.
+        If rowNum >= source.Count Then
+            g.FillRectangle(backBrush, bounds)
+            Return
+        End If
         Dim e As VSFormatCellEventArgs = FormatCell(rowNum, backBrush, foreBrush)
         g.FillRectangle(If(e.BackBrush, backBrush), bounds)
         Dim l_Value As Object = Nothing
