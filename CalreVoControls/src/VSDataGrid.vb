@@ -145,7 +145,16 @@ Public Class VSDataGrid
 
     ''' <summary>Selects a row; the forms select row 0 of a list that may be empty, where Mono's grid has no row.</summary>
     Public Shadows Sub [Select](ByVal p_Row As Integer)
-        If p_Row >= 0 AndAlso p_Row < Me.RowCount Then MyBase.Select(p_Row)
+        If p_Row < 0 OrElse p_Row >= Me.RowCount Then Exit Sub
+        Try
+            MyBase.Select(p_Row)
+        Catch ex As IndexOutOfRangeException
+            ' Mono's grid can miss the change of rows of a filtered view (its own rows stay fewer than the list's): bound again, it takes them
+            Dim l_Source As Object = Me.DataSource
+            Me.DataSource = Nothing
+            Me.DataSource = l_Source
+            MyBase.Select(p_Row)
+        End Try
     End Sub
 
     ''' <summary>Takes away from the selection the row that has just been deleted.</summary>

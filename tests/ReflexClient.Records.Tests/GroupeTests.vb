@@ -1,0 +1,155 @@
+''' <summary>
+''' Groupes, établissements, filiales, listes de partenaires, concurrents et fournisseurs, favoris et
+''' page d'accueil, menés depuis la fenêtre principale sur la base du ProgrammeFixture.
+''' </summary>
+<Collection("Programme")>
+Public Class GroupeTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+        ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    Private Shared Sub Cliquer(ByVal p_Objet As Object, ByVal p_Menu As String)
+        CType(Champ(p_Objet, "_" & p_Menu), ToolStripItem).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Groupe_Nouveau_Enregistre_Par_Sa_Fiche()
+        Dim frm As ReflexClient.frmDetailGroupe = Nothing
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           Cliquer(F.Main, "mnu_NouveauGroupe")
+                           frm = ReflexClient.frmDetailGroupe.DefInstance
+                           Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(frm, "_txt_Lib_Groupe"), CalreVo.Controls.VSTextBox)
+                           l_Box.Select()
+                           l_Box.BoxText = "Groupe Durand"
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim l_Ligne = F.Main.ds_ListeGroupe.crmd_groupe.Cast(Of dsGroupe1.crmd_groupeRow).Single(Function(r) r.lib_groupe = "Groupe Durand")
+        Dim ds As New dsGroupe0
+        Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(ds, l_Ligne.id_groupe)
+        Assert.Equal("Groupe Durand", ds.crmd_groupe(0).lib_groupe)
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
+    Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
+        Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
+        l_Box.Select()
+        l_Box.BoxText = p_Texte
+        Return l_Box
+    End Function
+
+    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
+        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
+        If l_Oui Is Nothing Then Return False
+        l_Oui.PerformClick()
+        Return True
+    End Function
+
+    Private Function f_Groupe(ByVal p_Lib As String) As Integer
+        Dim ds As New dsGroupe0, l_App As New claAppGroupe(F.Bag)
+        l_App.New_Detail_Groupe(ds)
+        ds.crmd_groupe(0).lib_groupe = p_Lib
+        Assert.True(l_App.Add_Detail_Groupe(ds), l_App.ErrorMsg)
+        Return ds.crmd_groupe(0).id_groupe
+    End Function
+
+    ' La recherche de la liste des groupes retrouve un nom mal orthographié (soundex), puis la fiche modifie le groupe choisi
+    <Fact>
+    Public Sub Groupe_Recherche_Puis_Modifie()
+        Dim l_Id As Integer = f_Groupe("Lefebure Industries")
+        Dim frm As ReflexClient.frmDetailGroupe = Nothing
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           F.Main.Groupe_Charger_Liste()
+                           CType(Champ(F.Main, "_txt_RechercherGroupe"), CalreVo.Controls.VSTextBox).BoxText = "Lefebre"
+                           CType(Champ(F.Main, "_btn_RechercherGroupe"), Button).PerformClick()
+                           Dim l_Vue As DataView = CType(Champ(F.Main, "dv_ListeGroupe"), DataView)
+                           Assert.Equal(l_Id, CInt(l_Vue(0)("id_groupe")))
+                           Cliquer(F.Main, "mnu_ModifierGroupe")
+                           frm = ReflexClient.frmDetailGroupe.DefInstance
+                           f_Saisir(frm, "txt_Lib_Groupe", "Lefebvre SA")
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsGroupe0
+        Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(ds, l_Id)
+        Assert.Equal("Lefebvre SA", ds.crmd_groupe(0).lib_groupe)
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
+    ' Ajouter aux favoris puis supprimer, depuis la liste des groupes
+    <Fact>
+    Public Sub Groupe_Favori_Puis_Supprime_Depuis_La_Liste()
+        Dim l_Id As Integer = f_Groupe("Groupe Bernard")
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeGroupe"), CalreVo.Controls.VSDataGrid)
+        Dim dsFav As New dsFavoris1
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           F.Main.Groupe_Charger_Liste()
+                           CType(Champ(F.Main, "_txt_RechercherGroupe"), CalreVo.Controls.VSTextBox).BoxText = "#" & l_Id
+                           CType(Champ(F.Main, "_btn_RechercherGroupe"), Button).PerformClick()
+                           Cliquer(F.Main, "mnu_AjouterFavorisGroupe")
+                           Call New claAppFavoris(1, 1).Fill_Liste_Favoris(dsFav)
+                           Assert.NotNull(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_groupe, l_Id))
+                           l_Grille.Select(0) ' la ligne de nouveau choisie
+                           Cliquer(F.Main, "mnu_SupprimerGroupe")
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsGroupe0
+        Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(ds, l_Id)
+        Assert.True(ds.crmd_groupe(0).annule)
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
+    ' La liste des partenaires crée un partenaire
+    <Fact>
+    Public Sub Partenaire_Nouveau_Depuis_Sa_Liste()
+        Dim frm As ReflexClient.frmDetailSociete = Nothing
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerPartenaires")
+                           Cliquer(F.Main, "mnu_NouveauPartenaire")
+                           frm = ReflexClient.frmDetailSociete.DefInstance
+                           f_Saisir(frm, "txt_Societe", "Conseil Girard")
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim l_Row = F.Main.ds_ListeSociete.crmd_societe.Cast(Of dsSociete1.crmd_societeRow).Single(Function(r) r.lib_societe = "Conseil Girard")
+        Assert.Equal(CInt(eSchemaTypeRelation.Partenaire), CInt(l_Row.id_type_relation))
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    ' Un établissement créé depuis la fiche de sa société, puis une filiale déclarée
+    <Fact>
+    Public Sub Etablis_Nouveau_Depuis_Sa_Societe()
+        Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, frm As ReflexClient.frmDetailEtablis = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Nouveau(eSchemaTypeRelation.Client, 0)
+                           frmSoc = ReflexClient.frmDetailSociete.DefInstance
+                           f_Saisir(frmSoc, "txt_Societe", "Brasserie Roux")
+                           Cliquer(frmSoc, "mnu_Enregistrer")
+                           Cliquer(frmSoc, "mnu_NouveauEtablis")
+                           frm = ReflexClient.frmDetailEtablis.DefInstance
+                           f_Saisir(frm, "txt_Lib_Etablis", "Usine de Lyon")
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim l_Id As Integer = CType(Champ(frmSoc, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe
+        Dim ds As New dsEtablissement1
+        Call New claAppEtablis(F.Bag).Fill_Liste_Etablis(ds, l_Id)
+        Assert.Contains("Usine de Lyon", ds.crmd_etablissement.Cast(Of dsEtablissement1.crmd_etablissementRow).Select(Function(r) r.lib_etablis))
+        ReflexClient.frmDetailEtablis.UnloadDefInstance()
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+End Class
