@@ -85,11 +85,10 @@ Partial Public Class frmMain
 
     Public Sub Favoris_SupprimerElement(ByVal id_table As eSchemaTable, ByVal id_favori As Integer)
 
-        ' Removecrmc_favorisRow drops the row from the table outright. Recents_SupprimerElement
-        ' instead uses Delete, which keeps the row marked Deleted until changes are accepted.
+        ' Delete keeps the row marked Deleted until the save, which then removes it from the base.
         Dim _favori As dsFavoris1.crmc_favorisRow = ds_ListeFavoris.crmc_favoris.FindByid_tableid_favori(CType(id_table, Integer), id_favori)
         If Not _favori Is Nothing Then
-            ds_ListeFavoris.crmc_favoris.Removecrmc_favorisRow(_favori)
+            _favori.Delete()
             Favoris_Enregistrer()
         End If
 

@@ -128,7 +128,21 @@ Public Class VSDataGrid
 #End Region
 
 #Region "Selection"
+    ''' <summary>Mono's grid can miss a change of the rows of its list (a narrower filter, rows merged in): its own rows
+    ''' stay fewer than the list's and it fails on them. Bound again, it takes them.</summary>
+    Private Sub f_Suivre_Lignes()
+        If Me.RowCount = 0 Then Exit Sub
+        Try
+            MyBase.IsSelected(Me.RowCount - 1)
+        Catch ex As IndexOutOfRangeException
+            Dim l_Source As Object = Me.DataSource
+            Me.DataSource = Nothing
+            Me.DataSource = l_Source
+        End Try
+    End Sub
+
     Public Sub UnSelectAllRows()
+        f_Suivre_Lignes()
         For i As Integer = 0 To Me.RowCount - 1
             If Me.IsSelected(i) Then Me.UnSelect(i)
         Next
@@ -145,16 +159,8 @@ Public Class VSDataGrid
 
     ''' <summary>Selects a row; the forms select row 0 of a list that may be empty, where Mono's grid has no row.</summary>
     Public Shadows Sub [Select](ByVal p_Row As Integer)
-        If p_Row < 0 OrElse p_Row >= Me.RowCount Then Exit Sub
-        Try
-            MyBase.Select(p_Row)
-        Catch ex As IndexOutOfRangeException
-            ' Mono's grid can miss the change of rows of a filtered view (its own rows stay fewer than the list's): bound again, it takes them
-            Dim l_Source As Object = Me.DataSource
-            Me.DataSource = Nothing
-            Me.DataSource = l_Source
-            MyBase.Select(p_Row)
-        End Try
+        f_Suivre_Lignes()
+        If p_Row >= 0 AndAlso p_Row < Me.RowCount Then MyBase.Select(p_Row)
     End Sub
 
     ''' <summary>Takes away from the selection the row that has just been deleted.</summary>
@@ -164,6 +170,7 @@ Public Class VSDataGrid
 
     Public Function GetSelection_Count() As Integer
         Dim n As Integer = 0
+        f_Suivre_Lignes()
         For i As Integer = 0 To Me.RowCount - 1
             If Me.IsSelected(i) Then n += 1
         Next
@@ -172,6 +179,7 @@ Public Class VSDataGrid
 
     ''' <summary>First selected row (-1 when none).</summary>
     Public Function GetSelection_FirstRowIndex() As Integer
+        f_Suivre_Lignes()
         Return GetSelection_NextRowIndex(-1)
     End Function
 
@@ -184,6 +192,7 @@ Public Class VSDataGrid
     End Function
 
     Public Function GetSelection_LastRowIndex() As Integer
+        f_Suivre_Lignes()
         Return GetSelection_PrevRowIndex(Me.RowCount)
     End Function
 

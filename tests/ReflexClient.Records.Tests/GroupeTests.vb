@@ -112,20 +112,39 @@ Public Class GroupeTests
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
     End Sub
 
-    ' La liste des partenaires crée un partenaire
+    ' La liste des partenaires crée un partenaire, le met dans les favoris puis le supprime, favori compris
     <Fact>
-    Public Sub Partenaire_Nouveau_Depuis_Sa_Liste()
+    Public Sub Partenaire_Nouveau_Favori_Supprime_Depuis_Sa_Liste()
         Dim frm As ReflexClient.frmDetailSociete = Nothing
+        Dim l_Row As dsSociete1.crmd_societeRow = Nothing
+        Dim dsFav As New dsFavoris1, l_App As New claAppFavoris(1, 1)
         F.Sans_Message(Sub()
                            Cliquer(F.Main, "mnu_AllerPartenaires")
                            Cliquer(F.Main, "mnu_NouveauPartenaire")
                            frm = ReflexClient.frmDetailSociete.DefInstance
                            f_Saisir(frm, "txt_Societe", "Conseil Girard")
                            Cliquer(frm, "mnu_Enregistrer")
-                       End Sub)
+                           ReflexClient.frmDetailSociete.UnloadDefInstance()
+                           l_Row = F.Main.ds_ListeSociete.crmd_societe.Cast(Of dsSociete1.crmd_societeRow).Single(Function(r) r.lib_societe = "Conseil Girard")
+                           Dim l_Id As Integer = l_Row.id_societe
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+                           Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                           Dim l_Choisir As Action = Sub()
+                                                         l_Grille.UnSelectAllRows()
+                                                         l_Grille.Select(Enumerable.Range(0, l_Vue.Count).Single(Function(i) CInt(l_Vue(i)("id_societe")) = l_Id))
+                                                     End Sub
+                           l_Choisir()
+                           Cliquer(F.Main, "mnu_AjouterFavorisPartenaire")
+                           l_App.Fill_Liste_Favoris(dsFav)
+                           Assert.NotNull(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_societe, l_Id))
+                           l_Choisir() ' sous Mono, la grille rechargée a perdu sa sélection
+                           Cliquer(F.Main, "mnu_SupprimerPartenaire")
+                       End Sub, AddressOf f_Oui)
         Assert.Empty(F.Messages)
-        Dim l_Row = F.Main.ds_ListeSociete.crmd_societe.Cast(Of dsSociete1.crmd_societeRow).Single(Function(r) r.lib_societe = "Conseil Girard")
         Assert.Equal(CInt(eSchemaTypeRelation.Partenaire), CInt(l_Row.id_type_relation))
+        Assert.True(l_Row.annule)
+        l_App.Fill_Liste_Favoris(dsFav)
+        Assert.Null(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_societe, l_Row.id_societe))
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
