@@ -148,10 +148,36 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' La société détient 30 % des « Moulins Petit », choisis par le sélecteur de sociétés.
+    Private Function f_Filiale(ByVal p_Form As Form, ByRef p_Demande As Boolean) As Boolean
+        If TypeOf p_Form Is ReflexClient.frmPickerSociete Then
+            Dim l_Vue As DataView = CType(Champ(p_Form, "dv_ListeSociete"), DataView)
+            CType(Champ(p_Form, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_societe")) = "Moulins Petit")
+            CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+            Return True
+        End If
+        If Not TypeOf p_Form Is ReflexClient.frmDialogFiliale Then Return False
+        If Not p_Demande Then
+            p_Demande = True
+            CType(Champ(p_Form, "_rad_Mere"), RadioButton).Checked = True
+            CType(Champ(p_Form, "_txt_Pourcentage_Mere"), CalreVo.Controls.VSTextBox).BoxText = "30"
+            p_Form.BeginInvoke(Sub() p_Form.GetType.GetMethod("txt_Societe_Filiale_RightButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing}))
+        ElseIf CInt(Champ(p_Form, "_Id_Societe_Filiale")) > 0 Then
+            CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+        End If
+        Return True
+    End Function
+
     ' Un établissement créé depuis la fiche de sa société, puis une filiale déclarée
     <Fact>
-    Public Sub Etablis_Nouveau_Depuis_Sa_Societe()
-        Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, frm As ReflexClient.frmDetailEtablis = Nothing
+    Public Sub Etablis_Et_Filiale_Depuis_Leur_Societe()
+        Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, frm As ReflexClient.frmDetailEtablis = Nothing, l_Demande As Boolean
+        Dim l_App As New claAppSociete(F.Bag), dsSoc As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(dsSoc, dsMeta)
+        dsSoc.crmd_societe(0).lib_societe = "Moulins Petit"
+        dsSoc.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+        Assert.True(l_App.Add_Detail_Societe(dsSoc, dsMeta), l_App.ErrorMsg)
+        F.Main.Societe_Charger_Liste()
         F.Sans_Message(Sub()
                            F.Main.Societe_Nouveau(eSchemaTypeRelation.Client, 0)
                            frmSoc = ReflexClient.frmDetailSociete.DefInstance
@@ -161,12 +187,19 @@ Public Class GroupeTests
                            frm = ReflexClient.frmDetailEtablis.DefInstance
                            f_Saisir(frm, "txt_Lib_Etablis", "Usine de Lyon")
                            Cliquer(frm, "mnu_Enregistrer")
-                       End Sub)
+                           Cliquer(frmSoc, "mnu_NouveauFiliale")
+                       End Sub, Function(p_Form) f_Filiale(p_Form, l_Demande))
         Assert.Empty(F.Messages)
         Dim l_Id As Integer = CType(Champ(frmSoc, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe
         Dim ds As New dsEtablissement1
         Call New claAppEtablis(F.Bag).Fill_Liste_Etablis(ds, l_Id)
         Assert.Contains("Usine de Lyon", ds.crmd_etablissement.Cast(Of dsEtablissement1.crmd_etablissementRow).Select(Function(r) r.lib_etablis))
+        Dim dsFil As New dsFiliale1
+        Call New claAppFiliale(1, 1).Fill_Liste_Filiale(dsFil, l_Id)
+        Dim l_Filiale As dsFiliale1.crmd_filialeRow = dsFil.crmd_filiale.Cast(Of dsFiliale1.crmd_filialeRow).Single()
+        Assert.Equal("Moulins Petit", l_Filiale.lib_societe)
+        Assert.Equal(30, CInt(l_Filiale.pourcentage))
+        Assert.Equal(l_Id, l_Filiale.id_societe_mere)
         ReflexClient.frmDetailEtablis.UnloadDefInstance()
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub

@@ -50,7 +50,7 @@ Public Class ProgrammeFixture
                                       "crmp_nationalite crmd_groupe crmp_naf crmp_origine crmp_score crmp_sect_activite crmp_sect_geo " & _
                                       "crmp_suivi_affaire crmp_echeance crmp_mode_reglem crmp_validite crmd_societe crmp_civilite crmp_type_etablis " & _
                                       "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_etape_vente crmp_motif_cloture crmp_scenario_vent " & _
-                                      "crmp_fam_opport crmd_projet crmd_opport_info crmp_type_action crmp_profil crmp_user").Split(" "c)
+                                      "crmp_fam_opport crmd_projet crmd_opport_info crmp_type_action crmp_profil crmp_user crmp_relation").Split(" "c)
             f_Ligne(l_Table, 0)
         Next
         f_Ligne("crmp_user", 1)
