@@ -64,6 +64,16 @@ Public Class GroupeTests
         Return ds.crmd_groupe(0).id_groupe
     End Function
 
+    ''' <summary>La vue p_Vue de la liste des groupes (0 tous, 3 favoris, 4 récents) et la recherche p_Texte, lancée par son bouton.</summary>
+    Private Function f_Chercher_Groupe(ByVal p_Texte As String, Optional ByVal p_Vue As Integer = 0) As DataView
+        Dim l_Vues As DataTable = CType(Champ(F.Main, "_dt_VoirGroupe"), DataTable)
+        Dim l_Combo As CalreVo.Controls.VSComboBox = CType(Champ(F.Main, "_cbo_VoirGroupe"), CalreVo.Controls.VSComboBox)
+        l_Combo.SelectedIndex = Enumerable.Range(0, l_Vues.Rows.Count).Single(Function(i) CInt(l_Vues.Rows(i)("id")) = p_Vue)
+        CType(Champ(F.Main, "_txt_RechercherGroupe"), CalreVo.Controls.VSTextBox).BoxText = p_Texte
+        CType(Champ(F.Main, "_btn_RechercherGroupe"), Button).PerformClick()
+        Return CType(Champ(F.Main, "dv_ListeGroupe"), DataView)
+    End Function
+
     ' La recherche de la liste des groupes retrouve un nom mal orthographié (soundex), puis la fiche modifie le groupe choisi
     <Fact>
     Public Sub Groupe_Recherche_Puis_Modifie()
@@ -72,14 +82,14 @@ Public Class GroupeTests
         F.Sans_Message(Sub()
                            Cliquer(F.Main, "mnu_AllerGroupes")
                            F.Main.Groupe_Charger_Liste()
-                           CType(Champ(F.Main, "_txt_RechercherGroupe"), CalreVo.Controls.VSTextBox).BoxText = "Lefebre"
-                           CType(Champ(F.Main, "_btn_RechercherGroupe"), Button).PerformClick()
-                           Dim l_Vue As DataView = CType(Champ(F.Main, "dv_ListeGroupe"), DataView)
-                           Assert.Equal(l_Id, CInt(l_Vue(0)("id_groupe")))
+                           Assert.Equal(l_Id, CInt(f_Chercher_Groupe("Lefebre")(0)("id_groupe")))
                            Cliquer(F.Main, "mnu_ModifierGroupe")
                            frm = ReflexClient.frmDetailGroupe.DefInstance
                            f_Saisir(frm, "txt_Lib_Groupe", "Lefebvre SA")
                            Cliquer(frm, "mnu_Enregistrer")
+                           ' Le groupe ouvert est le premier des récents
+                           Assert.Equal(l_Id, CInt(f_Chercher_Groupe("", 4)(0)("id_groupe")))
+                           f_Chercher_Groupe("")
                        End Sub)
         Assert.Empty(F.Messages)
         Dim ds As New dsGroupe0
@@ -92,18 +102,17 @@ Public Class GroupeTests
     <Fact>
     Public Sub Groupe_Favori_Puis_Supprime_Depuis_La_Liste()
         Dim l_Id As Integer = f_Groupe("Groupe Bernard")
-        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeGroupe"), CalreVo.Controls.VSDataGrid)
         Dim dsFav As New dsFavoris1
         F.Sans_Message(Sub()
                            Cliquer(F.Main, "mnu_AllerGroupes")
                            F.Main.Groupe_Charger_Liste()
-                           CType(Champ(F.Main, "_txt_RechercherGroupe"), CalreVo.Controls.VSTextBox).BoxText = "#" & l_Id
-                           CType(Champ(F.Main, "_btn_RechercherGroupe"), Button).PerformClick()
+                           f_Chercher_Groupe("#" & l_Id)
                            Cliquer(F.Main, "mnu_AjouterFavorisGroupe")
                            Call New claAppFavoris(1, 1).Fill_Liste_Favoris(dsFav)
                            Assert.NotNull(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_groupe, l_Id))
-                           l_Grille.Select(0) ' la ligne de nouveau choisie
+                           Assert.Equal(1, f_Chercher_Groupe("Bernard", 3).Count) ' la vue des favoris
                            Cliquer(F.Main, "mnu_SupprimerGroupe")
+                           f_Chercher_Groupe("")
                        End Sub, AddressOf f_Oui)
         Assert.Empty(F.Messages)
         Dim ds As New dsGroupe0
@@ -146,6 +155,28 @@ Public Class GroupeTests
         l_App.Fill_Liste_Favoris(dsFav)
         Assert.Null(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_societe, l_Row.id_societe))
         ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    ' Les listes des fournisseurs et des concurrents ne montrent que leur type de relation
+    <Fact>
+    Public Sub Fournisseurs_Et_Concurrents_Filtres_Par_Leur_Liste()
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        For Each l_Societe As KeyValuePair(Of String, eSchemaTypeRelation) In {New KeyValuePair(Of String, eSchemaTypeRelation)("Transports Leroy", eSchemaTypeRelation.Fournisseur),
+                                                                                New KeyValuePair(Of String, eSchemaTypeRelation)("Tissus Moreau", eSchemaTypeRelation.Concurrent)}
+            l_App.New_Detail_Societe(ds, dsMeta)
+            ds.crmd_societe(0).lib_societe = l_Societe.Key
+            ds.crmd_societe(0).id_type_relation = l_Societe.Value
+            Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Next
+        Dim l_Noms As Func(Of String) = Function() String.Join(";", CType(CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("lib_societe"))))
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Charger_Liste()
+                           Cliquer(F.Main, "mnu_AllerFournisseurs")
+                           Assert.Equal("Transports Leroy", l_Noms())
+                           Cliquer(F.Main, "mnu_AllerConcurrents")
+                           Assert.Equal("Tissus Moreau", l_Noms())
+                       End Sub)
+        Assert.Empty(F.Messages)
     End Sub
 
     ' La société détient 30 % des « Moulins Petit », choisis par le sélecteur de sociétés.
