@@ -199,10 +199,51 @@ Public Class GroupeTests
         Return True
     End Function
 
-    ' Un établissement créé depuis la fiche de sa société, puis une filiale déclarée
+    ''' <summary>Une société nouvelle, saisie et enregistrée par sa fiche, qui reste ouverte.</summary>
+    Private Shared Function f_Societe_Ouverte(ByVal p_Lib As String) As ReflexClient.frmDetailSociete
+        ReflexClient.frmMain.DefInstance.Societe_Nouveau(eSchemaTypeRelation.Client, 0)
+        Dim frm As ReflexClient.frmDetailSociete = ReflexClient.frmDetailSociete.DefInstance
+        f_Saisir(frm, "txt_Societe", p_Lib)
+        Cliquer(frm, "mnu_Enregistrer")
+        Return frm
+    End Function
+
+    ' Un établissement créé, modifié puis supprimé depuis la fiche de sa société
     <Fact>
-    Public Sub Etablis_Et_Filiale_Depuis_Leur_Societe()
-        Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, frm As ReflexClient.frmDetailEtablis = Nothing, l_Demande As Boolean
+    Public Sub Etablis_Cree_Modifie_Supprime_Depuis_Sa_Societe()
+        Dim l_Id As Integer
+        F.Sans_Message(Sub()
+                           Dim frmSoc As ReflexClient.frmDetailSociete = f_Societe_Ouverte("Brasserie Roux")
+                           Cliquer(frmSoc, "mnu_NouveauEtablis")
+                           f_Saisir(ReflexClient.frmDetailEtablis.DefInstance, "txt_Lib_Etablis", "Usine de Lyon")
+                           Cliquer(ReflexClient.frmDetailEtablis.DefInstance, "mnu_Enregistrer")
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(frmSoc, "_gri_ListeEtablis"), CalreVo.Controls.VSDataGrid)
+                           Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                           Dim l_Choisir As Action = Sub()
+                                                         l_Grille.UnSelectAllRows()
+                                                         l_Grille.Select(Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_etablis")).StartsWith("Usine de Lyon")))
+                                                     End Sub
+                           l_Choisir()
+                           Cliquer(frmSoc, "mnu_ModifierEtablis")
+                           f_Saisir(ReflexClient.frmDetailEtablis.DefInstance, "txt_Lib_Etablis", "Usine de Lyon Sud")
+                           Cliquer(ReflexClient.frmDetailEtablis.DefInstance, "mnu_Enregistrer")
+                           l_Id = CType(Champ(ReflexClient.frmDetailEtablis.DefInstance, "ds_DetailEtablis"), dsEtablissement0).crmd_etablissement(0).id_etablissement
+                           l_Choisir()
+                           Cliquer(frmSoc, "mnu_SupprimerEtablis")
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsEtablissement0
+        Call New claAppEtablis(F.Bag).Fill_Detail_Etablis(ds, l_Id)
+        Assert.Equal("Usine de Lyon Sud", ds.crmd_etablissement(0).lib_etablis)
+        Assert.True(ds.crmd_etablissement(0).annule)
+        ReflexClient.frmDetailEtablis.UnloadDefInstance()
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    ' Une filiale déclarée depuis la fiche de sa société mère
+    <Fact>
+    Public Sub Filiale_Declaree_Depuis_Sa_Societe()
+        Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, l_Demande As Boolean
         Dim l_App As New claAppSociete(F.Bag), dsSoc As New dsSociete0, dsMeta As New dsMetaData0
         l_App.New_Detail_Societe(dsSoc, dsMeta)
         dsSoc.crmd_societe(0).lib_societe = "Moulins Petit"
@@ -210,28 +251,17 @@ Public Class GroupeTests
         Assert.True(l_App.Add_Detail_Societe(dsSoc, dsMeta), l_App.ErrorMsg)
         F.Main.Societe_Charger_Liste()
         F.Sans_Message(Sub()
-                           F.Main.Societe_Nouveau(eSchemaTypeRelation.Client, 0)
-                           frmSoc = ReflexClient.frmDetailSociete.DefInstance
-                           f_Saisir(frmSoc, "txt_Societe", "Brasserie Roux")
-                           Cliquer(frmSoc, "mnu_Enregistrer")
-                           Cliquer(frmSoc, "mnu_NouveauEtablis")
-                           frm = ReflexClient.frmDetailEtablis.DefInstance
-                           f_Saisir(frm, "txt_Lib_Etablis", "Usine de Lyon")
-                           Cliquer(frm, "mnu_Enregistrer")
+                           frmSoc = f_Societe_Ouverte("Minoterie Blanc")
                            Cliquer(frmSoc, "mnu_NouveauFiliale")
                        End Sub, Function(p_Form) f_Filiale(p_Form, l_Demande))
         Assert.Empty(F.Messages)
         Dim l_Id As Integer = CType(Champ(frmSoc, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe
-        Dim ds As New dsEtablissement1
-        Call New claAppEtablis(F.Bag).Fill_Liste_Etablis(ds, l_Id)
-        Assert.Contains("Usine de Lyon", ds.crmd_etablissement.Cast(Of dsEtablissement1.crmd_etablissementRow).Select(Function(r) r.lib_etablis))
         Dim dsFil As New dsFiliale1
         Call New claAppFiliale(1, 1).Fill_Liste_Filiale(dsFil, l_Id)
         Dim l_Filiale As dsFiliale1.crmd_filialeRow = dsFil.crmd_filiale.Cast(Of dsFiliale1.crmd_filialeRow).Single()
         Assert.Equal("Moulins Petit", l_Filiale.lib_societe)
         Assert.Equal(30, CInt(l_Filiale.pourcentage))
         Assert.Equal(l_Id, l_Filiale.id_societe_mere)
-        ReflexClient.frmDetailEtablis.UnloadDefInstance()
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
