@@ -121,6 +121,35 @@ Public Class GroupeTests
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
     End Sub
 
+    ' Un groupe qui tient encore une société la montre sur sa fiche, et n'est pas supprimé : la suppression le dit et le groupe reste
+    <Fact>
+    Public Sub Groupe_Avec_Societe_Non_Supprime()
+        Dim l_Id As Integer = f_Groupe("Groupe Fabre")
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Fabre Distribution"
+        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+        ds.crmd_societe(0).id_groupe = l_Id
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           F.Main.Groupe_Charger_Liste()
+                           F.Main.Societe_Charger_Liste()
+                           f_Chercher_Groupe("#" & l_Id)
+                           ' Sa fiche montre la société du groupe
+                           Cliquer(F.Main, "mnu_ModifierGroupe")
+                           Dim l_Vue As DataView = CType(CType(Champ(ReflexClient.frmDetailGroupe.DefInstance, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).DataSource, DataView)
+                           Assert.Equal("Fabre Distribution", CStr(l_Vue.Cast(Of DataRowView).Single()("lib_societe")))
+                           Cliquer(F.Main, "mnu_SupprimerGroupe")
+                           f_Chercher_Groupe("")
+                       End Sub, AddressOf f_Oui)
+        Assert.Single(F.Messages)
+        Dim dsGr As New dsGroupe0
+        Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(dsGr, l_Id)
+        Assert.False(dsGr.crmd_groupe(0).annule)
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
     ' La liste des partenaires crée un partenaire, le met dans les favoris puis le supprime, favori compris
     <Fact>
     Public Sub Partenaire_Nouveau_Favori_Supprime_Depuis_Sa_Liste()
