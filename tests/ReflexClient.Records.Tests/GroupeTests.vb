@@ -216,8 +216,11 @@ Public Class GroupeTests
             CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
             Return True
         End If
-        If Not TypeOf p_Form Is ReflexClient.frmDialogFiliale Then Return False
-        If Not p_Demande Then
+        If Not TypeOf p_Form Is ReflexClient.frmDialogFiliale Then Return f_Oui(p_Form)
+        If CInt(Champ(p_Form, "_ModeSaisie")) = eModeSaisie.Modification Then
+            CType(Champ(p_Form, "_txt_Pourcentage_Mere"), CalreVo.Controls.VSTextBox).BoxText = "40"
+            CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+        ElseIf Not p_Demande Then
             p_Demande = True
             CType(Champ(p_Form, "_rad_Mere"), RadioButton).Checked = True
             CType(Champ(p_Form, "_txt_Pourcentage_Mere"), CalreVo.Controls.VSTextBox).BoxText = "30"
@@ -269,9 +272,9 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
-    ' Une filiale déclarée depuis la fiche de sa société mère
+    ' Une filiale déclarée, modifiée puis supprimée depuis la fiche de sa société mère
     <Fact>
-    Public Sub Filiale_Declaree_Depuis_Sa_Societe()
+    Public Sub Filiale_Declaree_Modifiee_Supprimee_Depuis_Sa_Societe()
         Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, l_Demande As Boolean
         Dim l_App As New claAppSociete(F.Bag), dsSoc As New dsSociete0, dsMeta As New dsMetaData0
         l_App.New_Detail_Societe(dsSoc, dsMeta)
@@ -291,6 +294,22 @@ Public Class GroupeTests
         Assert.Equal("Moulins Petit", l_Filiale.lib_societe)
         Assert.Equal(30, CInt(l_Filiale.pourcentage))
         Assert.Equal(l_Id, l_Filiale.id_societe_mere)
+        ' Le lien choisi sur le diagramme de la société, modifié puis supprimé
+        Dim l_Diagramme As CalreVo.Controls.VSDiagram1 = CType(Champ(frmSoc, "_dia_Filiale"), CalreVo.Controls.VSDiagram1)
+        Dim l_Id_Filiale As Integer = l_Filiale.id_societe_filiale
+        For Each l_Menu As String In {"mnu_ModifierFiliale", "mnu_SupprimerFiliale"}
+            F.Sans_Message(Sub()
+                               ' Un clic sur le milieu du lien le choisit
+                               Dim l_Lien As CalreVo.Controls.VSDiagramLink = l_Diagramme.GetLink(l_Id_Filiale)
+                               Dim l_Point As New Drawing.Point((l_Lien.Anchor1.X + l_Lien.Anchor2.X) \ 2 + l_Diagramme.AutoScrollPosition.X, (l_Lien.Anchor1.Y + l_Lien.Anchor2.Y) \ 2 + l_Diagramme.AutoScrollPosition.Y)
+                               GetType(CalreVo.Controls.VSDiagram1).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l_Diagramme, {New MouseEventArgs(MouseButtons.Left, 1, l_Point.X, l_Point.Y, 0)})
+                               Cliquer(frmSoc, l_Menu)
+                           End Sub, Function(p_Form) f_Filiale(p_Form, l_Demande))
+            Assert.Empty(F.Messages)
+            Call New claAppFiliale(1, 1).Fill_Liste_Filiale(dsFil, l_Id)
+            If l_Menu = "mnu_ModifierFiliale" Then Assert.Equal(40, CInt(dsFil.crmd_filiale(0).pourcentage))
+        Next
+        Assert.Equal(0, dsFil.crmd_filiale.Count)
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
