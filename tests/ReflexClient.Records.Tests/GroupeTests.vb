@@ -150,6 +150,36 @@ Public Class GroupeTests
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
     End Sub
 
+    ' La fiche du groupe y inclut une société choisie par le sélecteur, puis l'en exclut
+    <Fact>
+    Public Sub Groupe_Inclut_Puis_Exclut_Une_Societe()
+        Dim l_Id As Integer = f_Groupe("Groupe Garnier")
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Garnier Emballages"
+        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Dim l_Id_Societe As Integer = ds.crmd_societe(0).id_societe
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Charger_Liste()
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           F.Main.Groupe_Charger_Liste()
+                           f_Chercher_Groupe("#" & l_Id)
+                           Cliquer(F.Main, "mnu_ModifierGroupe")
+                           Cliquer(ReflexClient.frmDetailGroupe.DefInstance, "mnu_InclureSociete")
+                           l_App.Fill_Detail_Societe(ds, dsMeta, l_Id_Societe)
+                           Assert.Equal(l_Id, ds.crmd_societe(0).id_groupe)
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(ReflexClient.frmDetailGroupe.DefInstance, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+                           l_Grille.Select(0)
+                           Cliquer(ReflexClient.frmDetailGroupe.DefInstance, "mnu_ExclureSociete")
+                           f_Chercher_Groupe("")
+                       End Sub, Function(p_Form) f_Choisir_Societe(p_Form, "Garnier Emballages"))
+        Assert.Empty(F.Messages)
+        l_App.Fill_Detail_Societe(ds, dsMeta, l_Id_Societe)
+        Assert.Equal(0, ds.crmd_societe(0).id_groupe)
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
     ' La liste des partenaires crée un partenaire, le met dans les favoris puis le supprime, favori compris
     <Fact>
     Public Sub Partenaire_Nouveau_Favori_Supprime_Depuis_Sa_Liste()
@@ -208,14 +238,18 @@ Public Class GroupeTests
         Assert.Empty(F.Messages)
     End Sub
 
+    ' Le sélecteur de sociétés choisit la société p_Lib.
+    Private Shared Function f_Choisir_Societe(ByVal p_Form As Form, ByVal p_Lib As String) As Boolean
+        If Not TypeOf p_Form Is ReflexClient.frmPickerSociete Then Return False
+        Dim l_Vue As DataView = CType(Champ(p_Form, "dv_ListeSociete"), DataView)
+        CType(Champ(p_Form, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_societe")) = p_Lib)
+        CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+        Return True
+    End Function
+
     ' La société détient 30 % des « Moulins Petit », choisis par le sélecteur de sociétés.
     Private Function f_Filiale(ByVal p_Form As Form, ByRef p_Demande As Boolean) As Boolean
-        If TypeOf p_Form Is ReflexClient.frmPickerSociete Then
-            Dim l_Vue As DataView = CType(Champ(p_Form, "dv_ListeSociete"), DataView)
-            CType(Champ(p_Form, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_societe")) = "Moulins Petit")
-            CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
-            Return True
-        End If
+        If f_Choisir_Societe(p_Form, "Moulins Petit") Then Return True
         If Not TypeOf p_Form Is ReflexClient.frmDialogFiliale Then Return f_Oui(p_Form)
         If CInt(Champ(p_Form, "_ModeSaisie")) = eModeSaisie.Modification Then
             CType(Champ(p_Form, "_txt_Pourcentage_Mere"), CalreVo.Controls.VSTextBox).BoxText = "40"
