@@ -180,6 +180,44 @@ Public Class GroupeTests
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
     End Sub
 
+    ' Le choix du type d'action qu'une nouvelle action ouvre : double-clic sur le premier type émis ; sinon le Oui d'une confirmation.
+    Private Shared Function f_Type_Ou_Oui(ByVal p_Form As Form) As Boolean
+        If Not TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then Return f_Oui(p_Form)
+        p_Form.GetType.GetMethod("gri_emis_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
+        Return True
+    End Function
+
+    ' La page d'accueil : une action à faire créée, modifiée puis supprimée par les boutons de sa liste
+    <Fact>
+    Public Sub Accueil_Action_A_Faire_Creee_Modifiee_Supprimee()
+        Dim l_Id As Integer
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeAction_AFaire"), CalreVo.Controls.VSDataGrid)
+        Dim l_Choisir As Action = Sub()
+                                      Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                                      l_Grille.UnSelectAllRows()
+                                      l_Grille.Select(Enumerable.Range(0, l_Vue.Count).Single(Function(i) CInt(l_Vue(i)("id_action")) = l_Id))
+                                  End Sub
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerAccueil")
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Nouveau")
+                           f_Saisir(ReflexClient.frmDetailAction.DefInstance, "txt_Objet", "Relancer Garnier")
+                           Cliquer(ReflexClient.frmDetailAction.DefInstance, "mnu_Enregistrer")
+                           l_Id = CType(Champ(ReflexClient.frmDetailAction.DefInstance, "ds_DetailAction"), dsAction0).crmd_action(0).id_action
+                           l_Choisir()
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Modifier")
+                           f_Saisir(ReflexClient.frmDetailAction.DefInstance, "txt_Objet", "Relancer M. Garnier")
+                           Cliquer(ReflexClient.frmDetailAction.DefInstance, "mnu_Enregistrer")
+                           l_Choisir()
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Supprimer")
+                       End Sub, AddressOf f_Type_Ou_Oui)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Id)
+        Assert.Equal("Relancer M. Garnier", ds.crmd_action(0).objet)
+        Assert.True(ds.crmd_action(0).annule)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
     ' La liste des partenaires crée un partenaire, le met dans les favoris puis le supprime, favori compris
     <Fact>
     Public Sub Partenaire_Nouveau_Favori_Supprime_Depuis_Sa_Liste()
