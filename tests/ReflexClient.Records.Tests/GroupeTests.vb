@@ -64,6 +64,16 @@ Public Class GroupeTests
         Return ds.crmd_groupe(0).id_groupe
     End Function
 
+    Private Function f_Societe(ByVal p_Lib As String, ByVal p_Type As eSchemaTypeRelation, Optional ByVal p_Id_Groupe As Integer = 0) As Integer
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = p_Lib
+        ds.crmd_societe(0).id_type_relation = p_Type
+        ds.crmd_societe(0).id_groupe = p_Id_Groupe
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Return ds.crmd_societe(0).id_societe
+    End Function
+
     ''' <summary>La vue p_Vue de la liste des groupes (0 tous, 3 favoris, 4 récents) et la recherche p_Texte, lancée par son bouton.</summary>
     Private Function f_Chercher_Groupe(ByVal p_Texte As String, Optional ByVal p_Vue As Integer = 0) As DataView
         Dim l_Vues As DataTable = CType(Champ(F.Main, "_dt_VoirGroupe"), DataTable)
@@ -125,12 +135,7 @@ Public Class GroupeTests
     <Fact>
     Public Sub Groupe_Avec_Societe_Non_Supprime()
         Dim l_Id As Integer = f_Groupe("Groupe Fabre")
-        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
-        l_App.New_Detail_Societe(ds, dsMeta)
-        ds.crmd_societe(0).lib_societe = "Fabre Distribution"
-        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
-        ds.crmd_societe(0).id_groupe = l_Id
-        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        f_Societe("Fabre Distribution", eSchemaTypeRelation.Client, l_Id)
         F.Sans_Message(Sub()
                            Cliquer(F.Main, "mnu_AllerGroupes")
                            F.Main.Groupe_Charger_Liste()
@@ -154,12 +159,8 @@ Public Class GroupeTests
     <Fact>
     Public Sub Groupe_Inclut_Puis_Exclut_Une_Societe()
         Dim l_Id As Integer = f_Groupe("Groupe Garnier")
+        Dim l_Id_Societe As Integer = f_Societe("Garnier Emballages", eSchemaTypeRelation.Client)
         Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
-        l_App.New_Detail_Societe(ds, dsMeta)
-        ds.crmd_societe(0).lib_societe = "Garnier Emballages"
-        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
-        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
-        Dim l_Id_Societe As Integer = ds.crmd_societe(0).id_societe
         F.Sans_Message(Sub()
                            F.Main.Societe_Charger_Liste()
                            Cliquer(F.Main, "mnu_AllerGroupes")
@@ -257,14 +258,8 @@ Public Class GroupeTests
     ' Les listes des fournisseurs et des concurrents ne montrent que leur type de relation
     <Fact>
     Public Sub Fournisseurs_Et_Concurrents_Filtres_Par_Leur_Liste()
-        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
-        For Each l_Societe As KeyValuePair(Of String, eSchemaTypeRelation) In {New KeyValuePair(Of String, eSchemaTypeRelation)("Transports Leroy", eSchemaTypeRelation.Fournisseur),
-                                                                                New KeyValuePair(Of String, eSchemaTypeRelation)("Tissus Moreau", eSchemaTypeRelation.Concurrent)}
-            l_App.New_Detail_Societe(ds, dsMeta)
-            ds.crmd_societe(0).lib_societe = l_Societe.Key
-            ds.crmd_societe(0).id_type_relation = l_Societe.Value
-            Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
-        Next
+        f_Societe("Transports Leroy", eSchemaTypeRelation.Fournisseur)
+        f_Societe("Tissus Moreau", eSchemaTypeRelation.Concurrent)
         Dim l_Noms As Func(Of String) = Function() String.Join(";", CType(CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("lib_societe"))))
         F.Sans_Message(Sub()
                            F.Main.Societe_Charger_Liste()
@@ -348,11 +343,7 @@ Public Class GroupeTests
     <Fact>
     Public Sub Filiale_Declaree_Modifiee_Supprimee_Depuis_Sa_Societe()
         Dim frmSoc As ReflexClient.frmDetailSociete = Nothing, l_Demande As Boolean
-        Dim l_App As New claAppSociete(F.Bag), dsSoc As New dsSociete0, dsMeta As New dsMetaData0
-        l_App.New_Detail_Societe(dsSoc, dsMeta)
-        dsSoc.crmd_societe(0).lib_societe = "Moulins Petit"
-        dsSoc.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
-        Assert.True(l_App.Add_Detail_Societe(dsSoc, dsMeta), l_App.ErrorMsg)
+        f_Societe("Moulins Petit", eSchemaTypeRelation.Client)
         F.Main.Societe_Charger_Liste()
         F.Sans_Message(Sub()
                            frmSoc = f_Societe_Ouverte("Minoterie Blanc")
