@@ -255,16 +255,24 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
-    ' Les listes des fournisseurs et des concurrents ne montrent que leur type de relation
+    ' Les listes des fournisseurs et des concurrents ne montrent que leur type de relation, et la recherche intelligente y filtre
     <Fact>
     Public Sub Fournisseurs_Et_Concurrents_Filtres_Par_Leur_Liste()
         f_Societe("Transports Leroy", eSchemaTypeRelation.Fournisseur)
+        f_Societe("Garage Lemoine", eSchemaTypeRelation.Fournisseur)
         f_Societe("Tissus Moreau", eSchemaTypeRelation.Concurrent)
         Dim l_Noms As Func(Of String) = Function() String.Join(";", CType(CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CStr(r("lib_societe"))))
         F.Sans_Message(Sub()
                            F.Main.Societe_Charger_Liste()
                            Cliquer(F.Main, "mnu_AllerFournisseurs")
+                           Assert.Equal("Garage Lemoine;Transports Leroy", l_Noms())
+                           ' La recherche intelligente retrouve un nom mal orthographié
+                           CType(Champ(F.Main, "_chk_FiltreSociete_RechercheIntelligente"), CheckBox).Checked = True
+                           Dim l_Recherche As CalreVo.Controls.VSTextBox = CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox)
+                           l_Recherche.BoxText = "Leroi"
+                           CType(Champ(F.Main, "_btn_RechercherSociete"), Button).PerformClick()
                            Assert.Equal("Transports Leroy", l_Noms())
+                           l_Recherche.BoxText = ""
                            Cliquer(F.Main, "mnu_AllerConcurrents")
                            Assert.Equal("Tissus Moreau", l_Noms())
                        End Sub)
