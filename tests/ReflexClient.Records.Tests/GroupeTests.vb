@@ -24,22 +24,24 @@ Public Class GroupeTests
 
     <Fact>
     Public Sub Groupe_Nouveau_Enregistre_Par_Sa_Fiche()
-        Dim frm As ReflexClient.frmDetailGroupe = Nothing
-        F.Sans_Message(Sub()
-                           Cliquer(F.Main, "mnu_AllerGroupes")
-                           Cliquer(F.Main, "mnu_NouveauGroupe")
-                           frm = ReflexClient.frmDetailGroupe.DefInstance
-                           Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(frm, "_txt_Lib_Groupe"), CalreVo.Controls.VSTextBox)
-                           l_Box.Select()
-                           l_Box.BoxText = "Groupe Durand"
-                           Cliquer(frm, "mnu_Enregistrer")
-                       End Sub)
+        Dim l_Creer As Action = Sub()
+                                    Cliquer(F.Main, "mnu_AllerGroupes")
+                                    Cliquer(F.Main, "mnu_NouveauGroupe")
+                                    f_Saisir(ReflexClient.frmDetailGroupe.DefInstance, "txt_Lib_Groupe", "Groupe Durand")
+                                    Cliquer(ReflexClient.frmDetailGroupe.DefInstance, "mnu_Enregistrer")
+                                End Sub
+        F.Sans_Message(l_Creer)
         Assert.Empty(F.Messages)
         Dim l_Ligne = F.Main.ds_ListeGroupe.crmd_groupe.Cast(Of dsGroupe1.crmd_groupeRow).Single(Function(r) r.lib_groupe = "Groupe Durand")
         Dim ds As New dsGroupe0
         Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(ds, l_Ligne.id_groupe)
         Assert.Equal("Groupe Durand", ds.crmd_groupe(0).lib_groupe)
+        ' Un second groupe du même nom est refusé, et la liste n'en tient toujours qu'un
+        F.Sans_Message(l_Creer)
+        Assert.Single(F.Messages)
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
+        F.Main.Groupe_Charger_Liste()
+        Assert.Single(F.Main.ds_ListeGroupe.crmd_groupe.Cast(Of dsGroupe1.crmd_groupeRow).Where(Function(r) r.lib_groupe = "Groupe Durand"))
     End Sub
 
     Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
