@@ -110,7 +110,7 @@ Public Class GroupeTests
         ReflexClient.frmDetailGroupe.UnloadDefInstance()
     End Sub
 
-    ' Ajouter aux favoris puis supprimer, depuis la liste des groupes
+    ' Ajouter aux favoris, les retirer, puis supprimer, depuis la liste des groupes
     <Fact>
     Public Sub Groupe_Favori_Puis_Supprime_Depuis_La_Liste()
         Dim l_Id As Integer = f_Groupe("Groupe Bernard")
@@ -123,6 +123,10 @@ Public Class GroupeTests
                            Call New claAppFavoris(1, 1).Fill_Liste_Favoris(dsFav)
                            Assert.NotNull(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_groupe, l_Id))
                            Assert.Equal(1, f_Chercher_Groupe("Bernard", 3).Count) ' la vue des favoris
+                           Cliquer(F.Main, "mnu_RetirerFavorisGroupe")
+                           Call New claAppFavoris(1, 1).Fill_Liste_Favoris(dsFav)
+                           Assert.Null(dsFav.crmc_favoris.FindByid_tableid_favori(eSchemaTable.crmd_groupe, l_Id))
+                           f_Chercher_Groupe("#" & l_Id)
                            Cliquer(F.Main, "mnu_SupprimerGroupe")
                            f_Chercher_Groupe("")
                        End Sub, AddressOf f_Oui)
