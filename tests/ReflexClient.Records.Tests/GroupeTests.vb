@@ -390,4 +390,20 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' Les parts du capital d'une filiale ne passent pas 100 % : une seconde mère à 60 % est refusée
+    <Fact>
+    Public Sub Filiale_Capital_Au_Plus_100()
+        Dim l_Fille As Integer = f_Societe("Biscuits Roy", eSchemaTypeRelation.Client)
+        Dim l_App As New claAppFiliale(1, 1), l_Resultats As New List(Of Boolean)
+        For Each l_Mere As Integer In {f_Societe("Roy Holding", eSchemaTypeRelation.Client), f_Societe("Roy Invest", eSchemaTypeRelation.Client)}
+            Dim ds As New dsFiliale0
+            l_App.New_Detail_Filiale(ds)
+            ds.crmd_filiale(0).id_societe_mere = l_Mere
+            ds.crmd_filiale(0).id_societe_filiale = l_Fille
+            ds.crmd_filiale(0).pourcentage = 60
+            l_Resultats.Add(l_App.Add_Detail_Filiale(ds))
+        Next
+        Assert.Equal({True, False}, l_Resultats)
+    End Sub
+
 End Class
