@@ -164,7 +164,7 @@ Partial Public Class frmDetailEtablis
 
         ' Recent-item removal is also skipped when no site list is open, because of the early exit
         ' above.
-        frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_societe, p_Id_etablissement)
+        frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_etablissement, p_Id_etablissement)
 
         frmMain.DefInstance.Formulaire_Rafraichir_Bar_Statut()
 
@@ -217,7 +217,7 @@ Partial Public Class frmDetailEtablis
         ' The timestamp is read once and passed in.
         Dim _Now As DateTime = Now
 
-        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_societe, row_DetailEtablis.id_etablissement, _Now)
+        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_etablissement, row_DetailEtablis.id_etablissement, _Now)
 
 
     End Sub

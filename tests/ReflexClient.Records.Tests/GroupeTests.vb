@@ -341,6 +341,9 @@ Public Class GroupeTests
                            f_Saisir(ReflexClient.frmDetailEtablis.DefInstance, "txt_Lib_Etablis", "Usine de Lyon Sud")
                            Cliquer(ReflexClient.frmDetailEtablis.DefInstance, "mnu_Enregistrer")
                            l_Id = CType(Champ(ReflexClient.frmDetailEtablis.DefInstance, "ds_DetailEtablis"), dsEtablissement0).crmd_etablissement(0).id_etablissement
+                           ' Le site ouvert est un récent des sites, pas de la société qui aurait son numéro
+                           Assert.Null(F.Main.ds_ListeRecents.crmc_recents.FindByid_tableid_recent(eSchemaTable.crmd_societe, l_Id))
+                           Assert.NotNull(F.Main.ds_ListeRecents.crmc_recents.FindByid_tableid_recent(eSchemaTable.crmd_etablissement, l_Id))
                            l_Choisir()
                            Cliquer(frmSoc, "mnu_SupprimerEtablis")
                        End Sub, AddressOf f_Oui)
