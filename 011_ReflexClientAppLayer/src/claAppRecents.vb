@@ -26,8 +26,8 @@ Public Class claAppRecents
        End Sub
 
 	''' <summary>
-	''' The client entries in ds1 are merged into a fresh copy from the database. Only contact
-	''' and company entries are merged, so other types in ds1 are not saved here.
+	''' The entries in ds1 of the types whose lists show the recents (contacts, companies, groups,
+	''' opportunities) are merged into a fresh copy from the database.
 	''' </summary>
 	Public Function Update_Liste_Recents(ByVal ds1 As StorageArea.dsRecents1) As Boolean
 		Dim ds2 As New dsRecents1
@@ -35,6 +35,8 @@ Public Class claAppRecents
 		Me._DataRecents.Fill_Liste_Recents(ds2)
 		Me.f_Update_Liste_Recents(ds1, ds2, StorageArea.eSchemaTable.crmd_contact)
 		Me.f_Update_Liste_Recents(ds1, ds2, StorageArea.eSchemaTable.crmd_societe)
+		Me.f_Update_Liste_Recents(ds1, ds2, StorageArea.eSchemaTable.crmd_groupe)
+		Me.f_Update_Liste_Recents(ds1, ds2, StorageArea.eSchemaTable.crmd_opport_info)
 
 		If Me._DataRecents.Update_Liste_Recents(ds2) = False Then
 			Return False

@@ -104,6 +104,11 @@ Public Class GroupeTests
                            f_Chercher_Groupe("")
                        End Sub)
         Assert.Empty(F.Messages)
+        ' Les récents enregistrés comme à la fermeture de la fenêtre principale, que le prochain démarrage relit
+        GetType(ReflexClient.frmMain).GetMethod("Recents_Enregistrer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.Main, Nothing)
+        Dim dsRec As New dsRecents1
+        Call New claAppRecents(1, 1).Fill_Liste_Recents(dsRec)
+        Assert.NotNull(dsRec.crmc_recents.FindByid_tableid_recent(eSchemaTable.crmd_groupe, l_Id))
         Dim ds As New dsGroupe0
         Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(ds, l_Id)
         Assert.Equal("Lefebvre SA", ds.crmd_groupe(0).lib_groupe)
