@@ -145,7 +145,7 @@ Imports ZedGraph
     ''' Same Dictionary rules apply: keys are case-sensitive, a duplicate Add throws, and reading an
     ''' absent key throws rather than returning False.
     ''' </summary>
-    Private _Flag_Zoom_pose As Dictionary(Of String, Boolean)
+    Private _Flag_Zoom_pose As New Dictionary(Of String, Boolean)
 
     'Structures
     Public _Categorie_pan_R0 As String
@@ -162,7 +162,7 @@ Imports ZedGraph
     ''' <summary>
     ''' Each element wraps an operating-system handle that is released only by Close or Dispose.
     ''' </summary>
-    Public _EventHandle() As System.Threading.EventWaitHandle
+    Public _EventHandle(0) As System.Threading.EventWaitHandle
 
     'Variables techniques de travail 
     Private _flag_LevelMeasure As Boolean
@@ -170,9 +170,9 @@ Imports ZedGraph
 #End Region
 
     ''' <summary>
-    ''' The array is Nothing until dimensioned. Indexing it first throws NullReferenceException.
+    ''' One style per measure unit, 0 to 8 (eCubeStyleMesure), made again by Cube_Parametrer_Styles.
     ''' </summary>
-    Private _Style() As VSCubeStyle
+    Private _Style(8) As VSCubeStyle
 
     ''' <summary>
     ''' Untyped ArrayList: value types are boxed on insert, and a wrong element type only fails when
@@ -195,7 +195,7 @@ Imports ZedGraph
     'http://msdn2.microsoft.com/en-us/library/3a85a7s5%28VS.80%29.aspx
 
     'Variable pour le drag and drop
-    Public _tab_txt_Filtre() As VSFilterTextBox
+    Public _tab_txt_Filtre(_ctMaxFiltre) As VSFilterTextBox
     ''' <summary>
     ''' Both start at 0 until a drag stores a value, so 0 cannot mark "no drag" unless it is never a
     ''' real value.
@@ -252,10 +252,10 @@ Imports ZedGraph
     ''' </summary>
     Public Const _ctMaxFiltre As Integer = 9
 
-    Private _ToolTip As ToolTip
+    Private _ToolTip As New ToolTip
 
 
-    Private _oVSCtlManager As VSCtlManager
+    Private _oVSCtlManager As New VSCtlManager
 
     Private _Win_Print As claWinPrint
 
