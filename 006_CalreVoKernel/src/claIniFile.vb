@@ -3,7 +3,8 @@ Imports System.IO
 
 ''' <summary>
 ''' Reads a settings file line by line through VB file numbers, for whole sections and
-''' single-line content, and through the Win32 profile API for single keys. FilePath must be set
+''' single-line content, and through the Win32 profile API for single keys (read and written here
+''' in the same layout where Kernel32 is missing, as under Mono). FilePath must be set
 ''' first. While it is empty, every public reader or writer does nothing, or returns "" or
 ''' False.
 ''' </summary>
@@ -336,7 +337,12 @@ Public Class ClaIniFile
         ' The buffer is pre-filled with spaces so the API has room to write. Only the first
         ' w_KeyLength characters are kept.
         w_KeyValue = Space(v_TailleValeur)
-        w_KeyLength = GetPrivateProfileString(p_Section, p_Key, w_Api, w_KeyValue, v_TailleValeur, FilePath)
+        Try
+            w_KeyLength = GetPrivateProfileString(p_Section, p_Key, w_Api, w_KeyValue, v_TailleValeur, FilePath)
+        Catch ex As DllNotFoundException
+            w_KeyValue = fm_Profil(p_Section, p_Key, Nothing, False)
+            w_KeyLength = w_KeyValue.Length
+        End Try
         ' A missing key and a key with an empty value both return 0 and yield p_ValeurDefaut.
         If w_KeyLength = 0 Then
             Return p_ValeurDefaut
@@ -360,7 +366,11 @@ Public Class ClaIniFile
         If FilePath = "" Then Exit Sub
 
         ' The API return code is not checked, so a failed write is silent.
-        w_Ret = WritePrivateProfileString(p_Section, p_Key, p_Valeur, FilePath)
+        Try
+            w_Ret = WritePrivateProfileString(p_Section, p_Key, p_Valeur, FilePath)
+        Catch ex As DllNotFoundException
+            fm_Profil(p_Section, p_Key, p_Valeur, True)
+        End Try
 
     End Sub
 
@@ -377,7 +387,11 @@ Public Class ClaIniFile
         If FilePath = "" Then Exit Sub
 
         ' A Nothing value makes the profile API remove the key.
-        w_Ret = WritePrivateProfileString(p_Section, p_Key, Nothing, FilePath)
+        Try
+            w_Ret = WritePrivateProfileString(p_Section, p_Key, Nothing, FilePath)
+        Catch ex As DllNotFoundException
+            fm_Profil(p_Section, p_Key, Nothing, True)
+        End Try
 
     End Sub
 
@@ -393,9 +407,44 @@ Public Class ClaIniFile
         If FilePath = "" Then Exit Sub
 
         ' A Nothing key makes the profile API remove the whole section with all its keys.
-        w_Ret = WritePrivateProfileString(p_Section, Nothing, Nothing, FilePath)
+        Try
+            w_Ret = WritePrivateProfileString(p_Section, Nothing, Nothing, FilePath)
+        Catch ex As DllNotFoundException
+            fm_Profil(p_Section, Nothing, Nothing, True)
+        End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The profile API's work where Kernel32 is missing: "[section]" lines followed by their
+    ''' "key=value" lines, names compared without case. Reading returns the value or "";
+    ''' writing a Nothing value removes the key, a Nothing key the whole section.
+    ''' </summary>
+    Private Function fm_Profil(ByVal p_Section As String, ByVal p_Key As String, ByVal p_Valeur As String, ByVal p_Ecrire As Boolean) As String
+        Dim w_Lignes As New List(Of String)
+        If File.Exists(FilePath) Then w_Lignes.AddRange(File.ReadAllLines(FilePath, System.Text.Encoding.Default))
+        Dim w_Debut As Integer = w_Lignes.FindIndex(Function(l) String.Compare(l.Trim, "[" & p_Section & "]", True) = 0)
+        Dim w_Fin As Integer = w_Lignes.Count
+        If w_Debut >= 0 AndAlso w_Lignes.FindIndex(w_Debut + 1, Function(l) l.Trim.StartsWith("[")) >= 0 Then w_Fin = w_Lignes.FindIndex(w_Debut + 1, Function(l) l.Trim.StartsWith("["))
+        Dim w_Ligne As Integer = -1
+        If w_Debut >= 0 AndAlso p_Key IsNot Nothing Then w_Ligne = w_Lignes.FindIndex(w_Debut + 1, w_Fin - w_Debut - 1, Function(l) l.Contains("=") AndAlso String.Compare(l.Substring(0, l.IndexOf("=")).Trim, p_Key, True) = 0)
+        If Not p_Ecrire Then Return If(w_Ligne < 0, "", w_Lignes(w_Ligne).Substring(w_Lignes(w_Ligne).IndexOf("=") + 1).Trim)
+
+        If p_Key Is Nothing Then
+            If w_Debut >= 0 Then w_Lignes.RemoveRange(w_Debut, w_Fin - w_Debut)
+        ElseIf p_Valeur Is Nothing Then
+            If w_Ligne >= 0 Then w_Lignes.RemoveAt(w_Ligne)
+        ElseIf w_Ligne >= 0 Then
+            w_Lignes(w_Ligne) = p_Key & "=" & p_Valeur
+        ElseIf w_Debut >= 0 Then
+            w_Lignes.Insert(w_Fin, p_Key & "=" & p_Valeur)
+        Else
+            w_Lignes.Add("[" & p_Section & "]")
+            w_Lignes.Add(p_Key & "=" & p_Valeur)
+        End If
+        File.WriteAllLines(FilePath, w_Lignes, System.Text.Encoding.Default)
+        Return ""
+    End Function
 
     Private Sub fm_Lire_1_ligne()
         FileEnreg = FileEnreg + 1

@@ -1219,7 +1219,7 @@ Partial Public Class claWinCube
 
             ' Fallbacks match the defaults of Fichier_Initialiser_Cube_Vide; checkboxes of other
             ' cube types are not read.
-            Case eTypeCube.Commande
+            Case eTypeCube.Commande, eTypeCube.Facture
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale, True)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production, False)
                 Fichier_Deserialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre, False)
@@ -1270,7 +1270,7 @@ Partial Public Class claWinCube
         ' Type d'objet
         Select Case _Contexte_TypeCube
 
-            Case eTypeCube.Commande
+            Case eTypeCube.Commande, eTypeCube.Facture
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_commerciale)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_production)
                 Fichier_Serialiser_Controle(_ctSection_Tableau, _frmCube.chk_Cde_Autre)

@@ -236,7 +236,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         If Not IO.Directory.Exists(RepertoireSauvegardeCube_TypeCube) Then Exit Sub
         For Each l_Fichier As String In IO.Directory.GetFiles(RepertoireSauvegardeCube_TypeCube, "*" & _ExtensionFichier)
             Dim l_Nom As String = IO.Path.GetFileNameWithoutExtension(l_Fichier)
-            If Not dt_ListeModeles.Rows.Contains(l_Nom) Then dt_ListeModeles.Rows.Add(l_Nom, l_Fichier)
+            If Not dt_ListeModeles.Rows.Contains(l_Nom) Then dt_ListeModeles.Rows.Add(l_Nom, IO.Path.GetFileName(l_Fichier))
         Next
     End Sub
 #End Region
