@@ -28,6 +28,14 @@ Public Class CubeFormTests
         Assert.Equal({"Ventes", "C1=30 €=30 €|C2=5 €=5 €|Total général=35 €=35 €", "", ""}, _Fenetre.Enregistrer_Rouvrir_Supprimer())
     End Sub
 
+    ''' <summary>
+    ''' Its settings (frmCubeConfig, from the tool bar) hide the units: applied, they recalculate the cube.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Configure_Sans_Unites_Et_Recalcule()
+        Assert.Equal({"C1=30=30|C2=5=5|Total général=35=35", ""}, _Fenetre.Configurer())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -104,6 +112,9 @@ Public Class CubeFormTests
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Ventes"
                                                          CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeConfig AndAlso l_Form.Visible Then
+                                                         CType(Champ(l_Form, "_chk_CacherUnites"), CheckBox).Checked = True
+                                                         CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
                                                      End If
                                                  Next
                                              End Sub
@@ -155,6 +166,16 @@ Public Class CubeFormTests
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
                                       Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        Public Function Configurer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_Actions_Configurer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
                                   End Function)
         End Function
 
