@@ -162,6 +162,8 @@ Public Class VSComboBox
     Public ReadOnly Property SelectedValueMember() As Object
         Get
             If _Combo.DataSource Is Nothing Then Return Me.SelectedKey
+            ' A list bound before its ValueMember is set has no value yet (the caller sets it next).
+            If _ValueMember.Length = 0 Then Return Nothing
             Return _Combo.SelectedValue
         End Get
     End Property

@@ -426,7 +426,8 @@ Public Class VSCube
         If Not _Table.Columns.Contains(p_Measure) Then Return 0
         Dim other As New HashSet(Of Integer)(p_Other)
         Dim s As Double = 0
-        For Each i As Integer In p_Rows
+        ' Each row once: the headers of a measure level all hold the same rows.
+        For Each i As Integer In p_Rows.Distinct()
             If other.Contains(i) Then
                 Dim v As Object = _Table.Rows(i)(p_Measure)
                 If Not IsDBNull(v) Then s += Convert.ToDouble(v, CultureInfo.InvariantCulture)

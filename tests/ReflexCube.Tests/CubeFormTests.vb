@@ -36,6 +36,15 @@ Public Class CubeFormTests
         Assert.Equal({"C1=30=30|C2=5=5|Total général=35=35", ""}, _Fenetre.Configurer())
     End Sub
 
+    ''' <summary>
+    ''' All the measures chosen in frmCubeMesures (tool bar), then the measures put on the columns
+    ''' under the year: each measure has its column, and the total column adds each once.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Mesures_Choisies_En_Colonnes()
+        Assert.Equal({"30 € 7 € 30 € 7 €", ""}, _Fenetre.Mesurer())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -69,11 +78,12 @@ Public Class CubeFormTests
                                l_ds.Tables.Add("crmk_facture")
                                Dim l_App As New claAppGenerique(1, 1)
                                l_App.Fill_Liste_Generique_Triee(l_ds, "num_facture")
-                               For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D}, New Object() {"F2", "C1", 20D}, New Object() {"F3", "C2", 5D}}
+                               For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D, 3D}, New Object() {"F2", "C1", 20D, 4D}, New Object() {"F3", "C2", 5D, 1D}}
                                    Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
                                    l_Row("num_facture") = l_Ligne(0)
                                    l_Row("cod_commercial") = l_Ligne(1)
                                    l_Row("prix_vente_dev") = l_Ligne(2)
+                                   l_Row("qte_facturee") = l_Ligne(3)
                                    l_Row("date_facture") = New Date(2026, 3, 2)
                                Next
                                Assert.True(l_Cube.Ecriture_Dataset(l_ds, "crmk_facture"), l_Cube.ErrorMsg)
@@ -86,6 +96,10 @@ Public Class CubeFormTests
                                l_Global.GetField("g_WinUser").SetValue(Nothing, l_User)
                                _Base.AppLayer.UserBaseSettings.Load_File_Of_Base(_Base.AppLayer.Nom_BaseClient) ' as ClaAppLayer.Initialize
                                _Base.AppLayer.UserBaseSettings.Load_User(l_User.ID_Env, l_User.Option_CRM_Acceder)
+                               ' The lists that frmMain.Formulaire_Init_User loads
+                               Dim l_Cache As New claAppCache(1, 1, True)
+                               l_Cache.Fill_Listes_frontales()
+                               l_Global.GetField("g_AppCache").SetValue(Nothing, l_Cache)
                                ' The main window, whose cube list the saved cube refreshes (no cube screen shown: nothing to read)
                                GetType(ReflexClient.frmMain).GetField("s_DefInstance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ReflexClient.frmMain)))
                                Return True
@@ -112,6 +126,9 @@ Public Class CubeFormTests
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Ventes"
                                                          CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeMesures AndAlso l_Form.Visible Then
+                                                         CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
+                                                         CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmCubeConfig AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_chk_CacherUnites"), CheckBox).Checked = True
                                                          CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
@@ -166,6 +183,19 @@ Public Class CubeFormTests
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
                                       Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        Public Function Mesurer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_Actions_Mesures"), ToolStripButton).PerformClick()
+                                      frm.Construction_Deplacer_DispoVersAxe("measure", "pan_C1")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+                                      Dim l_Resultat As String() = {String.Join(" ", l_Table.Rows(0).ItemArray.Skip(1).Where(Function(v) CStr(v) <> "0 €")), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
                                   End Function)
         End Function
 
