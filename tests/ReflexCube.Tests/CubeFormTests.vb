@@ -45,6 +45,15 @@ Public Class CubeFormTests
         Assert.Equal({"30 € 7 € 30 € 7 €", ""}, _Fenetre.Mesurer())
     End Sub
 
+    ''' <summary>
+    ''' An advanced filter typed in frmCubeFiltreAvance (selection panel), its syntax tested, keeps
+    ''' the rows that it selects.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Filtre_Avance_Garde_Ses_Lignes()
+        Assert.Equal({"C2=5 €=5 €|Total général=5 €=5 €", "Test de syntaxe SQL.: Syntaxe correcte."}, _Fenetre.Filtrer())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -65,6 +74,7 @@ Public Class CubeFormTests
         Inherits MarshalByRefObject
 
         Private ReadOnly _Messages As New List(Of String)
+        Private ReadOnly _Repondus As New HashSet(Of Form)
         Private ReadOnly _Base As New BaseFixture
 
         ''' <summary>
@@ -126,6 +136,14 @@ Public Class CubeFormTests
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Ventes"
                                                          CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeFiltreAvance AndAlso l_Form.Visible AndAlso Not _Repondus.Contains(l_Form) Then
+                                                         CType(Champ(l_Form, "_txt_ComplementSelect"), Control).Text = "cub.cod_commercial = 'C2'"
+                                                         _Repondus.Add(l_Form) ' answered once, after this tick: the message box of its test is closed by the next ones
+                                                         Dim l_Filtre As Form = l_Form
+                                                         l_Form.BeginInvoke(Sub()
+                                                                                CType(Champ(l_Filtre, "_btn_TesterSyntaxe"), Button).PerformClick()
+                                                                                CType(Champ(l_Filtre, "_btn_OK"), Button).PerformClick()
+                                                                            End Sub)
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmCubeMesures AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
                                                          CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
@@ -194,6 +212,18 @@ Public Class CubeFormTests
                                       CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
                                       Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
                                       Dim l_Resultat As String() = {String.Join(" ", l_Table.Rows(0).ItemArray.Skip(1).Where(Function(v) CStr(v) <> "0 €")), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Filtrer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_ChoixPanel_Selection"), ToolStripButton).PerformClick() ' the selection panel
+                                      CType(Champ(frm, "_btn_FiltreAvance"), Button).PerformClick()
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
                                   End Function)
