@@ -54,6 +54,14 @@ Public Class CubeFormTests
         Assert.Equal({"C2=5 €=5 €|Total général=5 €=5 €", "Test de syntaxe SQL.: Syntaxe correcte."}, _Fenetre.Filtrer())
     End Sub
 
+    ''' <summary>
+    ''' Drill-down from the menu of a row header (right click on C1): the salesperson C1 by product.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Decompose_Une_Ligne_Par_Produit()
+        Assert.Equal({"C1=P1=10 €=10 €|C1=P2=20 €=20 €|Total cod_commercial==30 €=30 €|Total général==30 €=30 €", ""}, _Fenetre.Decomposer())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -88,12 +96,13 @@ Public Class CubeFormTests
                                l_ds.Tables.Add("crmk_facture")
                                Dim l_App As New claAppGenerique(1, 1)
                                l_App.Fill_Liste_Generique_Triee(l_ds, "num_facture")
-                               For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D, 3D}, New Object() {"F2", "C1", 20D, 4D}, New Object() {"F3", "C2", 5D, 1D}}
+                               For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D, 3D, "P1"}, New Object() {"F2", "C1", 20D, 4D, "P2"}, New Object() {"F3", "C2", 5D, 1D, "P1"}}
                                    Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
                                    l_Row("num_facture") = l_Ligne(0)
                                    l_Row("cod_commercial") = l_Ligne(1)
                                    l_Row("prix_vente_dev") = l_Ligne(2)
                                    l_Row("qte_facturee") = l_Ligne(3)
+                                   l_Row("cod_produit") = l_Ligne(4)
                                    l_Row("date_facture") = New Date(2026, 3, 2)
                                Next
                                Assert.True(l_Cube.Ecriture_Dataset(l_ds, "crmk_facture"), l_Cube.ErrorMsg)
@@ -223,6 +232,22 @@ Public Class CubeFormTests
                                       CType(Champ(frm, "_btn_ts_ChoixPanel_Selection"), ToolStripButton).PerformClick() ' the selection panel
                                       CType(Champ(frm, "_btn_FiltreAvance"), Button).PerformClick()
                                       CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Decomposer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      ' Right click on the header of the row C1: its menu, then "Décomposer ... par" the product
+                                      Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
+                                      GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
+                                      Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
+                                      Dim l_Decomposer As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.DropDownItems.Count > 0 AndAlso i.Text.StartsWith("Décomposer"))
+                                      l_Menu.Close()
+                                      l_Decomposer.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "cod_produit").PerformClick()
                                       Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
