@@ -62,6 +62,15 @@ Public Class CubeFormTests
         Assert.Equal({"C1=P1=10 €=10 €|C1=P2=20 €=20 €|Total cod_commercial==30 €=30 €|Total général==30 €=30 €", ""}, _Fenetre.Decomposer())
     End Sub
 
+    ''' <summary>
+    ''' A saved table exported to an exchange folder (frmDialogCopieCubeListe), the tables reset,
+    ''' then imported back from that folder.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Exporte_Puis_Importe()
+        Assert.Equal({"", "Ventes", "Cubes: 1 modèle a été exporté. Cubes: 1 modèle a été importé."}, _Fenetre.Exporter_Importer())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -83,6 +92,8 @@ Public Class CubeFormTests
 
         Private ReadOnly _Messages As New List(Of String)
         Private ReadOnly _Repondus As New HashSet(Of Form)
+        Private ReadOnly _Echange As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Echange")
+        Private _Import As Boolean
         Private ReadOnly _Base As New BaseFixture
 
         ''' <summary>
@@ -152,6 +163,18 @@ Public Class CubeFormTests
                                                          l_Form.BeginInvoke(Sub()
                                                                                 CType(Champ(l_Filtre, "_btn_TesterSyntaxe"), Button).PerformClick()
                                                                                 CType(Champ(l_Filtre, "_btn_OK"), Button).PerformClick()
+                                                                            End Sub)
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmDialogCopieCubeListe AndAlso l_Form.Visible AndAlso Not _Repondus.Contains(l_Form) Then
+                                                         _Repondus.Add(l_Form)
+                                                         Dim l_Copie As Form = l_Form
+                                                         l_Form.BeginInvoke(Sub()
+                                                                                ' The exchange folder typed, the field left, all the tables chosen, then OK
+                                                                                Dim l_Chemin As CalreVo.Controls.VSTextBox = CType(Champ(l_Copie, If(_Import, "_txt_Chemin_Importer", "_txt_Chemin_Exporter")), CalreVo.Controls.VSTextBox)
+                                                                                l_Chemin.Select()
+                                                                                l_Chemin.BoxText = _Echange
+                                                                                l_Copie.SelectNextControl(l_Chemin, True, True, True, True)
+                                                                                CType(Champ(l_Copie, "_btn_ToutAjouter"), Button).PerformClick()
+                                                                                CType(Champ(l_Copie, "_btn_OK"), Button).PerformClick()
                                                                             End Sub)
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmCubeMesures AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
@@ -251,6 +274,38 @@ Public Class CubeFormTests
                                       Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
+                                  End Function)
+        End Function
+
+        ''' <summary>frmMain.ListeCube_Import_Export on the invoice screen.</summary>
+        Private Sub f_Copier(ByVal p_Import As Boolean)
+            _Import = p_Import
+            With New ReflexClient.frmDialogCopieCubeListe
+                .Titre_Fenetre = "Cubes"
+                .Formulaire_Configurer(_Base.Bag, eSchemaTable.crmk_facture, eTypeCube.Facture, True, p_Import)
+                .ShowDialog()
+            End With
+        End Sub
+
+        Private Function f_Liste() As String
+            Return String.Join(" ", From l_Row As DataRow In claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).dt_ListeModeles.Rows Select l_Row("nom"))
+        End Function
+
+        Public Function Exporter_Importer() As String()
+            Return f_Sans_Message(Function()
+                                      IO.Directory.CreateDirectory(_Echange)
+                                      For Each l_Fichier As String In IO.Directory.GetFiles(_Echange) : IO.File.Delete(l_Fichier) : Next
+                                      claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).RAZ_Fichiers_Cube()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                                      frm.Close()
+                                      f_Copier(False)
+                                      claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).RAZ_Fichiers_Cube()
+                                      Dim l_Resultat As New List(Of String) From {f_Liste()}
+                                      f_Copier(True)
+                                      l_Resultat.Add(f_Liste())
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      Return l_Resultat.ToArray
                                   End Function)
         End Function
 
