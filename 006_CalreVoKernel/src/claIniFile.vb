@@ -422,6 +422,8 @@ Public Class ClaIniFile
     ''' </summary>
     Private Function fm_Profil(ByVal p_Section As String, ByVal p_Key As String, ByVal p_Valeur As String, ByVal p_Ecrire As Boolean) As String
         Dim w_Lignes As New List(Of String)
+        ' Removing from a file that does not exist leaves it missing.
+        If p_Ecrire AndAlso (p_Key Is Nothing OrElse p_Valeur Is Nothing) AndAlso Not File.Exists(FilePath) Then Return ""
         If File.Exists(FilePath) Then w_Lignes.AddRange(File.ReadAllLines(FilePath, System.Text.Encoding.Default))
         Dim w_Debut As Integer = w_Lignes.FindIndex(Function(l) String.Compare(l.Trim, "[" & p_Section & "]", True) = 0)
         Dim w_Fin As Integer = w_Lignes.Count
