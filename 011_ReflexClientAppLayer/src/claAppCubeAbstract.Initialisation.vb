@@ -183,6 +183,12 @@ Partial Public MustInherit Class claAppCubeAbstract
         f_Schema_Generer_SQL_LibFix()
         f_Desactiver_Colonnes_Confidentielles()
         f_Desactiver_Colonnes_Vides()
+        ' La mesure par défaut est la première restée mesure (une colonne de paramètre désactivée n'en est plus une).
+        Dim l_Mesure As dsCubeSchema.dtCubeChampRow = _dsCubeSchema.dtCubeChamp.FindByFieldName(_rowCubeInfo.Def_Measure_FieldName)
+        If l_Mesure Is Nothing OrElse l_Mesure.Cube_Axis <> eCubeAxe.eMesure Then
+            Dim l_Mesures() As DataRow = _dsCubeSchema.dtCubeChamp.Select("cube_axis=" & eCubeAxe.eMesure, "position")
+            If l_Mesures.Length > 0 Then _rowCubeInfo.Def_Measure_FieldName = CStr(l_Mesures(0)("FieldName"))
+        End If
         _dsCubeSchema.AcceptChanges()
 
         If Not _DepuisSynchro Then f_Init_Liste_Cubes()

@@ -71,6 +71,15 @@ Public Class CubeFormTests
         Assert.Equal({"", "Ventes", "Cubes: 1 modèle a été exporté. Cubes: 1 modèle a été importé."}, _Fenetre.Exporter_Importer())
     End Sub
 
+    ''' <summary>
+    ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
+    ''' its default measure is the first one still a measure.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Devis_Somme_Sa_Premiere_Mesure()
+        Assert.Equal({"qte_devisee", "C1=2 €", ""}, _Fenetre.Devis())
+    End Sub
+
     ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
     Public Class Domaine
         Implements IDisposable
@@ -195,9 +204,9 @@ Public Class CubeFormTests
         End Function
 
         ''' <summary>frmMain.Cube_Show_Formulaire on the invoice screen, for a new cube or a saved one.</summary>
-        Private Function f_Ouvrir(ByVal p_NomFichier As String) As ReflexClient.frmCube
+        Private Function f_Ouvrir(ByVal p_NomFichier As String, Optional ByVal p_TypeCube As eTypeCube = eTypeCube.Facture) As ReflexClient.frmCube
             Dim frm As New ReflexClient.frmCube
-            frm._Contexte_TypeCube = eTypeCube.Facture
+            frm._Contexte_TypeCube = p_TypeCube
             frm._Contexte_AppelDepuisFicheSociete = False
             frm._Contexte_CodeSociete = ""
             frm._Contexte_NomFichier = p_NomFichier
@@ -306,6 +315,32 @@ Public Class CubeFormTests
                                       l_Resultat.Add(f_Liste())
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>A quote line written as the update writes it, then the quote cube calculated by salesperson and year.</summary>
+        Public Function Devis() As String()
+            Return f_Sans_Message(Function()
+                                      Dim l_ds As New DataSet
+                                      l_ds.Tables.Add("crmk_devis")
+                                      Dim l_App As New claAppGenerique(1, 1)
+                                      l_App.Fill_Liste_Generique_Triee(l_ds, "num_devis")
+                                      Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                      l_Row("num_devis") = "D1"
+                                      l_Row("cod_commercial") = "C1"
+                                      l_Row("qte_devisee") = 2D
+                                      l_Row("representatif") = True
+                                      For Each l_Col As DataColumn In l_ds.Tables(0).Columns
+                                          If l_Col.DataType Is GetType(Date) Then l_Row(l_Col) = New Date(2026, 3, 2)
+                                      Next
+                                      Assert.True(claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False).Ecriture_Dataset(l_ds, "crmk_devis"))
+                                      Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.Devis)
+                                      frm.Construction_Deplacer_DispoVersAxe("cod_commercial", "pan_R0")
+                                      frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {frm._Win_Cube._Config_DefaultMeasure, f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
                                   End Function)
         End Function
 
