@@ -1,0 +1,381 @@
+Imports System.Reflection
+
+''' <summary>
+''' The cube window opened as frmMain's cube screen opens it (Cube_Show_Formulaire), on a client
+''' base of the stand-in whose invoice cube holds rows: the user puts the salesperson on the rows
+''' and the year on the columns, ticks the totals, calculates, then asks for the chart.
+''' </summary>
+Public Class CubeFormTests
+    Implements IClassFixture(Of CubeFormTests.Domaine)
+
+    Private ReadOnly _Fenetre As Fenetre
+
+    Public Sub New(ByVal p_Domaine As Domaine)
+        _Fenetre = p_Domaine.Fenetre
+    End Sub
+
+    <Fact>
+    Public Sub Cube_Facture_Tableau_Et_Graphique_Montrent_Les_Lignes()
+        Assert.Equal({"C1=30 €=30 €|C2=5 €=5 €|Total général=35 €=35 €", "30 5", ""}, _Fenetre.Tableau_Et_Graphique())
+    End Sub
+
+    ''' <summary>
+    ''' After a reset of the saved tables, saved by its menu under the name typed in frmDialogNomCubeListe, the cube is in the list of
+    ''' frmMain's cube screen; opened from it (its file), it is calculated at once; deleted, it leaves the list.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Enregistre_Liste_Rouvert_Puis_Supprime()
+        Assert.Equal({"Ventes", "C1=30 €=30 €|C2=5 €=5 €|Total général=35 €=35 €", "", ""}, _Fenetre.Enregistrer_Rouvrir_Supprimer())
+    End Sub
+
+    ''' <summary>
+    ''' Its settings (frmCubeConfig, from the tool bar) hide the units: applied, they recalculate the cube.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Configure_Sans_Unites_Et_Recalcule()
+        Assert.Equal({"C1=30=30|C2=5=5|Total général=35=35", ""}, _Fenetre.Configurer())
+    End Sub
+
+    ''' <summary>
+    ''' All the measures chosen in frmCubeMesures (tool bar), then the measures put on the columns
+    ''' under the year: each measure has its column, and the total column adds each once.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Mesures_Choisies_En_Colonnes()
+        Assert.Equal({"30 € 7 € 30 € 7 €", ""}, _Fenetre.Mesurer())
+    End Sub
+
+    ''' <summary>
+    ''' An advanced filter typed in frmCubeFiltreAvance (selection panel), its syntax tested, keeps
+    ''' the rows that it selects.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Filtre_Avance_Garde_Ses_Lignes()
+        Assert.Equal({"C2=5 €=5 €|Total général=5 €=5 €", "Test de syntaxe SQL.: Syntaxe correcte."}, _Fenetre.Filtrer())
+    End Sub
+
+    ''' <summary>
+    ''' Drill-down from the menu of a row header (right click on C1): the salesperson C1 by product.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Decompose_Une_Ligne_Par_Produit()
+        Assert.Equal({"C1=P1=10 €=10 €|C1=P2=20 €=20 €|Total cod_commercial==30 €=30 €|Total général==30 €=30 €", ""}, _Fenetre.Decomposer())
+    End Sub
+
+    ''' <summary>
+    ''' A saved table exported to an exchange folder (frmDialogCopieCubeListe), the tables reset,
+    ''' then imported back from that folder.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Exporte_Puis_Importe()
+        Assert.Equal({"", "Ventes", "Cubes: 1 modèle a été exporté. Cubes: 1 modèle a été importé."}, _Fenetre.Exporter_Importer())
+    End Sub
+
+    ''' <summary>
+    ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
+    ''' its default measure is the first one still a measure.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Devis_Somme_Sa_Premiere_Mesure()
+        Assert.Equal({"qte_devisee", "C1=2 €", ""}, _Fenetre.Devis())
+    End Sub
+
+    ''' <summary>The program's domain (see CubeProviderTests.Programme) and its base, for all the tests.</summary>
+    Public Class Domaine
+        Implements IDisposable
+
+        Public ReadOnly Fenetre As Fenetre
+
+        Public Sub New()
+            Dim l_Setup As New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar}
+            Fenetre = CType(AppDomain.CreateDomain("ReflexClient", Nothing, l_Setup).CreateInstanceAndUnwrap(GetType(Fenetre).Assembly.FullName, GetType(Fenetre).FullName), Fenetre)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Fenetre.Terminer()
+        End Sub
+    End Class
+
+    Public Class Fenetre
+        Inherits MarshalByRefObject
+
+        Private ReadOnly _Messages As New List(Of String)
+        Private ReadOnly _Repondus As New HashSet(Of Form)
+        Private ReadOnly _Echange As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Echange")
+        Private _Import As Boolean
+        Private ReadOnly _Base As New BaseFixture
+
+        ''' <summary>
+        ''' Invoice lines written as the cube update writes them, then what the login leaves for
+        ''' the cube window: the application layer, a user of environment 1 and his settings.
+        ''' </summary>
+        Public Sub New()
+            f_Sans_Message(Function()
+                               Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False)
+                               Dim l_ds As New DataSet
+                               l_ds.Tables.Add("crmk_facture")
+                               Dim l_App As New claAppGenerique(1, 1)
+                               l_App.Fill_Liste_Generique_Triee(l_ds, "num_facture")
+                               For Each l_Ligne As Object() In {New Object() {"F1", "C1", 10D, 3D, "P1"}, New Object() {"F2", "C1", 20D, 4D, "P2"}, New Object() {"F3", "C2", 5D, 1D, "P1"}}
+                                   Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                   l_Row("num_facture") = l_Ligne(0)
+                                   l_Row("cod_commercial") = l_Ligne(1)
+                                   l_Row("prix_vente_dev") = l_Ligne(2)
+                                   l_Row("qte_facturee") = l_Ligne(3)
+                                   l_Row("cod_produit") = l_Ligne(4)
+                                   l_Row("date_facture") = New Date(2026, 3, 2)
+                               Next
+                               Assert.True(l_Cube.Ecriture_Dataset(l_ds, "crmk_facture"), l_Cube.ErrorMsg)
+
+                               Dim l_Global As Type = GetType(ReflexClient.frmCube).Assembly.GetType("ReflexClient.Global")
+                               l_Global.GetField("g_AppLayer").SetValue(Nothing, _Base.AppLayer)
+                               _Base.Bag.UserProfile.EnvironnementDefini = True
+                               _Base.Bag.UserGlobalSettings = New claUserGlobalSettings(_Base.Bag.GlobalInfo) ' as the bag's constructor makes them
+                               Dim l_User As New ReflexClient.claWinUser(_Base.Bag)
+                               l_Global.GetField("g_WinUser").SetValue(Nothing, l_User)
+                               _Base.AppLayer.UserBaseSettings.Load_File_Of_Base(_Base.AppLayer.Nom_BaseClient) ' as ClaAppLayer.Initialize
+                               _Base.AppLayer.UserBaseSettings.Load_User(l_User.ID_Env, l_User.Option_CRM_Acceder)
+                               ' The lists that frmMain.Formulaire_Init_User loads
+                               Dim l_Cache As New claAppCache(1, 1, True)
+                               l_Cache.Fill_Listes_frontales()
+                               l_Global.GetField("g_AppCache").SetValue(Nothing, l_Cache)
+                               ' The main window, whose cube list the saved cube refreshes (no cube screen shown: nothing to read)
+                               GetType(ReflexClient.frmMain).GetField("s_DefInstance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ReflexClient.frmMain)))
+                               Return True
+                           End Function)
+        End Sub
+
+        Public Sub Terminer()
+            _Base.Dispose()
+        End Sub
+
+        ''' <summary>
+        ''' Closes the message boxes, keeping their text (but that of the hidden keys of the
+        ''' settings' encryption), and answers the name dialog.
+        ''' </summary>
+        Private Function f_Sans_Message(Of T)(ByVal p_Action As Func(Of T)) As T
+            _Messages.Clear()
+            Using l_Minuterie As New Timer With {.Interval = 300}
+                AddHandler l_Minuterie.Tick, Sub()
+                                                 For Each l_Form As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                     If l_Form.GetType.Name.Contains("MessageBox") Then
+                                                         Dim l_Texte As String = CStr(l_Form.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Form))
+                                                         If Not l_Texte.Contains("Longueur clé") Then _Messages.Add(l_Form.Text & ": " & l_Texte)
+                                                         l_Form.Close()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
+                                                         CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Ventes"
+                                                         CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeFiltreAvance AndAlso l_Form.Visible AndAlso Not _Repondus.Contains(l_Form) Then
+                                                         CType(Champ(l_Form, "_txt_ComplementSelect"), Control).Text = "cub.cod_commercial = 'C2'"
+                                                         _Repondus.Add(l_Form) ' answered once, after this tick: the message box of its test is closed by the next ones
+                                                         Dim l_Filtre As Form = l_Form
+                                                         l_Form.BeginInvoke(Sub()
+                                                                                CType(Champ(l_Filtre, "_btn_TesterSyntaxe"), Button).PerformClick()
+                                                                                CType(Champ(l_Filtre, "_btn_OK"), Button).PerformClick()
+                                                                            End Sub)
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmDialogCopieCubeListe AndAlso l_Form.Visible AndAlso Not _Repondus.Contains(l_Form) Then
+                                                         _Repondus.Add(l_Form)
+                                                         Dim l_Copie As Form = l_Form
+                                                         l_Form.BeginInvoke(Sub()
+                                                                                ' The exchange folder typed, the field left, all the tables chosen, then OK
+                                                                                Dim l_Chemin As CalreVo.Controls.VSTextBox = CType(Champ(l_Copie, If(_Import, "_txt_Chemin_Importer", "_txt_Chemin_Exporter")), CalreVo.Controls.VSTextBox)
+                                                                                l_Chemin.Select()
+                                                                                l_Chemin.BoxText = _Echange
+                                                                                l_Copie.SelectNextControl(l_Chemin, True, True, True, True)
+                                                                                CType(Champ(l_Copie, "_btn_ToutAjouter"), Button).PerformClick()
+                                                                                CType(Champ(l_Copie, "_btn_OK"), Button).PerformClick()
+                                                                            End Sub)
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeMesures AndAlso l_Form.Visible Then
+                                                         CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
+                                                         CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmCubeConfig AndAlso l_Form.Visible Then
+                                                         CType(Champ(l_Form, "_chk_CacherUnites"), CheckBox).Checked = True
+                                                         CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
+                                                     End If
+                                                 Next
+                                             End Sub
+                l_Minuterie.Start()
+                Return p_Action()
+            End Using
+        End Function
+
+        Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+            Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
+        End Function
+
+        ''' <summary>frmMain.Cube_Show_Formulaire on the invoice screen, for a new cube or a saved one.</summary>
+        Private Function f_Ouvrir(ByVal p_NomFichier As String, Optional ByVal p_TypeCube As eTypeCube = eTypeCube.Facture) As ReflexClient.frmCube
+            Dim frm As New ReflexClient.frmCube
+            frm._Contexte_TypeCube = p_TypeCube
+            frm._Contexte_AppelDepuisFicheSociete = False
+            frm._Contexte_CodeSociete = ""
+            frm._Contexte_NomFichier = p_NomFichier
+            Assert.True(frm.Formulaire_Configurer(_Base.Bag), String.Join(" ", _Messages))
+            If p_NomFichier.Length > 0 Then frm.Formulaire_CalculerEtAfficher() Else frm.Formulaire_Afficher(True)
+            Return frm
+        End Function
+
+        ''' <summary>The salesperson on the rows, the year on the columns, both totals, then Calculate.</summary>
+        Private Function f_Calculer() As ReflexClient.frmCube
+            Dim frm As ReflexClient.frmCube = f_Ouvrir("")
+            frm.Construction_Deplacer_DispoVersAxe("cod_commercial", "pan_R0")
+            frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+            CType(Champ(frm, "_Chk_Sum_R_Report"), CheckBox).Checked = True ' 'Ligne Total'
+            CType(Champ(frm, "_Chk_Sum_C_Report"), CheckBox).Checked = True ' 'Colonne Total', which the chart of the rows asks for
+            CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+            Return frm
+        End Function
+
+        Private Shared Function f_Tableau(ByVal frm As ReflexClient.frmCube) As String
+            Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+            Return String.Join("|", From l_Row As DataRow In l_Table.Rows Select String.Join("=", l_Row.ItemArray))
+        End Function
+
+        Public Function Tableau_Et_Graphique() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      Dim l_Resultat As New List(Of String) From {f_Tableau(frm)}
+                                      CType(Champ(frm, "_chk_HistoInverser"), CheckBox).Checked = True ' the salespeople along the chart's axis
+                                      CType(Champ(frm, "_btn_ts_Actions_Graphique"), ToolStripButton).PerformClick()
+                                      Dim l_Graphe As ZedGraph.ZedGraphControl = CType(Champ(frm, "_zgh"), ZedGraph.ZedGraphControl)
+                                      l_Resultat.Add(If(l_Graphe Is Nothing, "", String.Join(" ", From l_Barre In l_Graphe.GraphPane.CurveList.OfType(Of ZedGraph.BarItem), i In Enumerable.Range(0, l_Barre.Points.Count) Select l_Barre.Points(i).Y)))
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      frm.Close()
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        Public Function Mesurer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_Actions_Mesures"), ToolStripButton).PerformClick()
+                                      frm.Construction_Deplacer_DispoVersAxe("measure", "pan_C1")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+                                      Dim l_Resultat As String() = {String.Join(" ", l_Table.Rows(0).ItemArray.Skip(1).Where(Function(v) CStr(v) <> "0 €")), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Filtrer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_ChoixPanel_Selection"), ToolStripButton).PerformClick() ' the selection panel
+                                      CType(Champ(frm, "_btn_FiltreAvance"), Button).PerformClick()
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Decomposer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      ' Right click on the header of the row C1: its menu, then "Décomposer ... par" the product
+                                      Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
+                                      GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
+                                      Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
+                                      Dim l_Decomposer As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.DropDownItems.Count > 0 AndAlso i.Text.StartsWith("Décomposer"))
+                                      l_Menu.Close()
+                                      l_Decomposer.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "cod_produit").PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        ''' <summary>frmMain.ListeCube_Import_Export on the invoice screen.</summary>
+        Private Sub f_Copier(ByVal p_Import As Boolean)
+            _Import = p_Import
+            With New ReflexClient.frmDialogCopieCubeListe
+                .Titre_Fenetre = "Cubes"
+                .Formulaire_Configurer(_Base.Bag, eSchemaTable.crmk_facture, eTypeCube.Facture, True, p_Import)
+                .ShowDialog()
+            End With
+        End Sub
+
+        Private Function f_Liste() As String
+            Return String.Join(" ", From l_Row As DataRow In claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).dt_ListeModeles.Rows Select l_Row("nom"))
+        End Function
+
+        Public Function Exporter_Importer() As String()
+            Return f_Sans_Message(Function()
+                                      IO.Directory.CreateDirectory(_Echange)
+                                      For Each l_Fichier As String In IO.Directory.GetFiles(_Echange) : IO.File.Delete(l_Fichier) : Next
+                                      claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).RAZ_Fichiers_Cube()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                                      frm.Close()
+                                      f_Copier(False)
+                                      claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).RAZ_Fichiers_Cube()
+                                      Dim l_Resultat As New List(Of String) From {f_Liste()}
+                                      f_Copier(True)
+                                      l_Resultat.Add(f_Liste())
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>A quote line written as the update writes it, then the quote cube calculated by salesperson and year.</summary>
+        Public Function Devis() As String()
+            Return f_Sans_Message(Function()
+                                      Dim l_ds As New DataSet
+                                      l_ds.Tables.Add("crmk_devis")
+                                      Dim l_App As New claAppGenerique(1, 1)
+                                      l_App.Fill_Liste_Generique_Triee(l_ds, "num_devis")
+                                      Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                      l_Row("num_devis") = "D1"
+                                      l_Row("cod_commercial") = "C1"
+                                      l_Row("qte_devisee") = 2D
+                                      l_Row("representatif") = True
+                                      For Each l_Col As DataColumn In l_ds.Tables(0).Columns
+                                          If l_Col.DataType Is GetType(Date) Then l_Row(l_Col) = New Date(2026, 3, 2)
+                                      Next
+                                      Assert.True(claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False).Ecriture_Dataset(l_ds, "crmk_devis"))
+                                      Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.Devis)
+                                      frm.Construction_Deplacer_DispoVersAxe("cod_commercial", "pan_R0")
+                                      frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {frm._Win_Cube._Config_DefaultMeasure, f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Configurer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_btn_ts_Actions_Configurer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        Public Function Enregistrer_Rouvrir_Supprimer() As String()
+            Return f_Sans_Message(Function()
+                                      ' Reset of the cube's saved tables, as frmMain.Cube_RAZ_Fichiers does
+                                      claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).RAZ_Fichiers_Cube()
+                                      Dim frm As ReflexClient.frmCube = f_Calculer()
+                                      CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
+                                      frm.Close()
+                                      ' The list of the cube screen, as frmMain.Cube_Recharger_Liste_Fichiers reads it
+                                      Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False)
+                                      Dim l_Resultat As New List(Of String) From {String.Join(" ", From l_Row As DataRow In l_Cube.dt_ListeModeles.Rows Select l_Row("nom"))}
+                                      If l_Cube.dt_ListeModeles.Rows.Count = 1 Then
+                                          Dim l_Fichier As String = CStr(l_Cube.dt_ListeModeles.Rows(0)("fichier"))
+                                          frm = f_Ouvrir(l_Fichier)
+                                          l_Resultat.Add(f_Tableau(frm))
+                                          frm.Close()
+                                          l_Cube.Supprimer_Fichier_Cube(l_Fichier)
+                                      End If
+                                      l_Resultat.Add(String.Join(" ", From l_Row As DataRow In claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).dt_ListeModeles.Rows Select l_Row("nom")))
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+    End Class
+
+End Class
