@@ -416,6 +416,8 @@ Partial Public Class frmMain
                 ' Most recently modified notes come first. id_memo orders notes with the same
                 ' modification date.
                 dv_ListeNotes.Sort = "date_modif DESC, id_memo"
+                ' Mono's DataView does not always tell of a new filter (an empty list that fills again): the grid rereads it
+                CType(gri_ListeNotes.BindingContext(dv_ListeNotes), CurrencyManager).Refresh()
             End If
 
         Catch

@@ -266,7 +266,7 @@ Partial Public Class frmMain
     Private Sub Formulaire_Charger_Memo()
         ' The combo, rich text box and attachment list are attached before Charger_Liste, and the
         ' list is filtered after it is loaded.
-        _Win_Memo_News = New claWinMemo(_oBag, gri_ListeMemo, StorageArea.eSchemaTable.crmd_memo)
+        _Win_Memo_News = New claWinMemo(_oBag, gri_ListeMemo, StorageArea.eSchemaTable.general)
         _Win_Memo_News.Init_Combobox_Categorie(_cbo_CategorieMemo)
         _Win_Memo_News.Init_RichTextBox_Visu(txt_VisuMemo)
         _Win_Memo_News.Init_ListView_PJ(lvw_PJ)

@@ -56,6 +56,7 @@ Public Class ProgrammeFixture
         f_Ligne("crmp_user", 1)
         f_Ligne("crmp_type_action", 1)
         f_Ligne("crmp_type_action", 2)
+        f_Ligne("crmp_categorie_mem", 1)
 
         ' Ce que claWin1Layer et le login (claWinUser, login « martin ») posent avant la fenêtre principale
         Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
@@ -132,6 +133,7 @@ Public Class ProgrammeFixture
                                                       If p_Table = "crmp_user" AndAlso l_Col.ColumnName = "roles" Then l_Row(l_Col) = (1L << 5) Or (1L << 6) Or (1L << 11) Or (1L << 13) Or (1L << 15)
                                                       If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "id_famille_action" Then l_Row(l_Col) = 1
                                                       If p_Table = "crmp_type_action" AndAlso l_Col.ColumnName = "recu" Then l_Row(l_Col) = p_Cle.Equals(2)
+                                                      If p_Table = "crmp_categorie_mem" AndAlso l_Col.ColumnName = "code_couleur" Then l_Row(l_Col) = Drawing.Color.LightYellow.ToArgb
                                                   End Sub)
     End Sub
 

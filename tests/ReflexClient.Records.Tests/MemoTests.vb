@@ -1,0 +1,107 @@
+''' <summary>
+''' Les notes et leurs pièces jointes, les listes exportées, importées et imprimées, depuis la
+''' fenêtre principale du ProgrammeFixture.
+''' </summary>
+<Collection("Programme")>
+Public Class MemoTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+        ' Ce que frmMain_Load laisse après Formulaire_Configurer et la synchro de démarrage
+        Dim l_Type As Type = GetType(ReflexClient.frmMain)
+        If CShort(Champ(F.Main, "_EcranCourant")) = 0 Then l_Type.GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.Main, -1S)
+        If CBool(Champ(F.Main, "_FormulaireCharge")) Then Return
+        ' Les critères par défaut que Formulaire_Restaurer_Etat pose aux notes : tous les types, sans dates
+        For Each l_Objet As String In {"Societe", "Contact", "Groupe", "Opport", "Action"}
+            Champ(F.Main, "_chk_ListeNotes_Filtre_" & l_Objet).Checked = True
+        Next
+        Champ(F.Main, "_txt_ListeNotes_CreerDu").SetNullDate()
+        Champ(F.Main, "_txt_ListeNotes_CreerAu").SetNullDate()
+        l_Type.GetField("_FormulaireCharge", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.Main, True)
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    ' La boîte de note reçoit le texte puis OK.
+    Private Shared Function f_Note(ByVal p_Form As Form, ByVal p_Texte As String) As Boolean
+        If p_Form.GetType.Name = "MessageBoxForm" Then IO.File.AppendAllText("/tmp/memo/log.txt", "MSG: " & p_Form.Text & " / " & CStr(p_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p_Form)) & vbLf & Environment.StackTrace & vbLf)
+        If Not TypeOf p_Form Is ReflexClient.frmDialogMemo Then Return False
+        CType(Champ(p_Form, "_txt_Memo"), RichTextBox).Text = p_Texte
+        CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub Note_Nouvelle_Depuis_L_Accueil()
+        F.Sans_Message(Sub()
+                           CType(Champ(F.Main, "_mnu_NouveauMemo"), ToolStripMenuItem).PerformClick()
+                       End Sub, Function(p_Form) f_Note(p_Form, "Appeler le transporteur"))
+        Assert.Empty(F.Messages)
+        Dim ds As New dsMemo1
+        Call New claAppMemo(F.Bag).Fill_Liste_Memo(ds, 0)
+        Assert.Single(ds.crmd_memo.Select("memo = 'Appeler le transporteur'"))
+    End Sub
+
+    ' Répond Oui à la confirmation que la suppression demande.
+    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
+        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
+        If l_Oui Is Nothing Then Return False
+        l_Oui.PerformClick()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub Note_Modifiee_Puis_Supprimee_Depuis_L_Accueil()
+        ' L'onglet des notes de l'accueil
+        CType(Champ(F.Main, "_mnu_AllerAccueil"), ToolStripMenuItem).PerformClick()
+        CType(Champ(F.Main, "_ongr_Main"), TabControl).SelectedTab = CType(Champ(F.Main, "_ong_Notes"), TabPage)
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_NouveauMemo"), ToolStripMenuItem).PerformClick(), Function(p_Form) f_Note(p_Form, "Relancer le devis"))
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeMemo"), CalreVo.Controls.VSDataGrid)
+        Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+        Assert.Equal("Relancer le devis", l_Vue(0)("memo"))
+        l_Grille.CurrentRowIndex = 0
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_ModifierMemo"), ToolStripMenuItem).PerformClick(), Function(p_Form) f_Note(p_Form, "Devis relancé"))
+        Assert.Empty(F.Messages)
+        l_Vue = CType(l_Grille.DataSource, DataView)
+        Assert.Equal("Devis relancé", l_Vue(0)("memo"))
+        Dim l_Id As Integer = CInt(l_Vue(0)("id_memo"))
+        l_Grille.CurrentRowIndex = 0
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_SupprimerMemo"), ToolStripMenuItem).PerformClick(), AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsMemo0
+        Call New claAppMemo(F.Bag).Fill_Detail_Memo(ds, l_Id)
+        Assert.True(ds.crmd_memo(0).annule)
+        Assert.Equal(0, CType(l_Grille.DataSource, DataView).Table.Select("id_memo = " & l_Id).Length)
+    End Sub
+
+    ' Une note sur une société, puis la liste des notes de la fenêtre principale et sa recherche dans le texte.
+    <Fact>
+    Public Sub Liste_Des_Notes_Filtree_Par_Le_Texte()
+        Dim l_App As New claAppMemo(F.Bag, eSchemaTable.crmd_societe), ds As New dsMemo0
+        l_App.New_Detail_Memo(ds, CInt(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Meunerie Petit'")(0)("id_societe")))
+        ds.crmd_memo(0).id_categorie_memo = 1
+        ds.crmd_memo(0).memo = "Livraison de grumes"
+        Assert.True(l_App.Add_Detail_Memo(ds), l_App.ErrorMsg)
+        F.Sans_Message(Sub()
+                           CType(Champ(F.Main, "_ts_btn_ListeNotes"), ToolStripButton).PerformClick()
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeNotes"), CalreVo.Controls.VSDataGrid)
+        Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+        Assert.Equal("Meunerie Petit", l_Vue(0)("objet_concerne"))
+        Dim l_Texte As CalreVo.Controls.VSTextBox = CType(Champ(F.Main, "_txt_RechercheNoteListeNotes"), CalreVo.Controls.VSTextBox)
+        l_Texte.BoxText = "GRUMES"
+        CType(Champ(F.Main, "_btn_RechercheListeNotes"), Button).PerformClick()
+        Assert.Equal(1, l_Vue.Count)
+        l_Texte.BoxText = "sciure"
+        CType(Champ(F.Main, "_btn_RechercheListeNotes"), Button).PerformClick()
+        Assert.Equal(0, l_Vue.Count)
+        CType(Champ(F.Main, "_btn_InitListeNotes"), Button).PerformClick()
+        Assert.Equal(1, l_Vue.Count)
+    End Sub
+
+End Class
