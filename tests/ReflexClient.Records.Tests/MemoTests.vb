@@ -4,22 +4,32 @@
 ''' </summary>
 <Collection("Programme")>
 Public Class MemoTests
+    Implements IDisposable
 
     Private ReadOnly F As ProgrammeFixture
+    Private ReadOnly _Ecran As Object, _Charge As Object
+    Private Shared ReadOnly s_Prive As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
+    ''' <summary>
+    ''' Ce que frmMain_Load laisse après Formulaire_Configurer, Formulaire_Restaurer_Etat (critères par défaut
+    ''' des notes : tous les types, sans dates) et la synchro de démarrage ; remis comme avant à la fin.
+    ''' </summary>
     Public Sub New(ByVal p_Fixture As ProgrammeFixture)
         F = p_Fixture
-        ' Ce que frmMain_Load laisse après Formulaire_Configurer et la synchro de démarrage
-        Dim l_Type As Type = GetType(ReflexClient.frmMain)
-        If CShort(Champ(F.Main, "_EcranCourant")) = 0 Then l_Type.GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.Main, -1S)
-        If CBool(Champ(F.Main, "_FormulaireCharge")) Then Return
-        ' Les critères par défaut que Formulaire_Restaurer_Etat pose aux notes : tous les types, sans dates
+        _Ecran = Champ(F.Main, "_EcranCourant")
+        _Charge = Champ(F.Main, "_FormulaireCharge")
+        If CShort(_Ecran) = 0 Then GetType(ReflexClient.frmMain).GetField("_EcranCourant", s_Prive).SetValue(F.Main, -1S)
         For Each l_Objet As String In {"Societe", "Contact", "Groupe", "Opport", "Action"}
             Champ(F.Main, "_chk_ListeNotes_Filtre_" & l_Objet).Checked = True
         Next
         Champ(F.Main, "_txt_ListeNotes_CreerDu").SetNullDate()
         Champ(F.Main, "_txt_ListeNotes_CreerAu").SetNullDate()
-        l_Type.GetField("_FormulaireCharge", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.Main, True)
+        GetType(ReflexClient.frmMain).GetField("_FormulaireCharge", s_Prive).SetValue(F.Main, True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        GetType(ReflexClient.frmMain).GetField("_EcranCourant", s_Prive).SetValue(F.Main, _Ecran)
+        GetType(ReflexClient.frmMain).GetField("_FormulaireCharge", s_Prive).SetValue(F.Main, _Charge)
     End Sub
 
     Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
