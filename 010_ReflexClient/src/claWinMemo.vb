@@ -776,7 +776,7 @@ Public Class claWinMemo
             _dv_ListeMemo.RowFilter = sCriteria
             _dv_ListeMemo.Sort = "date_creation DESC"
             ' Mono's DataView does not always tell of a new filter (an empty list that fills again): the grid rereads it
-            If _gri_ListeMemo.BindingContext IsNot Nothing Then CType(_gri_ListeMemo.BindingContext(_dv_ListeMemo), CurrencyManager).Refresh()
+            If _gri_ListeMemo.IsHandleCreated Then CType(_gri_ListeMemo.BindingContext(_dv_ListeMemo), CurrencyManager).Refresh()
         Catch
             _dv_ListeMemo.RowFilter = ""
             MsgBox("Internal error : Invalid Filter String")

@@ -417,7 +417,7 @@ Partial Public Class frmMain
                 ' modification date.
                 dv_ListeNotes.Sort = "date_modif DESC, id_memo"
                 ' Mono's DataView does not always tell of a new filter (an empty list that fills again): the grid rereads it
-                CType(gri_ListeNotes.BindingContext(dv_ListeNotes), CurrencyManager).Refresh()
+                If gri_ListeNotes.IsHandleCreated Then CType(gri_ListeNotes.BindingContext(dv_ListeNotes), CurrencyManager).Refresh()
             End If
 
         Catch

@@ -212,7 +212,9 @@ Partial Public Class claSession
 
     Private Shared Function ColonneDeduite(ByVal p_Nom As String, ByVal p_Valeurs As IEnumerable(Of Object)) As claColonne
         Dim l_Valeurs = p_Valeurs.Where(Function(v) Not claConversion.EstNul(v)).ToList
-        If l_Valeurs.Count = 0 Then Return New claColonne(p_Nom, "int")
+        ' Sans valeur, un texte : une colonne que le client ajoute à son DataSet garde ainsi les textes
+        ' comme les nombres des lectures suivantes (SQL Server type une expression même sans ligne).
+        If l_Valeurs.Count = 0 Then Return New claColonne(p_Nom, "nvarchar", 1)
         If l_Valeurs.Any(Function(v) TypeOf v Is String) Then
             If l_Valeurs.All(Function(v) claConversion.EstTexteDate(v)) Then Return New claColonne(p_Nom, "datetime")
             Return New claColonne(p_Nom, "nvarchar", Math.Max(1, l_Valeurs.Max(Function(v) claConversion.VersTexte(v).Length)))

@@ -70,6 +70,7 @@ Partial Public Class claSession
     Private _IdTransaction As Long = 0
     Private _NoCount As Boolean = False
     Private _Attachees As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+    Private _Laissees As New Dictionary(Of String, SqliteConnection)(StringComparer.OrdinalIgnoreCase)
 
     Public Base As String = "master"
     Public Utilisateur As String = ""
@@ -116,6 +117,7 @@ Partial Public Class claSession
         Finally
             SyncLock claServeur.Sessions : claServeur.Sessions.Remove(Me) : End SyncLock
             If _Cnx IsNot Nothing Then _Cnx.Dispose()
+            For Each c In _Laissees.Values : c.Dispose() : Next
             _Client.Close()
         End Try
     End Sub
@@ -186,7 +188,7 @@ Partial Public Class claSession
 
     ''' <summary>Connexion rendue au pool par le client : transaction annulée, base de départ reprise.</summary>
     Private Sub Reinitialiser()
-        If _EnTransaction Then Sqlite("ROLLBACK") : _EnTransaction = False
+        If _EnTransaction Then Terminer(New claTdsEcrivain, False)
         _NoCount = False
         If Not String.Equals(Base, _BaseLogin, StringComparison.OrdinalIgnoreCase) Then OuvrirBase(_BaseLogin)
     End Sub
@@ -194,9 +196,21 @@ Partial Public Class claSession
     Private Sub OuvrirBase(ByVal p_Base As String)
         Dim l_Fichier As String = claServeur.Fichier(p_Base)
         If l_Fichier Is Nothing Then Throw New claErreurSql(911, "Database '" & p_Base & "' does not exist. Make sure that the name is entered correctly.")
-        If _Cnx IsNot Nothing Then _Cnx.Dispose()
-        _Cnx = claServeur.Connexion(l_Fichier, Me)
+        ' Une transaction couvre toutes les bases de la session : la connexion de la base quittée garde sa part
+        ' jusqu'au COMMIT ou au ROLLBACK, et la reprend si la session y revient.
+        If _Cnx IsNot Nothing Then
+            If _EnTransaction Then _Laissees(claServeur.Fichier(Base)) = _Cnx Else _Cnx.Dispose()
+        End If
+        If _EnTransaction AndAlso _Laissees.TryGetValue(l_Fichier, _Cnx) Then
+            _Laissees.Remove(l_Fichier)
+        Else
+            _Cnx = claServeur.Connexion(l_Fichier, Me)
+            If _EnTransaction Then Sqlite("BEGIN")
+        End If
         _Attachees.Clear()
+        For Each l In Requete(_Cnx, "PRAGMA database_list")
+            If CLng(l(0)) > 1 Then _Attachees.Add(CStr(l(1)))
+        Next
         Base = Path.GetFileNameWithoutExtension(l_Fichier)
         EnregistrerFonctions()
     End Sub
@@ -285,6 +299,14 @@ Partial Public Class claSession
         End If
         _EnTransaction = False
         Sqlite(If(p_Valider, "COMMIT", "ROLLBACK"))
+        For Each c In _Laissees.Values
+            Using l_Cmd = c.CreateCommand
+                l_Cmd.CommandText = If(p_Valider, "COMMIT", "ROLLBACK")
+                l_Cmd.ExecuteNonQuery()
+            End Using
+            c.Dispose()
+        Next
+        _Laissees.Clear()
         w.EnvChangeOctets(CByte(If(p_Valider, 9, 10)), New Byte() {}, BitConverter.GetBytes(_IdTransaction))
     End Sub
 

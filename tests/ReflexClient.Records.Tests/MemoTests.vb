@@ -36,6 +36,10 @@ Public Class MemoTests
         Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
     End Function
 
+    Private Shared Sub f_Journal(ByVal p_Form As Form)
+        If p_Form.GetType.Name = "MessageBoxForm" Then IO.File.AppendAllText("/tmp/memo/log.txt", "MSG: " & p_Form.Text & " / " & CStr(p_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p_Form)) & vbLf & Environment.StackTrace & vbLf)
+    End Sub
+
     ' La boîte de note reçoit le texte puis OK.
     Private Shared Function f_Note(ByVal p_Form As Form, ByVal p_Texte As String) As Boolean
         If p_Form.GetType.Name = "MessageBoxForm" Then IO.File.AppendAllText("/tmp/memo/log.txt", "MSG: " & p_Form.Text & " / " & CStr(p_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p_Form)) & vbLf & Environment.StackTrace & vbLf)
@@ -112,6 +116,37 @@ Public Class MemoTests
         Assert.Equal(0, l_Vue.Count)
         CType(Champ(F.Main, "_btn_InitListeNotes"), Button).PerformClick()
         Assert.Equal(1, l_Vue.Count)
+    End Sub
+
+    ' Un fichier déposé sur la zone de glisser-déposer que la note ouvre : la note est enregistrée
+    ' puis le fichier, compressé, devient sa pièce jointe ; relu, il redonne les mêmes octets.
+    <Fact>
+    Public Sub Piece_Jointe_Deposee_Sur_La_Zone_De_La_Note()
+        Dim l_Fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), "devis-durand.txt")
+        IO.File.WriteAllText(l_Fichier, "Devis n° 12 : 4 palettes")
+        Dim l_Id As Integer
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_NouveauMemo"), ToolStripMenuItem).PerformClick(),
+                       Function(p_Form)
+                           f_Journal(p_Form)
+                           If Not TypeOf p_Form Is ReflexClient.frmDialogMemo Then Return False
+                           CType(Champ(p_Form, "_txt_Memo"), RichTextBox).Text = "Devis reçu"
+                           CType(Champ(p_Form, "_btn_ts_PJ_DragDrop"), ToolStripButton).PerformClick()
+                           Dim l_Zone As Panel = CType(Champ(Champ(p_Form, "_frmDropZone"), "_pan_DropZone"), Panel)
+                           Dim l_Donnees As New DataObject(DataFormats.FileDrop, New String() {l_Fichier})
+                           GetType(Control).GetMethod("OnDragDrop", s_Prive).Invoke(l_Zone, {New DragEventArgs(l_Donnees, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                           l_Id = CInt(Champ(p_Form, "_Id_Memo"))
+                           CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+                           Return True
+                       End Function)
+        Assert.Empty(F.Messages)
+        Dim l_App As New claAppMemo(F.Bag), ds As New dsDocHeader1, l_Copie As String = ""
+        l_App.Fill_Liste_PJ(ds, l_Id)
+        Assert.Equal("devis-durand", ds.crmd_doc_header(0).nom_fichier)
+        Assert.True(l_App.Extract_PJ_To_TempFile(ds.crmd_doc_header(0), l_Copie), l_App.ErrorMsg)
+        Assert.Equal("Devis n° 12 : 4 palettes", IO.File.ReadAllText(l_Copie))
+        Dim dsM As New dsMemo0
+        l_App.Fill_Detail_Memo(dsM, l_Id)
+        Assert.StartsWith("Devis reçu", dsM.crmd_memo(0).memo)
     End Sub
 
 End Class
