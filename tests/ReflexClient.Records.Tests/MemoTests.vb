@@ -36,13 +36,8 @@ Public Class MemoTests
         Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
     End Function
 
-    Private Shared Sub f_Journal(ByVal p_Form As Form)
-        If p_Form.GetType.Name = "MessageBoxForm" Then IO.File.AppendAllText("/tmp/memo/log.txt", "MSG: " & p_Form.Text & " / " & CStr(p_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p_Form)) & vbLf & Environment.StackTrace & vbLf)
-    End Sub
-
     ' La boîte de note reçoit le texte puis OK.
     Private Shared Function f_Note(ByVal p_Form As Form, ByVal p_Texte As String) As Boolean
-        If p_Form.GetType.Name = "MessageBoxForm" Then IO.File.AppendAllText("/tmp/memo/log.txt", "MSG: " & p_Form.Text & " / " & CStr(p_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p_Form)) & vbLf & Environment.StackTrace & vbLf)
         If Not TypeOf p_Form Is ReflexClient.frmDialogMemo Then Return False
         CType(Champ(p_Form, "_txt_Memo"), RichTextBox).Text = p_Texte
         CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
@@ -127,7 +122,6 @@ Public Class MemoTests
         Dim l_Id As Integer
         F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_NouveauMemo"), ToolStripMenuItem).PerformClick(),
                        Function(p_Form)
-                           f_Journal(p_Form)
                            If Not TypeOf p_Form Is ReflexClient.frmDialogMemo Then Return False
                            CType(Champ(p_Form, "_txt_Memo"), RichTextBox).Text = "Devis reçu"
                            CType(Champ(p_Form, "_btn_ts_PJ_DragDrop"), ToolStripButton).PerformClick()
