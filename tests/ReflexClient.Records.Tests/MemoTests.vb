@@ -1,5 +1,5 @@
 ''' <summary>
-''' Les notes et leurs pièces jointes, les listes exportées, importées et imprimées, depuis la
+''' Les notes (onglet des notes de l'accueil, liste des notes) et leurs pièces jointes, depuis la
 ''' fenêtre principale du ProgrammeFixture.
 ''' </summary>
 <Collection("Programme")>
@@ -117,7 +117,8 @@ Public Class MemoTests
     ' puis le fichier, compressé, devient sa pièce jointe ; relu, il redonne les mêmes octets.
     <Fact>
     Public Sub Piece_Jointe_Deposee_Sur_La_Zone_De_La_Note()
-        Dim l_Fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), "devis-durand.txt")
+        Dim l_Nom As String = "devis-" & Guid.NewGuid.ToString("N") ' la copie extraite ne peut venir d'un essai précédent
+        Dim l_Fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), l_Nom & ".txt")
         IO.File.WriteAllText(l_Fichier, "Devis n° 12 : 4 palettes")
         Dim l_Id As Integer
         F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_NouveauMemo"), ToolStripMenuItem).PerformClick(),
@@ -135,7 +136,7 @@ Public Class MemoTests
         Assert.Empty(F.Messages)
         Dim l_App As New claAppMemo(F.Bag), ds As New dsDocHeader1, l_Copie As String = ""
         l_App.Fill_Liste_PJ(ds, l_Id)
-        Assert.Equal("devis-durand", ds.crmd_doc_header(0).nom_fichier)
+        Assert.Equal(l_Nom, ds.crmd_doc_header(0).nom_fichier)
         Assert.True(l_App.Extract_PJ_To_TempFile(ds.crmd_doc_header(0), l_Copie), l_App.ErrorMsg)
         Assert.Equal("Devis n° 12 : 4 palettes", IO.File.ReadAllText(l_Copie))
         Dim dsM As New dsMemo0
