@@ -2,6 +2,10 @@ Imports System.Globalization
 Imports CalreVo.Controls
 Imports Xunit
 
+' One test at a time: Mono's Windows Forms and its loading of assemblies are not safe across the
+' threads of parallel tests.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class VSTextBoxTests
 
     Private Shared Function Affiche(ByVal p_Box As VSTextBox) As String

@@ -2,6 +2,10 @@ Imports System.IO
 Imports CalreVo.Doc
 Imports Xunit
 
+' One test at a time: Mono's Windows Forms and its loading of assemblies are not safe across the
+' threads of parallel tests.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Les règles de claDocument sur lesquelles reposent l'ajout et l'extraction des pièces jointes.
 ''' </summary>

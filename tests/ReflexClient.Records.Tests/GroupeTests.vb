@@ -276,7 +276,10 @@ Public Class GroupeTests
         F.Sans_Message(Sub()
                            F.Main.Societe_Charger_Liste()
                            Cliquer(F.Main, "mnu_AllerFournisseurs")
-                           Assert.Equal("Garage Lemoine;Transports Leroy", l_Noms())
+                           ' Chaque liste ne tient que les sociétés de son type (d'autres tests en ajoutent d'autres)
+                           Assert.Contains("Garage Lemoine", l_Noms())
+                           Assert.Contains("Transports Leroy", l_Noms())
+                           Assert.DoesNotContain("Tissus Moreau", l_Noms())
                            ' La recherche intelligente retrouve un nom mal orthographié
                            CType(Champ(F.Main, "_chk_FiltreSociete_RechercheIntelligente"), CheckBox).Checked = True
                            Dim l_Recherche As CalreVo.Controls.VSTextBox = CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox)
@@ -285,7 +288,8 @@ Public Class GroupeTests
                            Assert.Equal("Transports Leroy", l_Noms())
                            l_Recherche.BoxText = ""
                            Cliquer(F.Main, "mnu_AllerConcurrents")
-                           Assert.Equal("Tissus Moreau", l_Noms())
+                           Assert.Contains("Tissus Moreau", l_Noms())
+                           Assert.DoesNotContain("Transports Leroy", l_Noms())
                        End Sub)
         Assert.Empty(F.Messages)
     End Sub

@@ -1,6 +1,10 @@
 Imports Xunit
 Imports ReflexClient.StorageArea
 
+' One test at a time: Mono's Windows Forms and its loading of assemblies are not safe across the
+' threads of parallel tests.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class SettingsTests
 
     <Fact>

@@ -1,3 +1,7 @@
+' One test at a time: Mono's Windows Forms and its loading of assemblies are not safe across the
+' threads of parallel tests.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The program asks claAppCubeProvider for a cube by its type: the provider loads
 ''' cube\ReflexCube(Name).dll under the application base and makes the class claAppCube(Name).
