@@ -177,7 +177,7 @@ Partial Public Class frmDetailSociete
         If p_Type_Relation = 0 Then
             _Formulaire_Type_Relation = CType(Row_DetailSociete.id_type_relation, eSchemaTypeRelation)
             'Charger la table de reference de l'objet .....
-            Formulaire_Charger_Table_Type_Relation(p_Type_Relation)
+            Formulaire_Charger_Table_Type_Relation(_Formulaire_Type_Relation)
         End If
 
         '-- Controle du droit en création

@@ -636,6 +636,8 @@ Partial Public Class frmDetailSociete
                 ' Cela à été exécuté par l'app.
                 If _App_Societe.Update_Type_Relation(Row_DetailSociete.id_societe(), obj.Type_Relation_Final(), obj.Type_Relation_Origine()) Then
                     _Formulaire_Type_Relation = obj.Type_Relation_Final
+                    ' The list row is merged from this row just below, before the reload.
+                    Row_DetailSociete.id_type_relation = obj.Type_Relation_Final
 
                     If obj.Mise_A_Jour_Code_ERP AndAlso obj.Code_ERP <> Row_DetailSociete.cod_societe_erp Then
                         _App_Societe.Update_Code_ERP(Row_DetailSociete.id_societe(), obj.Code_ERP)

@@ -735,6 +735,8 @@ Public Class frmPickerStandard
             ' iLoop walks the view, not the table, so after filter and sort it is also the grid
             ' row index given to Select.
             If dv_Liste(iLoop).Row.Item("id_projet") = p_Id_Projet Then
+                ' The row is also made current, since Projet_Select reads CurrentRowIndex.
+                gri_Liste.BindingContext(dv_Liste).Position = iLoop
                 gri_Liste.Select(iLoop)
                 blnPositionne = True
             End If
