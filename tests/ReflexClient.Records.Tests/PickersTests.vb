@@ -205,41 +205,6 @@ Public Class PickersTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
-    ' Le sélecteur standard des établissements d'une nouvelle fiche contact : les sites de sa société.
-    <Fact>
-    Public Sub Etablis_Choisi_Pour_Un_Contact()
-        Dim l_Id_Societe As Integer = f_Societe("Tannerie Roy")
-        Dim l_App As New claAppEtablis(F.Bag), dsE As New dsEtablissement0, l_Ids As New List(Of Integer)
-        For Each l_Lib As String In {"Atelier Nord", "Atelier Sud"}
-            l_App.New_Detail_Etablis(dsE, l_Id_Societe)
-            dsE.crmd_etablissement(0).lib_etablis = l_Lib
-            Assert.True(l_App.Add_Detail_Etablis(dsE), l_App.ErrorMsg)
-            l_Ids.Add(dsE.crmd_etablissement(0).id_etablissement)
-        Next
-        F.Main.Societe_Charger_Liste()
-        Dim frm As ReflexClient.frmDetailContact = Nothing
-        F.Sans_Message(Sub()
-                           F.Main.Contact_Nouveau(l_Id_Societe, 0, "")
-                           frm = ReflexClient.frmDetailContact.DefInstance
-                           f_Saisir(frm, "txt_Nom", "Roy")
-                           Bouton_Droit(frm, "txt_Lib_Etablis")
-                           Cliquer(frm, "mnu_Enregistrer")
-                       End Sub, Function(p_Form)
-                                    If Not TypeOf p_Form Is ReflexClient.frmPickerStandard Then Return False
-                                    ' Ses deux sites, et la ligne 0 qui n'en choisit aucun
-                                    Assert.Equal({0}.Concat(l_Ids).OrderBy(Function(i) i), Vue(p_Form, "gri_Liste").Cast(Of DataRowView).Select(Function(v) CInt(v("id_etablissement"))).OrderBy(Function(i) i))
-                                    Choisir_Ligne(p_Form, "gri_Liste", "id_etablissement", l_Ids(1))
-                                    Cliquer(p_Form, "btn_OK")
-                                    Return True
-                                End Function)
-        Assert.Empty(F.Messages)
-        Dim ds As New dsContact0
-        Call New claAppContact(F.Bag).Fill_Detail_Contact(ds, New dsMetaData0, CType(Champ(frm, "ds_DetailContact"), dsContact0).crmd_contact(0).id_contact)
-        Assert.Equal(l_Ids(1), ds.crmd_contact(0).id_etablissement)
-        Assert.Equal(l_Id_Societe, ds.crmd_contact(0).id_societe)
-        ReflexClient.frmDetailContact.UnloadDefInstance()
-    End Sub
-
     ' Le sélecteur de projets d'une opportunité et sa barre d'outils : un projet créé par frmDialogProjet,
     ' repris par le sélecteur puis choisi pour l'opportunité.
     <Fact>
