@@ -205,6 +205,37 @@ Public Class PickersTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' Le sélecteur des utilisateurs d'une nouvelle action : l'utilisateur choisi est celui de l'action.
+    <Fact>
+    Public Sub Utilisateur_Choisi_Pour_Une_Action()
+        claListeTest.Ajouter_Ligne("crmp_user", 7, Sub(r, c)
+                                                      If c.ColumnName = "nom" Then r(c) = "Lenoir"
+                                                      If c.ColumnName = "prenom" Then r(c) = "Anne"
+                                                      If c.ColumnName = "login" Then r(c) = "anne"
+                                                      If c.ColumnName = "actif" Then r(c) = True
+                                                  End Sub)
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Action_Nouveau(0, 0, 0, 0)
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           f_Saisir(frm, "txt_Objet", "Tournée Lyon")
+                           Bouton_Droit(frm, "txt_User_action")
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub, Function(p_Form)
+                                    If f_Type_Action(p_Form) Then Return True
+                                    If Not TypeOf p_Form Is ReflexClient.frmPickerStandard Then Return False
+                                    Choisir_Ligne(p_Form, "gri_Liste", "id_user", CShort(7))
+                                    Cliquer(p_Form, "btn_OK")
+                                    Return True
+                                End Function)
+        Assert.Empty(F.Messages)
+        Assert.Equal("Lenoir, Anne", CType(Champ(frm, "_txt_User_action"), CalreVo.Controls.VSTextBox).BoxText)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action)
+        Assert.Equal(7, CInt(ds.crmd_action(0).id_user_action))
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
     ' Le sélecteur de projets d'une opportunité et sa barre d'outils : un projet créé par frmDialogProjet,
     ' repris par le sélecteur puis choisi pour l'opportunité.
     <Fact>
