@@ -77,7 +77,7 @@ Partial Public Class frmListe : Inherits System.Windows.Forms.Form
     ''' Holds one entry per sort level, so its index follows the 0 to 2 numbering of the sort
     ''' combos.
     ''' </summary>
-    Private _dt_Sort() As DataTable
+    Private _dt_Sort(2) As DataTable
     ''' <summary>
     ''' One table for the single page-break choice in cbo_PageBreak, separate from the per-level
     ''' sort tables in _dt_Sort.

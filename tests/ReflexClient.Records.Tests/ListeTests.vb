@@ -1,0 +1,77 @@
+Imports System.Reflection
+
+''' <summary>
+''' Les listes paramétrables : leurs fichiers de champs (xml\listechamp&lt;table&gt;_fr.xml, livrés avec le
+''' programme) lus comme les couches applicatives les lisent et remplis sur la base du ProgrammeFixture,
+''' puis les listes enregistrées exportées et importées depuis la fenêtre principale.
+''' </summary>
+<Collection("Programme")>
+Public Class ListeTests
+
+    Private ReadOnly F As ProgrammeFixture
+    Private Shared ReadOnly s_Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "ListeTests.Echange")
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+        ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
+        Dim l_Ecran As FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
+        If F.Bag.UserGlobalSettings Is Nothing Then
+            F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo) ' comme le constructeur du sac les fait
+            ' Le fichier de réglages de la base, comme ClaAppLayer.Initialize et ClaWin1Layer le lisent
+            ' (sa lecture montre la boîte des clés cachées du mot de passe retenu, que Sans_Message ferme)
+            Dim l_User As ReflexClient.claWinUser = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing), ReflexClient.claWinUser)
+            F.Sans_Message(Sub() F.AppLayer.UserBaseSettings.Load_File_Of_Base(F.AppLayer.Nom_BaseClient))
+            F.AppLayer.UserBaseSettings.Load_User(l_User.ID_Env, l_User.Option_CRM_Acceder)
+        End If
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    ''' <summary>
+    ''' Le fichier de champs d'une table, lu comme ListeParam_Get_table_Champs le lit, avec les colonnes
+    ''' par défaut d'une nouvelle liste, remplit la liste : chaque colonne cochée y est, comme
+    ''' frmListe.Grille_Formatter_Colonne l'exige, et la société du fixture en sort.
+    ''' </summary>
+    <Theory>
+    <InlineData("societe", "lib_societe")>
+    <InlineData("contact", "nom_prenom")>
+    <InlineData("action", "objet")>
+    <InlineData("opport", "objet")>
+    Public Sub Fichier_De_Champs_Remplit_La_Liste(ByVal p_Table As String, ByVal p_Colonne As String)
+        Dim ds As New dsListeConfig
+        ds.ReadXml(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xml", "listechamp" & p_Table & "_fr.xml"))
+        ds.dtListeChamp.TrimNames()
+        Dim l_Liste As New DataSet
+        Select Case p_Table
+            Case "societe"
+                With New claAppSociete(F.Bag)
+                    .ListeParam_Init_table_Champs(ds.dtListeChamp)
+                    .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                End With
+            Case "contact"
+                With New claAppContact(F.Bag)
+                    .ListeParam_Init_table_Champs(ds.dtListeChamp)
+                    .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                End With
+            Case "action"
+                With New claAppAction(F.Bag, eSchemaContexteAction.Aucun)
+                    .ListeParam_Init_table_Champs(ds.dtListeChamp)
+                    .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                End With
+            Case "opport"
+                With New claAppOpport(F.Bag)
+                    .ListeParam_Init_table_Champs(ds.dtListeChamp)
+                    .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
+                End With
+        End Select
+        Assert.Equal(1, l_Liste.Tables.Count)
+        Dim l_Colonnes As DataColumnCollection = l_Liste.Tables(0).Columns
+        Assert.Empty(ds.dtListeChamp.Cast(Of dsListeConfig.dtListeChampRow).Where(Function(r) r.Checked AndAlso Not l_Colonnes.Contains(r.FieldName)).Select(Function(r) r.FieldName))
+        Assert.Contains(p_Colonne, l_Colonnes.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        If p_Table = "societe" Then Assert.Contains("Meunerie Petit", l_Liste.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("lib_societe"))))
+    End Sub
+
+End Class
