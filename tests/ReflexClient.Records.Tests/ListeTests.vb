@@ -74,4 +74,67 @@ Public Class ListeTests
         If p_Table = "societe" Then Assert.Contains("Meunerie Petit", l_Liste.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("lib_societe"))))
     End Sub
 
+    ''' <summary>
+    ''' Une liste enregistrée des sociétés, exportée vers un dossier d'échange par le menu de l'écran
+    ''' des sociétés (frmDialogCopieCubeListe), effacée, puis importée de ce dossier : elle revient
+    ''' dans les listes de la fenêtre principale, et le dossier d'échange est retenu pour la base.
+    ''' </summary>
+    <Fact>
+    Public Sub Liste_Enregistree_Exportee_Puis_Importee()
+        F.Sans_Message(Sub() Champ_Clic(F.Main, "_mnu_AllerSocietes"))
+        Dim l_Local As String = New ReflexClient.claWinListe(eSchemaTable.crmd_societe, eTypeCube.NULL, False).RepertoireSauvegardeListe
+        Dim l_Fichier As String = l_Local & "\Relances.listecrmd_societe"
+        IO.File.WriteAllText(l_Fichier, "[DOCUMENT]" & vbCrLf & "Version=2" & vbCrLf & "aff_general=True" & vbCrLf)
+        If IO.Directory.Exists(s_Echange) Then IO.Directory.Delete(s_Echange, True)
+        IO.Directory.CreateDirectory(s_Echange)
+        Try
+            f_Copier("_mnu_ExporterListeSociete")
+            Assert.True(IO.File.Exists(IO.Path.Combine(s_Echange, "Relances.listecrmd_societe")))
+            IO.File.Delete(l_Fichier)
+            F.Main.ListeParam_Externe_Recharger_Liste()
+            Assert.DoesNotContain("Relances", f_Listes())
+            f_Copier("_mnu_ImporterListeSociete")
+            Assert.Contains("Relances", f_Listes())
+            Assert.Equal(s_Echange, F.AppLayer.UserBaseSettings.Pref_Echange_Dossier)
+        Finally
+            IO.File.Delete(l_Fichier)
+            IO.Directory.Delete(s_Echange, True)
+            F.Main.ListeParam_Externe_Recharger_Liste()
+        End Try
+    End Sub
+
+    Private Shared Sub Champ_Clic(ByVal p_Objet As Object, ByVal p_Nom As String)
+        CType(Champ(p_Objet, p_Nom), ToolStripItem).PerformClick()
+    End Sub
+
+    ''' <summary>Les listes enregistrées que la fenêtre principale montre.</summary>
+    Private Function f_Listes() As List(Of String)
+        Return CType(Champ(F.Main, "_lst_ListesParam"), ListBox).Items.Cast(Of DataRowView).Select(Function(r) CStr(r("nom"))).ToList
+    End Function
+
+    ''' <summary>
+    ''' Le menu d'export ou d'import ; dans le dialogue, le dossier d'échange saisi, le champ quitté,
+    ''' tous les modèles choisis, puis OK (posté : le dialogue est modal).
+    ''' </summary>
+    Private Sub f_Copier(ByVal p_Menu As String)
+        Dim l_Repondu As Boolean = False
+        F.Sans_Message(Sub() Champ_Clic(F.Main, p_Menu),
+                       Function(l_Form)
+                           If Not (TypeOf l_Form Is ReflexClient.frmDialogCopieCubeListe) Then Return False
+                           If Not l_Repondu AndAlso l_Form.Visible Then
+                               l_Repondu = True
+                               l_Form.BeginInvoke(Sub()
+                                                      Dim l_Chemin As CalreVo.Controls.VSTextBox = CType(Champ(l_Form, If(p_Menu.Contains("Importer"), "_txt_Chemin_Importer", "_txt_Chemin_Exporter")), CalreVo.Controls.VSTextBox)
+                                                      l_Chemin.Select()
+                                                      l_Chemin.BoxText = s_Echange
+                                                      l_Form.SelectNextControl(l_Chemin, True, True, True, True)
+                                                      CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
+                                                      CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                  End Sub)
+                           End If
+                           Return True
+                       End Function)
+        Assert.True(l_Repondu)
+    End Sub
+
 End Class
