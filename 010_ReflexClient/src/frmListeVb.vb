@@ -148,10 +148,9 @@ Partial Public Class frmListe : Inherits System.Windows.Forms.Form
     Private _DatasetListeCharge As Boolean
     Private _ChargementListeEnCours As Boolean
     ''' <summary>
-    ''' Starts at 0 until assigned, so a test against it before assignment treats every row count
-    ''' above zero as over the limit.
+    ''' Starts at the default of 2000 rows, above which the user is asked before the extraction.
     ''' </summary>
-    Private _Max_Rows_Accepte As Integer
+    Private _Max_Rows_Accepte As Integer = 2000
 
     ' --- Ratios d'agrandissement de la Form, on est absoulement obligé de les sauvegarder, 
     ' --- sinon une fois le ratio appliqué à chaque control, on perd la valeur initiale. 
