@@ -114,7 +114,7 @@ Public Class ListeTests
 
     ''' <summary>
     ''' Le menu d'export ou d'import ; dans le dialogue, le dossier d'échange saisi, le champ quitté,
-    ''' tous les modèles choisis, puis OK (posté : le dialogue est modal).
+    ''' la liste « Relances » choisie, puis OK (posté : le dialogue est modal).
     ''' </summary>
     Private Sub f_Copier(ByVal p_Menu As String)
         Dim l_Repondu As Boolean = False
@@ -128,7 +128,8 @@ Public Class ListeTests
                                                       l_Chemin.Select()
                                                       l_Chemin.BoxText = s_Echange
                                                       l_Form.SelectNextControl(l_Chemin, True, True, True, True)
-                                                      CType(Champ(l_Form, "_btn_ToutAjouter"), Button).PerformClick()
+                                                      CType(Champ(l_Form, "_lis_choix"), ListBox).SelectedItem = "Relances"
+                                                      CType(Champ(l_Form, "_btn_ajouter"), Button).PerformClick()
                                                       CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
                                                   End Sub)
                            End If
