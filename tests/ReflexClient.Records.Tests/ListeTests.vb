@@ -16,9 +16,8 @@ Public Class ListeTests
         ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
         Dim l_Ecran As FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", BindingFlags.NonPublic Or BindingFlags.Instance)
         If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
-        If F.Bag.UserGlobalSettings Is Nothing Then
-            F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo) ' comme le constructeur du sac les fait
-            ' Le fichier de réglages de la base, comme ClaAppLayer.Initialize et ClaWin1Layer le lisent
+        If F.AppLayer.UserBaseSettings.XmlManager Is Nothing Then
+            ' Le fichier de réglages de la base (dossier d'échange), comme ClaAppLayer.Initialize et ClaWin1Layer le lisent
             ' (sa lecture montre la boîte des clés cachées du mot de passe retenu, que Sans_Message ferme)
             Dim l_User As ReflexClient.claWinUser = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing), ReflexClient.claWinUser)
             F.Sans_Message(Sub() F.AppLayer.UserBaseSettings.Load_File_Of_Base(F.AppLayer.Nom_BaseClient))
