@@ -77,7 +77,7 @@ Partial Public Class frmListe : Inherits System.Windows.Forms.Form
     ''' Holds one entry per sort level, so its index follows the 0 to 2 numbering of the sort
     ''' combos.
     ''' </summary>
-    Private _dt_Sort() As DataTable
+    Private _dt_Sort(2) As DataTable
     ''' <summary>
     ''' One table for the single page-break choice in cbo_PageBreak, separate from the per-level
     ''' sort tables in _dt_Sort.
@@ -148,10 +148,9 @@ Partial Public Class frmListe : Inherits System.Windows.Forms.Form
     Private _DatasetListeCharge As Boolean
     Private _ChargementListeEnCours As Boolean
     ''' <summary>
-    ''' Starts at 0 until assigned, so a test against it before assignment treats every row count
-    ''' above zero as over the limit.
+    ''' Starts at the default of 2000 rows, above which the user is asked before the extraction.
     ''' </summary>
-    Private _Max_Rows_Accepte As Integer
+    Private _Max_Rows_Accepte As Integer = 2000
 
     ' --- Ratios d'agrandissement de la Form, on est absoulement obligé de les sauvegarder, 
     ' --- sinon une fois le ratio appliqué à chaque control, on perd la valeur initiale. 
