@@ -1,0 +1,192 @@
+''' <summary>
+''' L'administration d'une base cliente (frmAdminClient) et les dialogues que frmMainAdmin ouvre,
+''' sur le remplaçant de SQL Server.
+''' </summary>
+<Collection("Serveur")>
+Public Class frmAdminClientTests
+
+    Private ReadOnly F As ServeurFixture
+
+    Public Sub New(ByVal p_Fixture As ServeurFixture)
+        F = p_Fixture
+        ' Sous Mono, SqlClient ne résout pas d'instance nommée : l'adresse du remplaçant est posée là
+        ' où ClaAppLayer range l'instance du poste
+        GetType(ClaAppLayer).GetField("_SQLServer_Instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.AppLayer, "127.0.0.1," & F.Port)
+        ' Le login reflexclient reçoit le mot de passe (chaîne masquée) avec lequel le programme se
+        ' connecte, comme sur un poste installé
+        Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & F.Port & ";User ID=sa;Password=")
+            l_Cnx.Open()
+            Using l_Cmd As New SqlClient.SqlCommand("EXEC sp_password NULL, @new, 'reflexclient'", l_Cnx)
+                l_Cmd.Parameters.AddWithValue("@new", ctPasswordCRM)
+                l_Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>frmAdminClient ouvert sur la base cliente, comme AdministrationClient l'ouvre.</summary>
+    Private Function f_Ouvrir(Optional ByVal p_Base As String = Nothing) As AdminReflexClient.frmAdminClient
+        Dim l_Fenetre As New AdminReflexClient.frmAdminClient
+        Assert.True(F.AppLayer.Connexion_User_ReflexClient(If(p_Base, F.Base_Cliente)), F.AppLayer.ErrorMsg)
+        Assert.Empty(ServeurFixture.Boites(Sub()
+                                               Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
+                                               l_Fenetre.Show()
+                                           End Sub))
+        Return l_Fenetre
+    End Function
+
+    Private Const Prive As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
+
+    ''' <summary>
+    ''' frmMainAdmin comme le programme la montre, mais derrière la licence : son Load (qui lance les
+    ''' contrôles de licence) est détaché, et Formulaire_Configurer est appelé comme il le fait.
+    ''' </summary>
+    Private Function f_Principale() As AdminReflexClient.frmMainAdmin
+        Dim l_Type As Type = GetType(AdminReflexClient.frmMainAdmin)
+        Dim l_Main As New AdminReflexClient.frmMainAdmin
+        GetType(Form).GetEvent("Load").RemoveEventHandler(l_Main, [Delegate].CreateDelegate(GetType(EventHandler), l_Main, l_Type.GetMethod("frmMainAdmin_Load", Prive)))
+        l_Type.GetField("_DefInstance", Prive).SetValue(Nothing, l_Main)
+        l_Type.GetField("_oBag", Prive).SetValue(l_Main, F.Bag)
+        l_Type.Assembly.GetType("AdminReflexClient.Global").GetField("g_WinLayer").SetValue(Nothing, New AdminReflexClient.claWin2Layer)
+        l_Main.Show()
+        Assert.Empty(ServeurFixture.Boites(Sub() l_Type.GetMethod("Formulaire_Configurer", Prive).Invoke(l_Main, Nothing)))
+        Return l_Main
+    End Function
+
+    ''' <summary>
+    ''' Fait p_Action ; chaque fenêtre modale qu'elle ouvre reçoit p_Reponse (postée par BeginInvoke,
+    ''' hors de la minuterie) ou, si p_Reponse rend False, est fermée. Rend le texte des boîtes.
+    ''' </summary>
+    Private Shared Function f_Repondre(ByVal p_Action As Action, ByVal p_Reponse As Func(Of Form, Boolean)) As List(Of String)
+        Dim l_Vues As New List(Of Form)
+        Dim l_Textes As New List(Of String)
+        Using l_Minuterie As New Timer With {.Interval = 200}
+            AddHandler l_Minuterie.Tick, Sub()
+                                             For Each l_Form As Form In Application.OpenForms.Cast(Of Form).Where(Function(fm) fm.Modal AndAlso Not l_Vues.Contains(fm)).ToList
+                                                 l_Vues.Add(l_Form)
+                                                 Dim l_Texte As Reflection.FieldInfo = l_Form.GetType.GetField("msgbox_text", Prive)
+                                                 l_Textes.Add(l_Form.Text & " : " & If(l_Texte Is Nothing, l_Form.GetType.Name, CStr(l_Texte.GetValue(l_Form))))
+                                                 Dim l_Modale As Form = l_Form
+                                                 l_Form.BeginInvoke(Sub() If Not p_Reponse(l_Modale) Then l_Modale.Close())
+                                             Next
+                                         End Sub
+            l_Minuterie.Start()
+            p_Action()
+        End Using
+        Return l_Textes
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(ByVal p_Fenetre As Form, ByVal p_Nom As String) As T
+        Return CType(p_Fenetre.Controls.Find(p_Nom, True).Single(), T)
+    End Function
+
+    ''' <summary>Le propriétaire et la description saisis sont écrits au registre de la base ; le serveur reste.</summary>
+    <Fact>
+    Public Sub Sauvegarde_Du_Proprietaire_Et_De_La_Description()
+        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir()
+            Ctl(Of CalreVo.Controls.VSTextBox)(l_Fenetre, "txt_Owner").BoxText = "martin"
+            Ctl(Of CalreVo.Controls.VSTextBox)(l_Fenetre, "txt_BaseDescription").BoxText = "poste de Martin"
+            Try
+                Dim l_Boites As List(Of String) = ServeurFixture.Boites(Sub() Ctl(Of Button)(l_Fenetre, "btn_Sauvegarder").PerformClick())
+                Assert.Contains("La mise à jour de la base a été réalisée avec succès.", Assert.Single(l_Boites))
+                Assert.True(F.AppLayer.Connexion_User_ReflexClient(F.Base_Cliente), F.AppLayer.ErrorMsg)
+                Assert.Equal("martin", F.AppLayer.Registry_Cli_Owner)
+                Assert.Equal("poste de Martin", F.AppLayer.Registry_Cli_Base_Description)
+                Assert.Equal("127.0.0.1," & F.Port, F.AppLayer.Registry_Srv_Host)
+            Finally
+                F.AppLayer.SauvegarderInfoBase("127.0.0.1," & F.Port, F.Base_Serveur, "admin", False, "essais", False)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>L'onglet Tables liste les tables de la base ; chaque famille décochée en sort.</summary>
+    <Fact>
+    Public Sub Filtres_Des_Tables()
+        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir()
+            Dim dv As DataView = CType(Ctl(Of DataGrid)(l_Fenetre, "gri_ListeTables").DataSource, DataView)
+            Assert.Contains(dv.Cast(Of DataRowView), Function(r) CStr(r("name")).StartsWith("crmd"))
+            Assert.Empty(ServeurFixture.Boites(Sub() Ctl(Of CheckBox)(l_Fenetre, "chk_FiltreTableData").Checked = False))
+            Assert.True(dv.Count > 0)
+            Assert.DoesNotContain(dv.Cast(Of DataRowView), Function(r) CStr(r("name")).StartsWith("crmd"))
+            ' Tables système (hors crm) masquées par défaut
+            Assert.DoesNotContain(dv.Cast(Of DataRowView), Function(r) Not CStr(r("name")).StartsWith("crm"))
+        End Using
+    End Sub
+
+    ''' <summary>L'aperçu des statistiques s'ouvre (titre de frmMainAdmin) et se ferme sans erreur.</summary>
+    <Fact>
+    Public Sub Apercu_Des_Statistiques()
+        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir(), l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
+            Ctl(Of TabControl)(l_Fenetre, "Ongr_AdminClient").SelectedTab = Ctl(Of TabPage)(l_Fenetre, "ong_Stats")
+            Dim l_Boites As List(Of String) = ServeurFixture.Boites(Sub() Ctl(Of Button)(l_Fenetre, "btn_StatsImprimer").PerformClick())
+            Assert.StartsWith("Aperçu avant impression", Assert.Single(l_Boites))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Une base cliente neuve, détruite depuis son administration : elle n'existe plus et la
+    ''' fenêtre dit à frmMainAdmin de relire ses listes.
+    ''' </summary>
+    <Fact>
+    Public Sub Destruction_Par_L_Administration_Cliente()
+        Dim l_Nom As String = f_Creer_Base()
+        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir(l_Nom)
+            Ctl(Of TabControl)(l_Fenetre, "Ongr_AdminClient").SelectedTab = Ctl(Of TabPage)(l_Fenetre, "ong_Maintenance")
+            Ctl(Of CheckBox)(l_Fenetre, "chk_DropBase").Checked = True
+            Dim l_Boites As List(Of String) = ServeurFixture.Boites(Sub() Ctl(Of Button)(l_Fenetre, "btn_DropBase").PerformClick())
+            Assert.Contains(l_Boites, Function(b) b.Contains("La base " & l_Nom & " a été détruite avec succès."))
+            Assert.True(l_Fenetre.Flag_Base_droppee)
+        End Using
+        Assert.False(F.AppLayer.ExisteDataBase(l_Nom))
+        ' Les connexions que le drop a tuées restent dans le pool de SqlClient, que Mono rendrait
+        ' telles quelles à la base suivante du même nom (voir le rapport)
+        SqlClient.SqlConnection.ClearAllPools()
+    End Sub
+
+    ''' <summary>
+    ''' Créer une base (confirmée) la sélectionne à l'étape de sa déclaration ; annuler sa création
+    ''' passe par frmDialogDestruction et la détruit.
+    ''' </summary>
+    <Fact>
+    Public Sub Creation_Puis_Destruction_Depuis_La_Fenetre_Principale()
+        Using l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
+            Dim lst As ListBox = Ctl(Of ListBox)(l_Main, "lst_BasesLocales")
+            Dim l_Avant As New List(Of String)(lst.Items.Cast(Of String))
+            Dim l_Boites As List(Of String) = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(),
+                                                         Function(fm)
+                                                             Dim l_Oui As Button = fm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                                             If l_Oui Is Nothing Then Return False
+                                                             l_Oui.PerformClick()
+                                                             Return True
+                                                         End Function)
+            Dim l_Nom As String = CStr(lst.SelectedItem)
+            Assert.False(l_Avant.Contains(l_Nom), String.Join(vbLf, l_Boites))
+            Assert.Contains(l_Boites, Function(b) b.Contains("La création de la base " & l_Nom & " a été réalisée avec succès."))
+            Assert.True(Ctl(Of Button)(l_Main, "btn_DeclarerBase").Visible)
+
+            ' La création a laissé au pool de SqlClient une connexion placée sur la base neuve, que le
+            ' drop tue ; Mono la rendrait telle quelle à la connexion suivante (voir le rapport)
+            SqlClient.SqlConnection.ClearAllPools()
+
+            l_Boites = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(),
+                                  Function(fm)
+                                      If TypeOf fm IsNot AdminReflexClient.frmDialogDestruction Then Return False
+                                      Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
+                                      Return True
+                                  End Function)
+            Assert.True(l_Boites.Any(Function(b) b.Contains("La base " & l_Nom & " a été détruite avec succès.")), String.Join(vbLf, l_Boites))
+            Assert.False(F.AppLayer.ExisteDataBase(l_Nom))
+            Assert.DoesNotContain(l_Nom, lst.Items.Cast(Of String))
+        End Using
+    End Sub
+
+    ''' <summary>Une base cliente neuve, comme la fixture les crée.</summary>
+    Private Function f_Creer_Base() As String
+        Assert.True(F.AppLayer.Connexion_User_ReflexClient("master"), F.AppLayer.ErrorMsg)
+        Assert.True(F.AppLayer.CreateDataBase(eConnexion.cnxCliente), F.AppLayer.ErrorMsg)
+        Dim l_Nom As String = F.AppLayer.Nom_BaseCree
+        Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Nom), F.AppLayer.ErrorMsg)
+        F.AppLayer.CreateDataBaseWriteRegistry()
+        Return l_Nom
+    End Function
+
+End Class
