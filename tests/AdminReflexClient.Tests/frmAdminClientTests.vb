@@ -151,13 +151,7 @@ Public Class frmAdminClientTests
         Using l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
             Dim lst As ListBox = Ctl(Of ListBox)(l_Main, "lst_BasesLocales")
             Dim l_Avant As New List(Of String)(lst.Items.Cast(Of String))
-            Dim l_Boites As List(Of String) = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(),
-                                                         Function(fm)
-                                                             Dim l_Oui As Button = fm.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
-                                                             If l_Oui Is Nothing Then Return False
-                                                             l_Oui.PerformClick()
-                                                             Return True
-                                                         End Function)
+            Dim l_Boites As List(Of String) = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(), AddressOf f_Oui)
             Dim l_Nom As String = CStr(lst.SelectedItem)
             Assert.False(l_Avant.Contains(l_Nom), String.Join(vbLf, l_Boites))
             Assert.Contains(l_Boites, Function(b) b.Contains("La création de la base " & l_Nom & " a été réalisée avec succès."))
@@ -178,6 +172,49 @@ Public Class frmAdminClientTests
             Assert.DoesNotContain(l_Nom, lst.Items.Cast(Of String))
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Onglet serveur (option de licence) : une base serveur créée (confirmée) passe, ses
+    ''' informations enregistrées, à l'étape de son initialisation ; le registre les garde.
+    ''' </summary>
+    <Fact>
+    Public Sub Creation_D_Une_Base_Serveur_Et_De_Ses_Informations()
+        ' Les options que la licence d'évaluation donne
+        Dim l_Options As Reflection.FieldInfo() = {"g_Option_AdminCreationServeur", "g_Option_GRC"}.Select(Function(o) GetType(AdminReflexClient.frmMainAdmin).Assembly.GetType("AdminReflexClient.Global").GetField(o)).ToArray
+        Dim l_Nom As String = Nothing
+        For Each l_Option In l_Options : l_Option.SetValue(Nothing, True) : Next
+        Try
+            Using l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
+                Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseServeur")
+                Dim l_Boites As List(Of String) = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_CreerBase").PerformClick(), AddressOf f_Oui)
+                l_Nom = CStr(Ctl(Of ListBox)(l_Main, "lst_Serveur_BasesLocales").SelectedItem)
+                Assert.True(l_Boites.Any(Function(b) b.Contains("La création de la base " & l_Nom & " a été réalisée avec succès.")), String.Join(vbLf, l_Boites))
+                Assert.True(Ctl(Of Button)(l_Main, "btn_Serveur_EnregistrerInfoBase").Visible)
+
+                Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_BaseDescription").BoxText = "Siège"
+                Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_Organisation").BoxText = "Société Martin"
+                ' Le dossier des modèles (DataInitServer) n'est pas livré : l'étape 2 le dit
+                f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_EnregistrerInfoBase").PerformClick(), AddressOf f_Oui)
+                Assert.True(Ctl(Of Button)(l_Main, "btn_Serveur_InitialiserBase").Visible)
+                Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Nom), F.AppLayer.ErrorMsg)
+                Assert.Equal("Siège", F.AppLayer.Registry_Srv_Base_Description)
+                Assert.Equal("Société Martin", F.AppLayer.Registry_Srv_Organisation)
+                Assert.True(F.AppLayer.Registry_Srv_Option_GRC)
+            End Using
+        Finally
+            For Each l_Option In l_Options : l_Option.SetValue(Nothing, False) : Next
+            If l_Nom IsNot Nothing AndAlso F.AppLayer.Connexion_User_ReflexClient("master") Then F.AppLayer.DropDataBase(l_Nom)
+            SqlClient.SqlConnection.ClearAllPools()
+        End Try
+    End Sub
+
+    ''' <summary>Répond Oui à une boîte Oui/Non.</summary>
+    Private Shared Function f_Oui(ByVal p_Boite As Form) As Boolean
+        Dim l_Oui As Button = p_Boite.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+        If l_Oui Is Nothing Then Return False
+        l_Oui.PerformClick()
+        Return True
+    End Function
 
     ''' <summary>Une base cliente neuve, comme la fixture les crée.</summary>
     Private Function f_Creer_Base() As String
