@@ -226,10 +226,10 @@ Public Class frmPickerSauvegarde
         ds_Liste.Tables.Add(tbl_Liste)
 
         ' Lecture des fichiers dont on va alimenter la grille
-        str_FichierCourant = Dir(_Dossier_Sauvegarde & "\*." & _Nom_Base & ".*.bak", FileAttribute.ReadOnly)
+        str_FichierCourant = Dir(_Dossier_Sauvegarde & "\" & _Nom_Base & "_*.backup", FileAttribute.ReadOnly)
         ' Dir with no path returns file names only, and "" once no file is left. The mask matches
-        ' names like "x.Base.y.bak" for the base "Base". FileAttribute.ReadOnly adds read-only
-        ' files to the normal ones.
+        ' the names claAppServeur gives its backups of the base "Base": "Base_<date>.backup" and
+        ' "Base_<weekday>.backup". FileAttribute.ReadOnly adds read-only files to the normal ones.
         While Not str_FichierCourant = ""
 
             row_Liste = tbl_Liste.NewRow()

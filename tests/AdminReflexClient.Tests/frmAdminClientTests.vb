@@ -254,6 +254,34 @@ Public Class frmAdminClientTests
         SqlClient.SqlConnection.ClearAllPools()
     End Sub
 
+    ''' <summary>
+    ''' frmPickerSauvegarde, ouvert comme RestaurerDataBase_Serveur l'ouvre, liste les sauvegardes
+    ''' que claAppServeur écrit pour la base (et pas celles d'une autre) et rend celle choisie.
+    ''' </summary>
+    <Fact>
+    Public Sub Choix_D_Une_Sauvegarde()
+        Dim l_Dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), "sauvegardes_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(l_Dossier)
+        Try
+            For Each l_Fichier As String In {"srv_b1_Monday.backup", "srv_b2_Monday.backup", "srv_b1.txt"}
+                IO.File.WriteAllText(IO.Path.Combine(l_Dossier, l_Fichier), "")
+            Next
+            Using l_Picker As New AdminReflexClient.frmPickerSauvegarde
+                l_Picker.Formulaire_Configurer(l_Dossier, "srv_b1")
+                Dim dv As DataView = CType(Ctl(Of DataGrid)(l_Picker, "gri_Liste").DataSource, DataView)
+                Assert.Equal({"srv_b1_Monday.backup"}, dv.Cast(Of DataRowView).Select(Function(r) CStr(r(0))))
+                f_Repondre(Sub() Assert.Equal(DialogResult.OK, l_Picker.ShowDialog()),
+                           Function(fm)
+                               Ctl(Of Button)(fm, "btn_OK").PerformClick()
+                               Return True
+                           End Function)
+                Assert.Equal("srv_b1_Monday.backup", l_Picker.Fichier_Choisi)
+            End Using
+        Finally
+            IO.Directory.Delete(l_Dossier, True)
+        End Try
+    End Sub
+
     ''' <summary>Répond Oui à une boîte Oui/Non.</summary>
     Private Shared Function f_Oui(ByVal p_Boite As Form) As Boolean
         Dim l_Oui As Button = p_Boite.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
