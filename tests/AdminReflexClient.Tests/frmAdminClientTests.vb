@@ -118,10 +118,10 @@ Public Class frmAdminClientTests
         End Using
     End Sub
 
-    ''' <summary>L'aperçu des statistiques s'ouvre (titre de frmMainAdmin) et se ferme sans erreur.</summary>
+    ''' <summary>L'aperçu des statistiques (à l'icône de frmMainAdmin) s'ouvre et se ferme sans erreur.</summary>
     <Fact>
     Public Sub Apercu_Des_Statistiques()
-        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir(), l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
+        Using l_Main As AdminReflexClient.frmMainAdmin = f_Principale(), l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir()
             Ctl(Of TabControl)(l_Fenetre, "Ongr_AdminClient").SelectedTab = Ctl(Of TabPage)(l_Fenetre, "ong_Stats")
             Dim l_Boites As List(Of String) = ServeurFixture.Boites(Sub() Ctl(Of Button)(l_Fenetre, "btn_StatsImprimer").PerformClick())
             Assert.StartsWith("Aperçu avant impression", Assert.Single(l_Boites))
