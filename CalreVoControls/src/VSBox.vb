@@ -41,6 +41,21 @@ Public Class VSBox
         Me.Size = New Size(200, 20)
     End Sub
 
+    ''' <summary>
+    ''' The parent's binding context, as for a plain control: a box bound before it is placed (a form
+    ''' that builds its fields) follows the form's position once added. Mono binds at once, and a
+    ''' UserControl with no parent would make a context of its own.
+    ''' </summary>
+    Public Overrides Property BindingContext() As BindingContext
+        Get
+            If Parent Is Nothing Then Return Nothing
+            Return MyBase.BindingContext
+        End Get
+        Set(ByVal value As BindingContext)
+            MyBase.BindingContext = value
+        End Set
+    End Property
+
     ''' <summary>Puts the inner box in place and forwards its events.</summary>
     Protected Sub SetBox(ByVal p_Box As Control)
         _Box = p_Box

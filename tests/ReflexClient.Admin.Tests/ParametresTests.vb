@@ -1,0 +1,137 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' Les listes de paramètres (frmAdminParam, frmAdminParamSaisie) et le changement du mot de passe
+''' (frmDialogPassword), que frmMain ouvre sur une session du serveur, menés comme un utilisateur.
+''' </summary>
+<Collection("Synchro")>
+Public Class ParametresTests
+
+    Private ReadOnly F As SynchroFixture
+
+    Public Sub New(ByVal p_Fixture As SynchroFixture)
+        F = p_Fixture
+        Dim l_Global As Type = GetType(ReflexClient.frmAdminParam).Assembly.GetType("ReflexClient.Global")
+        l_Global.GetField("g_AppLayer").SetValue(Nothing, F.AppLayer)
+        l_Global.GetField("g_WinUser").SetValue(Nothing, New ReflexClient.claWinUser(F.Bag))
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    ''' <summary>
+    ''' Le travail p_Action, les boîtes modales fermées (leur texte dans p_Messages), sauf celles de
+    ''' type T : p_Saisie les remplit puis les valide par OK, une fois, après la minuterie.
+    ''' </summary>
+    Private Shared Sub Sans_Message(Of T As Form)(ByVal p_Action As Action, ByVal p_Saisie As Action(Of Form), ByVal p_Messages As List(Of String))
+        Dim l_Saisi As Boolean = False
+        Using l_Minuterie As New Timer With {.Interval = 1000}
+            AddHandler l_Minuterie.Tick, Sub()
+                                             For Each l_Form As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                 If l_Form.Modal AndAlso p_Saisie IsNot Nothing AndAlso TypeOf l_Form Is T Then
+                                                     If l_Saisi Then
+                                                         p_Messages.Add(l_Form.GetType.Name & " reste ouverte")
+                                                         l_Form.Close()
+                                                     Else
+                                                         f_Valider(l_Form, p_Saisie)
+                                                     End If
+                                                     l_Saisi = True
+                                                 ElseIf l_Form.Modal Then
+                                                     p_Messages.Add(l_Form.GetType.Name & ": " & If(TryCast(l_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(l_Form), String), ""))
+                                                     l_Form.Close()
+                                                 End If
+                                             Next
+                                         End Sub
+            l_Minuterie.Start()
+            p_Action()
+        End Using
+    End Sub
+
+    ''' <summary>Après la minuterie : la saisie, puis OK.</summary>
+    Private Shared Sub f_Valider(ByVal p_Form As Form, ByVal p_Saisie As Action(Of Form))
+        p_Form.BeginInvoke(New MethodInvoker(Sub()
+                                                 p_Saisie(p_Form)
+                                                 CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+                                             End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Le mot de passe changé par frmDialogPassword (ouverte des préférences), sur une session du
+    ''' serveur : le user se connecte ensuite avec le nouveau, plus avec l'ancien.
+    ''' </summary>
+    <Fact>
+    Public Sub Mot_De_Passe_Change()
+        ' Le user créé dans l'administration des users, qui l'envoie au serveur
+        Dim l_Synchro As New claAppSynchro(F.Bag, True)
+        Assert.True(l_Synchro.Debute_Administration_Users(), l_Synchro.CompteRendu_Session)
+        Dim l_App As New claAppUser(F.Bag)
+        Dim ds As New dsUser0
+        l_App.New_Detail_User(ds)
+        ds.crmp_user(0).login = "cpetit"
+        ds.crmp_user(0).password = "Ancien1"
+        ds.crmp_user(0).id_env = 1
+        Assert.True(l_App.Add_Detail_User(ds), l_App.ErrorMsg)
+        l_Synchro.Termine_Administration_Users()
+        Dim l_Id_Avant As Integer = F.Bag.UserProfile.Id_User
+        F.Bag.UserProfile.Id_User = ds.crmp_user(0).id_user
+        Dim l_Messages As New List(Of String)
+        Try
+            Using l_Fenetre As New ReflexClient.frmDialogPassword
+                Sans_Message(Of Form)(Sub()
+                                          Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
+                                          l_Fenetre.Show()
+                                          CType(Champ(l_Fenetre, "_txt_Nouveau_Mot_de_Passe"), CalreVo.Controls.VSTextBox).BoxText = "Nouveau2"
+                                          CType(Champ(l_Fenetre, "_txt_Confirmation_Mot_de_Passe"), CalreVo.Controls.VSTextBox).BoxText = "Nouveau2"
+                                          CType(Champ(l_Fenetre, "_btn_OK"), Button).PerformClick()
+                                      End Sub, Nothing, l_Messages)
+            End Using
+        Finally
+            F.Bag.UserProfile.Id_User = l_Id_Avant
+        End Try
+        Assert.Equal({"MessageBoxForm: Votre mot de passe a été changé."}, l_Messages)
+        Dim l_Bag As claBag = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claBag)), claBag)
+        l_Bag.GlobalInfo = F.Bag.GlobalInfo
+        l_Bag.UserProfile = New claUserProfile
+        Assert.False(New claAppUser(l_Bag).Lecture_User_ET_Password("cpetit", "Ancien1"))
+        Assert.True(New claAppUser(l_Bag).Lecture_User_ET_Password("cpetit", "Nouveau2"))
+    End Sub
+
+    ''' <summary>
+    ''' Un commercial créé dans la liste « par environnement » de frmAdminParam paraît dans sa
+    ''' grille, et part au serveur quand la fenêtre se ferme.
+    ''' </summary>
+    <Fact>
+    Public Sub Parametre_Cree_Dans_La_Liste_Va_Au_Serveur()
+        Dim l_Messages As New List(Of String)
+        Using l_Fenetre As New ReflexClient.frmAdminParam
+            Sans_Message(Of ReflexClient.frmAdminParamSaisie)(
+                Sub()
+                    Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
+                    l_Fenetre.Show()
+                    Dim l_Onglets As TabControl = CType(Champ(l_Fenetre, "_ongr_Param"), TabControl)
+                    l_Onglets.SelectedTab = CType(Champ(l_Fenetre, "_ong_Param2"), TabPage)
+                    Dim l_Liste As ListBox = CType(Champ(l_Fenetre, "_lis_Param2"), ListBox)
+                    l_Liste.SelectedIndex = l_Liste.Items.Cast(Of DataRowView).ToList.FindIndex(Function(r) CInt(r("id")) = eSchemaTable.crmp_commercial)
+                    CType(Champ(l_Fenetre, "_btn_ts_Param_Nouveau"), ToolStripButton).PerformClick()
+                End Sub,
+                Sub(p_Saisie)
+                    Dim l_Box = p_Saisie.Controls.OfType(Of CalreVo.Controls.VSTextBox).First(Function(b) b.Name.StartsWith("txt_lib"))
+                    l_Box.Select()
+                    l_Box.BoxText = "Vendeur Sud"
+                End Sub, l_Messages)
+            Assert.Empty(l_Messages)
+            Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid)
+            Assert.Contains("Vendeur Sud", CType(l_Grille.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("lib_commercial").ToString))
+            Sans_Message(Of Form)(Sub() l_Fenetre.Close(), Nothing, l_Messages)
+        End Using
+        Assert.Empty(l_Messages)
+        Using l_Cnx As New SqlClient.SqlConnection("Data Source=" & F.AppLayer.Registry_Srv_Host & ";Initial Catalog=" & F.Base_Serveur & ";User ID=sa;Password=")
+            l_Cnx.Open()
+            Dim l_Cmd As New SqlClient.SqlCommand("SELECT COUNT(*) FROM crmp_commercial WHERE lib_commercial = @lib", l_Cnx)
+            l_Cmd.Parameters.AddWithValue("@lib", "Vendeur Sud")
+            Assert.Equal(1, CInt(l_Cmd.ExecuteScalar()))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,51 @@
+''' <summary>
+''' Les réglages de la fenêtre principale : barres affichées ou masquées par le menu Affichage,
+''' propriétés de la base et préférences par le menu Fichier.
+''' </summary>
+<Collection("Programme")>
+Public Class AdminTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+    End Sub
+
+    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
+        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
+    End Function
+
+    ''' <summary>Chaque clic du menu masque puis rend sa barre, et la coche suit.</summary>
+    <Fact>
+    Public Sub Barres_Masquees_Puis_Affichees_Par_Le_Menu()
+        ' Ce que Formulaire_Configurer (du Load, que la fixture ne branche pas) pose : les trois barres affichées
+        For Each l_Drapeau As String In {"_AfficherBarreOutlook", "_AfficherBarreOutils", "_AfficherBarreStatut"}
+            F.Main.GetType.GetField(l_Drapeau, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.Main, True)
+        Next
+        F.Main.GetType.GetMethod("Option_Afficher", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.Main, Nothing)
+        For Each l_Barre As String() In {New String() {"_mnu_BarreOutlook", "_Pan_bar_Outlook"}, New String() {"_mnu_BarreOutils", "_ts_Outils"}, New String() {"_mnu_BarreStatut", "_bar_Statut"}}
+            Dim l_Menu As ToolStripMenuItem = CType(Champ(F.Main, l_Barre(0)), ToolStripMenuItem)
+            Dim l_Control As Control = CType(Champ(F.Main, l_Barre(1)), Control)
+            Dim l_Avant As Boolean = l_Control.Visible
+            l_Menu.PerformClick()
+            Assert.NotEqual(l_Avant, l_Control.Visible)
+            Assert.Equal(l_Control.Visible, l_Menu.Checked)
+            l_Menu.PerformClick()
+            Assert.Equal(l_Avant, l_Control.Visible)
+        Next
+    End Sub
+
+    ''' <summary>Les propriétés de la base nomment la base locale.</summary>
+    <Fact>
+    Public Sub Proprietes_De_La_Base()
+        Dim l_Texte As String = Nothing
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_ProprietesBase"), ToolStripMenuItem).PerformClick(),
+                       Function(p_Form)
+                           l_Texte = CStr(Champ(p_Form, "msgbox_text"))
+                           p_Form.Close()
+                           Return True
+                       End Function)
+        Assert.Contains(F.AppLayer.Nom_BaseClient, l_Texte)
+    End Sub
+
+End Class
