@@ -120,8 +120,8 @@ Public Class frmDialogPreferences
 
 
         ' This matches against the "Id" strings "0", "1" and "2" loaded in
-        ' Formulaire_Charger_ComboBox.
-        cbo_sync_PJ.SelectedValue = g_AppLayer.UserBaseSettings.Pref_Synchronisation_CRM_Level
+        ' Formulaire_Charger_ComboBox, so the level is given as a string (Mono does not convert it).
+        cbo_sync_PJ.SelectedValue = CStr(g_AppLayer.UserBaseSettings.Pref_Synchronisation_CRM_Level)
         chk_sync_PJ_etendue.Checked = g_AppLayer.UserBaseSettings.Pref_Synchronisation_DOC_Extended_Perm
 
         ' = Bloc CRM ===================

@@ -48,4 +48,39 @@ Public Class AdminTests
         Assert.Contains(F.AppLayer.Nom_BaseClient, l_Texte)
     End Sub
 
+    ''' <summary>
+    ''' Les préférences ouvertes du menu Fichier : le nombre de jours des actions terminées saisi et
+    ''' le tableur choisi sont gardés pour l'utilisateur quand on valide par OK.
+    ''' </summary>
+    <Fact>
+    Public Sub Preferences_Enregistrees()
+        ' Les réglages globaux que le constructeur du sac crée, ceux du poste pour la base que la connexion charge
+        If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
+        F.AppLayer.UserBaseSettings.XmlManager = New claXmlIniManager
+        F.AppLayer.UserBaseSettings.XmlManager.Load_UserFolder("reflexclient.preferences")
+        Dim l_Tableur As eLogiciel = F.Bag.UserGlobalSettings.Tableur
+        Dim l_Niveau As Short = F.AppLayer.UserBaseSettings.Pref_Synchronisation_CRM_Level
+        Dim l_Saisi As Boolean = False
+        F.Sans_Message(Sub() CType(Champ(F.Main, "_mnu_Preferences"), ToolStripMenuItem).PerformClick(),
+                       Function(p_Form)
+                           If Not TypeOf p_Form Is ReflexClient.frmDialogPreferences Then Return False
+                           If l_Saisi Then Return True
+                           l_Saisi = True
+                           p_Form.BeginInvoke(New MethodInvoker(Sub()
+                                                                    Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_txt_Action_NbJoursListe"), CalreVo.Controls.VSTextBox)
+                                                                    Dim l_Saisie As TextBox = l_Box.Controls.OfType(Of TextBox).First
+                                                                    l_Saisie.Focus()
+                                                                    l_Saisie.Text = "45"
+                                                                    CType(Champ(p_Form, If(l_Tableur = eLogiciel.Excel, "_rad_OpenOffice", "_rad_Excel")), RadioButton).Checked = True
+                                                                    CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
+                                                                End Sub))
+                           Return True
+                       End Function)
+        Assert.Empty(F.Messages)
+        Assert.Equal("45", New claAppUser(F.Bag).LireRegistre("pref_action_nbjoursliste", "30"))
+        Assert.NotEqual(l_Tableur, F.Bag.UserGlobalSettings.Tableur)
+        ' Le niveau de synchronisation des pièces jointes, pas touché, reste le même
+        Assert.Equal(l_Niveau, F.AppLayer.UserBaseSettings.Pref_Synchronisation_CRM_Level)
+    End Sub
+
 End Class
