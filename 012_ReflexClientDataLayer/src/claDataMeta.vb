@@ -139,14 +139,14 @@ Public Class claDataMeta
 #Region "Meta_Champ"
 
   ''' <summary>
-  ''' Fields come ordered by screen column, then line. This replaces any adapter held in
-  ''' _DataAdapter_Detail_Champ with one that has only this select text.
+  ''' Fields come ordered by screen column, then line. The list is read by an adapter of its
+  ''' own, so _DataAdapter_Detail_Champ keeps its write commands.
   ''' </summary>
   Public Function f_fill_Liste_MetaChamp() As Boolean
  
 
-    _DataAdapter_Detail_Champ = _DataObjectProvider.NewDataAdapter()
-    With _DataAdapter_Detail_Champ
+    Dim l_Adapter As Calrevo.Data.claDataAdapter = _DataObjectProvider.NewDataAdapter()
+    With l_Adapter
       .SelectText = "SELECT * FROM crmp_meta_champ"
       .SelectText &= " WHERE id_table = " & CStr(CInt(_Id_Table))
       .SelectText &= " ORDER BY ecran_num_colonne, ecran_num_ligne"
@@ -552,8 +552,7 @@ Public Class claDataMeta
 	End Sub
 
 	''' <summary>
-	''' The adapter is built only when _DataAdapter_Detail_Champ is Nothing. f_fill_Liste_MetaChamp
-	''' also assigns that field.
+	''' The adapter is built only when _DataAdapter_Detail_Champ is Nothing.
 	''' </summary>
 	Public Function Fill_Detail_Meta_Champ(ByVal ds As dsMetaChamp0 _
 																			 , ByVal p_id_meta_champ As Integer) As Boolean

@@ -1,8 +1,9 @@
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Les listes de paramètres (frmAdminParam, frmAdminParamSaisie) et le changement du mot de passe
-''' (frmDialogPassword), que frmMain ouvre sur une session du serveur, menés comme un utilisateur.
+''' Les listes de paramètres (frmAdminParam), les champs paramétrables (frmAdminMeta) et le changement
+''' du mot de passe (frmDialogPassword), que frmMain ouvre sur une session du serveur, menés comme un
+''' utilisateur.
 ''' </summary>
 <Collection("Synchro")>
 Public Class ParametresTests
@@ -25,18 +26,17 @@ Public Class ParametresTests
     ''' type T : p_Saisie les remplit puis les valide par OK, une fois, après la minuterie.
     ''' </summary>
     Private Shared Sub Sans_Message(Of T As Form)(ByVal p_Action As Action, ByVal p_Saisie As Action(Of Form), ByVal p_Messages As List(Of String))
-        Dim l_Saisi As Boolean = False
-        Using l_Minuterie As New Timer With {.Interval = 1000}
+        Dim l_Tours As Integer = 0
+        Using l_Minuterie As New Timer With {.Interval = 300}
             AddHandler l_Minuterie.Tick, Sub()
                                              For Each l_Form As Form In Application.OpenForms.Cast(Of Form).ToList
                                                  If l_Form.Modal AndAlso p_Saisie IsNot Nothing AndAlso TypeOf l_Form Is T Then
-                                                     If l_Saisi Then
+                                                     l_Tours += 1
+                                                     If l_Tours = 1 Then f_Valider(l_Form, p_Saisie)
+                                                     If l_Tours = 30 Then
                                                          p_Messages.Add(l_Form.GetType.Name & " reste ouverte")
                                                          l_Form.Close()
-                                                     Else
-                                                         f_Valider(l_Form, p_Saisie)
                                                      End If
-                                                     l_Saisi = True
                                                  ElseIf l_Form.Modal Then
                                                      p_Messages.Add(l_Form.GetType.Name & ": " & If(TryCast(l_Form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(l_Form), String), ""))
                                                      l_Form.Close()
@@ -103,35 +103,62 @@ Public Class ParametresTests
     ''' </summary>
     <Fact>
     Public Sub Parametre_Cree_Dans_La_Liste_Va_Au_Serveur()
+        Dim l_Fenetre As New ReflexClient.frmAdminParam
+        f_Administrer(Of ReflexClient.frmAdminParamSaisie)(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            Sub()
+                CType(Champ(l_Fenetre, "_ongr_Param"), TabControl).SelectedTab = CType(Champ(l_Fenetre, "_ong_Param2"), TabPage)
+                Dim l_Liste As ListBox = CType(Champ(l_Fenetre, "_lis_Param2"), ListBox)
+                l_Liste.SelectedIndex = l_Liste.Items.Cast(Of DataRowView).ToList.FindIndex(Function(r) CInt(r("id")) = eSchemaTable.crmp_commercial)
+                CType(Champ(l_Fenetre, "_btn_ts_Param_Nouveau"), ToolStripButton).PerformClick()
+            End Sub,
+            Sub(p_Saisie) p_Saisie.Controls.OfType(Of CalreVo.Controls.VSTextBox).First(Function(b) b.Name = "txt_lib_commercial").BoxText = "Vendeur Sud",
+            Sub() Assert.Contains("Vendeur Sud", CType(CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("lib_commercial").ToString)))
+        Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_commercial WHERE lib_commercial = @lib", "Vendeur Sud"))
+    End Sub
+
+    ''' <summary>
+    ''' Un champ paramétrable de la fiche société créé dans frmAdminMeta (colonne de gauche) paraît
+    ''' dans sa grille et part au serveur quand la fenêtre se ferme.
+    ''' </summary>
+    <Fact>
+    Public Sub Champ_Parametrable_Cree_Va_Au_Serveur()
+        Dim l_Fenetre As New ReflexClient.frmAdminMeta
+        f_Administrer(Of ReflexClient.frmAdminMetaSaisie)(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            Sub() CType(Champ(l_Fenetre, "_btn_ts_Param1_Nouveau"), ToolStripButton).PerformClick(),
+            Sub(p_Saisie) CType(Champ(p_Saisie, "_txt_lib_champ"), CalreVo.Controls.VSTextBox).BoxText = "Effectif",
+            Sub() Assert.Contains("Effectif", CType(Champ(l_Fenetre, "dv_ListeMetaChamp1"), DataView).Cast(Of DataRowView).Select(Function(r) r("lib_champ").ToString)))
+        Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_meta_champ WHERE lib_champ = @lib", "Effectif"))
+    End Sub
+
+    ''' <summary>
+    ''' La fenêtre d'administration ouverte sur sa session du serveur, comme frmMain l'ouvre ;
+    ''' p_Ouvrir y ouvre la saisie T, que p_Saisie remplit et valide ; p_Verifier, puis la fenêtre
+    ''' se ferme (et la session avec elle), sans autre boîte.
+    ''' </summary>
+    Private Sub f_Administrer(Of T As Form)(ByVal p_Fenetre As Form, ByVal p_Configurer As Func(Of Boolean), ByVal p_Ouvrir As Action, ByVal p_Saisie As Action(Of Form), ByVal p_Verifier As Action)
         Dim l_Messages As New List(Of String)
-        Using l_Fenetre As New ReflexClient.frmAdminParam
-            Sans_Message(Of ReflexClient.frmAdminParamSaisie)(
-                Sub()
-                    Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
-                    l_Fenetre.Show()
-                    Dim l_Onglets As TabControl = CType(Champ(l_Fenetre, "_ongr_Param"), TabControl)
-                    l_Onglets.SelectedTab = CType(Champ(l_Fenetre, "_ong_Param2"), TabPage)
-                    Dim l_Liste As ListBox = CType(Champ(l_Fenetre, "_lis_Param2"), ListBox)
-                    l_Liste.SelectedIndex = l_Liste.Items.Cast(Of DataRowView).ToList.FindIndex(Function(r) CInt(r("id")) = eSchemaTable.crmp_commercial)
-                    CType(Champ(l_Fenetre, "_btn_ts_Param_Nouveau"), ToolStripButton).PerformClick()
-                End Sub,
-                Sub(p_Saisie)
-                    Dim l_Box = p_Saisie.Controls.OfType(Of CalreVo.Controls.VSTextBox).First(Function(b) b.Name.StartsWith("txt_lib"))
-                    l_Box.Select()
-                    l_Box.BoxText = "Vendeur Sud"
-                End Sub, l_Messages)
+        Try
+            Sans_Message(Of T)(Sub()
+                                   Assert.True(p_Configurer())
+                                   p_Fenetre.Show()
+                                   p_Ouvrir()
+                               End Sub, p_Saisie, l_Messages)
             Assert.Empty(l_Messages)
-            Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid)
-            Assert.Contains("Vendeur Sud", CType(l_Grille.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("lib_commercial").ToString))
-            Sans_Message(Of Form)(Sub() l_Fenetre.Close(), Nothing, l_Messages)
-        End Using
+            p_Verifier()
+        Finally
+            Sans_Message(Of Form)(Sub() p_Fenetre.Close(), Nothing, l_Messages)
+            p_Fenetre.Dispose()
+        End Try
         Assert.Empty(l_Messages)
+    End Sub
+
+    Private Function f_Compter_Serveur(ByVal p_Sql As String, ByVal p_Lib As String) As Integer
         Using l_Cnx As New SqlClient.SqlConnection("Data Source=" & F.AppLayer.Registry_Srv_Host & ";Initial Catalog=" & F.Base_Serveur & ";User ID=sa;Password=")
             l_Cnx.Open()
-            Dim l_Cmd As New SqlClient.SqlCommand("SELECT COUNT(*) FROM crmp_commercial WHERE lib_commercial = @lib", l_Cnx)
-            l_Cmd.Parameters.AddWithValue("@lib", "Vendeur Sud")
-            Assert.Equal(1, CInt(l_Cmd.ExecuteScalar()))
+            Dim l_Cmd As New SqlClient.SqlCommand(p_Sql, l_Cnx)
+            l_Cmd.Parameters.AddWithValue("@lib", p_Lib)
+            Return CInt(l_Cmd.ExecuteScalar())
         End Using
-    End Sub
+    End Function
 
 End Class

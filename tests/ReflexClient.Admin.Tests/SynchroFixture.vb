@@ -76,7 +76,7 @@ Public Class SynchroFixture
         For Each l_Table As String In ("crmp_ambiance crmp_categorie crmp_equipecom crmp_commercial crmp_dern_etat crmp_forme_juridi " & _
                                       "crmp_nationalite crmd_groupe crmp_naf crmp_origine crmp_score crmp_sect_activite crmp_sect_geo " & _
                                       "crmp_suivi_affaire crmp_echeance crmp_mode_reglem crmp_validite crmd_societe crmp_civilite crmp_type_etablis " & _
-                                      "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_profil").Split(" "c)
+                                      "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_profil crmp_meta_list").Split(" "c)
             claListeTest.Ajouter_Ligne(l_Table, 0)
         Next
         Return l_Nom
