@@ -99,7 +99,8 @@ Public Class ParametresTests
 
     ''' <summary>
     ''' Un commercial créé dans la liste « par environnement » de frmAdminParam paraît dans sa
-    ''' grille, et part au serveur quand la fenêtre se ferme.
+    ''' grille ; mis dans une équipe nouvelle (frmAdminEquipeCom), il part au serveur avec elle
+    ''' quand la fenêtre se ferme.
     ''' </summary>
     <Fact>
     Public Sub Parametre_Cree_Dans_La_Liste_Va_Au_Serveur()
@@ -112,8 +113,20 @@ Public Class ParametresTests
                 CType(Champ(l_Fenetre, "_btn_ts_Param_Nouveau"), ToolStripButton).PerformClick()
             End Sub,
             Sub(p_Saisie) p_Saisie.Controls.OfType(Of CalreVo.Controls.VSTextBox).First(Function(b) b.Name = "txt_lib_commercial").BoxText = "Vendeur Sud",
-            Sub() Assert.Contains("Vendeur Sud", CType(CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("lib_commercial").ToString)))
-        Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_commercial WHERE lib_commercial = @lib", "Vendeur Sud"))
+            Sub()
+                Assert.Contains("Vendeur Sud", CType(CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("lib_commercial").ToString))
+                ' Les équipes de la liste des commerciaux : une équipe nouvelle, où l'on ajoute le commercial
+                Dim l_Messages As New List(Of String)
+                Sans_Message(Of ReflexClient.frmAdminEquipeCom)(Sub() CType(Champ(l_Fenetre, "_btn_EquipeCom"), Button).PerformClick(),
+                    Sub(p_Equipes)
+                        CType(Champ(p_Equipes, "_btn_ts_EquipeCom_Nouveau"), ToolStripButton).PerformClick()
+                        Dim l_Commerciaux As ListView = CType(Champ(p_Equipes, "_lvw_Commercial"), ListView)
+                        l_Commerciaux.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Vendeur Sud").Selected = True
+                        CType(Champ(p_Equipes, "_btn_Ajouter"), Button).PerformClick()
+                    End Sub, l_Messages)
+                Assert.Empty(l_Messages)
+            End Sub)
+        Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_commercial c JOIN crmp_equipecom e ON e.id_equipecom = c.id_equipecom WHERE c.lib_commercial = @lib AND e.lib_equipecom = 'Nouvelle équipe'", "Vendeur Sud"))
     End Sub
 
     ''' <summary>
@@ -128,6 +141,34 @@ Public Class ParametresTests
             Sub(p_Saisie) CType(Champ(p_Saisie, "_txt_lib_champ"), CalreVo.Controls.VSTextBox).BoxText = "Effectif",
             Sub() Assert.Contains("Effectif", CType(Champ(l_Fenetre, "dv_ListeMetaChamp1"), DataView).Cast(Of DataRowView).Select(Function(r) r("lib_champ").ToString)))
         Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_meta_champ WHERE lib_champ = @lib", "Effectif"))
+    End Sub
+
+    ''' <summary>
+    ''' L'onglet Maintenance des paramètres, que seul le super-utilisateur voit : un traitement
+    ''' manuel n'est créé qu'avec le mot de passe du jour ; sans lui, rien n'est ajouté.
+    ''' </summary>
+    <Fact>
+    Public Sub Traitement_Manuel_Refuse_Sans_Mot_De_Passe()
+        Dim l_Roles As Long = F.Bag.UserProfile.Privilege.Roles
+        F.Bag.UserProfile.Privilege.Roles = claUserPrivilege.SetToRole(l_Roles, ePrivilege.SuperUser, True)
+        Dim l_Messages As New List(Of String)
+        Dim l_Fenetre As New ReflexClient.frmAdminParam
+        Try
+            Sans_Message(Of Form)(Sub()
+                                      Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
+                                      l_Fenetre.Show()
+                                      CType(Champ(l_Fenetre, "_ongr_Param"), TabControl).SelectedTab = CType(Champ(l_Fenetre, "_ong_Param3"), TabPage)
+                                      CType(Champ(l_Fenetre, "_lis_Param3"), ListBox).SelectedIndex = 1
+                                      CType(Champ(l_Fenetre, "_btn_ts_Param_Nouveau"), ToolStripButton).PerformClick()
+                                  End Sub, Nothing, l_Messages)
+            Assert.Equal(0, CType(Champ(l_Fenetre, "dv_ListeTraitement"), DataView).Count)
+        Finally
+            Sans_Message(Of Form)(Sub() l_Fenetre.Close(), Nothing, l_Messages)
+            l_Fenetre.Dispose()
+            F.Bag.UserProfile.Privilege.Roles = l_Roles
+        End Try
+        Assert.Equal(2, l_Messages.Count)
+        Assert.EndsWith("mot de passe invalide.", l_Messages(1))
     End Sub
 
     ''' <summary>
