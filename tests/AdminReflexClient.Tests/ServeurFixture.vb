@@ -15,10 +15,10 @@ Public Class ServeurFixture
     Public ReadOnly Port As Integer
     Public Base_Serveur, Base_Cliente As String
     Private _Fenetre As AdminReflexClient.frmAdminServeur
-    Private ReadOnly _Serveur As New claServeurSqlTest
+    Public ReadOnly Serveur As New claServeurSqlTest
 
     Public Sub New()
-        Port = _Serveur.Port
+        Port = Serveur.Port
         Try
             Assert.Empty(Boites(AddressOf f_Creer_Bases))
         Catch
@@ -97,13 +97,13 @@ Public Class ServeurFixture
 
     ''' <summary>La ligne de base par laquelle l'administrateur (sa) ouvre une base.</summary>
     Public Function Ligne_Base(ByVal p_Base As String) As dsBase0.crmx_baseRow
-        Return _Serveur.Ligne_Base(p_Base)
+        Return Serveur.Ligne_Base(p_Base)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If _Fenetre IsNot Nothing Then _Fenetre.Dispose()
         If AppLayer IsNot Nothing Then AppLayer.Terminer()
-        _Serveur.Dispose()
+        Serveur.Dispose()
     End Sub
 
 End Class

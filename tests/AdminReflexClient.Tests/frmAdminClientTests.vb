@@ -12,15 +12,7 @@ Public Class frmAdminClientTests
         ' Sous Mono, SqlClient ne résout pas d'instance nommée : l'adresse du remplaçant est posée là
         ' où ClaAppLayer range l'instance du poste
         GetType(ClaAppLayer).GetField("_SQLServer_Instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.AppLayer, "127.0.0.1," & F.Port)
-        ' Le login reflexclient reçoit le mot de passe (chaîne masquée) avec lequel le programme se
-        ' connecte, comme sur un poste installé
-        Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & F.Port & ";User ID=sa;Password=")
-            l_Cnx.Open()
-            Using l_Cmd As New SqlClient.SqlCommand("EXEC sp_password NULL, @new, 'reflexclient'", l_Cnx)
-                l_Cmd.Parameters.AddWithValue("@new", ctPasswordCRM)
-                l_Cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        F.Serveur.Mot_De_Passe_ReflexClient(ctPasswordCRM)
     End Sub
 
     ''' <summary>frmAdminClient ouvert sur la base cliente, comme AdministrationClient l'ouvre.</summary>

@@ -11,10 +11,6 @@ Public Class AdminTests
         F = p_Fixture
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
     ''' <summary>Chaque clic du menu masque puis rend sa barre, et la coche suit.</summary>
     <Fact>
     Public Sub Barres_Masquees_Puis_Affichees_Par_Le_Menu()

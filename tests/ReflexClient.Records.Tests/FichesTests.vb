@@ -11,18 +11,6 @@ Public Class FichesTests
         F = p_Fixture
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
-    ''' <summary>Le champ a le focus et reçoit le texte ; il garde le focus, comme quand on clique ensuite un menu.</summary>
-    Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
-        Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
-        l_Box.Select()
-        l_Box.BoxText = p_Texte
-        Return l_Box
-    End Function
-
     <Fact>
     Public Sub Societe_Nouvelle_Enregistree_Par_Sa_Fiche()
         Dim frm As ReflexClient.frmDetailSociete = Nothing
@@ -93,14 +81,6 @@ Public Class FichesTests
         Assert.NotNull(F.Main.ds_ListeAction_Accueil.crmd_action.FindByid_action(ds.crmd_action(0).id_action))
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
-
-    ' Répond Oui à la confirmation que la suppression demande.
-    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
-        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
-        If l_Oui Is Nothing Then Return False
-        l_Oui.PerformClick()
-        Return True
-    End Function
 
     ' Supprimer, depuis la liste des sociétés de la fenêtre principale, la ligne choisie.
     <Fact>

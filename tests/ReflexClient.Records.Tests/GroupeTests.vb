@@ -14,14 +14,6 @@ Public Class GroupeTests
         If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
-    Private Shared Sub Cliquer(ByVal p_Objet As Object, ByVal p_Menu As String)
-        CType(Champ(p_Objet, "_" & p_Menu), ToolStripItem).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub Groupe_Nouveau_Enregistre_Par_Sa_Fiche()
         Dim l_Creer As Action = Sub()
@@ -43,20 +35,6 @@ Public Class GroupeTests
         F.Main.Groupe_Charger_Liste()
         Assert.Single(F.Main.ds_ListeGroupe.crmd_groupe.Cast(Of dsGroupe1.crmd_groupeRow).Where(Function(r) r.lib_groupe = "Groupe Durand"))
     End Sub
-
-    Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
-        Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
-        l_Box.Select()
-        l_Box.BoxText = p_Texte
-        Return l_Box
-    End Function
-
-    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
-        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
-        If l_Oui Is Nothing Then Return False
-        l_Oui.PerformClick()
-        Return True
-    End Function
 
     Private Function f_Groupe(ByVal p_Lib As String) As Integer
         Dim ds As New dsGroupe0, l_App As New claAppGroupe(F.Bag)

@@ -25,10 +25,6 @@ Public Class ListeTests
         End If
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
     ''' <summary>
     ''' Le fichier de champs d'une table, lu comme ListeParam_Get_table_Champs le lit, avec les colonnes
     ''' par défaut d'une nouvelle liste, remplit la liste : chaque colonne cochée y est, comme

@@ -32,10 +32,6 @@ Public Class MemoTests
         GetType(ReflexClient.frmMain).GetField("_FormulaireCharge", s_Prive).SetValue(F.Main, _Charge)
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
     ' La boîte de note reçoit le texte puis OK.
     Private Shared Function f_Note(ByVal p_Form As Form, ByVal p_Texte As String) As Boolean
         If Not TypeOf p_Form Is ReflexClient.frmDialogMemo Then Return False
@@ -54,14 +50,6 @@ Public Class MemoTests
         Call New claAppMemo(F.Bag).Fill_Liste_Memo(ds, 0)
         Assert.Single(ds.crmd_memo.Select("memo = 'Appeler le transporteur'"))
     End Sub
-
-    ' Répond Oui à la confirmation que la suppression demande.
-    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
-        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
-        If l_Oui Is Nothing Then Return False
-        l_Oui.PerformClick()
-        Return True
-    End Function
 
     <Fact>
     Public Sub Note_Modifiee_Puis_Supprimee_Depuis_L_Accueil()

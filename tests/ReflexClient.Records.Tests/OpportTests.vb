@@ -48,21 +48,11 @@ Public Class OpportTests
         Next
         F.Main.Societe_Charger_Liste()
         ' Les listes rechargées comme au login
-        Dim l_Cache As New claAppCache(1, 1, True)
-        l_Cache.Fill_Listes_frontales()
-        GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        F.Recharger_Listes()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         s_EcranCourant.SetValue(F.Main, _EcranCourant)
-    End Sub
-
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
-    Private Shared Sub Cliquer(ByVal p_Form As Object, ByVal p_Menu As String)
-        CType(Champ(p_Form, "_" & p_Menu), ToolStripItem).PerformClick()
     End Sub
 
     ''' <summary>Le bouton de droite (« ... ») d'un champ à choix.</summary>
@@ -100,14 +90,6 @@ Public Class OpportTests
         CType(Champ(p_Form, "_btn_Rechercher"), Button).PerformClick()
         Choisir_Ligne(p_Form, "gri_ListeSociete", "lib_societe", p_Nom)
         CType(Champ(p_Form, "_btn_OK"), Button).PerformClick()
-        Return True
-    End Function
-
-    ' Répond Oui à la confirmation demandée.
-    Private Shared Function f_Oui(ByVal p_Form As Form) As Boolean
-        Dim l_Oui As Button = p_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Oui")
-        If l_Oui Is Nothing Then Return False
-        l_Oui.PerformClick()
         Return True
     End Function
 

@@ -41,35 +41,17 @@ Public Class PickersTests
                                                               If c.ColumnName = "recu" Then r(c) = False
                                                               If c.ColumnName = "lib_type_action" Then r(c) = "Courrier envoyé"
                                                           End Sub)
-        Dim l_Cache As New claAppCache(1, 1, True)
-        l_Cache.Fill_Listes_frontales()
-        GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        F.Recharger_Listes()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         s_EcranCourant.SetValue(F.Main, _EcranCourant)
     End Sub
 
-    Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
-        Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
-    End Function
-
-    Private Shared Sub Cliquer(ByVal p_Objet As Object, ByVal p_Nom As String)
-        Dim l_Objet As Object = Champ(p_Objet, "_" & p_Nom)
-        If TypeOf l_Objet Is ToolStripItem Then CType(l_Objet, ToolStripItem).PerformClick() Else CType(l_Objet, Button).PerformClick()
-    End Sub
-
     ''' <summary>Le bouton de droite (« ... ») d'un champ à choix.</summary>
     Private Shared Sub Bouton_Droit(ByVal p_Form As Form, ByVal p_Champ As String)
         CType(GetType(CalreVo.Controls.VSBox).GetField("__Rbtn", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Champ(p_Form, "_" & p_Champ)), Button).PerformClick()
     End Sub
-
-    Private Shared Function f_Saisir(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String) As CalreVo.Controls.VSTextBox
-        Dim l_Box As CalreVo.Controls.VSTextBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSTextBox)
-        l_Box.Select()
-        l_Box.BoxText = p_Texte
-        Return l_Box
-    End Function
 
     ''' <summary>Un clic sur la ligne de la grille dont la colonne a la valeur donnée.</summary>
     Private Shared Sub Choisir_Ligne(ByVal p_Form As Object, ByVal p_Grille As String, ByVal p_Colonne As String, ByVal p_Valeur As Object)

@@ -67,8 +67,7 @@ Public Class ProgrammeFixture
         Assert.True(l_User.RechargerUser_Interactif())
 
         ' Ce que frmMain.Formulaire_Init_User pose avant d'ouvrir une fiche
-        l_Global.GetField("g_AppCache").SetValue(Nothing, New claAppCache(1, 1, True))
-        CType(l_Global.GetField("g_AppCache").GetValue(Nothing), claAppCache).Fill_Listes_frontales()
+        Recharger_Listes()
 
         ' frmMain sans son constructeur, qui crée le sac et donc le gestionnaire de licence :
         ' le reste de ce qu'il fait, puis le chargement qui suit le login.
@@ -106,6 +105,13 @@ Public Class ProgrammeFixture
         l_Profil.Fill_Detail_Profil(l_dsProfil, l_User.Id_Profil)
         l_Global.GetField("g_AppProfil").SetValue(Nothing, l_Profil)
         l_Type.GetField("_dsprofil", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, l_dsProfil)
+    End Sub
+
+    ''' <summary>Les listes de paramètres (g_AppCache) chargées comme au login.</summary>
+    Public Sub Recharger_Listes()
+        Dim l_Cache As New claAppCache(1, 1, True)
+        l_Cache.Fill_Listes_frontales()
+        GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
     End Sub
 
     ''' <summary>Ferme les boîtes de message que le travail ouvre et les garde dans Messages.</summary>

@@ -71,15 +71,7 @@ Public Class DemarrageTests
             Assert.True(l_App.Connexion_Base_ERP(F.Serveur.Ligne_Base("master"), True, False), l_App.ErrorMsg)
             Assert.True(l_App.Create_UserReflexClient(), l_App.ErrorMsg)
             _Login_Cree = True
-            ' Le mot de passe de ce login est une chaîne masquée : le test lui donne celui avec lequel
-            ' le programme se connecte (ctPasswordCRM), comme sur un poste installé.
-            Using l_Cnx As New SqlClient.SqlConnection("Data Source=" & l_Instance & ";User ID=sa;Password=")
-                l_Cnx.Open()
-                Using l_Cmd As New SqlClient.SqlCommand("EXEC sp_password NULL, @new, 'reflexclient'", l_Cnx)
-                    l_Cmd.Parameters.AddWithValue("@new", ctPasswordCRM)
-                    l_Cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            F.Serveur.Mot_De_Passe_ReflexClient(ctPasswordCRM)
             ' La base cliente nomme sa base serveur, comme l'administration le règle
             Assert.True(l_App.Connexion_User_ReflexClient(F.AppLayer.Nom_BaseClient), l_App.ErrorMsg)
             l_App.SauvegarderInfoBase(l_Instance, "srv_reflexclient1", "", False, "essais", False)
