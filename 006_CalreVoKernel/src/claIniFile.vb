@@ -426,8 +426,8 @@ Public Class ClaIniFile
         If p_Ecrire AndAlso (p_Key Is Nothing OrElse p_Valeur Is Nothing) AndAlso Not File.Exists(FilePath) Then Return ""
         If File.Exists(FilePath) Then w_Lignes.AddRange(File.ReadAllLines(FilePath, System.Text.Encoding.Default))
         Dim w_Debut As Integer = w_Lignes.FindIndex(Function(l) String.Compare(l.Trim, "[" & p_Section & "]", True) = 0)
-        Dim w_Fin As Integer = w_Lignes.Count
-        If w_Debut >= 0 AndAlso w_Lignes.FindIndex(w_Debut + 1, Function(l) l.Trim.StartsWith("[")) >= 0 Then w_Fin = w_Lignes.FindIndex(w_Debut + 1, Function(l) l.Trim.StartsWith("["))
+        Dim w_Fin As Integer = If(w_Debut >= 0, w_Lignes.FindIndex(w_Debut + 1, Function(l) l.Trim.StartsWith("[")), -1)
+        If w_Fin < 0 Then w_Fin = w_Lignes.Count
         Dim w_Ligne As Integer = -1
         If w_Debut >= 0 AndAlso p_Key IsNot Nothing Then w_Ligne = w_Lignes.FindIndex(w_Debut + 1, w_Fin - w_Debut - 1, Function(l) l.Contains("=") AndAlso String.Compare(l.Substring(0, l.IndexOf("=")).Trim, p_Key, True) = 0)
         If Not p_Ecrire Then Return If(w_Ligne < 0, "", w_Lignes(w_Ligne).Substring(w_Lignes(w_Ligne).IndexOf("=") + 1).Trim)
