@@ -606,7 +606,7 @@ Public Class frmMainAdmin
 
         'Passer en revue toutes les directory : nom autre que "defaut"
         Dim l_Dir As String = System.Windows.Forms.Application.StartupPath & "\DataInitServer"
-        l_DirDefaut = l_Dir & "\defaut"
+        l_DirDefaut = l_Dir & "\Defaut"
 
         ' Both folders are required. Without "defaut" the default model cannot be used, so the
         ' combo is left unfilled.

@@ -648,11 +648,14 @@ Public Class ClaAppLayer
     End Function
 
     ''' <summary>
-    ''' Remplit les tables d'une base serveur neuve avec les fichiers XML du modèle choisi
-    ''' (un fichier par table, nommé comme elle), dans une transaction.
+    ''' Remplit les tables d'une base serveur neuve avec les fichiers XML du modèle choisi, nommés
+    ''' init_&lt;table&gt;.xml comme l'export XML du serveur les écrit, dans une transaction : les
+    ''' tables dans l'ordre de claTables (paramètres, données, puis tables système) ; celles dont le
+    ''' modèle n'a pas de fichier restent vides.
     ''' </summary>
     Public Function InitDataTablesServer(ByVal p_SousRepertoire As String, ByVal p_Modele As String, ByVal p_Option_GRC As Boolean) As Boolean
-        Dim l_Fichiers() As String
+        Dim l_Tables As New ReflexClient.StorageArea.claTables
+        Dim l_Fichiers As New List(Of String)
         Dim l_Repertoire As String = System.Windows.Forms.Application.StartupPath & p_SousRepertoire & "\" & p_Modele
 
         _ErrorMsg = ""
@@ -660,12 +663,15 @@ Public Class ClaAppLayer
             _ErrorMsg = g_Local.GetText("_#0408", "Le dossier %1 est introuvable.", l_Repertoire)
             Return False
         End If
-        l_Fichiers = IO.Directory.GetFiles(l_Repertoire, "*.xml")
+        l_Tables.InitTablesSysteme()
+        For Each l_Table As String In l_Tables.Tables.Skip(1).Concat(l_Tables.TablesSysteme.Skip(1))
+            If IO.File.Exists(l_Repertoire & "\init_" & l_Table & ".xml") Then l_Fichiers.Add(l_Table)
+        Next
         Try
             g_DataLayer.BeginTransaction()
-            For i As Integer = 0 To l_Fichiers.Length - 1
-                f_Progression(CInt(100 * i / l_Fichiers.Length), IO.Path.GetFileNameWithoutExtension(l_Fichiers(i)))
-                If Not g_DataLayer.InitDataTable_viaXML(IO.Path.GetFileNameWithoutExtension(l_Fichiers(i)), l_Fichiers(i)) Then
+            For i As Integer = 0 To l_Fichiers.Count - 1
+                f_Progression(CInt(100 * i / l_Fichiers.Count), l_Fichiers(i))
+                If Not g_DataLayer.InitDataTable_viaXML(l_Fichiers(i), l_Repertoire & "\init_" & l_Fichiers(i) & ".xml") Then
                     g_DataLayer.Rollback()
                     _ErrorMsg = g_DataLayer.ErrorMsg
                     Return False
