@@ -99,6 +99,7 @@ Public Class claFonctions
         p_Cnx.CreateFunction(Of Object, Object, Object)("mod", Function(a, b) If(claConversion.EstNul(a) OrElse claConversion.EstNul(b), Nothing, If(TypeOf a Is Long AndAlso TypeOf b Is Long, CObj(CLng(a) Mod CLng(b)), CObj(claConversion.VersDouble(a) Mod claConversion.VersDouble(b)))), True)
         p_Cnx.CreateFunction(Of Object)("suser_sname", Function() p_Session.Utilisateur, False)
         p_Cnx.CreateFunction(Of Object)("host_name", Function() p_Session.Machine, False)
+        p_Cnx.CreateFunction(Of Object)("fetch_status", Function() CLng(p_Session.EtatFetch), False)
         p_Cnx.CreateFunction(Of Object, Object, Object)("tsql_plus", AddressOf Plus, True)
         p_Cnx.CreateFunction(Of Object)("tsql_convert", New Func(Of Object(), Object)(AddressOf Convertir), True)
         p_Cnx.CreateFunction(Of Object, Object, Object, Object)("dateadd", AddressOf DateAjouter, True)

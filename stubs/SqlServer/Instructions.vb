@@ -80,8 +80,9 @@ Partial Public Class claSession
             l_Fait() : Return
         End If
 
+        If k1 = "ALTER" AndAlso k2 = "INDEX" Then ReconstruireIndex(j) : l_Fait() : Return
         Dim l_Bases As New List(Of String)
-        Dim t As List(Of claJeton) = claTSql.Traduire(j, l_Bases)
+        Dim t As List(Of claJeton) = claTSql.Traduire(TablesVariables(j), l_Bases)
         If k1 = "CREATE" AndAlso (k2 = "TABLE") Then
             Dim o As Integer = t.FindIndex(Function(x) x.Est("("))
             Dim f As Integer = claTSql.Fermante(t, o)
@@ -266,8 +267,8 @@ Partial Public Class claSession
                 If Not ExecuterJetons(j.GetRange(1, Math.Max(0, claTSql.FinBloc(j, 0) - 1)), p_Params, w, p_Jeton) Then Throw New claErreurRendue
                 Return True
             Case "DECLARE"
+                If DeclarerTableOuCurseur(j, p_Params) Then Exit Select
                 For Each l_Decl In claTSql.Scinder(j.Skip(1).ToList)
-                    If l_Decl.Any(Function(x) x.Est("CURSOR", "TABLE")) Then Throw New claErreurSql(137, "Cursors and table variables are not supported by the stand-in.", 15)
                     Dim k As Integer = l_Decl.FindIndex(Function(x) x.Est("="))
                     Affecter(p_Params, l_Decl(0).Texte, If(k > 0, Evaluer(l_Decl.Skip(k + 1).ToList, p_Params), DBNull.Value))
                 Next
@@ -283,8 +284,10 @@ Partial Public Class claSession
                 Dim l_Nom As String = j(j.Count - 1).Valeur
                 If Requete(_Cnx, "SELECT name FROM sqlite_master WHERE name = 'stand_fonctions'").Count = 0 OrElse Requete(_Cnx, "SELECT name FROM stand_fonctions WHERE name = @p0", l_Nom).Count = 0 Then Throw New claErreurSql(3701, "Cannot drop the function '" & l_Nom & "', because it does not exist or you do not have permission.")
                 Requete(_Cnx, "DELETE FROM stand_fonctions WHERE name = @p0", l_Nom)
+            Case "SELECT"
+                Return SelectionnerDansVariables(j, p_Params, w, p_Jeton)
             Case Else
-                Return False
+                Return Boucle(j, p_Params, w, p_Jeton)
         End Select
         w.Done(p_Jeton, 1, 0, 0)
         Return True
@@ -353,6 +356,11 @@ Partial Public Class claSession
             Case "sys_objects", "sys_tables"
                 l_Def = "name nvarchar(128), object_id int, schema_id int, type char(2), type_desc nvarchar(60)"
                 l_Remplir = "SELECT name, object_id(name), 1, CASE type WHEN 'view' THEN 'V' ELSE 'U' END, CASE type WHEN 'view' THEN 'VIEW' ELSE 'USER_TABLE' END FROM main.sqlite_master WHERE type IN ('table'" & If(p_Vue = "sys_objects", ",'view'", "") & ") AND name NOT LIKE 'sqlite%' AND name NOT LIKE 'stand\_%' ESCAPE '\'"
+            Case "sys_indexes", "sys_partitions", "sys_dm_db_index_physical_stats"
+                ' Index créés par CREATE INDEX, une partition chacun. SQLite ne mesure pas la
+                ' fragmentation d'un index : chacun est donné à reconstruire (REINDEX).
+                l_Def = "name nvarchar(128), object_id int, index_id int, type tinyint, partition_number int, rows bigint, avg_fragmentation_in_percent float"
+                l_Remplir = "SELECT name, object_id(tbl_name), object_id(name), 2, 1, 0, 100.0 FROM main.sqlite_master WHERE type = 'index' AND sql IS NOT NULL"
             Case "sys_schemas"
                 l_Def = "name nvarchar(128), schema_id int"
                 l_Remplir = "SELECT 'dbo', 1"

@@ -7,8 +7,9 @@ Partial Public Class claSession
     Private Sub ExecuterExec(ByVal j As List(Of claJeton), ByVal p_Params As List(Of SqliteParameter), ByVal w As claTdsEcrivain, ByVal p_Jeton As Byte)
         If j.Count > 1 AndAlso j(1).Est("(") Then
             Dim l_Interieur = j.GetRange(2, claTSql.Fermante(j, 1) - 2)
-            If l_Interieur.Count <> 1 OrElse l_Interieur(0).Genre <> eGenreJeton.Chaine Then Throw New claErreurSql(137, "Dynamic SQL built from variables is not supported by the stand-in.", 15)
-            If Not ExecuterLot(l_Interieur(0).Valeur, p_Params, w, p_Jeton) Then Throw New claErreurRendue
+            ' EXEC ('texte') ou EXEC (@commande) : le texte, ou la valeur de l'expression
+            Dim l_Texte As String = If(l_Interieur.Count = 1 AndAlso l_Interieur(0).Genre = eGenreJeton.Chaine, l_Interieur(0).Valeur, claConversion.VersTexte(Evaluer(l_Interieur, p_Params)))
+            If Not ExecuterLot(l_Texte, p_Params, w, p_Jeton) Then Throw New claErreurRendue
             Return
         End If
         ' nom éventuellement qualifié : master.dbo.sp_x

@@ -48,7 +48,7 @@ Public Class claTSql
     Private Shared ReadOnly _TypesTexte As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname"}
     Private Shared ReadOnly _Types As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname", "bit", "tinyint", "smallint", "int", "integer", "bigint", "decimal", "numeric", "money", "smallmoney", "float", "real", "datetime", "smalldatetime", "date", "time", "datetime2", "binary", "varbinary", "image", "uniqueidentifier", "timestamp"}
     Private Shared ReadOnly _MotsCles As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SELECT", "FROM", "WHERE", "AND", "OR", "NOT", "AS", "ON", "JOIN", "INNER", "LEFT", "RIGHT", "OUTER", "CROSS", "FULL", "WHEN", "THEN", "ELSE", "END", "CASE", "IS", "LIKE", "IN", "BETWEEN", "ORDER", "BY", "GROUP", "HAVING", "SET", "VALUES", "INTO", "UNION", "ALL", "DISTINCT", "LIMIT", "ASC", "DESC", "ESCAPE", "UPDATE", "DELETE", "INSERT", "EXISTS", "COLLATE", "TOP", "OFFSET", "EXCEPT", "INTERSECT"}
-    Private Shared ReadOnly _Debuts As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DROP", "ALTER", "USE", "EXEC", "EXECUTE", "DECLARE", "SET", "TRUNCATE", "BACKUP", "RESTORE", "DBCC", "BEGIN", "COMMIT", "ROLLBACK", "IF", "PRINT", "GRANT", "KILL"}
+    Private Shared ReadOnly _Debuts As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SELECT", "INSERT", "UPDATE", "DELETE", "CREATE", "DROP", "ALTER", "USE", "EXEC", "EXECUTE", "DECLARE", "SET", "TRUNCATE", "BACKUP", "RESTORE", "DBCC", "BEGIN", "COMMIT", "ROLLBACK", "IF", "PRINT", "GRANT", "KILL", "WHILE", "BREAK", "OPEN", "FETCH", "CLOSE", "DEALLOCATE"}
 
 #Region "Jetons"
     Public Shared Function Decouper(ByVal p_Sql As String) As List(Of claJeton)
@@ -181,7 +181,7 @@ Public Class claTSql
                 End If
                 If l_Couper Then l_Res.Add(l_Courante) : l_Courante = New List(Of claJeton)
             End If
-            If l_Courante.Count = 0 Then l_Premier = j : l_Entete = j.Est("IF")
+            If l_Courante.Count = 0 Then l_Premier = j : l_Entete = j.Est("IF", "WHILE")
             If j.Est("(") OrElse j.Est("CASE") OrElse (j.Est("BEGIN") AndAlso Not (i + 1 < p_Jetons.Count AndAlso p_Jetons(i + 1).Est("TRAN", "TRANSACTION"))) Then l_Niveau += 1
             If j.Est(")") OrElse j.Est("END") Then l_Niveau -= 1
             l_Courante.Add(j)
@@ -267,7 +267,10 @@ Public Class claTSql
             If j.EstNom AndAlso (String.Equals(j.Valeur, "sys", StringComparison.OrdinalIgnoreCase) OrElse String.Equals(j.Valeur, "INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase)) AndAlso l_Suivant IsNot Nothing AndAlso l_Suivant.Est(".") AndAlso i + 2 < t.Count AndAlso t(i + 2).EstNom Then
                 ' vue du catalogue : table temporaire remplie par la session avant l'exécution
                 Dim l_Vue As String = (j.Valeur & "_" & t(i + 2).Valeur).ToLowerInvariant
-                p_Bases.Add(l_Vue) : r.Add(claJeton.Nom(l_Vue)) : i += 3 : Continue While
+                p_Bases.Add(l_Vue) : r.Add(claJeton.Nom(l_Vue)) : i += 3
+                ' fonction du catalogue (sys.dm_db_index_physical_stats (...)) : ses arguments sont sans objet
+                If i < t.Count AndAlso t(i).Est("(") Then i = Fermante(t, i) + 1
+                Continue While
             End If
             If j.Est(".") AndAlso l_Suivant IsNot Nothing AndAlso l_Suivant.Est(".") AndAlso l_Prec IsNot Nothing AndAlso l_Prec.EstNom Then
                 p_Bases.Add(l_Prec.Valeur) : r(r.Count - 1) = claJeton.Nom(l_Prec.Valeur)
