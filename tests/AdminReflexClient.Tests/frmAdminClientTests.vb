@@ -32,7 +32,7 @@ Public Class frmAdminClientTests
     ''' frmMainAdmin comme le programme la montre, mais derrière la licence : son Load (qui lance les
     ''' contrôles de licence) est détaché, et Formulaire_Configurer est appelé comme il le fait.
     ''' </summary>
-    Private Function f_Principale() As AdminReflexClient.frmMainAdmin
+    Friend Function f_Principale() As AdminReflexClient.frmMainAdmin
         Dim l_Type As Type = GetType(AdminReflexClient.frmMainAdmin)
         Dim l_Main As New AdminReflexClient.frmMainAdmin
         GetType(Form).GetEvent("Load").RemoveEventHandler(l_Main, [Delegate].CreateDelegate(GetType(EventHandler), l_Main, l_Type.GetMethod("frmMainAdmin_Load", Prive)))
@@ -48,7 +48,7 @@ Public Class frmAdminClientTests
     ''' Fait p_Action ; chaque fenêtre modale qu'elle ouvre reçoit p_Reponse (postée par BeginInvoke,
     ''' hors de la minuterie) ou, si p_Reponse rend False, est fermée. Rend le texte des boîtes.
     ''' </summary>
-    Private Shared Function f_Repondre(ByVal p_Action As Action, ByVal p_Reponse As Func(Of Form, Boolean)) As List(Of String)
+    Friend Shared Function f_Repondre(ByVal p_Action As Action, ByVal p_Reponse As Func(Of Form, Boolean)) As List(Of String)
         Dim l_Vues As New Dictionary(Of Form, Integer)
         Dim l_Textes As New List(Of String)
         Using l_Minuterie As New Timer With {.Interval = 200}
@@ -73,7 +73,7 @@ Public Class frmAdminClientTests
         Return l_Textes
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal p_Fenetre As Form, ByVal p_Nom As String) As T
+    Friend Shared Function Ctl(Of T As Control)(ByVal p_Fenetre As Form, ByVal p_Nom As String) As T
         Return CType(p_Fenetre.Controls.Find(p_Nom, True).Single(), T)
     End Function
 
@@ -275,7 +275,7 @@ Public Class frmAdminClientTests
     End Sub
 
     ''' <summary>Répond Oui à une boîte Oui/Non.</summary>
-    Private Shared Function f_Oui(ByVal p_Boite As Form) As Boolean
+    Friend Shared Function f_Oui(ByVal p_Boite As Form) As Boolean
         Dim l_Oui As Button = p_Boite.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
         If l_Oui Is Nothing Then Return False
         l_Oui.PerformClick()

@@ -1,0 +1,279 @@
+''' <summary>
+''' Un serveur neuf installé depuis frmMainAdmin sur le remplaçant de SQL Server : base serveur
+''' initialisée par le modèle livré (DataInitServer\Defaut), utilisateur principal, postes
+''' déclarés et initialisés, purge de l'historique et compactage.
+''' </summary>
+<Collection("Serveur")>
+Public Class frmMainAdminTests
+
+    Private ReadOnly F As ServeurFixture
+    Private ReadOnly _Admin As frmAdminClientTests
+    Private Const ctLogin As String = "principal"
+    Private Const ctMotDePasse As String = "Secret1"
+
+    Public Sub New(ByVal p_Fixture As ServeurFixture)
+        F = p_Fixture
+        ' pose l'instance du poste et le mot de passe du login reflexclient, comme pour l'administration cliente
+        _Admin = New frmAdminClientTests(p_Fixture)
+    End Sub
+
+    Private Shared Function Ctl(Of T As Control)(ByVal p_Fenetre As Form, ByVal p_Nom As String) As T
+        Return frmAdminClientTests.Ctl(Of T)(p_Fenetre, p_Nom)
+    End Function
+
+    ''' <summary>
+    ''' Les options que la licence d'évaluation donne, le temps de p_Action ; les modèles livrés
+    ''' (DataInitServer, que la construction copie à côté du programme) sont posés à côté de l'hôte
+    ''' des tests, que le programme prend pour son dossier de démarrage, puis retirés.
+    ''' </summary>
+    Private Shared Sub f_Avec_Options(ByVal p_Action As Action)
+        Dim l_Options As Reflection.FieldInfo() = {"g_Option_AdminCreationServeur", "g_Option_GRC"}.Select(Function(o) GetType(AdminReflexClient.frmMainAdmin).Assembly.GetType("AdminReflexClient.Global").GetField(o)).ToArray
+        Dim l_Modeles As String = IO.Path.Combine(Application.StartupPath, "DataInitServer")
+        Dim l_Poses As Boolean = Not IO.Directory.Exists(l_Modeles)
+        If l_Poses Then My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataInitServer"), l_Modeles)
+        For Each l_Option In l_Options : l_Option.SetValue(Nothing, True) : Next
+        Try
+            p_Action()
+        Finally
+            For Each l_Option In l_Options : l_Option.SetValue(Nothing, False) : Next
+            If l_Poses Then IO.Directory.Delete(l_Modeles, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Onglet serveur : base créée, ses informations enregistrées, initialisée par le modèle par
+    ''' défaut, son utilisateur principal saisi. Rend son nom ; les boîtes vont dans p_Boites.
+    ''' </summary>
+    Private Function f_Installer_Serveur(ByVal l_Main As AdminReflexClient.frmMainAdmin, ByVal p_Boites As List(Of String)) As String
+        Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseServeur")
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_CreerBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+        Dim l_Nom As String = CStr(Ctl(Of ListBox)(l_Main, "lst_Serveur_BasesLocales").SelectedItem)
+        Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_BaseDescription").BoxText = "Siège"
+        Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_Organisation").BoxText = "Société Martin"
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_EnregistrerInfoBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_InitialiserBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_UserPrincipal").PerformClick(),
+                                                         Function(fm)
+                                                             If TypeOf fm IsNot AdminReflexClient.frmDialogUserPrincipal Then Return False
+                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Login").BoxText = ctLogin
+                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nom").BoxText = "Martin"
+                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nouveau_Mot_de_Passe").BoxText = ctMotDePasse
+                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Confirmation_Mot_de_Passe").BoxText = ctMotDePasse
+                                                             Ctl(Of Button)(fm, "btn_OK").PerformClick()
+                                                             Return True
+                                                         End Function))
+        Return l_Nom
+    End Function
+
+    ''' <summary>Répond à frmLoginUser par le login de l'utilisateur principal, Oui aux autres boîtes.</summary>
+    Private Shared Function f_Principal_Ou_Oui(ByVal p_Form As Form) As Boolean
+        If TypeOf p_Form IsNot AdminReflexClient.frmLoginUser Then Return frmAdminClientTests.f_Oui(p_Form)
+        Ctl(Of CalreVo.Controls.VSTextBox)(p_Form, "txt_Login").BoxText = ctLogin
+        Ctl(Of CalreVo.Controls.VSTextBox)(p_Form, "txt_Password").BoxText = ctMotDePasse
+        Ctl(Of Button)(p_Form, "btn_Ok").PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Onglet client : une base créée, déclarée sur le serveur p_Serveur par le nom de ce poste, puis initialisée.</summary>
+    Private Function f_Declarer_Poste(ByVal l_Main As AdminReflexClient.frmMainAdmin, ByVal p_Serveur As String, ByVal p_Boites As List(Of String)) As String
+        Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+        Dim l_Nom As String = CStr(Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem)
+        ' Le serveur est nommé par le nom de ce poste (127.0.0.1 est refusé comme nom local)
+        Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_SrvHost").BoxText = Net.Dns.GetHostName() & "," & F.Port
+        Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_SrvBase").BoxText = p_Serveur
+        Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Owner").BoxText = "martin"
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_DeclarerBase").PerformClick(), AddressOf f_Principal_Ou_Oui))
+        p_Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_InitialiserBaseClient").PerformClick(), AddressOf f_Principal_Ou_Oui))
+        Return l_Nom
+    End Function
+
+    ''' <summary>Exécute p_Sql (sa) sur la base p_Base du remplaçant ; rend la première valeur lue.</summary>
+    Private Function f_Sql(ByVal p_Base As String, ByVal p_Sql As String) As Object
+        Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & F.Port & ";Initial Catalog=" & p_Base & ";User ID=sa;Password=;Pooling=False"),
+              l_Cmd As New SqlClient.SqlCommand(p_Sql, l_Cnx)
+            l_Cnx.Open()
+            Return l_Cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Place libre du fichier de la base, en Mo (« unallocated space » de sp_spaceused).</summary>
+    Private Function f_Place_Libre(ByVal p_Base As String) As Double
+        Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & F.Port & ";Initial Catalog=" & p_Base & ";User ID=sa;Password=;Pooling=False"),
+              l_Cmd As New SqlClient.SqlCommand("EXEC sp_spaceused", l_Cnx)
+            l_Cnx.Open()
+            Using l_Lecteur As SqlClient.SqlDataReader = l_Cmd.ExecuteReader()
+                l_Lecteur.Read()
+                Return Double.Parse(CStr(l_Lecteur("unallocated space")).Replace(" MB", ""), Globalization.CultureInfo.InvariantCulture)
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Une session (sur la ligne de base -1) et p_Nombre modifications de son historique, datées
+    ''' de p_Date ; crmx_modif_histo est rempli par la synchronisation, que ce test ne fait pas.
+    ''' </summary>
+    Private Sub f_Historique(ByVal p_Serveur As String, ByVal p_Debut As Integer, ByVal p_Nombre As Integer, ByVal p_Date As String)
+        f_Sql(p_Serveur, "IF NOT EXISTS (SELECT * FROM crmx_session WHERE id_session = 1) INSERT INTO crmx_session (id_session, id_base, type_session, date_debut) VALUES (1, -1, 'SYNC', '2020-01-01')")
+        Dim l_Lot As New Text.StringBuilder
+        For i As Integer = p_Debut To p_Debut + p_Nombre - 1
+            l_Lot.Append("INSERT INTO crmx_modif_histo (id_modif_histo, id_session, num_modif_session, id_modif, id_table, id_cle_table, id_colonne, date_modif) VALUES (" & i & ", 1, " & i & ", " & i & ", 1, " & i & ", 1, '" & p_Date & "');")
+        Next
+        f_Sql(p_Serveur, l_Lot.ToString)
+    End Sub
+
+    Private Sub f_Detruire(ByVal ParamArray p_Bases As String())
+        SqlClient.SqlConnection.ClearAllPools()
+        Assert.True(F.AppLayer.Connexion_User_ReflexClient("master"), F.AppLayer.ErrorMsg)
+        For Each l_Base As String In p_Bases.Where(Function(b) b IsNot Nothing)
+            F.AppLayer.DropDataBase(l_Base)
+        Next
+        SqlClient.SqlConnection.ClearAllPools()
+    End Sub
+
+    ''' <summary>
+    ''' Un serveur neuf passe par les trois étapes de l'assistant : le modèle livré lui donne ses
+    ''' lignes « zéro », son premier environnement et la ligne de base -1 des postes pas encore
+    ''' déclarés ; l'utilisateur principal s'y crée, et le serveur est installé.
+    ''' </summary>
+    <Fact>
+    Public Sub Installation_D_Un_Serveur_Depuis_Le_Modele()
+        Dim l_Boites As New List(Of String)
+        Dim l_Nom As String = Nothing
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Nom = f_Installer_Serveur(l_Main, l_Boites)
+                                   Assert.True(Ctl(Of Label)(l_Main, "lbl_Serveur_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
+                               End Using
+                               ' la question de la création, son succès et le dialogue de l'utilisateur principal : aucune erreur
+                               Assert.Equal(3, l_Boites.Count)
+                               Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Nom), F.AppLayer.ErrorMsg)
+                               Dim l_User As New claAppUser(F.Bag)
+                               Assert.True(l_User.Lecture_User_ET_Password(ctLogin, ctMotDePasse), l_User.ErrorMsg)
+                               Assert.True(claUserPrivilege.GetFromRole(F.Bag.UserProfile.Privilege.Roles, 1))
+                           Finally
+                               f_Detruire(l_Nom)
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Deux postes se déclarent sur le serveur installé (le verrou de déclaration est pris au nom
+    ''' de la ligne de base -1 du modèle) et s'initialisent depuis lui : chacun reçoit son
+    ''' identifiant et les lignes du serveur, dont son utilisateur principal.
+    ''' </summary>
+    <Fact>
+    Public Sub Declaration_Et_Initialisation_De_Deux_Postes()
+        Dim l_Boites As New List(Of String)
+        Dim l_Serveur As String = Nothing
+        Dim l_Postes As New List(Of String)
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
+                                   For i As Integer = 1 To 2
+                                       l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
+                                       Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
+                                   Next
+                               End Using
+                               Dim l_Ids As New List(Of Integer)
+                               For Each l_Poste As String In l_Postes
+                                   Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Poste), F.AppLayer.ErrorMsg)
+                                   l_Ids.Add(F.AppLayer.Registry_Id_base)
+                                   Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
+                               Next
+                               Assert.Equal({1, 2}, l_Ids)
+                           Finally
+                               f_Detruire(l_Postes.Concat({l_Serveur}).ToArray)
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmAdminServeur, ouvert de l'onglet serveur de frmMainAdmin (super-utilisateur saisi), onglet
+    ''' Maintenance : p_Action y clique ; la fenêtre est refermée ensuite. Rend les boîtes.
+    ''' </summary>
+    Private Function f_Maintenance_Serveur(ByVal l_Main As AdminReflexClient.frmMainAdmin, ByVal p_Action As Action(Of Form), ByVal p_Dialogue As Func(Of Form, Boolean)) As List(Of String)
+        Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseServeur")
+        Return frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
+                                              Function(fm)
+                                                  If TypeOf fm Is AdminReflexClient.frmAdminServeur Then
+                                                      Ctl(Of TabControl)(fm, "Ongr_AdminServeur").SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
+                                                      p_Action(fm)
+                                                      Return False
+                                                  End If
+                                                  If TypeOf fm Is AdminReflexClient.frmLoginUser Then Return f_Principal_Ou_Oui(fm)
+                                                  Return p_Dialogue(fm)
+                                              End Function)
+    End Function
+
+    ''' <summary>
+    ''' La purge de l'historique (frmDialogPurge, date choisie) ôte du serveur les modifications
+    ''' antérieures à la date et garde les autres ; elle compacte ensuite la base.
+    ''' </summary>
+    <Fact>
+    Public Sub Purge_De_L_Historique_Avant_Une_Date()
+        Dim l_Boites As New List(Of String)
+        Dim l_Serveur As String = Nothing
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
+                                   f_Historique(l_Serveur, 1, 500, "2020-03-01")
+                                   f_Historique(l_Serveur, 501, 1, Today.ToString("yyyy-MM-dd"))
+                                   l_Boites = f_Maintenance_Serveur(l_Main, Sub(fm) Ctl(Of Button)(fm, "btn_PurgeHisto").PerformClick(),
+                                                                    Function(fm)
+                                                                        If TypeOf fm IsNot AdminReflexClient.frmDialogPurge Then Return False
+                                                                        Ctl(Of CalreVo.Controls.VSDateTimeBox)(fm, "dat_Purge").BoxDate = New Date(2021, 1, 1)
+                                                                        Ctl(Of Button)(fm, "btn_OK").PerformClick()
+                                                                        Return True
+                                                                    End Function)
+                               End Using
+                               Assert.Contains(l_Boites, Function(b) b.Contains("500 modifications ont été purgées."))
+                               Assert.Equal(1, CInt(f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmx_modif_histo")))
+                               Assert.Equal(0.0, f_Place_Libre(l_Serveur))
+                           Finally
+                               f_Detruire(l_Serveur)
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Compacter la base serveur (frmAdminServeur) puis une base cliente (Compacter Client de
+    ''' frmMainAdmin) rend au fichier la place laissée par les lignes ôtées, index reconstruits.
+    ''' </summary>
+    <Fact>
+    Public Sub Compactage_Des_Bases_Serveur_Et_Cliente()
+        Dim l_Boites As New List(Of String)
+        Dim l_Serveur As String = Nothing
+        Dim l_Poste As String = Nothing
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
+                                   l_Poste = f_Declarer_Poste(l_Main, l_Serveur, l_Boites)
+                                   For Each l_Base As String In {l_Serveur, l_Poste}
+                                       f_Sql(l_Base, "CREATE TABLE essai_compactage (id int, texte nvarchar(4000))")
+                                       f_Sql(l_Base, "CREATE INDEX IX_essai_compactage ON essai_compactage (id)")
+                                       f_Sql(l_Base, String.Concat(Enumerable.Range(1, 300).Select(Function(i) "INSERT INTO essai_compactage VALUES (" & i & ", REPLICATE('x', 4000));")))
+                                       f_Sql(l_Base, "DELETE FROM essai_compactage")
+                                       Assert.True(f_Place_Libre(l_Base) > 0)
+                                   Next
+                                   l_Boites = f_Maintenance_Serveur(l_Main, Sub(fm) Ctl(Of Button)(fm, "btn_CompacterBase").PerformClick(), Function(fm) False)
+                                   Assert.Contains(l_Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Serveur & " s'est terminée avec succès."))
+                                   Assert.Equal(0.0, f_Place_Libre(l_Serveur))
+
+                                   Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+                                   Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem = l_Poste
+                                   l_Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CompacterClient").PerformClick(), Function(fm) False)
+                                   Assert.Contains(l_Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Poste & " s'est terminée avec succès."))
+                                   Assert.Equal(0.0, f_Place_Libre(l_Poste))
+                               End Using
+                           Finally
+                               f_Detruire(l_Poste, l_Serveur)
+                           End Try
+                       End Sub)
+    End Sub
+
+End Class
