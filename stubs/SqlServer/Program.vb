@@ -7,8 +7,9 @@
 ' rewritten for SQLite (TSql.vb), T-SQL functions are registered on each connection (Fonctions.vb), and
 ' the system procedures the project calls answer from the SQLite files (Procedures.vb).
 ' Also handled: IF/ELSE, BEGIN...END, DECLARE and SET of variables, EXEC sp_executesql, scalar CREATE
-' FUNCTION (RETURN expression), KILL, sys.databases/objects, INFORMATION_SCHEMA.TABLES/COLUMNS.
-' Not handled (the client gets a SQL Server error): cursors, WHILE, table variables, #temp tables.
+' FUNCTION (RETURN expression), KILL, sys.databases/objects, INFORMATION_SCHEMA.TABLES/COLUMNS, and for
+' the index reorganisation batch (Boucles.vb) table variables, static cursors, WHILE/BREAK, SELECT @v =.
+' Not handled (the client gets a SQL Server error): #temp tables.
 ' Logins: sa is open; a login added by sp_addlogin must give its password. STANDIN_TRACE=1 traces SQL.
 ' Usage: dotnet SqlServerStandIn.dll PORT DATA_FOLDER
 ' =====================================================================================================

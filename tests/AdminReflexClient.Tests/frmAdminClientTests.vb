@@ -191,7 +191,7 @@ Public Class frmAdminClientTests
 
                 Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_BaseDescription").BoxText = "Siège"
                 Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_Serveur_Organisation").BoxText = "Société Martin"
-                ' Le dossier des modèles (DataInitServer) n'est pas livré : l'étape 2 le dit
+                ' Les modèles (DataInitServer) ne sont pas à côté de l'hôte des tests : l'étape 2 le dit
                 f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_EnregistrerInfoBase").PerformClick(), AddressOf f_Oui)
                 Assert.True(Ctl(Of Button)(l_Main, "btn_Serveur_InitialiserBase").Visible)
                 Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Nom), F.AppLayer.ErrorMsg)

@@ -191,12 +191,13 @@ Public Class frmMainAdminTests
     End Sub
 
     ''' <summary>
-    ''' frmAdminServeur, ouvert de l'onglet serveur de frmMainAdmin (super-utilisateur saisi), onglet
-    ''' Maintenance : p_Action y clique ; la fenêtre est refermée ensuite. Rend les boîtes.
+    ''' frmAdminServeur, ouvert du poste p_Poste dans l'onglet client de frmMainAdmin (super-utilisateur
+    ''' saisi), onglet Maintenance : p_Action y clique ; la fenêtre est refermée ensuite. Rend les boîtes.
     ''' </summary>
-    Private Function f_Maintenance_Serveur(ByVal l_Main As AdminReflexClient.frmMainAdmin, ByVal p_Action As Action(Of Form), ByVal p_Dialogue As Func(Of Form, Boolean)) As List(Of String)
-        Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseServeur")
-        Return frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
+    Private Function f_Maintenance_Serveur(ByVal l_Main As AdminReflexClient.frmMainAdmin, ByVal p_Poste As String, ByVal p_Action As Action(Of Form), ByVal p_Dialogue As Func(Of Form, Boolean)) As List(Of String)
+        Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+        Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem = p_Poste
+        Return frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AdminServeur").PerformClick(),
                                               Function(fm)
                                                   If TypeOf fm Is AdminReflexClient.frmAdminServeur Then
                                                       Ctl(Of TabControl)(fm, "Ongr_AdminServeur").SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
@@ -216,13 +217,18 @@ Public Class frmMainAdminTests
     Public Sub Purge_De_L_Historique_Avant_Une_Date()
         Dim l_Boites As New List(Of String)
         Dim l_Serveur As String = Nothing
+        Dim l_Poste As String = Nothing
         f_Avec_Options(Sub()
                            Try
                                Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
                                    l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
                                    f_Historique(l_Serveur, 1, 500, "2020-03-01")
                                    f_Historique(l_Serveur, 501, 1, Today.ToString("yyyy-MM-dd"))
-                                   l_Boites = f_Maintenance_Serveur(l_Main, Sub(fm) Ctl(Of Button)(fm, "btn_PurgeHisto").PerformClick(),
+                                   l_Poste = f_Declarer_Poste(l_Main, l_Serveur, l_Boites)
+                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Poste, Sub(fm)
+                                                                                     Ctl(Of CheckBox)(fm, "chk_PurgeHisto").Checked = True
+                                                                                     Ctl(Of Button)(fm, "btn_PurgeHisto").PerformClick()
+                                                                                 End Sub,
                                                                     Function(fm)
                                                                         If TypeOf fm IsNot AdminReflexClient.frmDialogPurge Then Return False
                                                                         Ctl(Of CalreVo.Controls.VSDateTimeBox)(fm, "dat_Purge").BoxDate = New Date(2021, 1, 1)
@@ -234,7 +240,7 @@ Public Class frmMainAdminTests
                                Assert.Equal(1, CInt(f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmx_modif_histo")))
                                Assert.Equal(0.0, f_Place_Libre(l_Serveur))
                            Finally
-                               f_Detruire(l_Serveur)
+                               f_Detruire(l_Poste, l_Serveur)
                            End Try
                        End Sub)
     End Sub
@@ -260,7 +266,7 @@ Public Class frmMainAdminTests
                                        f_Sql(l_Base, "DELETE FROM essai_compactage")
                                        Assert.True(f_Place_Libre(l_Base) > 0)
                                    Next
-                                   l_Boites = f_Maintenance_Serveur(l_Main, Sub(fm) Ctl(Of Button)(fm, "btn_CompacterBase").PerformClick(), Function(fm) False)
+                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Poste, Sub(fm) Ctl(Of Button)(fm, "btn_CompacterBase").PerformClick(), Function(fm) False)
                                    Assert.Contains(l_Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Serveur & " s'est terminée avec succès."))
                                    Assert.Equal(0.0, f_Place_Libre(l_Serveur))
 
