@@ -207,46 +207,6 @@ Public Class frmAdminClientTests
     End Sub
 
     ''' <summary>
-    ''' L'utilisateur principal saisi dans frmDialogUserPrincipal (ouvert comme
-    ''' CreerUserPrincipal_Serveur l'ouvre) est créé dans la base serveur, super-utilisateur.
-    ''' </summary>
-    <Fact>
-    Public Sub Creation_De_L_Utilisateur_Principal()
-        Dim l_Login As String = "principal"
-        ' Une base serveur neuve, avec les lignes « zéro » que le modèle d'initialisation y met
-        Assert.True(F.AppLayer.Connexion_User_ReflexClient("master"), F.AppLayer.ErrorMsg)
-        Assert.True(F.AppLayer.CreateDataBase(eConnexion.cnxServeur), F.AppLayer.ErrorMsg)
-        Dim l_Base As String = F.AppLayer.Nom_BaseCree
-        Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Base), F.AppLayer.ErrorMsg)
-        F.AppLayer.CreateDataBaseWriteRegistry()
-        claListeTest.Ajouter_Ligne("crmp_env", 1)
-        For Each l_Table As String In {"crmp_equipecom", "crmp_commercial", "crmp_suivi_affaire", "crmp_profil"}
-            claListeTest.Ajouter_Ligne(l_Table, 0)
-        Next
-        Using l_Dialogue As New AdminReflexClient.frmDialogUserPrincipal
-            l_Dialogue.StartPosition = FormStartPosition.CenterScreen
-            Assert.True(l_Dialogue.Formulaire_Configurer(F.Bag))
-            Dim l_Boites As List(Of String) = f_Repondre(Sub() l_Dialogue.ShowDialog(),
-                                                         Function(fm)
-                                                             If fm IsNot l_Dialogue Then Return False
-                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Login").BoxText = l_Login
-                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nom").BoxText = "Martin"
-                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nouveau_Mot_de_Passe").BoxText = "Secret1"
-                                                             Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Confirmation_Mot_de_Passe").BoxText = "Secret1"
-                                                             Ctl(Of Button)(fm, "btn_OK").PerformClick()
-                                                             Return True
-                                                         End Function)
-            Assert.True(DialogResult.OK = l_Dialogue.DialogResult, String.Join(vbLf, l_Boites))
-        End Using
-        Dim l_User As New claAppUser(F.Bag)
-        Assert.True(l_User.Lecture_User_ET_Password(l_Login, "Secret1"), l_User.ErrorMsg)
-        Assert.True(claUserPrivilege.GetFromRole(F.Bag.UserProfile.Privilege.Roles, 1))
-        Assert.Equal("Martin", F.Bag.UserProfile.Nom)
-        Assert.True(F.AppLayer.Connexion_User_ReflexClient("master") AndAlso F.AppLayer.DropDataBase(l_Base), F.AppLayer.ErrorMsg)
-        SqlClient.SqlConnection.ClearAllPools()
-    End Sub
-
-    ''' <summary>
     ''' frmPickerSauvegarde, ouvert comme RestaurerDataBase_Serveur l'ouvre, liste les sauvegardes
     ''' que claAppServeur écrit pour la base (et pas celles d'une autre) et rend celle choisie.
     ''' </summary>

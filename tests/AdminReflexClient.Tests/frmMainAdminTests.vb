@@ -152,6 +152,7 @@ Public Class frmMainAdminTests
                                Dim l_User As New claAppUser(F.Bag)
                                Assert.True(l_User.Lecture_User_ET_Password(ctLogin, ctMotDePasse), l_User.ErrorMsg)
                                Assert.True(claUserPrivilege.GetFromRole(F.Bag.UserProfile.Privilege.Roles, 1))
+                               Assert.Equal("Martin", F.Bag.UserProfile.Nom)
                            Finally
                                f_Detruire(l_Nom)
                            End Try
