@@ -352,6 +352,8 @@ Public Class frmAdminClient
         ' once the form has closed.
         _flag_Base_droppee = True
 
+        ' La base n'est plus : la fermeture valide le filtre des modifs, qui ne doit rien relire
+        _FormulaireCharge = False
         Me.Close()
     End Sub
 

@@ -121,20 +121,51 @@ Public Class frmAdminClientTests
     End Sub
 
     ''' <summary>
-    ''' Une base cliente neuve, détruite depuis son administration : elle n'existe plus et la
-    ''' fenêtre dit à frmMainAdmin de relire ses listes.
+    ''' Une base cliente neuve, détruite depuis son administration, que frmMainAdmin ouvre sur le mot
+    ''' de passe de son super-utilisateur : le bouton attend sa case, la fenêtre se ferme sans erreur
+    ''' et la liste des bases ne la montre plus.
     ''' </summary>
     <Fact>
     Public Sub Destruction_Par_L_Administration_Cliente()
         Dim l_Nom As String = f_Creer_Base()
-        Using l_Fenetre As AdminReflexClient.frmAdminClient = f_Ouvrir(l_Nom)
-            Ctl(Of TabControl)(l_Fenetre, "Ongr_AdminClient").SelectedTab = Ctl(Of TabPage)(l_Fenetre, "ong_Maintenance")
-            Ctl(Of CheckBox)(l_Fenetre, "chk_DropBase").Checked = True
-            Dim l_Boites As List(Of String) = ServeurFixture.Boites(Sub() Ctl(Of Button)(l_Fenetre, "btn_DropBase").PerformClick())
-            Assert.Contains(l_Boites, Function(b) b.Contains("La base " & l_Nom & " a été détruite avec succès."))
-            Assert.True(l_Fenetre.Flag_Base_droppee)
+        ' Son super-utilisateur, que frmMainAdmin demande
+        claListeTest.Ajouter_Ligne("crmp_env", 1)
+        For Each l_Table As String In {"crmp_equipecom", "crmp_commercial", "crmp_suivi_affaire", "crmp_profil"}
+            claListeTest.Ajouter_Ligne(l_Table, 0)
+        Next
+        claListeTest.Ajouter_Ligne("crmp_user", 1, Sub(l_Row, l_Col)
+                                                       If l_Col.ColumnName = "login" Then l_Row(l_Col) = "admin"
+                                                       If l_Col.ColumnName = "password" Then l_Row(l_Col) = "Secret1"
+                                                       If l_Col.ColumnName = "actif" Then l_Row(l_Col) = True
+                                                       If l_Col.ColumnName = "roles" Then l_Row(l_Col) = 1L ' super-utilisateur
+                                                   End Sub)
+        Using l_Main As AdminReflexClient.frmMainAdmin = f_Principale()
+            Dim lst As ListBox = Ctl(Of ListBox)(l_Main, "lst_BasesLocales")
+            lst.SelectedItem = l_Nom
+            Dim l_Bouton_Actif As Boolean = True
+            Dim l_Boites As List(Of String) = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AdminClient").PerformClick(),
+                                                         Function(fm)
+                                                             If TypeOf fm Is AdminReflexClient.frmLoginUser Then
+                                                                 Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Login").BoxText = "admin"
+                                                                 Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Password").BoxText = "Secret1"
+                                                                 Ctl(Of Button)(fm, "btn_Ok").PerformClick()
+                                                             ElseIf TypeOf fm Is AdminReflexClient.frmAdminClient Then
+                                                                 Ctl(Of TabControl)(fm, "Ongr_AdminClient").SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
+                                                                 l_Bouton_Actif = Ctl(Of Button)(fm, "btn_DropBase").Enabled
+                                                                 Ctl(Of CheckBox)(fm, "chk_DropBase").Checked = True
+                                                                 Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
+                                                             Else
+                                                                 Return f_Oui(fm)
+                                                             End If
+                                                             Return True
+                                                         End Function)
+            Assert.False(l_Bouton_Actif)
+            ' Le mot de passe, la fenêtre, la confirmation et le succès : aucune erreur
+            Assert.True(l_Boites.Count = 4, String.Join(vbLf, l_Boites))
+            Assert.Contains("La base " & l_Nom & " a été détruite avec succès.", l_Boites(3))
+            Assert.False(F.AppLayer.ExisteDataBase(l_Nom))
+            Assert.DoesNotContain(l_Nom, lst.Items.Cast(Of String))
         End Using
-        Assert.False(F.AppLayer.ExisteDataBase(l_Nom))
         ' Les connexions que le drop a tuées restent dans le pool de SqlClient, que Mono rendrait
         ' telles quelles à la base suivante du même nom (voir le rapport)
         SqlClient.SqlConnection.ClearAllPools()
