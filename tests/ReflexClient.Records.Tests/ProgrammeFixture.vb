@@ -69,22 +69,9 @@ Public Class ProgrammeFixture
         ' Ce que frmMain.Formulaire_Init_User pose avant d'ouvrir une fiche
         Recharger_Listes()
 
-        ' frmMain sans son constructeur, qui crée le sac et donc le gestionnaire de licence :
-        ' le reste de ce qu'il fait, puis le chargement qui suit le login.
+        ' frmMain sans son constructeur, puis le chargement qui suit le login.
         Dim l_Type As Type = GetType(ReflexClient.frmMain)
-        Main = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(l_Type), ReflexClient.frmMain)
-        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
-        For Each l_Champ As FieldInfo In l_Type.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
-            If l_Champ.FieldType.IsArray AndAlso (l_Champ.Name.StartsWith("_LibelleVoir") OrElse l_Champ.Name.StartsWith("_EtatCheckBoxes")) Then
-                Dim l_Max As Short = CShort(l_Type.GetField("_iMaxVoir" & l_Champ.Name.Replace("_LibelleVoir", "").Replace("_EtatCheckBoxes", ""), BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
-                l_Champ.SetValue(Main, Array.CreateInstance(l_Champ.FieldType.GetElementType, l_Max + 1))
-            End If
-        Next
-        l_Type.GetField("s_DefInstance", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Main)
-        l_Type.GetField("_oBag", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, Bag)
-        l_Type.GetMethod("InitializeComponent", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, Nothing)
-        l_Type.GetField("_ToolTip", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, New ToolTip)
-        Main.Formulaire_Initialiser()
+        Main = claFenetrePrincipaleTest.Construire(Bag)
         Main.Show() ' sans son constructeur, son Load (qui contrôle la licence) n'est pas branché
         ' Une société déjà dans la liste, que la saisie d'un homonyme retrouve
         Dim l_Societe As New claAppSociete(Bag), l_ds As New dsSociete0, l_dsMeta As New dsMetaData0

@@ -125,8 +125,8 @@ Public Class DemarrageTests
     End Sub
 
     ''' <summary>
-    ''' frmMain se construit derrière les boîtes de la licence (son sac garde les clés masquées),
-    ''' puis Load la configure pour la base ouverte. La page d'accueil (Formulaire_Init_User) ouvre
+    ''' frmMain derrière la licence (sans son constructeur, dont le sac lit la clé du poste), puis
+    ''' Load la configure pour la base ouverte. La page d'accueil (Formulaire_Init_User) ouvre
     ''' ensuite frmChargementAppli, dont la ressource manque encore.
     ''' </summary>
     <Fact>
@@ -134,12 +134,11 @@ Public Class DemarrageTests
         f_Choisir_Base()
         Dim l_Frm As ReflexClient.frmMain = Nothing
         Dim l_Boites As List(Of String) = Boites(Sub()
-                                                     l_Frm = New ReflexClient.frmMain
-                                                     GetType(ReflexClient.frmMain).GetField("_oBag", Prive).SetValue(l_Frm, F.Bag)
+                                                     l_Frm = claFenetrePrincipaleTest.Construire(F.Bag)
                                                      GetType(ReflexClient.frmMain).GetMethod("Formulaire_Configurer", Prive).Invoke(l_Frm, Nothing)
                                                  End Sub)
         Try
-            Assert.All(l_Boites, Sub(b) Assert.Contains("Longueur clé", b))
+            Assert.Empty(l_Boites)
             Assert.Same(l_Frm, ReflexClient.frmMain.DefInstance)
             Assert.EndsWith(" - essais", l_Frm.Text)
         Finally
