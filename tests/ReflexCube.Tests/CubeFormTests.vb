@@ -101,7 +101,7 @@ Public Class CubeFormTests
 
         Private ReadOnly _Messages As New List(Of String)
         Private ReadOnly _Repondus As New HashSet(Of Form)
-        Private ReadOnly _Echange As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Echange")
+        Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
         Private ReadOnly _Base As New BaseFixture
 
@@ -147,6 +147,7 @@ Public Class CubeFormTests
 
         Public Sub Terminer()
             _Base.Dispose()
+            If IO.Directory.Exists(_Echange) Then IO.Directory.Delete(_Echange, True)
         End Sub
 
         ''' <summary>
