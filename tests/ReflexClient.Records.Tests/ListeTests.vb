@@ -9,7 +9,7 @@ Imports System.Reflection
 Public Class ListeTests
 
     Private ReadOnly F As ProgrammeFixture
-    Private Shared ReadOnly s_Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "ListeTests.Echange")
+    Private Shared ReadOnly s_Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "ListeTests.Echange_" & Guid.NewGuid.ToString("N"))
 
     Public Sub New(ByVal p_Fixture As ProgrammeFixture)
         F = p_Fixture
@@ -80,7 +80,6 @@ Public Class ListeTests
         Dim l_Local As String = New ReflexClient.claWinListe(eSchemaTable.crmd_societe, eTypeCube.NULL, False).RepertoireSauvegardeListe
         Dim l_Fichier As String = l_Local & "\Relances.listecrmd_societe"
         IO.File.WriteAllText(l_Fichier, "[DOCUMENT]" & vbCrLf & "Version=2" & vbCrLf & "aff_general=True" & vbCrLf)
-        If IO.Directory.Exists(s_Echange) Then IO.Directory.Delete(s_Echange, True)
         IO.Directory.CreateDirectory(s_Echange)
         Try
             f_Copier("_mnu_ExporterListeSociete")

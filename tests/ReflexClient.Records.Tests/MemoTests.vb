@@ -130,6 +130,8 @@ Public Class MemoTests
         Dim dsM As New dsMemo0
         l_App.Fill_Detail_Memo(dsM, l_Id)
         Assert.StartsWith("Devis reçu", dsM.crmd_memo(0).memo)
+        IO.File.Delete(l_Fichier)
+        IO.File.Delete(l_Copie)
     End Sub
 
 End Class
