@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' La disposition des fenêtres localisables (issue 19) : leur code de conception place chaque
+''' La disposition des fenêtres localisables : leur code de conception place chaque
 ''' contrôle par resources.ApplyResources, la position, la taille et le libellé viennent donc de
 ''' leur .resx. Chaque fenêtre, construite comme le programme la construit (New), a pour chaque
 ''' contrôle de sa conception une taille non vide dans la zone cliente de son parent, et un libellé
