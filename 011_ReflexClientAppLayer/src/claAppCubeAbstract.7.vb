@@ -289,6 +289,18 @@ Public Class ClaAppCubeOpport
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Les montants d'une opportunité sont ceux de son étape courante, que la requête du cube joint
+    ''' sous l'alias t8 (crmd_opport_etape) ; montant_indicateur, que Completer_Table_Categories
+    ''' renomme, est le montant rapporté à l'indicateur.
+    ''' </summary>
+    Protected Overrides Sub f_Schema_Ajouter_Champs_Specifiques()
+        For Each l_Colonne As String In {"montant", "montant_pondere", "indicateur", "indicateur_pondere"}
+            f_Schema_Ajouter_Mesure(l_Colonne, "t8")
+        Next
+        f_Schema_Ajouter_Mesure("montant_indicateur", "", "/", "montant", "indicateur")
+    End Sub
+
     Public Overrides Sub Completer_Table_Categories()
 
         Dim indic As String = g_DataLayer.ReadRegistry("autosync_pref_opport_indic_lib", "")

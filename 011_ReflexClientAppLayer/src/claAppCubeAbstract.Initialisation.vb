@@ -150,6 +150,42 @@ Partial Public MustInherit Class claAppCubeAbstract
     End Sub
 
     ''' <summary>
+    ''' Champs que le cube ajoute à ceux de sa table (colonnes d'une table que sa requête joint,
+    ''' mesures calculées), avant que Completer_Table_Categories ne les complète.
+    ''' </summary>
+    Protected Overridable Sub f_Schema_Ajouter_Champs_Specifiques()
+    End Sub
+
+    ''' <summary>
+    ''' Une mesure du cube : la colonne p_FieldName de la table jointe sous l'alias p_JoinAlias, ou
+    ''' l'opération p_Operat des mesures p_OperandA et p_OperandB (mesure calculée).
+    ''' </summary>
+    Protected Sub f_Schema_Ajouter_Mesure(ByVal p_FieldName As String, ByVal p_JoinAlias As String, Optional ByVal p_Operat As String = "", _
+                                          Optional ByVal p_OperandA As String = "", Optional ByVal p_OperandB As String = "")
+        Dim l_Position As Integer = 0
+        If _dsCubeSchema.dtCubeChamp.Rows.Count > 0 Then l_Position = CInt(_dsCubeSchema.dtCubeChamp.Compute("max(position)", ""))
+        Dim l_Row As dsCubeSchema.dtCubeChampRow = _dsCubeSchema.dtCubeChamp.AddNewRow(p_FieldName, l_Position + 1)
+        If l_Row Is Nothing Then Exit Sub
+        l_Row.ShortName = p_FieldName
+        l_Row.Cube_LongName = p_FieldName
+        l_Row.List_LongName = p_FieldName
+        l_Row.List_Field = True
+        l_Row.Cube_Axis = eCubeAxe.eMesure
+        l_Row.GroupName = "mes"
+        l_Row.Cube_MeasureStyle = eCubeStyleMesure.mesure_montant
+        l_Row.List_Id_Style = ListParam_Convert_CubeStyle_to_ListStyle(l_Row.Cube_MeasureStyle, l_Row.List_DecimalDigits)
+        l_Row.List_SumVisible = True
+        If p_JoinAlias.Length > 0 Then
+            l_Row.JoinAlias = p_JoinAlias
+            l_Row.Cube_SQLSelect = p_JoinAlias & "." & p_FieldName
+        End If
+        l_Row.Cube_Operat = p_Operat
+        l_Row.Cube_OperandA = p_OperandA
+        l_Row.Cube_OperandB = p_OperandB
+        If p_Operat.Length = 0 AndAlso _rowCubeInfo.Def_Measure_FieldName.Trim = "" Then _rowCubeInfo.Def_Measure_FieldName = p_FieldName
+    End Sub
+
+    ''' <summary>
     ''' Seule la fiche Info est construite : le fournisseur de cubes la lit pour la licence.
     ''' </summary>
     Protected Sub Scanner_Cube()
@@ -165,6 +201,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         f_Creer_Schema()
         _DataCube = New claDataCube(_Id_env, _dsCubeSchema, _NomTableCube)
         f_Schema_Ajouter_Champs_Table()
+        f_Schema_Ajouter_Champs_Specifiques()
         _AppCache = New claAppCache(_Id_env, _oBag.UserProfile.Id_User, True)
         _Confidentiel_Autorise = _oBag.UserProfile.Privilege.VoirConfidentiel(_TypeCube)
 

@@ -72,6 +72,15 @@ Public Class CubeFormTests
     End Sub
 
     ''' <summary>
+    ''' The opportunity cube ('opp' button, Nouveau) on two opportunities of a two-step scenario: each
+    ''' salesperson's amount is that of his opportunity's current step, in the table and in the chart.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Opport_Somme_Les_Montants_Des_Etapes_Courantes()
+        Assert.Equal({"montant", "1=120 €=120 €|2=230 €=230 €|Total général=350 €=350 €", "120 230", ""}, _Fenetre.Opport())
+    End Sub
+
+    ''' <summary>
     ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
     ''' its default measure is the first one still a measure.
     ''' </summary>
@@ -341,6 +350,59 @@ Public Class CubeFormTests
                                       Dim l_Resultat As String() = {frm._Win_Cube._Config_DefaultMeasure, f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
+                                  End Function)
+        End Function
+
+        ''' <summary>
+        ''' A scenario of two steps, two opportunities (salespeople 1 and 2) with their steps' amounts typed
+        ''' in, then the cube by salesperson and year, its chart along the salespeople.
+        ''' </summary>
+        Public Function Opport() As String()
+            Return f_Sans_Message(Function()
+                                      claListeTest.Ajouter_Ligne("crmp_scenario_vent", 1)
+                                      For Each l_Etape As Integer In {1, 2}
+                                          claListeTest.Ajouter_Ligne("crmp_etape_vente", l_Etape, Sub(r, c) If c.ColumnName = "num_ordre" Then r(c) = l_Etape)
+                                          claListeTest.Ajouter_Ligne("crmp_scenario_det", l_Etape, Sub(r, c)
+                                                                                                      If c.ColumnName = "id_scenario_vente" Then r(c) = 1
+                                                                                                      If c.ColumnName = "id_etape_vente" Then r(c) = l_Etape
+                                                                                                  End Sub)
+                                          claListeTest.Ajouter_Ligne("crmp_commercial", l_Etape)
+                                      Next
+                                      ' Opportunity, salesperson, current step; then each step's opportunity, step and amount
+                                      For Each l_Opport As Integer() In {({1, 1, 2}), ({2, 2, 1})}
+                                          claListeTest.Ajouter_Ligne("crmd_opport_info", l_Opport(0), Sub(r, c)
+                                                                                                     Select Case c.ColumnName
+                                                                                                         Case "objet" : r(c) = "Opportunité " & l_Opport(0)
+                                                                                                         Case "id_scenario_vente" : r(c) = 1
+                                                                                                         Case "id_commercial" : r(c) = l_Opport(1)
+                                                                                                         Case "id_etape_courante" : r(c) = l_Opport(2)
+                                                                                                         Case "date_creation" : r(c) = New Date(2026, 3, 2)
+                                                                                                     End Select
+                                                                                                 End Sub)
+                                      Next
+                                      For Each l_Etape As Integer() In {({1, 1, 1, 100}), ({2, 1, 2, 120}), ({3, 2, 1, 230})}
+                                          claListeTest.Ajouter_Ligne("crmd_opport_etape", l_Etape(0), Sub(r, c)
+                                                                                                      Select Case c.ColumnName
+                                                                                                          Case "id_opport" : r(c) = l_Etape(1)
+                                                                                                          Case "id_etape_vente" : r(c) = l_Etape(2)
+                                                                                                          Case "montant" : r(c) = l_Etape(3)
+                                                                                                      End Select
+                                                                                                  End Sub)
+                                      Next
+                                      Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
+                                      frm.Construction_Deplacer_DispoVersAxe("id_commercial", "pan_R0")
+                                      frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+                                      CType(Champ(frm, "_Chk_Sum_R_Report"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_Chk_Sum_C_Report"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As New List(Of String) From {frm._Win_Cube._Config_DefaultMeasure, f_Tableau(frm)}
+                                      CType(Champ(frm, "_chk_HistoInverser"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_btn_ts_Actions_Graphique"), ToolStripButton).PerformClick()
+                                      Dim l_Graphe As ZedGraph.ZedGraphControl = CType(Champ(frm, "_zgh"), ZedGraph.ZedGraphControl)
+                                      l_Resultat.Add(If(l_Graphe Is Nothing, "", String.Join(" ", From l_Barre In l_Graphe.GraphPane.CurveList.OfType(Of ZedGraph.BarItem), i In Enumerable.Range(0, l_Barre.Points.Count) Select l_Barre.Points(i).Y)))
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      frm.Close()
+                                      Return l_Resultat.ToArray
                                   End Function)
         End Function
 
