@@ -7,6 +7,9 @@ Partial Public Class frmCubeMaj
 
 #Region "Configuration du formulaire"
 
+    ''' <summary>Le cube dont la configuration est à l'écran (cbo_TypeCube a déjà la valeur du suivant quand elle est sauvée).</summary>
+    Private _TypeCube_Affiche As eTypeCube
+
     ''' <summary>
     ''' Prépare la fenêtre de mise à jour des cubes : listes des ERP, des moteurs et des cubes de
     ''' la licence, puis la configuration lue dans la base locale. False quand aucun cube n'est
@@ -198,7 +201,8 @@ Partial Public Class frmCubeMaj
     ''' claAppCubeAbstract.Sauver_Configuration_Cube_Registre.
     ''' </summary>
     Private Sub Charger_Configuration_Cube()
-        Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_oBag, CType(cbo_TypeCube.SelectedValue, eTypeCube), _DepuisSynchro, False)
+        _TypeCube_Affiche = CType(cbo_TypeCube.SelectedValue, eTypeCube)
+        Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_oBag, _TypeCube_Affiche, _DepuisSynchro, False)
         If l_Cube Is Nothing Then Exit Sub
         With l_Cube
             chk_Synchroniser.Checked = CBool(.Registre_ReadKey(.CodeCube & "Synchroniser", "False", False))
@@ -258,7 +262,7 @@ Partial Public Class frmCubeMaj
     End Sub
 
     Private Sub Sauver_Configuration_Cube()
-        Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_oBag, CType(cbo_TypeCube.SelectedValue, eTypeCube), _DepuisSynchro, False)
+        Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_oBag, _TypeCube_Affiche, _DepuisSynchro, False)
         If l_Cube Is Nothing Then Exit Sub
         With l_Cube
             .Registre_WriteKey(.CodeCube & "Synchroniser", chk_Synchroniser.Checked.ToString, False)

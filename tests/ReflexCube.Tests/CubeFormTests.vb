@@ -81,6 +81,15 @@ Public Class CubeFormTests
     End Sub
 
     ''' <summary>
+    ''' frmCubeMaj ("Synchroniser les cubes"): ticking Synchroniser for several cubes keeps each cube's
+    ''' tick, and the four cubes ticked are those that one run of the update takes.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Synchroniser_Garde_La_Coche_De_Chaque_Cube()
+        Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", ""}, _Fenetre.Synchroniser_Cocher())
+    End Sub
+
+    ''' <summary>
     ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
     ''' its default measure is the first one still a measure.
     ''' </summary>
@@ -402,6 +411,38 @@ Public Class CubeFormTests
                                       l_Resultat.Add(If(l_Graphe Is Nothing, "", String.Join(" ", From l_Barre In l_Graphe.GraphPane.CurveList.OfType(Of ZedGraph.BarItem), i In Enumerable.Range(0, l_Barre.Points.Count) Select l_Barre.Points(i).Y)))
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>
+        ''' The cubes of the evaluation licence, then in frmCubeMaj the four plug-in cubes that the synchro
+        ''' updates chosen one after another, each ticked: coming back to the cost-price cube then to
+        ''' the quote cube shows their own ticks; each cube's tick is the one that the update's run reads.
+        ''' </summary>
+        Public Function Synchroniser_Cocher() As String()
+            Return f_Sans_Message(Function()
+                                      claAppCubeProvider.Autoriser_Toutes_Options_Cube(_Base.Bag)
+                                      Dim l_Cubes As eTypeCube() = {eTypeCube.Devis, eTypeCube.Commande, eTypeCube.Facture, eTypeCube.Achat}
+                                      Dim l_Resultat As New List(Of String)
+                                      Using frm As New ReflexClient.frmCubeMaj
+                                          Assert.True(frm.Formulaire_Configurer(_Base.Bag, False))
+                                          frm.Show()
+                                          Dim l_Combo As CalreVo.Controls.VSComboBox = CType(Champ(frm, "_cbo_TypeCube"), CalreVo.Controls.VSComboBox)
+                                          Dim l_Coche As CheckBox = CType(Champ(frm, "_chk_Synchroniser"), CheckBox)
+                                          For Each l_TypeCube As eTypeCube In l_Cubes
+                                              l_Combo.SelectedValue = CInt(l_TypeCube)
+                                              l_Coche.Checked = True
+                                          Next
+                                          For Each l_TypeCube As eTypeCube In {eTypeCube.Prixrevient, eTypeCube.Devis}
+                                              l_Combo.SelectedValue = CInt(l_TypeCube)
+                                              l_Resultat.Add(l_TypeCube.ToString & "=" & l_Coche.Checked.ToString)
+                                          Next
+                                          frm.Close()
+                                      End Using
+                                      Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False)
+                                      l_Resultat.Add(String.Join(" ", From l_TypeCube In l_Cubes.Concat({eTypeCube.Prixrevient}) Where CBool(l_Cube.Registre_ReadKey(l_TypeCube.ToString & "Synchroniser", "False", False)) Select l_Nom = l_TypeCube.ToString))
+                                      l_Resultat.Add(String.Join(" ", _Messages))
                                       Return l_Resultat.ToArray
                                   End Function)
         End Function
