@@ -81,15 +81,6 @@ Public Class CubeFormTests
     End Sub
 
     ''' <summary>
-    ''' frmCubeMaj ("Synchroniser les cubes"): ticking Synchroniser for several cubes keeps each cube's
-    ''' tick, and the four cubes ticked are those that one run of the update takes.
-    ''' </summary>
-    <Fact>
-    Public Sub Cube_Synchroniser_Garde_La_Coche_De_Chaque_Cube()
-        Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", ""}, _Fenetre.Synchroniser_Cocher())
-    End Sub
-
-    ''' <summary>
     ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
     ''' its default measure is the first one still a measure.
     ''' </summary>
@@ -416,21 +407,70 @@ Public Class CubeFormTests
         End Function
 
         ''' <summary>
-        ''' The cubes of the evaluation licence, then in frmCubeMaj the four plug-in cubes that the synchro
-        ''' updates chosen one after another, each ticked: coming back to the cost-price cube then to
-        ''' the quote cube shows their own ticks; each cube's tick is the one that the update's run reads.
+        ''' An ERP base on the stand-in (Prileza: the cube tables, its company and its cubes' versions)
+        ''' holding a line in each table of the four plug-in cubes that the synchro updates, the local
+        ''' invoice table emptied; the licence's cubes through the evaluation path; then frmCubeMaj pointed
+        ''' at the ERP, the four cubes chosen one after another and ticked, the cost-price and quote cubes
+        ''' shown again, and its update run.
         ''' </summary>
-        Public Function Synchroniser_Cocher() As String()
+        Public Function Synchroniser() As String()
             Return f_Sans_Message(Function()
-                                      claAppCubeProvider.Autoriser_Toutes_Options_Cube(_Base.Bag)
-                                      Dim l_Cubes As eTypeCube() = {eTypeCube.Devis, eTypeCube.Commande, eTypeCube.Facture, eTypeCube.Achat}
+                                      Dim l_Tables As New Dictionary(Of eTypeCube, String) From {{eTypeCube.Devis, "crmk_devis"}, {eTypeCube.Commande, "crmk_commande"}, {eTypeCube.Facture, "crmk_facture"}, {eTypeCube.Achat, "crmk_commande_ach"}}
+                                      Dim l_Client As String = _Base.AppLayer.Nom_BaseClient
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base("master"), True, False), _Base.AppLayer.ErrorMsg)
+                                      Assert.True(_Base.AppLayer.CreateDataBase(eConnexion.cnxCliente), _Base.AppLayer.ErrorMsg)
+                                      Dim l_ERP As String = _Base.AppLayer.Nom_BaseCree
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base(l_ERP), True, False), _Base.AppLayer.ErrorMsg)
+                                      For Each l_Table As KeyValuePair(Of eTypeCube, String) In l_Tables
+                                          Dim l_ds As New DataSet
+                                          l_ds.Tables.Add(l_Table.Value)
+                                          Dim l_App As New claAppGenerique(1, 1)
+                                          l_App.Fill_Liste_Generique_Triee(l_ds, l_ds.Tables(0).TableName.Replace("crmk_", "num_"))
+                                          Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                          For Each l_Col As DataColumn In l_ds.Tables(0).Columns
+                                              If l_Col.ColumnName.StartsWith("num_") Then l_Row(l_Col) = "E1"
+                                              If l_Col.DataType Is GetType(Date) Then l_Row(l_Col) = New Date(2026, 3, 2)
+                                          Next
+                                          Assert.True(claAppCubeProvider.NewCube(_Base.Bag, l_Table.Key, False, False).Ecriture_Dataset(l_ds, l_Table.Value))
+                                      Next
+                                      Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & l_ERP & ";User ID=sa;Password=")
+                                          l_Cnx.Open()
+                                          For Each l_Sql As String In {"CREATE TABLE soc (so_code varchar(10), so_rais varchar(50))",
+                                                                       "CREATE TABLE par02 (p2_soc varchar(10), p2_type varchar(10), p2_code varchar(10), p2_alph varchar(50))",
+                                                                       "INSERT INTO soc VALUES (@soc, 'Papeteries Roux')"}
+                                              Using l_Cmd As New SqlClient.SqlCommand(l_Sql, l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@soc", "S1")
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                          For Each l_TypeCube As eTypeCube In l_Tables.Keys
+                                              Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO par02 VALUES (@soc, 'ver', @code, @version)", l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@soc", "S1")
+                                                  l_Cmd.Parameters.AddWithValue("@code", CInt(l_TypeCube).ToString("'c'00"))
+                                                  l_Cmd.Parameters.AddWithValue("@version", claDataBaseScripts.VersionBasePrilezaMinimale_dev)
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                      End Using
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base(l_Client), True, False), _Base.AppLayer.ErrorMsg)
+                                      Assert.True(claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).Delete_Table("crmk_facture"))
+
+                                      ' The licence's cubes, as claWinUser takes them in the evaluation period
+                                      Dim l_User As Object = GetType(ReflexClient.frmCube).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing)
+                                      l_User.GetType.GetMethod("f_Autoriser_Toutes_Options_Cube", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_User, Nothing)
                                       Dim l_Resultat As New List(Of String)
                                       Using frm As New ReflexClient.frmCubeMaj
                                           Assert.True(frm.Formulaire_Configurer(_Base.Bag, False))
                                           frm.Show()
+                                          CType(Champ(frm, "_cbo_ERP"), CalreVo.Controls.VSComboBox).SelectedValue = ctClientPrileza
+                                          CType(Champ(frm, "_cbo_Moteur"), CalreVo.Controls.VSComboBox).SelectedValue = "sql"
+                                          CType(Champ(frm, "_txt_Datasourcename"), CalreVo.Controls.VSTextBox).BoxText = "127.0.0.1," & _Base.Serveur.Port
+                                          CType(Champ(frm, "_txt_Databasename"), CalreVo.Controls.VSTextBox).BoxText = l_ERP
+                                          CType(Champ(frm, "_txt_Login"), CalreVo.Controls.VSTextBox).BoxText = "sa"
+                                          CType(Champ(frm, "_txt_CodSocieteERP"), CalreVo.Controls.VSTextBox).BoxText = "S1"
                                           Dim l_Combo As CalreVo.Controls.VSComboBox = CType(Champ(frm, "_cbo_TypeCube"), CalreVo.Controls.VSComboBox)
                                           Dim l_Coche As CheckBox = CType(Champ(frm, "_chk_Synchroniser"), CheckBox)
-                                          For Each l_TypeCube As eTypeCube In l_Cubes
+                                          For Each l_TypeCube As eTypeCube In l_Tables.Keys
                                               l_Combo.SelectedValue = CInt(l_TypeCube)
                                               l_Coche.Checked = True
                                           Next
@@ -438,11 +478,16 @@ Public Class CubeFormTests
                                               l_Combo.SelectedValue = CInt(l_TypeCube)
                                               l_Resultat.Add(l_TypeCube.ToString & "=" & l_Coche.Checked.ToString)
                                           Next
+                                          Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False)
+                                          l_Resultat.Add(String.Join(" ", From l_TypeCube In l_Tables.Keys.Concat({eTypeCube.Prixrevient}) Where CBool(l_Cube.Registre_ReadKey(l_TypeCube.ToString & "Synchroniser", "False", False)) Select l_Nom = l_TypeCube.ToString))
+                                          Try
+                                              CType(Champ(frm, "_btn_MAJ"), Button).PerformClick()
+                                          Catch ex As Exception When ex.Message.Contains("Cursors")
+                                              ' The stand-in does not run the cursor batch of the index rebuild that ends the run, after the tables
+                                          End Try
                                           frm.Close()
                                       End Using
-                                      Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False)
-                                      l_Resultat.Add(String.Join(" ", From l_TypeCube In l_Cubes.Concat({eTypeCube.Prixrevient}) Where CBool(l_Cube.Registre_ReadKey(l_TypeCube.ToString & "Synchroniser", "False", False)) Select l_Nom = l_TypeCube.ToString))
-                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      l_Resultat.Add(String.Join(" ", From l_Table In l_Tables Select l_Table.Value & "=" & claAppCubeProvider.NewCube(_Base.Bag, l_Table.Key, False, False).Count_NbEnr_Table(l_Table.Value)))
                                       Return l_Resultat.ToArray
                                   End Function)
         End Function
@@ -480,5 +525,30 @@ Public Class CubeFormTests
                                   End Function)
         End Function
     End Class
+
+End Class
+
+''' <summary>
+''' frmCubeMaj ("Synchroniser les cubes"), opened as frmMain.Cube_Show_Fenetre_Synchro opens it, in a
+''' program domain of its own: its run updates the local cube tables.
+''' </summary>
+Public Class CubeMajTests
+    Implements IClassFixture(Of CubeFormTests.Domaine)
+
+    Private ReadOnly _Fenetre As CubeFormTests.Fenetre
+
+    Public Sub New(ByVal p_Domaine As CubeFormTests.Domaine)
+        _Fenetre = p_Domaine.Fenetre
+    End Sub
+
+    ''' <summary>
+    ''' Synchroniser ticked for the four plug-in cubes one after another: each cube keeps its own tick
+    ''' (not the one of the cube shown before it), and one run updates the four cubes from the ERP.
+    ''' </summary>
+    <Fact>
+    Public Sub Synchroniser_Garde_La_Coche_De_Chaque_Cube_Et_Les_Met_A_Jour()
+        Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", "crmk_devis=1 crmk_commande=1 crmk_facture=1 crmk_commande_ach=1"},
+                     _Fenetre.Synchroniser())
+    End Sub
 
 End Class
