@@ -292,7 +292,7 @@ Public Class ClaAppCubeOpport
     ''' <summary>
     ''' Les montants d'une opportunité sont ceux de son étape courante, que la requête du cube joint
     ''' sous l'alias t8 (crmd_opport_etape) ; montant_indicateur, que Completer_Table_Categories
-    ''' renomme, est le montant rapporté à l'indicateur.
+    ''' renomme, est le montant rapporté à l'indicateur, comme frmDialogOpportEtape le calcule.
     ''' </summary>
     Protected Overrides Sub f_Schema_Ajouter_Champs_Specifiques()
         For Each l_Colonne As String In {"montant", "montant_pondere", "indicateur", "indicateur_pondere"}

@@ -73,11 +73,13 @@ Public Class CubeFormTests
 
     ''' <summary>
     ''' The opportunity cube ('opp' button, Nouveau) on two opportunities of a two-step scenario: each
-    ''' salesperson's amount is that of his opportunity's current step, in the table and in the chart.
+    ''' salesperson's amount is that of his opportunity's current step, in the table and in the chart;
+    ''' with all its measures, the indicator that the preferences name and the amount per unit of it.
     ''' </summary>
     <Fact>
     Public Sub Cube_Opport_Somme_Les_Montants_Des_Etapes_Courantes()
-        Assert.Equal({"montant", "1=120 €=120 €|2=230 €=230 €|Total général=350 €=350 €", "120 230", ""}, _Fenetre.Opport())
+        Assert.Equal({"montant", "1=120 €=120 €|2=230 €=230 €|Total général=350 €=350 €", "120 230",
+                      "montant|montant_pondere|Tonnage|Tonnage pondéré|Prix à la tonne", "1=48 €|2=46 €|Total général=47 €", ""}, _Fenetre.Opport())
     End Sub
 
     ''' <summary>
@@ -354,8 +356,9 @@ Public Class CubeFormTests
         End Function
 
         ''' <summary>
-        ''' A scenario of two steps, two opportunities (salespeople 1 and 2) with their steps' amounts typed
-        ''' in, then the cube by salesperson and year, its chart along the salespeople.
+        ''' A scenario of two steps, two opportunities (salespeople 1 and 2) with their steps' amounts and
+        ''' indicators typed in, then the cube by salesperson and year, its chart along the salespeople,
+        ''' and all its measures on the columns.
         ''' </summary>
         Public Function Opport() As String()
             Return f_Sans_Message(Function()
@@ -380,15 +383,28 @@ Public Class CubeFormTests
                                                                                                      End Select
                                                                                                  End Sub)
                                       Next
-                                      For Each l_Etape As Integer() In {({1, 1, 1, 100}), ({2, 1, 2, 120}), ({3, 2, 1, 230})}
+                                      ' Step, opportunity, step of the scenario, amount, indicator
+                                      For Each l_Etape As Decimal() In {New Decimal() {1, 1, 1, 100, 1}, New Decimal() {2, 1, 2, 120, 2.5D}, New Decimal() {3, 2, 1, 230, 5}}
                                           claListeTest.Ajouter_Ligne("crmd_opport_etape", l_Etape(0), Sub(r, c)
                                                                                                       Select Case c.ColumnName
                                                                                                           Case "id_opport" : r(c) = l_Etape(1)
                                                                                                           Case "id_etape_vente" : r(c) = l_Etape(2)
                                                                                                           Case "montant" : r(c) = l_Etape(3)
+                                                                                                          Case "indicateur" : r(c) = l_Etape(4)
                                                                                                       End Select
                                                                                                   End Sub)
                                       Next
+                                      ' The opportunities' indicator and the amount per unit, as the server's preferences name them
+                                      Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & _Base.AppLayer.Nom_BaseClient & ";User ID=sa;Password=")
+                                          l_Cnx.Open()
+                                          For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
+                                              Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO crms_registre (cle, valeur) VALUES (@cle, @valeur)", l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@cle", l_Cle(0))
+                                                  l_Cmd.Parameters.AddWithValue("@valeur", l_Cle(1))
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                      End Using
                                       Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
                                       frm.Construction_Deplacer_DispoVersAxe("id_commercial", "pan_R0")
                                       frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
@@ -400,6 +416,14 @@ Public Class CubeFormTests
                                       CType(Champ(frm, "_btn_ts_Actions_Graphique"), ToolStripButton).PerformClick()
                                       Dim l_Graphe As ZedGraph.ZedGraphControl = CType(Champ(frm, "_zgh"), ZedGraph.ZedGraphControl)
                                       l_Resultat.Add(If(l_Graphe Is Nothing, "", String.Join(" ", From l_Barre In l_Graphe.GraphPane.CurveList.OfType(Of ZedGraph.BarItem), i In Enumerable.Range(0, l_Barre.Points.Count) Select l_Barre.Points(i).Y)))
+                                      ' All the measures (frmCubeMesures), put on the columns under the year
+                                      CType(Champ(frm, "_btn_ts_Actions_Mesures"), ToolStripButton).PerformClick()
+                                      frm.Construction_Deplacer_DispoVersAxe("measure", "pan_C1")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+                                      ' The measures' totals, then the amount per unit of the indicator of each salesperson
+                                      l_Resultat.Add(String.Join("|", From l_Col As DataColumn In l_Table.Columns Where l_Col.Caption.StartsWith("Total//") Select l_Col.Caption.Substring(7)))
+                                      l_Resultat.Add(String.Join("|", From l_Row As DataRow In l_Table.Rows Select l_Row(0) & "=" & l_Row(l_Table.Columns.Count - 1)))
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
                                       Return l_Resultat.ToArray
