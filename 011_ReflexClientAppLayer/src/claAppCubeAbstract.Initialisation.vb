@@ -175,10 +175,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         l_Row.Cube_MeasureStyle = eCubeStyleMesure.mesure_montant
         l_Row.List_Id_Style = ListParam_Convert_CubeStyle_to_ListStyle(l_Row.Cube_MeasureStyle, l_Row.List_DecimalDigits)
         l_Row.List_SumVisible = True
-        If p_JoinAlias.Length > 0 Then
-            l_Row.JoinAlias = p_JoinAlias
-            l_Row.Cube_SQLSelect = p_JoinAlias & "." & p_FieldName
-        End If
+        l_Row.JoinAlias = p_JoinAlias
         l_Row.Cube_Operat = p_Operat
         l_Row.Cube_OperandA = p_OperandA
         l_Row.Cube_OperandB = p_OperandB
