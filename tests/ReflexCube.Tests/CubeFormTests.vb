@@ -72,6 +72,17 @@ Public Class CubeFormTests
     End Sub
 
     ''' <summary>
+    ''' The opportunity cube ('opp' button, Nouveau) on two opportunities of a two-step scenario: each
+    ''' salesperson's amount is that of his opportunity's current step, in the table and in the chart;
+    ''' with all its measures, the indicator that the preferences name and the amount per unit of it.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Opport_Somme_Les_Montants_Des_Etapes_Courantes()
+        Assert.Equal({"montant", "1=120 €=120 €|2=230 €=230 €|Total général=350 €=350 €", "120 230",
+                      "montant|montant_pondere|Tonnage|Tonnage pondéré|Prix à la tonne", "1=48 €|2=46 €|Total général=47 €", ""}, _Fenetre.Opport())
+    End Sub
+
+    ''' <summary>
     ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
     ''' its default measure is the first one still a measure.
     ''' </summary>
@@ -101,7 +112,7 @@ Public Class CubeFormTests
 
         Private ReadOnly _Messages As New List(Of String)
         Private ReadOnly _Repondus As New HashSet(Of Form)
-        Private ReadOnly _Echange As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Echange")
+        Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
         Private ReadOnly _Base As New BaseFixture
 
@@ -147,6 +158,7 @@ Public Class CubeFormTests
 
         Public Sub Terminer()
             _Base.Dispose()
+            If IO.Directory.Exists(_Echange) Then IO.Directory.Delete(_Echange, True)
         End Sub
 
         ''' <summary>
@@ -344,6 +356,167 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
+        ''' <summary>
+        ''' A scenario of two steps, two opportunities (salespeople 1 and 2) with their steps' amounts and
+        ''' indicators typed in, then the cube by salesperson and year, its chart along the salespeople,
+        ''' and all its measures on the columns.
+        ''' </summary>
+        Public Function Opport() As String()
+            Return f_Sans_Message(Function()
+                                      claListeTest.Ajouter_Ligne("crmp_scenario_vent", 1)
+                                      For Each l_Etape As Integer In {1, 2}
+                                          claListeTest.Ajouter_Ligne("crmp_etape_vente", l_Etape, Sub(r, c) If c.ColumnName = "num_ordre" Then r(c) = l_Etape)
+                                          claListeTest.Ajouter_Ligne("crmp_scenario_det", l_Etape, Sub(r, c)
+                                                                                                      If c.ColumnName = "id_scenario_vente" Then r(c) = 1
+                                                                                                      If c.ColumnName = "id_etape_vente" Then r(c) = l_Etape
+                                                                                                  End Sub)
+                                          claListeTest.Ajouter_Ligne("crmp_commercial", l_Etape)
+                                      Next
+                                      ' Opportunity, salesperson, current step; then each step's opportunity, step and amount
+                                      For Each l_Opport As Integer() In {({1, 1, 2}), ({2, 2, 1})}
+                                          claListeTest.Ajouter_Ligne("crmd_opport_info", l_Opport(0), Sub(r, c)
+                                                                                                     Select Case c.ColumnName
+                                                                                                         Case "objet" : r(c) = "Opportunité " & l_Opport(0)
+                                                                                                         Case "id_scenario_vente" : r(c) = 1
+                                                                                                         Case "id_commercial" : r(c) = l_Opport(1)
+                                                                                                         Case "id_etape_courante" : r(c) = l_Opport(2)
+                                                                                                         Case "date_creation" : r(c) = New Date(2026, 3, 2)
+                                                                                                     End Select
+                                                                                                 End Sub)
+                                      Next
+                                      ' Step, opportunity, step of the scenario, amount, indicator
+                                      For Each l_Etape As Decimal() In {New Decimal() {1, 1, 1, 100, 1}, New Decimal() {2, 1, 2, 120, 2.5D}, New Decimal() {3, 2, 1, 230, 5}}
+                                          claListeTest.Ajouter_Ligne("crmd_opport_etape", l_Etape(0), Sub(r, c)
+                                                                                                      Select Case c.ColumnName
+                                                                                                          Case "id_opport" : r(c) = l_Etape(1)
+                                                                                                          Case "id_etape_vente" : r(c) = l_Etape(2)
+                                                                                                          Case "montant" : r(c) = l_Etape(3)
+                                                                                                          Case "indicateur" : r(c) = l_Etape(4)
+                                                                                                      End Select
+                                                                                                  End Sub)
+                                      Next
+                                      ' The opportunities' indicator and the amount per unit, as the server's preferences name them
+                                      Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & _Base.AppLayer.Nom_BaseClient & ";User ID=sa;Password=")
+                                          l_Cnx.Open()
+                                          For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
+                                              Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO crms_registre (cle, valeur) VALUES (@cle, @valeur)", l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@cle", l_Cle(0))
+                                                  l_Cmd.Parameters.AddWithValue("@valeur", l_Cle(1))
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                      End Using
+                                      Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
+                                      frm.Construction_Deplacer_DispoVersAxe("id_commercial", "pan_R0")
+                                      frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+                                      CType(Champ(frm, "_Chk_Sum_R_Report"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_Chk_Sum_C_Report"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Resultat As New List(Of String) From {frm._Win_Cube._Config_DefaultMeasure, f_Tableau(frm)}
+                                      CType(Champ(frm, "_chk_HistoInverser"), CheckBox).Checked = True
+                                      CType(Champ(frm, "_btn_ts_Actions_Graphique"), ToolStripButton).PerformClick()
+                                      Dim l_Graphe As ZedGraph.ZedGraphControl = CType(Champ(frm, "_zgh"), ZedGraph.ZedGraphControl)
+                                      l_Resultat.Add(If(l_Graphe Is Nothing, "", String.Join(" ", From l_Barre In l_Graphe.GraphPane.CurveList.OfType(Of ZedGraph.BarItem), i In Enumerable.Range(0, l_Barre.Points.Count) Select l_Barre.Points(i).Y)))
+                                      ' All the measures (frmCubeMesures), put on the columns under the year
+                                      CType(Champ(frm, "_btn_ts_Actions_Mesures"), ToolStripButton).PerformClick()
+                                      frm.Construction_Deplacer_DispoVersAxe("measure", "pan_C1")
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+                                      ' The measures' totals, then the amount per unit of the indicator of each salesperson
+                                      l_Resultat.Add(String.Join("|", From l_Col As DataColumn In l_Table.Columns Where l_Col.Caption.StartsWith("Total//") Select l_Col.Caption.Substring(7)))
+                                      l_Resultat.Add(String.Join("|", From l_Row As DataRow In l_Table.Rows Select l_Row(0) & "=" & l_Row(l_Table.Columns.Count - 1)))
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      frm.Close()
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>
+        ''' An ERP base on the stand-in (Prileza: the cube tables, its company and its cubes' versions)
+        ''' holding a line in each table of the four plug-in cubes that the synchro updates, the local
+        ''' invoice table emptied; the licence's cubes through the evaluation path; then frmCubeMaj pointed
+        ''' at the ERP, the four cubes chosen one after another and ticked, the cost-price and quote cubes
+        ''' shown again, and its update run.
+        ''' </summary>
+        Public Function Synchroniser() As String()
+            Return f_Sans_Message(Function()
+                                      Dim l_Tables As New Dictionary(Of eTypeCube, String) From {{eTypeCube.Devis, "crmk_devis"}, {eTypeCube.Commande, "crmk_commande"}, {eTypeCube.Facture, "crmk_facture"}, {eTypeCube.Achat, "crmk_commande_ach"}}
+                                      Dim l_Client As String = _Base.AppLayer.Nom_BaseClient
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base("master"), True, False), _Base.AppLayer.ErrorMsg)
+                                      Assert.True(_Base.AppLayer.CreateDataBase(eConnexion.cnxCliente), _Base.AppLayer.ErrorMsg)
+                                      Dim l_ERP As String = _Base.AppLayer.Nom_BaseCree
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base(l_ERP), True, False), _Base.AppLayer.ErrorMsg)
+                                      For Each l_Table As KeyValuePair(Of eTypeCube, String) In l_Tables
+                                          Dim l_ds As New DataSet
+                                          l_ds.Tables.Add(l_Table.Value)
+                                          Dim l_App As New claAppGenerique(1, 1)
+                                          l_App.Fill_Liste_Generique_Triee(l_ds, l_ds.Tables(0).TableName.Replace("crmk_", "num_"))
+                                          Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                          For Each l_Col As DataColumn In l_ds.Tables(0).Columns
+                                              If l_Col.ColumnName.StartsWith("num_") Then l_Row(l_Col) = "E1"
+                                              If l_Col.DataType Is GetType(Date) Then l_Row(l_Col) = New Date(2026, 3, 2)
+                                          Next
+                                          Assert.True(claAppCubeProvider.NewCube(_Base.Bag, l_Table.Key, False, False).Ecriture_Dataset(l_ds, l_Table.Value))
+                                      Next
+                                      Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & l_ERP & ";User ID=sa;Password=")
+                                          l_Cnx.Open()
+                                          For Each l_Sql As String In {"CREATE TABLE soc (so_code varchar(10), so_rais varchar(50))",
+                                                                       "CREATE TABLE par02 (p2_soc varchar(10), p2_type varchar(10), p2_code varchar(10), p2_alph varchar(50))",
+                                                                       "INSERT INTO soc VALUES (@soc, 'Papeteries Roux')"}
+                                              Using l_Cmd As New SqlClient.SqlCommand(l_Sql, l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@soc", "S1")
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                          For Each l_TypeCube As eTypeCube In l_Tables.Keys
+                                              Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO par02 VALUES (@soc, 'ver', @code, @version)", l_Cnx)
+                                                  l_Cmd.Parameters.AddWithValue("@soc", "S1")
+                                                  l_Cmd.Parameters.AddWithValue("@code", CInt(l_TypeCube).ToString("'c'00"))
+                                                  l_Cmd.Parameters.AddWithValue("@version", claDataBaseScripts.VersionBasePrilezaMinimale_dev)
+                                                  l_Cmd.ExecuteNonQuery()
+                                              End Using
+                                          Next
+                                      End Using
+                                      Assert.True(_Base.AppLayer.Connexion_Base_ERP(_Base.Serveur.Ligne_Base(l_Client), True, False), _Base.AppLayer.ErrorMsg)
+                                      Assert.True(claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False).Delete_Table("crmk_facture"))
+
+                                      ' The licence's cubes, as claWinUser takes them in the evaluation period
+                                      Dim l_User As Object = GetType(ReflexClient.frmCube).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing)
+                                      l_User.GetType.GetMethod("f_Autoriser_Toutes_Options_Cube", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_User, Nothing)
+                                      Dim l_Resultat As New List(Of String)
+                                      Using frm As New ReflexClient.frmCubeMaj
+                                          Assert.True(frm.Formulaire_Configurer(_Base.Bag, False))
+                                          frm.Show()
+                                          CType(Champ(frm, "_cbo_ERP"), CalreVo.Controls.VSComboBox).SelectedValue = ctClientPrileza
+                                          CType(Champ(frm, "_cbo_Moteur"), CalreVo.Controls.VSComboBox).SelectedValue = "sql"
+                                          CType(Champ(frm, "_txt_Datasourcename"), CalreVo.Controls.VSTextBox).BoxText = "127.0.0.1," & _Base.Serveur.Port
+                                          CType(Champ(frm, "_txt_Databasename"), CalreVo.Controls.VSTextBox).BoxText = l_ERP
+                                          CType(Champ(frm, "_txt_Login"), CalreVo.Controls.VSTextBox).BoxText = "sa"
+                                          CType(Champ(frm, "_txt_CodSocieteERP"), CalreVo.Controls.VSTextBox).BoxText = "S1"
+                                          Dim l_Combo As CalreVo.Controls.VSComboBox = CType(Champ(frm, "_cbo_TypeCube"), CalreVo.Controls.VSComboBox)
+                                          Dim l_Coche As CheckBox = CType(Champ(frm, "_chk_Synchroniser"), CheckBox)
+                                          For Each l_TypeCube As eTypeCube In l_Tables.Keys
+                                              l_Combo.SelectedValue = CInt(l_TypeCube)
+                                              l_Coche.Checked = True
+                                          Next
+                                          For Each l_TypeCube As eTypeCube In {eTypeCube.Prixrevient, eTypeCube.Devis}
+                                              l_Combo.SelectedValue = CInt(l_TypeCube)
+                                              l_Resultat.Add(l_TypeCube.ToString & "=" & l_Coche.Checked.ToString)
+                                          Next
+                                          Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False)
+                                          l_Resultat.Add(String.Join(" ", From l_TypeCube In l_Tables.Keys.Concat({eTypeCube.Prixrevient}) Where CBool(l_Cube.Registre_ReadKey(l_TypeCube.ToString & "Synchroniser", "False", False)) Select l_Nom = l_TypeCube.ToString))
+                                          Try
+                                              CType(Champ(frm, "_btn_MAJ"), Button).PerformClick()
+                                          Catch ex As Exception When ex.Message.Contains("Cursors")
+                                              ' The stand-in does not run the cursor batch of the index rebuild that ends the run, after the tables
+                                          End Try
+                                          frm.Close()
+                                      End Using
+                                      l_Resultat.Add(String.Join(" ", From l_Table In l_Tables Select l_Table.Value & "=" & claAppCubeProvider.NewCube(_Base.Bag, l_Table.Key, False, False).Count_NbEnr_Table(l_Table.Value)))
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
         Public Function Configurer() As String()
             Return f_Sans_Message(Function()
                                       Dim frm As ReflexClient.frmCube = f_Calculer()
@@ -377,5 +550,30 @@ Public Class CubeFormTests
                                   End Function)
         End Function
     End Class
+
+End Class
+
+''' <summary>
+''' frmCubeMaj ("Synchroniser les cubes"), opened as frmMain.Cube_Show_Fenetre_Synchro opens it, in a
+''' program domain of its own: its run updates the local cube tables.
+''' </summary>
+Public Class CubeMajTests
+    Implements IClassFixture(Of CubeFormTests.Domaine)
+
+    Private ReadOnly _Fenetre As CubeFormTests.Fenetre
+
+    Public Sub New(ByVal p_Domaine As CubeFormTests.Domaine)
+        _Fenetre = p_Domaine.Fenetre
+    End Sub
+
+    ''' <summary>
+    ''' Synchroniser ticked for the four plug-in cubes one after another: each cube keeps its own tick
+    ''' (not the one of the cube shown before it), and one run updates the four cubes from the ERP.
+    ''' </summary>
+    <Fact>
+    Public Sub Synchroniser_Garde_La_Coche_De_Chaque_Cube_Et_Les_Met_A_Jour()
+        Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", "crmk_devis=1 crmk_commande=1 crmk_facture=1 crmk_commande_ach=1"},
+                     _Fenetre.Synchroniser())
+    End Sub
 
 End Class
