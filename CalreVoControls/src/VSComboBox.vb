@@ -13,6 +13,7 @@ Public Class VSComboBox
     Private _Keys As New List(Of String)
     Private _Item0ForeColor As Color = SystemColors.WindowText
     Private _ImageItemVisible As Boolean = False
+    Private _Pushing As Boolean = False ' the binding is showing its row's value
 
     Public Shadows Event SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
     Public Event SelectedValueChanged As EventHandler
@@ -155,6 +156,7 @@ Public Class VSComboBox
             Else
                 _Combo.SelectedValue = value
             End If
+            _Pushing = False
         End Set
     End Property
 
@@ -196,13 +198,17 @@ Public Class VSComboBox
 
     Private Sub _Combo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _Combo.SelectedIndexChanged
         RaiseEvent SelectedIndexChanged(Me, e)
-        RaiseEvent SelectedValueChanged(Me, e)
+        ' The row's value that the binding shows is not written back to the row: Mono's binding would, while
+        ' the row is still being added or changed.
+        If Not _Pushing Then RaiseEvent SelectedValueChanged(Me, e)
     End Sub
 
     ''' <summary>Binds the selected value to "table.column" of a data source.</summary>
     Public Sub BindData(ByVal p_DataSource As Object, ByVal p_DataMember As String)
         Me.DataBindings.Clear()
-        Me.DataBindings.Add(New Binding("SelectedValue", p_DataSource, p_DataMember, True, DataSourceUpdateMode.OnPropertyChanged))
+        Dim b As New Binding("SelectedValue", p_DataSource, p_DataMember, True, DataSourceUpdateMode.OnPropertyChanged)
+        AddHandler b.Format, Sub(sender As Object, e As ConvertEventArgs) _Pushing = True
+        Me.DataBindings.Add(b)
     End Sub
 #End Region
 

@@ -1,0 +1,85 @@
+''' <summary>
+''' Les actions depuis la fenêtre principale (frmDetailAction), sur la base du ProgrammeFixture.
+''' </summary>
+<Collection("Programme")>
+Public Class ActionTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+    End Sub
+
+    ' Le choix du type d'action qu'une nouvelle action ouvre : double-clic sur le premier type émis.
+    Private Shared Function f_Choisir_Type(ByVal p_Form As Form) As Boolean
+        If Not TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then Return False
+        p_Form.GetType.GetMethod("gri_emis_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
+        Return True
+    End Function
+
+    ''' <summary>« Nouveau » puis l'objet saisi et Enregistrer ; rend l'id de l'action.</summary>
+    Private Function f_Nouvelle_Action(ByVal p_Objet As String) As Integer
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Action_Nouveau(0, 0, 0, 0)
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           f_Saisir(frm, "txt_Objet", p_Objet)
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub, AddressOf f_Choisir_Type)
+        Assert.Empty(F.Messages)
+        Return CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action
+    End Function
+
+    <Fact>
+    Public Sub Deux_Actions_Nouvelles_De_Suite()
+        Dim l_Premiere As Integer = f_Nouvelle_Action("Rappeler M. Roux")
+        Dim l_Seconde As Integer = f_Nouvelle_Action("Envoyer le devis")
+        Assert.NotEqual(l_Premiere, l_Seconde)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Seconde)
+        Assert.Equal("Envoyer le devis", ds.crmd_action(0).objet)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
+    ''' <summary>L'entrée de la liste déroulante choisie comme à la souris, puis le focus quitte la boîte.</summary>
+    Private Shared Sub Choisir_Et_Quitter(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String)
+        Dim l_Box As CalreVo.Controls.VSComboBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSComboBox)
+        l_Box.Select()
+        Dim l_Liste As ComboBox = CType(GetType(CalreVo.Controls.VSComboBox).GetField("__Combo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(l_Box), ComboBox)
+        l_Liste.SelectedIndex = l_Box.GetIndexOf(p_Texte)
+        Assert.True(p_Form.SelectNextControl(l_Box, True, True, True, True))
+    End Sub
+
+    ' Rouverte depuis la grille « A faire » de l'accueil, l'action reçoit une priorité puis l'état terminé, choisis
+    ' dans leurs listes : enregistrée, elle garde les deux et sa date de clôture.
+    <Fact>
+    Public Sub Action_Rouverte_Priorite_Et_Terminee()
+        Dim l_Id As Integer = f_Nouvelle_Action("Livrer les meules")
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        Dim l_Cache As claAppCache = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").GetValue(Nothing), claAppCache)
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerAccueil")
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeAction_AFaire"), CalreVo.Controls.VSDataGrid)
+                           Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                           Application.DoEvents()
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CInt(l_Vue(i)("id_action")) = l_Id)
+                           l_Grille.Select(l_Grille.CurrentRowIndex)
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Modifier")
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           Assert.Equal(l_Id, CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action)
+                           Choisir_Et_Quitter(frm, "cbo_Priorite", l_Cache.LibFix_Priorite(2))
+                           Choisir_Et_Quitter(frm, "cbo_Etat_action", l_Cache.LibFix_EtatAction(3))
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Id)
+        Assert.Equal(CByte(2), ds.crmd_action(0).id_priorite)
+        Assert.Equal(CByte(3), ds.crmd_action(0).id_etat_action)
+        Assert.Equal(Today, ds.crmd_action(0).date_cloture.Date)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
+End Class
