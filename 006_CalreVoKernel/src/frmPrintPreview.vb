@@ -26,6 +26,7 @@ Public Class frmPrintPreview
 
     ' *** Propriétés privées ********************************************
     Private _Document As PrintDocument
+    Private _PrintController As PrintController ' the document's own, before the preview puts its controller on it
     Private _Local As ClaLocalisation
     ''' <summary>
     ''' Index 3 is 100 %. Preview_Changer_Vue passes raw indices into this table, so inserting a
@@ -190,6 +191,7 @@ Public Class frmPrintPreview
     Public Sub Formulaire_Configurer(ByRef p_Document As PrintDocument)
         _PageCount = 0
         _Document = p_Document
+        _PrintController = _Document.PrintController
         ctl_Preview.Document = _Document
         ctl_Preview.StartPage = 0
         Preview_Configurer_Orientation()
@@ -448,6 +450,8 @@ Public Class frmPrintPreview
                 ' Déclencher la réinit du document
                 RaiseEvent OnReBuild()
 
+                ' To the printer, not to the preview's controller that Mono's preview leaves on the document
+                ctl_Preview.Document.PrintController = _PrintController
                 ctl_Preview.Document.Print()
             Catch Ex As Exception
             End Try

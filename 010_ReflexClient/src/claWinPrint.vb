@@ -146,6 +146,7 @@ Public Class claWinPrint
         _PrintDocument.DefaultPageSettings = _PageSettings.Clone()
         _Paragraph = 0
         _PageNum = 0
+        Dim l_PrintController As Printing.PrintController = _PrintDocument.PrintController
 
         With _frmPreview
             .Icon = frmMain.DefInstance.Icon
@@ -165,6 +166,8 @@ Public Class claWinPrint
                 RemoveHandler _frmPreview.OnReBuild, AddressOf Apercu_OnRebuild
                 RemoveHandler _frmPreview.GetPageCount, AddressOf Apercu_GetPageCount
                 .Dispose()
+                ' The preview of Mono leaves its own controller on the document: printing goes to the printer again.
+                _PrintDocument.PrintController = l_PrintController
             End Try
         End With
     End Sub

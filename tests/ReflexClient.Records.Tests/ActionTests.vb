@@ -82,4 +82,67 @@ Public Class ActionTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
+    ''' <summary>L'aperçu ouvert par p_Ouvrir, fermé une fois peint ; rend le nombre de pages que p_Print a comptées.</summary>
+    Private Function f_Apercu(ByVal p_Ouvrir As Action, ByVal p_Print As Object) As Integer
+        Dim l_Vu As Boolean
+        F.Sans_Message(p_Ouvrir, Function(p_Form)
+                                     If Not TypeOf p_Form Is CalreVo.Kernel.frmPrintPreview Then Return False
+                                     Application.DoEvents()
+                                     l_Vu = True
+                                     p_Form.Close()
+                                     Return True
+                                 End Function)
+        Assert.True(l_Vu)
+        Return CInt(p_Print.PageNum)
+    End Function
+
+    ''' <summary>Les travaux de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
+    Private Shared Function f_Travaux_PDF() As Integer
+        Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
+            l_Lpstat.WaitForExit()
+            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
+    End Function
+
+    ' L'aperçu d'une fiche action enregistrée, puis celui de la liste des sociétés de la fenêtre principale,
+    ' imprimée ensuite sur l'imprimante par défaut.
+    <Fact>
+    Public Sub Apercu_D_Une_Fiche_Puis_De_La_Liste_Des_Societes_Imprimee()
+        ' Ce que le démarrage pose derrière la licence : la couche Win de My.MyApplication et le gestionnaire
+        ' de licence que le pied de page lit (ici sans clé ni contrôle : pas d'évaluation), les réglages que
+        ' le constructeur du sac lit.
+        Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
+        If l_Global.GetField("g_WinLayer").GetValue(Nothing) Is Nothing Then
+            Dim l_Win As New ReflexClient.ClaWin1Layer
+            GetType(ReflexClient.ClaWin1Layer).GetField("_oBag", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(l_Win, F.Bag)
+            Dim l_Licence As claLicenceManager = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claLicenceManager)), claLicenceManager)
+            l_Licence.Eval = New ClaEvaluation(l_Licence)
+            l_Win.LicenceManager = l_Licence
+            l_Global.GetField("g_WinLayer").SetValue(Nothing, l_Win)
+        End If
+        If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
+
+        f_Nouvelle_Action("Visiter la minoterie")
+        Dim frm As ReflexClient.frmDetailAction = ReflexClient.frmDetailAction.DefInstance
+        Assert.True(f_Apercu(Sub() Cliquer(frm, "mnu_Apercu"), Champ(frm, "_Win_Print")) > 0)
+        Assert.Empty(F.Messages)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+
+        Dim l_Print As Object = Champ(F.Main, "_Win_Print")
+        Cliquer(F.Main, "mnu_AllerSocietes")
+        Assert.True(f_Apercu(Sub() Cliquer(F.Main, "mnu_Apercu"), l_Print) > 0)
+        Assert.Empty(F.Messages)
+        ' La boîte d'impression validée sur l'imprimante par défaut : un travail de plus pour CUPS
+        Dim l_Travaux As Integer = f_Travaux_PDF()
+        F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
+                                                                 If p_Form.AcceptButton Is Nothing Then Return False
+                                                                 p_Form.AcceptButton.PerformClick()
+                                                                 Return True
+                                                             End Function)
+        Assert.Empty(F.Messages)
+        Assert.True(l_Print.PageNum > 0)
+        Assert.Equal(l_Travaux + 1, f_Travaux_PDF())
+    End Sub
+
 End Class
