@@ -82,31 +82,46 @@ Public Class ActionTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
-    ''' <summary>L'aperçu ouvert par p_Ouvrir, fermé une fois peint ; rend le nombre de pages que p_Print a comptées.</summary>
-    Private Function f_Apercu(ByVal p_Ouvrir As Action, ByVal p_Print As Object) As Integer
+    ''' <summary>
+    ''' L'aperçu ouvert par p_Ouvrir, une fois peint, fermé ou, avec p_Imprimer, imprimé par son bouton et la boîte
+    ''' d'impression validée ; rend le nombre de pages que p_Print a comptées.
+    ''' </summary>
+    Private Function f_Apercu(ByVal p_Ouvrir As Action, ByVal p_Print As Object, Optional ByVal p_Imprimer As Boolean = False) As Integer
         Dim l_Vu As Boolean
         F.Sans_Message(p_Ouvrir, Function(p_Form)
+                                     If p_Imprimer AndAlso p_Form.AcceptButton IsNot Nothing Then
+                                         p_Form.AcceptButton.PerformClick()
+                                         Return True
+                                     End If
                                      If Not TypeOf p_Form Is CalreVo.Kernel.frmPrintPreview Then Return False
+                                     If l_Vu Then Return True ' attend la boîte d'impression qu'il a ouverte
                                      Application.DoEvents()
                                      l_Vu = True
-                                     p_Form.Close()
+                                     If Not p_Imprimer Then
+                                         p_Form.Close()
+                                     Else
+                                         ' Après la minuterie, qui ne revient pas tant que la boîte d'impression attend
+                                         Dim l_Barre As ToolBar = CType(Champ(p_Form, "_bar_Outils"), ToolBar)
+                                         p_Form.BeginInvoke(New MethodInvoker(Sub() p_Form.GetType.GetMethod("bar_Outils_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {l_Barre, New ToolBarButtonClickEventArgs(l_Barre.Buttons(0))})))
+                                     End If
                                      Return True
                                  End Function)
         Assert.True(l_Vu)
         Return CInt(p_Print.PageNum)
     End Function
 
-    ''' <summary>Les travaux de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
+    ''' <summary>Le dernier travail de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
     Private Shared Function f_Travaux_PDF() As Integer
         Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
             l_Lpstat.WaitForExit()
-            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+            ' Le numéro du dernier travail (« PDF-12 ... ») : l'historique de CUPS peut en oublier d'anciens
+            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
         End Using
     End Function
 
-    ' L'aperçu d'une fiche action enregistrée, puis celui de la liste des sociétés de la fenêtre principale,
-    ' imprimée ensuite sur l'imprimante par défaut.
+    ' L'aperçu d'une fiche action enregistrée, imprimé par son bouton, puis celui de la liste des sociétés de la
+    ' fenêtre principale, imprimée ensuite par le menu : sur l'imprimante PDF par défaut.
     <Fact>
     Public Sub Apercu_D_Une_Fiche_Puis_De_La_Liste_Des_Societes_Imprimee()
         ' Ce que le démarrage pose derrière la licence : la couche Win de My.MyApplication et le gestionnaire
@@ -123,18 +138,21 @@ Public Class ActionTests
         End If
         If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
 
+        ' La fiche, imprimée depuis son aperçu : CUPS en reçoit le travail
         f_Nouvelle_Action("Visiter la minoterie")
         Dim frm As ReflexClient.frmDetailAction = ReflexClient.frmDetailAction.DefInstance
-        Assert.True(f_Apercu(Sub() Cliquer(frm, "mnu_Apercu"), Champ(frm, "_Win_Print")) > 0)
+        Dim l_Travaux As Integer = f_Travaux_PDF()
+        Assert.True(f_Apercu(Sub() Cliquer(frm, "mnu_Apercu"), Champ(frm, "_Win_Print"), True) > 0)
         Assert.Empty(F.Messages)
+        Assert.True(f_Travaux_PDF() > l_Travaux)
         ReflexClient.frmDetailAction.UnloadDefInstance()
 
         Dim l_Print As Object = Champ(F.Main, "_Win_Print")
         Cliquer(F.Main, "mnu_AllerSocietes")
         Assert.True(f_Apercu(Sub() Cliquer(F.Main, "mnu_Apercu"), l_Print) > 0)
         Assert.Empty(F.Messages)
-        ' La boîte d'impression validée sur l'imprimante par défaut : un travail de plus pour CUPS
-        Dim l_Travaux As Integer = f_Travaux_PDF()
+        ' Puis imprimée par le menu, la boîte d'impression validée sur l'imprimante par défaut
+        l_Travaux = f_Travaux_PDF()
         F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
                                                                  If p_Form.AcceptButton Is Nothing Then Return False
                                                                  p_Form.AcceptButton.PerformClick()
@@ -142,7 +160,7 @@ Public Class ActionTests
                                                              End Function)
         Assert.Empty(F.Messages)
         Assert.True(l_Print.PageNum > 0)
-        Assert.Equal(l_Travaux + 1, f_Travaux_PDF())
+        Assert.True(f_Travaux_PDF() > l_Travaux)
     End Sub
 
 End Class
