@@ -147,20 +147,31 @@ Public Class ActionTests
         Assert.True(f_Travaux_PDF() > l_Travaux)
         ReflexClient.frmDetailAction.UnloadDefInstance()
 
-        Dim l_Print As Object = Champ(F.Main, "_Win_Print")
-        Cliquer(F.Main, "mnu_AllerSocietes")
-        Assert.True(f_Apercu(Sub() Cliquer(F.Main, "mnu_Apercu"), l_Print) > 0)
-        Assert.Empty(F.Messages)
-        ' Puis imprimée par le menu, la boîte d'impression validée sur l'imprimante par défaut
-        l_Travaux = f_Travaux_PDF()
-        F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
-                                                                 If p_Form.AcceptButton Is Nothing Then Return False
-                                                                 p_Form.AcceptButton.PerformClick()
-                                                                 Return True
-                                                             End Function)
-        Assert.Empty(F.Messages)
-        Assert.True(l_Print.PageNum > 0)
-        Assert.True(f_Travaux_PDF() > l_Travaux)
+        ' L'écran des sociétés, choisi depuis aucun écran comme au chargement (l'état de la fixture est rendu à la fin)
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim l_EcranAvant As Object = l_Ecran.GetValue(F.Main)
+        l_Ecran.SetValue(F.Main, CShort(-1))
+        Try
+            Cliquer(F.Main, "mnu_AllerSocietes")
+            Assert.Equal(CShort(4), CShort(l_Ecran.GetValue(F.Main))) ' ECRAN_SOCIETES
+            Dim l_Print As Object = Champ(F.Main, "_Win_Print")
+            Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+            Assert.True(f_Apercu(Sub() Cliquer(F.Main, "mnu_Apercu"), l_Print) > 0)
+            Assert.Empty(F.Messages)
+            Assert.True(l_Grille.CurrentYPrint > 0) ' les lignes de la liste sont sur la page
+            ' Puis imprimée par le menu, la boîte d'impression validée sur l'imprimante par défaut
+            l_Travaux = f_Travaux_PDF()
+            F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
+                                                                     If p_Form.AcceptButton Is Nothing Then Return False
+                                                                     p_Form.AcceptButton.PerformClick()
+                                                                     Return True
+                                                                 End Function)
+            Assert.Empty(F.Messages)
+            Assert.True(l_Print.PageNum > 0)
+            Assert.True(f_Travaux_PDF() > l_Travaux)
+        Finally
+            l_Ecran.SetValue(F.Main, l_EcranAvant)
+        End Try
     End Sub
 
 End Class
