@@ -1,0 +1,177 @@
+''' <summary>
+''' Les actions depuis la fenêtre principale (frmDetailAction), sur la base du ProgrammeFixture.
+''' </summary>
+<Collection("Programme")>
+Public Class ActionTests
+
+    Private ReadOnly F As ProgrammeFixture
+
+    Public Sub New(ByVal p_Fixture As ProgrammeFixture)
+        F = p_Fixture
+    End Sub
+
+    ' Le choix du type d'action qu'une nouvelle action ouvre : double-clic sur le premier type émis.
+    Private Shared Function f_Choisir_Type(ByVal p_Form As Form) As Boolean
+        If Not TypeOf p_Form Is ReflexClient.frmPickerTypeAction Then Return False
+        p_Form.GetType.GetMethod("gri_emis_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {Nothing, Nothing})
+        Return True
+    End Function
+
+    ''' <summary>« Nouveau » puis l'objet saisi et Enregistrer ; rend l'id de l'action.</summary>
+    Private Function f_Nouvelle_Action(ByVal p_Objet As String) As Integer
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        F.Sans_Message(Sub()
+                           F.Main.Action_Nouveau(0, 0, 0, 0)
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           f_Saisir(frm, "txt_Objet", p_Objet)
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub, AddressOf f_Choisir_Type)
+        Assert.Empty(F.Messages)
+        Return CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action
+    End Function
+
+    <Fact>
+    Public Sub Deux_Actions_Nouvelles_De_Suite()
+        Dim l_Premiere As Integer = f_Nouvelle_Action("Rappeler M. Roux")
+        Dim l_Seconde As Integer = f_Nouvelle_Action("Envoyer le devis")
+        Assert.NotEqual(l_Premiere, l_Seconde)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Seconde)
+        Assert.Equal("Envoyer le devis", ds.crmd_action(0).objet)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
+    ''' <summary>L'entrée de la liste déroulante choisie comme à la souris, puis le focus quitte la boîte.</summary>
+    Private Shared Sub Choisir_Et_Quitter(ByVal p_Form As Form, ByVal p_Champ As String, ByVal p_Texte As String)
+        Dim l_Box As CalreVo.Controls.VSComboBox = CType(Champ(p_Form, "_" & p_Champ), CalreVo.Controls.VSComboBox)
+        l_Box.Select()
+        Dim l_Liste As ComboBox = CType(GetType(CalreVo.Controls.VSComboBox).GetField("__Combo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(l_Box), ComboBox)
+        l_Liste.SelectedIndex = l_Box.GetIndexOf(p_Texte)
+        Assert.True(p_Form.SelectNextControl(l_Box, True, True, True, True))
+    End Sub
+
+    ' Rouverte depuis la grille « A faire » de l'accueil, l'action reçoit une priorité puis l'état terminé, choisis
+    ' dans leurs listes : enregistrée, elle garde les deux et sa date de clôture.
+    <Fact>
+    Public Sub Action_Rouverte_Priorite_Et_Terminee()
+        Dim l_Id As Integer = f_Nouvelle_Action("Livrer les meules")
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+        Dim frm As ReflexClient.frmDetailAction = Nothing
+        Dim l_Cache As claAppCache = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").GetValue(Nothing), claAppCache)
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerAccueil")
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeAction_AFaire"), CalreVo.Controls.VSDataGrid)
+                           Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                           Application.DoEvents()
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CInt(l_Vue(i)("id_action")) = l_Id)
+                           l_Grille.Select(l_Grille.CurrentRowIndex)
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Modifier")
+                           frm = ReflexClient.frmDetailAction.DefInstance
+                           Assert.Equal(l_Id, CType(Champ(frm, "ds_DetailAction"), dsAction0).crmd_action(0).id_action)
+                           Choisir_Et_Quitter(frm, "cbo_Priorite", l_Cache.LibFix_Priorite(2))
+                           Choisir_Et_Quitter(frm, "cbo_Etat_action", l_Cache.LibFix_EtatAction(3))
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsAction0
+        Call New claAppAction(F.Bag, eSchemaContexteAction.utilisateur).Fill_Detail_Action(ds, l_Id)
+        Assert.Equal(CByte(2), ds.crmd_action(0).id_priorite)
+        Assert.Equal(CByte(3), ds.crmd_action(0).id_etat_action)
+        Assert.Equal(Today, ds.crmd_action(0).date_cloture.Date)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
+    ''' <summary>
+    ''' L'aperçu ouvert par p_Ouvrir, une fois peint, fermé ou, avec p_Imprimer, imprimé par son bouton et la boîte
+    ''' d'impression validée ; rend le nombre de pages que p_Print a comptées.
+    ''' </summary>
+    Private Function f_Apercu(ByVal p_Ouvrir As Action, ByVal p_Print As Object, Optional ByVal p_Imprimer As Boolean = False) As Integer
+        Dim l_Vu As Boolean
+        F.Sans_Message(p_Ouvrir, Function(p_Form)
+                                     If p_Imprimer AndAlso p_Form.AcceptButton IsNot Nothing Then
+                                         p_Form.AcceptButton.PerformClick()
+                                         Return True
+                                     End If
+                                     If Not TypeOf p_Form Is CalreVo.Kernel.frmPrintPreview Then Return False
+                                     If l_Vu Then Return True ' attend la boîte d'impression qu'il a ouverte
+                                     Application.DoEvents()
+                                     l_Vu = True
+                                     If Not p_Imprimer Then
+                                         p_Form.Close()
+                                     Else
+                                         ' Après la minuterie, qui ne revient pas tant que la boîte d'impression attend
+                                         Dim l_Barre As ToolBar = CType(Champ(p_Form, "_bar_Outils"), ToolBar)
+                                         p_Form.BeginInvoke(New MethodInvoker(Sub() p_Form.GetType.GetMethod("bar_Outils_ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p_Form, {l_Barre, New ToolBarButtonClickEventArgs(l_Barre.Buttons(0))})))
+                                     End If
+                                     Return True
+                                 End Function)
+        Assert.True(l_Vu)
+        Return CInt(p_Print.PageNum)
+    End Function
+
+    ''' <summary>Le dernier travail de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
+    Private Shared Function f_Travaux_PDF() As Integer
+        Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
+            l_Lpstat.WaitForExit()
+            ' Le numéro du dernier travail (« PDF-12 ... ») : l'historique de CUPS peut en oublier d'anciens
+            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
+        End Using
+    End Function
+
+    ' L'aperçu d'une fiche action enregistrée, imprimé par son bouton, puis celui de la liste des sociétés de la
+    ' fenêtre principale, imprimée ensuite par le menu : sur l'imprimante PDF par défaut.
+    <Fact>
+    Public Sub Apercu_D_Une_Fiche_Puis_De_La_Liste_Des_Societes_Imprimee()
+        ' Ce que le démarrage pose derrière la licence : la couche Win de My.MyApplication et le gestionnaire
+        ' de licence que le pied de page lit (ici sans clé ni contrôle : pas d'évaluation), les réglages que
+        ' le constructeur du sac lit.
+        Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
+        If l_Global.GetField("g_WinLayer").GetValue(Nothing) Is Nothing Then
+            Dim l_Win As New ReflexClient.ClaWin1Layer
+            GetType(ReflexClient.ClaWin1Layer).GetField("_oBag", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(l_Win, F.Bag)
+            Dim l_Licence As claLicenceManager = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claLicenceManager)), claLicenceManager)
+            l_Licence.Eval = New ClaEvaluation(l_Licence)
+            l_Win.LicenceManager = l_Licence
+            l_Global.GetField("g_WinLayer").SetValue(Nothing, l_Win)
+        End If
+        If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
+
+        ' La fiche, imprimée depuis son aperçu : CUPS en reçoit le travail
+        f_Nouvelle_Action("Visiter la minoterie")
+        Dim frm As ReflexClient.frmDetailAction = ReflexClient.frmDetailAction.DefInstance
+        Dim l_Travaux As Integer = f_Travaux_PDF()
+        Assert.True(f_Apercu(Sub() Cliquer(frm, "mnu_Apercu"), Champ(frm, "_Win_Print"), True) > 0)
+        Assert.Empty(F.Messages)
+        Assert.True(f_Travaux_PDF() > l_Travaux)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+
+        ' L'écran des sociétés, choisi depuis aucun écran comme au chargement (l'état de la fixture est rendu à la fin)
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim l_EcranAvant As Object = l_Ecran.GetValue(F.Main)
+        l_Ecran.SetValue(F.Main, CShort(-1))
+        Try
+            Cliquer(F.Main, "mnu_AllerSocietes")
+            Assert.Equal(CShort(4), CShort(l_Ecran.GetValue(F.Main))) ' ECRAN_SOCIETES
+            Dim l_Print As Object = Champ(F.Main, "_Win_Print")
+            Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+            Assert.True(f_Apercu(Sub() Cliquer(F.Main, "mnu_Apercu"), l_Print) > 0)
+            Assert.Empty(F.Messages)
+            Assert.True(l_Grille.CurrentYPrint > 0) ' les lignes de la liste sont sur la page
+            ' Puis imprimée par le menu, la boîte d'impression validée sur l'imprimante par défaut
+            l_Travaux = f_Travaux_PDF()
+            F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
+                                                                     If p_Form.AcceptButton Is Nothing Then Return False
+                                                                     p_Form.AcceptButton.PerformClick()
+                                                                     Return True
+                                                                 End Function)
+            Assert.Empty(F.Messages)
+            Assert.True(l_Print.PageNum > 0)
+            Assert.True(f_Travaux_PDF() > l_Travaux)
+        Finally
+            l_Ecran.SetValue(F.Main, l_EcranAvant)
+        End Try
+    End Sub
+
+End Class
