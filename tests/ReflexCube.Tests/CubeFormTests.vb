@@ -505,11 +505,7 @@ Public Class CubeFormTests
                                           Next
                                           Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Devis, False, False)
                                           l_Resultat.Add(String.Join(" ", From l_TypeCube In l_Tables.Keys.Concat({eTypeCube.Prixrevient}) Where CBool(l_Cube.Registre_ReadKey(l_TypeCube.ToString & "Synchroniser", "False", False)) Select l_Nom = l_TypeCube.ToString))
-                                          Try
-                                              CType(Champ(frm, "_btn_MAJ"), Button).PerformClick()
-                                          Catch ex As Exception When ex.Message.Contains("Cursors")
-                                              ' The stand-in does not run the cursor batch of the index rebuild that ends the run, after the tables
-                                          End Try
+                                          CType(Champ(frm, "_btn_MAJ"), Button).PerformClick()
                                           frm.Close()
                                       End Using
                                       l_Resultat.Add(String.Join(" ", From l_Table In l_Tables Select l_Table.Value & "=" & claAppCubeProvider.NewCube(_Base.Bag, l_Table.Key, False, False).Count_NbEnr_Table(l_Table.Value)))
