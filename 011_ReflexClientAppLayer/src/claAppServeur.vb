@@ -155,11 +155,11 @@ Public Class claAppServeur
         _DataServeur.Srv_Host = _SQLServer_Instance
         _DataServeur.Srv_DataBaseName = p_NomBase_ServeurLocal
         _DataServeur.Srv_Login = "reflexclient"
-        _DataServeur.Srv_Password = "<srv_password>"
+        _DataServeur.Srv_Password = ReflexClient.StorageArea.ctPasswordCRM
 
         If Not _DataServeur.Initialize Then
             ' A second password is tried once before the failure is reported.
-            _DataServeur.Srv_Password = "<srv_password_alt>"
+            _DataServeur.Srv_Password = ReflexClient.StorageArea.ctPasswordCRM_New
             If Not _DataServeur.Initialize Then
                 l_Title = g_Local.GetText("_#0242" _
                           , "Connexion")
@@ -194,7 +194,7 @@ Public Class claAppServeur
         End With
 
         _DataServeur.Srv_Login = "reflexclient"
-        _DataServeur.Srv_Password = "<srv_password>"
+        _DataServeur.Srv_Password = ReflexClient.StorageArea.ctPasswordCRM
 
         Return True
     End Function

@@ -558,7 +558,7 @@ Public Class ClaDataLayer
 
         ' The login must exist before the role step below can grant it the sysadmin server
         ' role.
-        w_string = "EXEC sp_addlogin 'reflexclient', '<PASSWORD>'"
+        w_string = "EXEC sp_addlogin 'reflexclient', '" & ctPasswordCRM & "'"
         If Not Me.f_ExecuteCommande(w_string) Then
             Return False
         End If

@@ -5,13 +5,6 @@
 <Collection("Serveur")>
 Public Class frmAdminServeurTests
 
-    ''' <summary>
-    ''' Le login reflexclient par lequel la fenêtre ouvre la base serveur est créé avec un mot de
-    ''' passe masqué (sp_addlogin de ClaDataLayer) autre que celui, masqué aussi, que claAppServeur
-    ''' donne : la fenêtre ne s'ouvre pas tant que ces deux chaînes ne se rejoignent pas.
-    ''' </summary>
-    Private Const ctMotsDePasseMasques As String = "Mots de passe masqués du login reflexclient différents"
-
     Private ReadOnly F As ServeurFixture
 
     Public Sub New(ByVal p_Fixture As ServeurFixture)
@@ -49,7 +42,7 @@ Public Class frmAdminServeurTests
         Assert.Contains(l_Boites, Function(b) b.Contains("La connexion avec la base serveur n'a pas pu être réalisée"))
     End Sub
 
-    <Fact(Skip:=ctMotsDePasseMasques)>
+    <Fact>
     Public Sub Bascule_De_Maintenance_Ecrite_Sur_Le_Serveur()
         Dim btn As Button = F.Ctl(Of Button)("btn_BasculerMaintenance")
         Dim l_Serveur As New claAppServeur(F.Bag)
@@ -65,7 +58,7 @@ Public Class frmAdminServeurTests
         Assert.Equal("Serveur en service", F.Ctl(Of Label)("lbl_Maintenance").Text)
     End Sub
 
-    <Fact(Skip:=ctMotsDePasseMasques)>
+    <Fact>
     Public Sub Filtres_Des_Tables_Par_Famille()
         Dim chk As CheckBox = F.Ctl(Of CheckBox)("chk_FiltreTableData")
         Dim dv As DataView = CType(F.Ctl(Of DataGrid)("gri_ListeTables").DataSource, DataView)

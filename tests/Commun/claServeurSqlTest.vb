@@ -43,20 +43,6 @@ Public Class claServeurSqlTest
         Return l_Row
     End Function
 
-    ''' <summary>
-    ''' Le login reflexclient reçoit le mot de passe (chaîne masquée) avec lequel le programme se
-    ''' connecte, comme sur un poste installé.
-    ''' </summary>
-    Public Sub Mot_De_Passe_ReflexClient(ByVal p_MotDePasse As String)
-        Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & Port & ";User ID=sa;Password=")
-            l_Cnx.Open()
-            Using l_Cmd As New SqlClient.SqlCommand("EXEC sp_password NULL, @new, 'reflexclient'", l_Cnx)
-                l_Cmd.Parameters.AddWithValue("@new", p_MotDePasse)
-                l_Cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not _Processus.HasExited Then _Processus.Kill()
         _Processus.WaitForExit()

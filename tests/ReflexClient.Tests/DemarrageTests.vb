@@ -71,7 +71,6 @@ Public Class DemarrageTests
             Assert.True(l_App.Connexion_Base_ERP(F.Serveur.Ligne_Base("master"), True, False), l_App.ErrorMsg)
             Assert.True(l_App.Create_UserReflexClient(), l_App.ErrorMsg)
             _Login_Cree = True
-            F.Serveur.Mot_De_Passe_ReflexClient(ctPasswordCRM)
             ' La base cliente nomme sa base serveur, comme l'administration le règle
             Assert.True(l_App.Connexion_User_ReflexClient(F.AppLayer.Nom_BaseClient), l_App.ErrorMsg)
             l_App.SauvegarderInfoBase(l_Instance, "srv_reflexclient1", "", False, "essais", False)
