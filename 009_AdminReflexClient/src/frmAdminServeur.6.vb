@@ -541,6 +541,9 @@ Partial Public Class frmAdminServeur
         _frmSynchro.Dispose()
         Application.DoEvents()
 
+        ' La synchronisation a ouvert puis fermé sa propre connexion au serveur, celle que les
+        ' listes de la fenêtre lisent : la fenêtre se reconnecte avant de les relire
+        If Not _App_Serveur.Initialize_Depuis_ClientDistant() Then Exit Sub
         Serveur_Saisie_Charger()
     End Sub
 

@@ -547,14 +547,15 @@ Public Class ClaAppLayer
     End Function
 
     ''' <summary>
-    ''' Crée une base cliente (et sa base de documents) ou serveur sous le nom suivant libre ;
-    ''' le nom est ensuite dans Nom_BaseCree.
+    ''' Crée une base cliente ou serveur, et sa base de documents (doc_ et son nom, où la
+    ''' synchronisation et l'export XML du serveur lisent les pièces jointes), sous le nom suivant
+    ''' libre ; le nom est ensuite dans Nom_BaseCree.
     ''' </summary>
     Public Function CreateDataBase(ByVal p_Connexion As eConnexion) As Boolean
         _ErrorMsg = ""
         Try
             If g_DataLayer.DetermineNomBase(p_Connexion) AndAlso g_DataLayer.CreateDataBase() Then
-                If p_Connexion <> eConnexion.cnxCliente OrElse g_DataLayer.CreateDataBase_Doc(g_DataLayer.NomBaseCree) Then Return True
+                If g_DataLayer.CreateDataBase_Doc(g_DataLayer.NomBaseCree) Then Return True
             End If
         Catch ex As Exception
         End Try

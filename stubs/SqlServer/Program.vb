@@ -1,6 +1,6 @@
 ' =====================================================================================================
 ' STAND-IN FOR MICROSOFT SQL SERVER (test and development use only; not SQL Server, not a database).
-' A small TDS 7.4 listener on 127.0.0.1 that answers what Mono's System.Data.SqlClient sends (PRELOGIN
+' A small TDS 7.4 listener that answers what Mono's System.Data.SqlClient sends (PRELOGIN
 ' without encryption, LOGIN7 with a SQL login, SQL batches, RPC with sp_executesql and procedure calls,
 ' transaction manager requests, attention) and hands the work to SQLite through Microsoft.Data.Sqlite:
 ' one SQLite file per database (<name>.sqlite) in the data folder, master and msdb among them. T-SQL is
@@ -10,7 +10,9 @@
 ' FUNCTION (RETURN expression), KILL, sys.databases/objects, INFORMATION_SCHEMA.TABLES/COLUMNS.
 ' Not handled (the client gets a SQL Server error): cursors, WHILE, table variables, #temp tables.
 ' Logins: sa is open; a login added by sp_addlogin must give its password. STANDIN_TRACE=1 traces SQL.
-' Usage: dotnet SqlServerStandIn.dll PORT DATA_FOLDER
+' Listens on 127.0.0.1 and on the addresses the machine's name resolves to. Given an instance name, it
+' answers the SQL Server Browser's instance lookup for MACHINE\INSTANCE (Navigateur.vb).
+' Usage: dotnet SqlServerStandIn.dll PORT DATA_FOLDER [INSTANCE]
 ' =====================================================================================================
 Imports System.IO
 Imports System.Net
@@ -27,7 +29,7 @@ Public Class claServeur
 
     Public Shared Function Main(ByVal p_Args As String()) As Integer
         If p_Args.Length < 2 Then
-            Console.Error.WriteLine("usage: SqlServerStandIn PORT DATA_FOLDER")
+            Console.Error.WriteLine("usage: SqlServerStandIn PORT DATA_FOLDER [INSTANCE]")
             Return 1
         End If
         Dossier = Path.GetFullPath(p_Args(1))
@@ -41,18 +43,33 @@ Public Class claServeur
                 cmd.ExecuteNonQuery()
             End Using
         End Using
-        Dim l_Ecoute As New TcpListener(IPAddress.Loopback, Integer.Parse(p_Args(0)))
-        l_Ecoute.Start()
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1," & p_Args(0) & ", data in " & Dossier)
+        ' 127.0.0.1, et là où le nom de la machine se résout, comme une installation
+        Dim l_Port As Integer = Integer.Parse(p_Args(0))
+        Dim l_Adresses As New List(Of IPAddress) From {IPAddress.Loopback}
+        l_Adresses.AddRange(Dns.GetHostAddresses(Dns.GetHostName).Where(Function(a) a.AddressFamily = AddressFamily.InterNetwork))
+        Dim l_Ecoutes As List(Of TcpListener) = l_Adresses.Distinct.Select(Function(a) New TcpListener(a, l_Port)).ToList
+        l_Ecoutes.ForEach(Sub(e) e.Start())
+        If p_Args.Length > 2 Then claNavigateur.Demarrer(p_Args(2), l_Port)
+        Console.WriteLine("SQL Server stand-in listening on " & String.Join(" ", l_Ecoutes.Select(Function(e) e.LocalEndpoint.ToString)) & If(p_Args.Length > 2, ", instance " & Environment.MachineName & "\" & p_Args(2), "") & ", data in " & Dossier)
+        For Each l_Ecoute In l_Ecoutes.Skip(1)
+            Dim l_Fil As New Threading.Thread(Sub() Accepter(l_Ecoute))
+            l_Fil.IsBackground = True
+            l_Fil.Start()
+        Next
+        Accepter(l_Ecoutes(0))
+        Return 0
+    End Function
+
+    Private Shared Sub Accepter(ByVal p_Ecoute As TcpListener)
         Do
-            Dim l_Client As TcpClient = l_Ecoute.AcceptTcpClient()
+            Dim l_Client As TcpClient = p_Ecoute.AcceptTcpClient()
             l_Client.NoDelay = True
             Dim l_Session As New claSession(l_Client)
             Dim l_Fil As New Threading.Thread(AddressOf l_Session.Executer)
             l_Fil.IsBackground = True
             l_Fil.Start()
         Loop
-    End Function
+    End Sub
 
     ''' <summary>Fichier SQLite d'une base (nom sans tenir compte de la casse), Nothing si elle n'existe pas.</summary>
     Public Shared Function Fichier(ByVal p_Base As String) As String
