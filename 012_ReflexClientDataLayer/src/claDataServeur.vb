@@ -889,7 +889,7 @@ Public Class claDataServeur
                 _Date_Lock = .GetDateTime(0)
                 _NomMachine = .GetString(1)
                 _NomProprietaire = .GetString(2)
-
+                .Close()
                 Return False
             End If
 

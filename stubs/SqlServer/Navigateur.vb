@@ -19,6 +19,10 @@ Public Class claNavigateur
     ''' <summary>Déclare l'instance de ce remplaçant et répond au navigateur dès que le port UDP est libre.</summary>
     Public Shared Sub Demarrer(ByVal p_Instance As String, ByVal p_Port As Integer)
         Directory.CreateDirectory(_Dossier)
+        ' Les instances des remplaçants arrêtés sont oubliées
+        For Each l_Fichier In Directory.GetFiles(_Dossier)
+            f_Port(Path.GetFileName(l_Fichier))
+        Next
         File.WriteAllText(Path.Combine(_Dossier, p_Instance.ToUpperInvariant), p_Port.ToString)
         Dim l_Fil As New Threading.Thread(AddressOf Ecouter)
         l_Fil.IsBackground = True
@@ -56,12 +60,15 @@ Public Class claNavigateur
     Private Shared Function f_Port(ByVal p_Instance As String) As Integer
         Dim l_Fichier As String = Path.Combine(_Dossier, p_Instance)
         If p_Instance.IndexOfAny(Path.GetInvalidFileNameChars) >= 0 OrElse Not File.Exists(l_Fichier) Then Return 0
-        Dim l_Port As Integer = Integer.Parse(File.ReadAllText(l_Fichier))
+        Dim l_Port As Integer
         Try
+            l_Port = Integer.Parse(File.ReadAllText(l_Fichier))
             Using l_Essai As New TcpClient
                 l_Essai.Connect(IPAddress.Loopback, l_Port)
             End Using
             Return l_Port
+        Catch ex As FormatException
+            Return 0 ' en cours d'écriture par son remplaçant
         Catch ex As SocketException
             File.Delete(l_Fichier)
             Return 0

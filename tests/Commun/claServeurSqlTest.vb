@@ -1,11 +1,14 @@
 ''' <summary>
 ''' Le remplaçant de SQL Server (stubs/SqlServer, construit avec les tests) lancé sur un port libre
-''' de 127.0.0.1, ses données dans un dossier temporaire ; arrêté et son dossier effacé à la fin.
+''' de 127.0.0.1 (et du nom de la machine), sous une instance nommée, ses données dans un dossier
+''' temporaire ; arrêté et son dossier effacé à la fin.
 ''' </summary>
 Public Class claServeurSqlTest
     Implements IDisposable
 
     Public ReadOnly Port As Integer
+    ''' <summary>Nom d'instance du remplaçant : MACHINE\Instance le joint, par son navigateur SQL (UDP 1434).</summary>
+    Public ReadOnly Instance As String
     Public ReadOnly Dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), "serveurSql_" & Guid.NewGuid.ToString("N"))
     Private ReadOnly _Processus As Process
 
@@ -14,7 +17,8 @@ Public Class claServeurSqlTest
         l_Ecoute.Start()
         Port = CType(l_Ecoute.LocalEndpoint, Net.IPEndPoint).Port
         l_Ecoute.Stop()
-        _Processus = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & Port & " """ & Dossier & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Instance = "REFLEX" & Port
+        _Processus = Process.Start(New ProcessStartInfo("dotnet", """" & f_StandIn() & """ " & Port & " """ & Dossier & """ " & Instance) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         _Processus.StandardOutput.ReadLine() ' « listening » : le serveur accepte les connexions
     End Sub
 
