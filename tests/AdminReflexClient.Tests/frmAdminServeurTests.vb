@@ -122,24 +122,24 @@ Public Class frmAdminServeurTests
     <Fact>
     Public Sub Preferences_Enregistrees_Puis_Relues()
         Using w As AdminReflexClient.frmAdminServeur = F.Fenetre_Distante()
-            Dim l_Serveur As claAppServeur = f_Serveur()
             ServeurFixture.Ctl(Of CalreVo.Controls.VSTextBox)(w, "txt_NbJours_Alerte").BoxText = "12"
             ServeurFixture.Ctl(Of CalreVo.Controls.VSTextBox)(w, "txt_pref_opport_indic_lib").BoxText = "Tonnage"
             ServeurFixture.Ctl(Of CalreVo.Controls.VSComboBox)(w, "cbo_pref_opport_indic_unite").SelectedValue = CInt(eCubeStyleMesure.mesure_poids_tonnes)
             ServeurFixture.Ctl(Of CalreVo.Controls.VSTextBox)(w, "txt_AdminEmail").BoxText = "admin@exemple.fr"
             Assert.Contains("La mise à jour de la base a été réalisée avec succès.", Assert.Single(ServeurFixture.Boites(Sub() f_Bouton(w, "btn_Sauvegarder_Preferences").PerformClick())))
             Using l_Fenetre As AdminReflexClient.frmAdminServeur = F.Fenetre_Distante()
-                            Assert.Equal("Tonnage", ServeurFixture.Ctl(Of CalreVo.Controls.VSTextBox)(l_Fenetre, "txt_pref_opport_indic_lib").BoxText)
+                Assert.Equal("Tonnage", ServeurFixture.Ctl(Of CalreVo.Controls.VSTextBox)(l_Fenetre, "txt_pref_opport_indic_lib").BoxText)
                 Assert.Contains("La mise à jour de la base a été réalisée avec succès.", Assert.Single(ServeurFixture.Boites(Sub() f_Bouton(l_Fenetre, "btn_Sauvegarder_Preferences").PerformClick())))
             End Using
-            Try
-                Assert.Equal("12", l_Serveur.LireRegistre("autosync_pref_nb_jours_warning_synchro", ""))
-                Assert.Equal(CInt(eCubeStyleMesure.mesure_poids_tonnes).ToString, l_Serveur.LireRegistre("autosync_pref_opport_indic_unite", ""))
-                Assert.Equal("admin@exemple.fr", l_Serveur.LireRegistre("autosync_pref_adminemail", ""))
-            Finally
-                l_Serveur.Terminate()
-            End Try
         End Using
+        Dim l_Serveur As claAppServeur = f_Serveur()
+        Try
+            Assert.Equal("12", l_Serveur.LireRegistre("autosync_pref_nb_jours_warning_synchro", ""))
+            Assert.Equal(CInt(eCubeStyleMesure.mesure_poids_tonnes).ToString, l_Serveur.LireRegistre("autosync_pref_opport_indic_unite", ""))
+            Assert.Equal("admin@exemple.fr", l_Serveur.LireRegistre("autosync_pref_adminemail", ""))
+        Finally
+            l_Serveur.Terminate()
+        End Try
     End Sub
 
     ''' <summary>Le courriel de test part vers l'administrateur par le serveur SMTP des préférences.</summary>
@@ -230,6 +230,7 @@ Public Class frmAdminServeurTests
     Public Sub Sessions_Filtrees()
         Using w As AdminReflexClient.frmAdminServeur = F.Fenetre_Distante()
             Dim ong As TabControl = ServeurFixture.Ctl(Of TabControl)(w, "Ongr_AdminServeur")
+            ' Les sessions de la fixture (une reconstruction du serveur en ajoute d'autres)
             Dim f_Sessions As Func(Of String) = Function() String.Join(" ", CType(ServeurFixture.Ctl(Of DataGrid)(w, "gri_ListeSession").DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("id_session"))).Where(Function(i) i <= 3))
             Dim f_Cliquer As Action(Of String) = Sub(n) Assert.Empty(ServeurFixture.Boites(Sub() f_Bouton(w, n).PerformClick()))
             Try
