@@ -9,9 +9,6 @@ Public Class frmAdminClientTests
 
     Public Sub New(ByVal p_Fixture As ServeurFixture)
         F = p_Fixture
-        ' Sous Mono, SqlClient ne résout pas d'instance nommée : l'adresse du remplaçant est posée là
-        ' où ClaAppLayer range l'instance du poste
-        GetType(ClaAppLayer).GetField("_SQLServer_Instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(F.AppLayer, "127.0.0.1," & F.Port)
     End Sub
 
     ''' <summary>frmAdminClient ouvert sur la base cliente, comme AdministrationClient l'ouvre.</summary>
