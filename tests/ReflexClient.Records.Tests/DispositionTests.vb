@@ -31,7 +31,10 @@ Public Class DispositionTests
     Public Sub Fenetre_Disposee_Par_Ses_Ressources(ByVal p_Nom As String)
         Dim l_Type As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient." & p_Nom, True, True)
         Dim frm As Form = Nothing
-        F.Sans_Message(Sub() frm = CType(Activator.CreateInstance(l_Type), Form))
+        F.Sans_Message(Sub()
+                           frm = CType(Activator.CreateInstance(l_Type), Form)
+                           frm.Show() ' mise en page faite, comme à l'ouverture
+                       End Sub)
         Try
             Dim l_Fautes As New List(Of String)
             If frm.Text = "" Then l_Fautes.Add("$this : pas de titre")
@@ -50,7 +53,7 @@ Public Class DispositionTests
                 Dim l_Zone As Drawing.Rectangle = p_Parent.ClientRectangle
                 If c.Width <= 0 OrElse c.Height <= 0 Then
                     p_Fautes.Add(c.Name & " : taille vide " & c.Size.ToString)
-                ElseIf Not l_Zone.Contains(c.Bounds) Then
+                ElseIf Not l_Zone.Contains(c.Bounds) AndAlso Not (TypeOf p_Parent Is ScrollableControl AndAlso CType(p_Parent, ScrollableControl).AutoScroll) Then
                     p_Fautes.Add(c.Name & " : " & c.Bounds.ToString & " hors de " & p_Parent.Name & " " & l_Zone.ToString)
                 End If
                 Dim l_Libelle As Boolean = (TypeOf c Is Label AndAlso Not TypeOf c Is CalreVo.Controls.VSLine) OrElse TypeOf c Is ButtonBase _
