@@ -135,7 +135,9 @@ Partial Public Class frmDetailSociete
                 Row_DetailSociete.id_type_relation = eSchemaTypeRelation.Concurrent
             Case eSchemaTypeRelation.Partenaire
                 Row_DetailSociete.id_type_relation = eSchemaTypeRelation.Partenaire
-            ' Any type other than Client, Concurrent or Partenaire, including Aucun, starts the
+            Case eSchemaTypeRelation.Fournisseur
+                Row_DetailSociete.id_type_relation = eSchemaTypeRelation.Fournisseur
+            ' Any type other than Client, Concurrent, Partenaire or Fournisseur, including Aucun, starts the
             ' new company as Suspect.
             Case Else
                 Row_DetailSociete.id_type_relation = eSchemaTypeRelation.Suspect

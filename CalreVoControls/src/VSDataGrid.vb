@@ -11,7 +11,7 @@ Imports System.Text
 Public Class VSDataGrid
     Inherits DataGrid
 
-    Private _RowSelectionEnabled As Boolean = False
+    Private _RowSelectionEnabled As Boolean = True
     Private _RowSelectionBackColor As Color = SystemColors.Highlight
     Private _RowSelectionForeColor As Color = SystemColors.HighlightText
     Private _UseAlternateColor As Boolean = False
@@ -22,6 +22,7 @@ Public Class VSDataGrid
     Private _AnchorRow As Integer = -1
     Private _PrintRow As Integer = 0
     Private _CurrentYPrint As Integer = 0
+    Private _ListeSuivie As IBindingList
 
     Public Event LeftClick(ByVal sender As Object, ByVal e As VSCellPositionEventArgs)
     Public Shadows Event DoubleClick(ByVal sender As Object, ByVal e As VSCellPositionEventArgs)
@@ -79,6 +80,27 @@ Public Class VSDataGrid
     Public Property BreakSumText() As String = ""
     Public Property ReportSumPrinted() As Boolean
     Public Property ReportSumText() As String = ""
+
+    ''' <summary>The list shown. When a list with no row gets rows, Mono's grid moves to the first before it has made its
+    ''' rows, and fails there (the list's events swallow it): its current row no longer follows the rows picked. The
+    ''' grid listens to the list before its list manager does, and is bound again to it before.</summary>
+    Public Shadows Property DataSource() As Object
+        Get
+            Return MyBase.DataSource
+        End Get
+        Set(ByVal value As Object)
+            If _ListeSuivie IsNot Nothing Then RemoveHandler _ListeSuivie.ListChanged, AddressOf f_Liste_Changee
+            _ListeSuivie = TryCast(value, IBindingList)
+            If _ListeSuivie IsNot Nothing Then AddHandler _ListeSuivie.ListChanged, AddressOf f_Liste_Changee
+            MyBase.DataSource = value
+        End Set
+    End Property
+
+    Private Sub f_Liste_Changee(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+        If Me.ListManager Is Nothing OrElse Me.ListManager.Position >= 0 OrElse Me.ListManager.Count = 0 Then Exit Sub
+        MyBase.DataSource = Nothing
+        MyBase.DataSource = _ListeSuivie
+    End Sub
 
     ''' <summary>Number of rows of the list shown.</summary>
     Public ReadOnly Property RowCount() As Integer
@@ -157,10 +179,12 @@ Public Class VSDataGrid
         RaiseEvent SelectionChanged(Me, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Selects a row; the forms select row 0 of a list that may be empty, where Mono's grid has no row.</summary>
+    ''' <summary>Selects a row, which becomes the current row; the forms select row 0 of a list that may be empty, where Mono's grid has no row.</summary>
     Public Shadows Sub [Select](ByVal p_Row As Integer)
         f_Suivre_Lignes()
-        If p_Row >= 0 AndAlso p_Row < Me.RowCount Then MyBase.Select(p_Row)
+        If p_Row < 0 OrElse p_Row >= Me.RowCount Then Exit Sub
+        MyBase.Select(p_Row)
+        If Me.IsHandleCreated Then Me.CurrentRowIndex = p_Row
     End Sub
 
     ''' <summary>Takes away from the selection the row that has just been deleted.</summary>
@@ -229,7 +253,6 @@ Public Class VSDataGrid
             ' The row is selected as a whole: Ctrl adds or removes, Shift extends.
             Dim ctrl As Boolean = (Control.ModifierKeys And Keys.Control) = Keys.Control
             Dim shift As Boolean = (Control.ModifierKeys And Keys.Shift) = Keys.Shift
-            Me.CurrentRowIndex = hit.Row
             If shift AndAlso _AnchorRow >= 0 Then
                 For i As Integer = 0 To Me.RowCount - 1
                     If Me.IsSelected(i) Then Me.UnSelect(i)
@@ -249,6 +272,7 @@ Public Class VSDataGrid
                 _AnchorRow = hit.Row
                 RaiseEvent SelectionChanged(Me, EventArgs.Empty)
             End If
+            Me.CurrentRowIndex = hit.Row
             Dim ds As Size = SystemInformation.DragSize
             _DragStart = New Rectangle(e.X - ds.Width \ 2, e.Y - ds.Height \ 2, ds.Width, ds.Height)
             _DragRow = hit.Row
@@ -257,6 +281,12 @@ Public Class VSDataGrid
         End If
         _DragStart = Rectangle.Empty
         MyBase.OnMouseDown(e)
+    End Sub
+
+    ''' <summary>Mono's grid edits its current cell when it gets the focus: on an empty list a read-only grid has no row
+    ''' for it and fails half way, after which its current row no longer follows the rows picked.</summary>
+    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+        If Me.RowCount > 0 OrElse Not Me.ReadOnly Then MyBase.OnEnter(e)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)

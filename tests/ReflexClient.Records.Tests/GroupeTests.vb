@@ -272,6 +272,87 @@ Public Class GroupeTests
         Assert.Empty(F.Messages)
     End Sub
 
+    ' Une société créée depuis la liste des fournisseurs est un fournisseur, que cette liste montre
+    <Fact>
+    Public Sub Fournisseur_Nouveau_Dans_Sa_Liste()
+        F.Sans_Message(Sub()
+                           F.Main.Societe_Charger_Liste()
+                           Cliquer(F.Main, "mnu_AllerFournisseurs")
+                           Cliquer(F.Main, "mnu_NouveauFournisseur")
+                           f_Saisir(ReflexClient.frmDetailSociete.DefInstance, "txt_Societe", "Emballages Fabre")
+                           Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+        Dim l_Vue As DataView = CType(CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).DataSource, DataView)
+        Assert.Contains("Emballages Fabre", l_Vue.Cast(Of DataRowView).Select(Function(r) CStr(r("lib_societe"))))
+    End Sub
+
+    ''' <summary>La liste de toutes les sociétés, de tous les types, cherchée par p_Texte (recherche classique) avec son bouton.</summary>
+    Private Function f_Chercher_Societe(ByVal p_Texte As String) As DataView
+        Champ(F.Main, "_cbo_VoirSociete").SelectedIndex = 0
+        CType(Champ(F.Main, "_chk_FiltreSociete_RechercheIntelligente"), CheckBox).Checked = False
+        For Each l_Type As String In {"Suspects", "Prospects", "Clients", "Fournisseurs", "Partenaires", "Concurrents"}
+            Champ(F.Main, "_chk_FiltreSociete_" & l_Type).Checked = True
+        Next
+        CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox).BoxText = p_Texte
+        CType(Champ(F.Main, "_btn_RechercherSociete"), Button).PerformClick()
+        Return CType(Champ(F.Main, "dv_ListeSociete"), DataView)
+    End Function
+
+    ' La deuxième de trois sociétés, puis le deuxième de trois groupes, choisis dans leur liste après un clic dans
+    ' la liste vide d'une recherche sans résultat : « Modifier » ouvre et enregistre celui-là
+    <Fact>
+    Public Sub Societe_Et_Groupe_Choisis_Puis_Modifies()
+        For Each l_Nom As String In {"Durand", "Martin", "Petit"}
+            f_Societe("Quincaillerie " & l_Nom, eSchemaTypeRelation.Client)
+            f_Groupe("Groupe Vidal " & l_Nom)
+        Next
+        Dim l_Id_Societe, l_Id_Groupe As Integer
+        F.Sans_Message(Sub()
+                           Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+                           Cliquer(F.Main, "mnu_AllerSocietes")
+                           F.Main.Societe_Charger_Liste()
+                           Assert.Equal(0, f_Chercher_Societe("Zzz").Count)
+                           F.Main.ActiveControl = l_Grille ' un clic dans la liste vide
+                           Dim l_Vue As DataView = f_Chercher_Societe("Quincaillerie")
+                           Assert.Equal("Quincaillerie Durand;Quincaillerie Martin;Quincaillerie Petit", String.Join(";", l_Vue.Cast(Of DataRowView).Select(Function(r) r("lib_societe"))))
+                           l_Id_Societe = CInt(l_Vue(1)("id_societe"))
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.Select(1)
+                           Cliquer(F.Main, "mnu_ModifierSociete")
+                           f_Saisir(ReflexClient.frmDetailSociete.DefInstance, "txt_Societe", "Quincaillerie Martin SA")
+                           Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
+
+                           l_Grille = CType(Champ(F.Main, "_gri_ListeGroupe"), CalreVo.Controls.VSDataGrid)
+                           Cliquer(F.Main, "mnu_AllerGroupes")
+                           F.Main.Groupe_Charger_Liste()
+                           Assert.Equal(0, f_Chercher_Groupe("Zzz").Count)
+                           F.Main.ActiveControl = l_Grille
+                           l_Vue = f_Chercher_Groupe("Groupe Vidal")
+                           ' la recherche des groupes en retrouve aussi d'approchants (soundex)
+                           Dim l_Ligne As Integer = Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_groupe")) = "Groupe Vidal Martin")
+                           Assert.Equal("Groupe Vidal Durand", CStr(l_Vue(l_Ligne - 1)("lib_groupe")))
+                           l_Id_Groupe = CInt(l_Vue(l_Ligne)("id_groupe"))
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.Select(l_Ligne)
+                           Cliquer(F.Main, "mnu_ModifierGroupe")
+                           f_Saisir(ReflexClient.frmDetailGroupe.DefInstance, "txt_Lib_Groupe", "Groupe Vidal Martin SA")
+                           Cliquer(ReflexClient.frmDetailGroupe.DefInstance, "mnu_Enregistrer")
+                           f_Chercher_Groupe("")
+                           f_Chercher_Societe("")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Dim ds As New dsSociete0
+        Call New claAppSociete(F.Bag).Fill_Detail_Societe(ds, New dsMetaData0, l_Id_Societe)
+        Assert.Equal("Quincaillerie Martin SA", ds.crmd_societe(0).lib_societe)
+        Dim dsGr As New dsGroupe0
+        Call New claAppGroupe(F.Bag).Fill_Detail_Groupe(dsGr, l_Id_Groupe)
+        Assert.Equal("Groupe Vidal Martin SA", dsGr.crmd_groupe(0).lib_groupe)
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+        ReflexClient.frmDetailGroupe.UnloadDefInstance()
+    End Sub
+
     ' Le sélecteur de sociétés choisit la société p_Lib.
     Private Shared Function f_Choisir_Societe(ByVal p_Form As Form, ByVal p_Lib As String) As Boolean
         If Not TypeOf p_Form Is ReflexClient.frmPickerSociete Then Return False
