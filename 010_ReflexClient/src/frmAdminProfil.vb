@@ -275,7 +275,9 @@ Public Class frmAdminProfil
             Exit Sub
         End If
 
-        ' Shown again so the end of the session reports progress in the same window.
+        ' Shown again so the end of the session reports progress in the same window, unless it was closed with
+        ' the application (Application.Exit closes it first): the session is ended all the same.
+        If _frmSynchro.IsDisposed Then _frmSynchro = New frmSynchro
         _frmSynchro.Show()
 
         _AppSynchro.Termine_Administration_Profils()

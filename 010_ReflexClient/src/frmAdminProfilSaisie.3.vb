@@ -521,8 +521,8 @@ Partial Public Class frmAdminProfilSaisie
         Dim poProfilRegisRow As dsProfil1.crmp_profil_regisRow
         Dim pstrValeur As String
 
-        ' Modif pour les création de profils
-        If _ModeSaisieProfil = eModeSaisie.Creation Then poDSProfilRow.id_profil = CInt(txt_IdProfil.BoxText)
+        ' Modif pour les création de profils (the box of a new profile is empty: its id stays 0 until Add_Detail_Profil gives one)
+        If _ModeSaisieProfil = eModeSaisie.Creation Then poDSProfilRow.id_profil = CInt(Val(txt_IdProfil.BoxText))
 
         ' Assigning only on a real difference means unchanged values are never written back into
         ' the row.
@@ -593,6 +593,9 @@ Partial Public Class frmAdminProfilSaisie
         Dim colPen As Pen
         Dim pen As Pen
         Dim prectClipBounds As Rectangle
+
+        ' Mono lays the tab out while InitializeComponent runs, before Formulaire_Configurer has localised the labels.
+        If _tabTextesLoc Is Nothing Then Exit Sub
 
         ' This one 12-point Arial font is shared by every label drawn below.
         pfnt_PoliceTexte = New System.Drawing.Font("Arial", 12, System.Drawing.FontStyle.Regular)

@@ -597,7 +597,6 @@ Public Class frmAdminUserSaisie
         With l_Columns(1)
             .DataPropertyName = "id"
             .Visible = False
-            .Width = 0
         End With
 
         With l_Columns(2)

@@ -275,7 +275,11 @@ Public Class claAppUser
 
     Public Sub Charge_Liste_EquipeCom(ByVal p_Id_env As Integer)
         _dsEquipeCom = New dsEquipeCom0
-        Call New claDataGenerique(p_Id_env, _Num_Connexion).Fill_Liste_Rapide_avec_Env(_dsEquipeCom, "crmp_equipecom", "id_equipecom")
+        ' crmp_equipecom has no num_ordre for the quick lists to sort on: read by its list adapter, by name, as frmAdminEquipeCom reads it.
+        Dim l_Data As New claDataGenerique(p_Id_env, _Num_Connexion)
+        l_Data.Initialiser_Adapter_Liste(_dsEquipeCom, "crmp_equipecom")
+        l_Data.Ajouter_Orderby_Adapter_Liste(_dsEquipeCom, "lib_equipecom")
+        l_Data.Fill_Liste(_dsEquipeCom)
     End Sub
 #End Region
 
