@@ -328,7 +328,9 @@ Public Class frmAdminUser
             Exit Sub
         End If
 
-        ' Show the progress window again while the session is being closed.
+        ' Show the progress window again while the session is being closed, a new one if it was closed with the
+        ' application (Application.Exit closes it first): the session is ended all the same.
+        If _frmSynchro.IsDisposed Then _frmSynchro = New frmSynchro
         _frmSynchro.Show()
 
         _AppSynchro.Termine_Administration_Users()
