@@ -55,4 +55,35 @@ Public Class VSDataGridTests
         Assert.Equal(0, gri.GetSelection_Count())
     End Sub
 
+    ''' <summary>Grille d'une fenêtre montrée, dont le clic est celui de l'utilisateur.</summary>
+    Private Class GrilleCliquee
+        Inherits VSDataGrid
+        Public Sub Cliquer(ByVal p_Ligne As Integer)
+            Dim r As Rectangle = Me.GetCellBounds(p_Ligne, 0)
+            Me.OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+            Me.OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+        End Sub
+    End Class
+
+    ' Les listes que les formulaires ne règlent pas choisissent la ligne entière d'un clic, qui devient la ligne courante
+    <Fact>
+    Public Sub Clic_Choisit_La_Ligne_Courante()
+        Dim dt As New DataTable("t")
+        dt.Columns.Add("lib", GetType(String))
+        For Each l_Lib As String In {"a", "b", "c"}
+            dt.Rows.Add(l_Lib)
+        Next
+        Using f As New Form
+            Dim gri As New GrilleCliquee With {.Dock = DockStyle.Fill, .ReadOnly = True}
+            f.Controls.Add(gri)
+            f.Show()
+            gri.DataSource = New DataView(dt)
+            gri.Cliquer(1)
+            Assert.Equal(1, gri.CurrentRowIndex)
+            Assert.Equal(1, gri.GetSelection_FirstRowIndex())
+            Assert.Equal(1, gri.GetSelection_Count())
+        End Using
+    End Sub
+
+
 End Class
