@@ -30,20 +30,12 @@ Partial Public Class claSession
         Dim l_Bases As New List(Of String)
         Dim l_Sql As String = claTSql.Joindre(claTSql.Traduire(TablesVariables(j), l_Bases))
         PreparerBases(l_Bases)
-        Dim l_Res As New List(Of Object())
         Using c = Commande(l_Sql)
             For Each p In p_Params
                 If l_Sql.IndexOf(p.ParameterName, StringComparison.OrdinalIgnoreCase) >= 0 Then c.Parameters.AddWithValue(p.ParameterName, p.Value)
             Next
-            Using r = c.ExecuteReader
-                While r.Read
-                    Dim v(r.FieldCount - 1) As Object
-                    r.GetValues(v)
-                    l_Res.Add(v)
-                End While
-            End Using
+            Return Lire_Lignes(c)
         End Using
-        Return l_Res
     End Function
 
     ''' <summary>DECLARE @t TABLE (...) ou DECLARE nom CURSOR FOR SELECT ... ; False pour une autre déclaration.</summary>

@@ -51,17 +51,22 @@ Partial Public Class claSession
     End Function
 
     Private Function Requete(ByVal p_Cnx As SqliteConnection, ByVal p_Sql As String, ParamArray p_Valeurs As Object()) As List(Of Object())
-        Dim l_Res As New List(Of Object())
         Using c = p_Cnx.CreateCommand
             c.CommandText = p_Sql
             For i As Integer = 0 To p_Valeurs.Length - 1 : c.Parameters.AddWithValue("@p" & i, If(p_Valeurs(i), DBNull.Value)) : Next
-            Using r = c.ExecuteReader
-                While r.Read
-                    Dim v(r.FieldCount - 1) As Object
-                    r.GetValues(v)
-                    l_Res.Add(v)
-                End While
-            End Using
+            Return Lire_Lignes(c)
+        End Using
+    End Function
+
+    ''' <summary>Toutes les lignes que rend la commande.</summary>
+    Private Shared Function Lire_Lignes(ByVal c As SqliteCommand) As List(Of Object())
+        Dim l_Res As New List(Of Object())
+        Using r = c.ExecuteReader
+            While r.Read
+                Dim v(r.FieldCount - 1) As Object
+                r.GetValues(v)
+                l_Res.Add(v)
+            End While
         End Using
         Return l_Res
     End Function
