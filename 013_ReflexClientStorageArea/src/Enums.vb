@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Tables of the base, by the name of the table. The value is the id_table stored in crmc_favoris,
-''' crmc_recents, crmd_memo, crmd_meta_data, crms_modif... (1 = crmd_societe, 3 = crmd_etablissement
-''' and 43 = crmd_action, as the application layer reads them). claTables converts both ways.
+''' crmc_recents, crmd_memo, crmd_meta_data, crms_modif... (1 = crmd_societe, 3 = crmd_etablissement,
+''' 43 = crmd_action, 45 = crmd_memo and 100 = crmd_doc_header, as the application layer and the
+''' synchronisation read them). claTables converts both ways.
 ''' </summary>
 Public Enum eSchemaTable As Short
     general = 0
@@ -13,10 +14,10 @@ Public Enum eSchemaTable As Short
     crms_modif = 6
     crmd_opport_info = 7
     crmd_opport_etape = 8
-    crmd_opport_part = 9
-    crmd_opport_prod = 10
+    crmd_opport_part = 10
+    crmd_opport_prod = 9
     crmd_opport_conc = 11
-    crmd_memo = 12
+    crmd_memo = 45
     crmp_forme_juridi = 13
     crmp_dern_etat = 14
     crmp_categorie = 15
@@ -49,7 +50,7 @@ Public Enum eSchemaTable As Short
     crmp_sect_geo = 41
     crmp_scenario_det = 42
     crmp_departem_fr = 44
-    crmp_user = 45
+    crmp_user = 128
     crmp_categorie_mem = 46
     crmp_meta_champ = 47
     crmp_meta_list = 48
@@ -104,9 +105,9 @@ Public Enum eSchemaTable As Short
     crmk_unite_uti = 97
     crmk_qualite_mat = 98
     crmk_fam_qual = 99
-    crmk_sous_fam_qual = 100
+    crmk_sous_fam_qual = 127
     crmk_societe_adr = 101
-    crmd_doc_header = 102
+    crmd_doc_header = 100
     crmp_mode_reglem = 103
     crmp_echeance = 104
     crmp_validite = 105
@@ -252,7 +253,8 @@ End Enum
 
 ''' <summary>
 ''' Relation of a company with the user's firm (id_type_relation, labels of libfix_typerelation).
-''' 1 to 6 are stored; Aucun, Tous and prospect_client only filter or configure the forms.
+''' 1 to 6 are stored; Aucun, Tous (both 0: no type forced, all types) and prospect_client only
+''' filter or configure the forms.
 ''' </summary>
 Public Enum eSchemaTypeRelation As Short
     Aucun = 0
@@ -262,7 +264,7 @@ Public Enum eSchemaTypeRelation As Short
     Fournisseur = 4
     Partenaire = 5
     Concurrent = 6
-    Tous = 7
+    Tous = 0
     prospect_client = 8
 End Enum
 

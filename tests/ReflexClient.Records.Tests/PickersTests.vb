@@ -364,4 +364,20 @@ Public Class PickersTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' Le sélecteur de société ouvert sans type imposé (comme par la fiche contact) rend ses coches
+    ' au suivant : décochée puis recochée, la case des suspects revient comme on l'a laissée.
+    <Fact>
+    Public Sub Picker_Societe_Sans_Type_Garde_Ses_Coches()
+        For Each l_Coche As Boolean In {False, True}
+            Using l_Picker As New ReflexClient.frmPickerSociete With {.ds_ListeSociete = F.Main.ds_ListeSociete}
+                l_Picker.Formulaire_Configurer()
+                Dim l_Suspects As CheckBox = CType(Champ(l_Picker, "_chk_Suspects"), CheckBox)
+                Assert.Equal(Not l_Coche, l_Suspects.Checked)
+                l_Suspects.Checked = l_Coche
+                l_Picker.Show()
+                l_Picker.Close()
+            End Using
+        Next
+    End Sub
+
 End Class
