@@ -585,6 +585,7 @@ Partial Public Class frmMain
         Me.btn_InitRechercherGroupe.Name = "btn_InitRechercherGroupe"
         Me.cbo_VoirGroupe.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirGroupe.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirGroupe.BoxWidth = 150
         Me.cbo_VoirGroupe.Name = "cbo_VoirGroupe"
         Me.btn_RechercherGroupe.Location = New System.Drawing.Point(316, 6)
         Me.btn_RechercherGroupe.Size = New System.Drawing.Size(26, 22)
@@ -592,6 +593,7 @@ Partial Public Class frmMain
         Me.btn_RechercherGroupe.Name = "btn_RechercherGroupe"
         Me.txt_RechercherGroupe.Location = New System.Drawing.Point(160, 6)
         Me.txt_RechercherGroupe.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercherGroupe.BoxWidth = 150
         Me.txt_RechercherGroupe.Name = "txt_RechercherGroupe"
         Me.pop_ts_NouveauGroupe.Text = "Nouveau..."
         Me.pop_ts_NouveauGroupe.Name = "pop_ts_NouveauGroupe"
@@ -644,6 +646,7 @@ Partial Public Class frmMain
         Me.btn_InitRechercherOpport.Name = "btn_InitRechercherOpport"
         Me.cbo_VoirOpport.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirOpport.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirOpport.BoxWidth = 150
         Me.cbo_VoirOpport.Name = "cbo_VoirOpport"
         Me.btn_RechercherOpport.Location = New System.Drawing.Point(316, 6)
         Me.btn_RechercherOpport.Size = New System.Drawing.Size(26, 22)
@@ -651,6 +654,7 @@ Partial Public Class frmMain
         Me.btn_RechercherOpport.Name = "btn_RechercherOpport"
         Me.txt_RechercherOpport.Location = New System.Drawing.Point(160, 6)
         Me.txt_RechercherOpport.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercherOpport.BoxWidth = 150
         Me.txt_RechercherOpport.Name = "txt_RechercherOpport"
         Me.gri_ListeOpport.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gri_ListeOpport.ContextMenuStrip = Me.popr_ts_ListeOpport
@@ -664,9 +668,11 @@ Partial Public Class frmMain
         Me.lbl_OpportPriorite.Name = "lbl_OpportPriorite"
         Me.cbo_Opport_Etape.Location = New System.Drawing.Point(4, 34)
         Me.cbo_Opport_Etape.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Opport_Etape.BoxWidth = 150
         Me.cbo_Opport_Etape.Name = "cbo_Opport_Etape"
         Me.cbo_Opport_Pourcent.Location = New System.Drawing.Point(160, 34)
         Me.cbo_Opport_Pourcent.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Opport_Pourcent.BoxWidth = 150
         Me.cbo_Opport_Pourcent.Name = "cbo_Opport_Pourcent"
         Me.popr_ts_ListeOpport.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.pop_ts_NouveauOpport, Me.pop_ts_ModifierOpport, Me.pop_ts_SupprimerOpport})
         Me.popr_ts_ListeOpport.Name = "popr_ts_ListeOpport"
@@ -750,6 +756,7 @@ Partial Public Class frmMain
         Me.btn_RechercherAction.Name = "btn_RechercherAction"
         Me.txt_RechercherAction.Location = New System.Drawing.Point(160, 6)
         Me.txt_RechercherAction.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercherAction.BoxWidth = 150
         Me.txt_RechercherAction.Name = "txt_RechercherAction"
         Me.Label4.Name = "Label4"
         Me.chk_FiltreAction_Etat0.Location = New System.Drawing.Point(4, 34)
@@ -844,6 +851,7 @@ Partial Public Class frmMain
         Me.popr_ts_ListeNotes.Name = "popr_ts_ListeNotes"
         Me.cbo_VoirAction.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirAction.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirAction.BoxWidth = 150
         Me.cbo_VoirAction.Name = "cbo_VoirAction"
         Me.ong_Notes.Controls.Add(Me.pan_ListeMemo_Bas)
         Me.ong_Notes.Controls.Add(Me.Split_Memo)
@@ -870,6 +878,7 @@ Partial Public Class frmMain
         Me.pan_ListeMemo_Entete.Name = "pan_ListeMemo_Entete"
         Me._cbo_CategorieMemo.Location = New System.Drawing.Point(4, 6)
         Me._cbo_CategorieMemo.Size = New System.Drawing.Size(150, 22)
+        Me._cbo_CategorieMemo.BoxWidth = 150
         Me._cbo_CategorieMemo.Name = "_cbo_CategorieMemo"
         Me.Split_Memo.Dock = System.Windows.Forms.DockStyle.Top
         Me.Split_Memo.MinExtra = 60
@@ -900,23 +909,29 @@ Partial Public Class frmMain
         Me.mnu_SupprimerMemo.Name = "mnu_SupprimerMemo"
         Me.cbo_Opport_Commercial.Location = New System.Drawing.Point(472, 34)
         Me.cbo_Opport_Commercial.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Opport_Commercial.BoxWidth = 150
         Me.cbo_Opport_Commercial.Name = "cbo_Opport_Commercial"
         Me.cbo_Societe_Commercial.Location = New System.Drawing.Point(160, 62)
         Me.cbo_Societe_Commercial.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Societe_Commercial.BoxWidth = 150
         Me.cbo_Societe_Commercial.Name = "cbo_Societe_Commercial"
         Me.cbo_Societe_Dernier_Etat.Location = New System.Drawing.Point(316, 62)
         Me.cbo_Societe_Dernier_Etat.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Societe_Dernier_Etat.BoxWidth = 150
         Me.cbo_Societe_Dernier_Etat.Name = "cbo_Societe_Dernier_Etat"
         Me.cbo_Societe_Suivi_affaire.Location = New System.Drawing.Point(472, 62)
         Me.cbo_Societe_Suivi_affaire.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Societe_Suivi_affaire.BoxWidth = 150
         Me.cbo_Societe_Suivi_affaire.Name = "cbo_Societe_Suivi_affaire"
         Me.cbo_Societe_Categorie.Location = New System.Drawing.Point(4, 62)
         Me.cbo_Societe_Categorie.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Societe_Categorie.BoxWidth = 150
         Me.cbo_Societe_Categorie.Name = "cbo_Societe_Categorie"
         Me.bar_Statut_PanelMode.Width = 150
         Me.bar_Statut_PanelMode.Name = "bar_Statut_PanelMode"
         Me.cbo_Action_User.Location = New System.Drawing.Point(482, 6)
         Me.cbo_Action_User.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Action_User.BoxWidth = 150
         Me.cbo_Action_User.Name = "cbo_Action_User"
         Me.gri_ListeAction_EnCours.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gri_ListeAction_EnCours.ContextMenuStrip = Me.popr_ts_ListeAction
@@ -1328,9 +1343,11 @@ Partial Public Class frmMain
         Me.mnu_BarreStatut.Name = "mnu_BarreStatut"
         Me.cbo_VoirContact.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirContact.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirContact.BoxWidth = 150
         Me.cbo_VoirContact.Name = "cbo_VoirContact"
         Me.txt_RechercherContact.Location = New System.Drawing.Point(160, 6)
         Me.txt_RechercherContact.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercherContact.BoxWidth = 150
         Me.txt_RechercherContact.Name = "txt_RechercherContact"
         Me.btn_RechercherContact.Location = New System.Drawing.Point(316, 6)
         Me.btn_RechercherContact.Size = New System.Drawing.Size(26, 22)
@@ -1342,9 +1359,11 @@ Partial Public Class frmMain
         Me.btn_RechercherSociete.Name = "btn_RechercherSociete"
         Me.txt_RechercherSociete.Location = New System.Drawing.Point(316, 6)
         Me.txt_RechercherSociete.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercherSociete.BoxWidth = 150
         Me.txt_RechercherSociete.Name = "txt_RechercherSociete"
         Me.cbo_VoirSociete.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirSociete.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirSociete.BoxWidth = 150
         Me.cbo_VoirSociete.Name = "cbo_VoirSociete"
         Me.pan_ListeContact_1.Controls.Add(Me.cbo_VoirContact)
         Me.pan_ListeContact_1.Controls.Add(Me.txt_RechercherContact)
@@ -1762,9 +1781,11 @@ Partial Public Class frmMain
         Me.btn_RechercheListeNotes.Name = "btn_RechercheListeNotes"
         Me.txt_RechercheObjetListeNotes.Location = New System.Drawing.Point(160, 6)
         Me.txt_RechercheObjetListeNotes.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercheObjetListeNotes.BoxWidth = 150
         Me.txt_RechercheObjetListeNotes.Name = "txt_RechercheObjetListeNotes"
         Me.cbo_ListeNotes_CreerPar.Location = New System.Drawing.Point(692, 6)
         Me.cbo_ListeNotes_CreerPar.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_ListeNotes_CreerPar.BoxWidth = 150
         Me.cbo_ListeNotes_CreerPar.Name = "cbo_ListeNotes_CreerPar"
         Me.chk_ListeNotes_Filtre_AvecPJ.Location = New System.Drawing.Point(236, 34)
         Me.chk_ListeNotes_Filtre_AvecPJ.AutoSize = True
@@ -1772,9 +1793,11 @@ Partial Public Class frmMain
         Me.chk_ListeNotes_Filtre_AvecPJ.Name = "chk_ListeNotes_Filtre_AvecPJ"
         Me.cbo_ListeNotes_Categorie.Location = New System.Drawing.Point(536, 6)
         Me.cbo_ListeNotes_Categorie.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_ListeNotes_Categorie.BoxWidth = 150
         Me.cbo_ListeNotes_Categorie.Name = "cbo_ListeNotes_Categorie"
         Me.cbo_VoirListeNotes.Location = New System.Drawing.Point(4, 6)
         Me.cbo_VoirListeNotes.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirListeNotes.BoxWidth = 150
         Me.cbo_VoirListeNotes.Name = "cbo_VoirListeNotes"
         Me.lbl_ListeNotes_Chk.Location = New System.Drawing.Point(418, 34)
         Me.lbl_ListeNotes_Chk.AutoSize = True
@@ -1862,6 +1885,7 @@ Partial Public Class frmMain
         Me.ts_btn_ListeNotes_Actualiser.Name = "ts_btn_ListeNotes_Actualiser"
         Me.txt_RechercheNoteListeNotes.Location = New System.Drawing.Point(316, 6)
         Me.txt_RechercheNoteListeNotes.Size = New System.Drawing.Size(150, 22)
+        Me.txt_RechercheNoteListeNotes.BoxWidth = 150
         Me.txt_RechercheNoteListeNotes.Name = "txt_RechercheNoteListeNotes"
         Me.bar_Statut_PanelTrace.Width = 150
         Me.bar_Statut_PanelTrace.Name = "bar_Statut_PanelTrace"
@@ -1873,6 +1897,7 @@ Partial Public Class frmMain
         Me.mnu_RAZListesCube.Name = "mnu_RAZListesCube"
         Me.cbo_VoirSociete_CFP.Location = New System.Drawing.Point(160, 6)
         Me.cbo_VoirSociete_CFP.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_VoirSociete_CFP.BoxWidth = 150
         Me.cbo_VoirSociete_CFP.Name = "cbo_VoirSociete_CFP"
         Me.mnu_ImporterListeContact.Text = "Importer la liste..."
         Me.mnu_ImporterListeContact.Name = "mnu_ImporterListeContact"
@@ -1884,6 +1909,7 @@ Partial Public Class frmMain
         Me.mnu_ExporterListeOpport.Name = "mnu_ExporterListeOpport"
         Me.cbo_Opport_Famille.Location = New System.Drawing.Point(316, 34)
         Me.cbo_Opport_Famille.Size = New System.Drawing.Size(150, 22)
+        Me.cbo_Opport_Famille.BoxWidth = 150
         Me.cbo_Opport_Famille.Name = "cbo_Opport_Famille"
         Me.txt_Opport_Projet.Location = New System.Drawing.Point(628, 34)
         Me.txt_Opport_Projet.Size = New System.Drawing.Size(150, 22)

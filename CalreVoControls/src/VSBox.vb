@@ -82,6 +82,21 @@ Public Class VSBox
         DoLayout()
     End Sub
 
+    ''' <summary>
+    ''' Scaled with its form (AutoScaleMode), the control scales its box width and lays its parts out
+    ''' again: scaled one by one, they would stand past its right edge, the drop-down arrow hidden.
+    ''' </summary>
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
+        Get
+            Return False
+        End Get
+    End Property
+
+    Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+        If (specified And BoundsSpecified.Width) <> 0 Then _BoxWidth = CInt(_BoxWidth * factor.Width)
+        MyBase.ScaleControl(factor, specified)
+    End Sub
+
     Public Overrides Property AllowDrop() As Boolean
         Get
             Return MyBase.AllowDrop

@@ -301,7 +301,7 @@ Public Class VSComboBox
         End If
         Dim c As Color = If((e.State And DrawItemState.Selected) = DrawItemState.Selected, SystemColors.HighlightText, _Combo.ForeColor)
         If e.Index = 0 AndAlso _Item0Text.Length > 0 AndAlso (e.State And DrawItemState.Selected) = 0 Then c = _Item0ForeColor
-        TextRenderer.DrawText(e.Graphics, _Combo.GetItemText(_Combo.Items(e.Index)), e.Font, New Rectangle(x, e.Bounds.Top, e.Bounds.Right - x, e.Bounds.Height), c, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+        TextRenderer.DrawText(e.Graphics, _Combo.GetItemText(_Combo.Items(e.Index)), e.Font, New Rectangle(x, e.Bounds.Top, e.Bounds.Right - x, e.Bounds.Height), c, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis)
         e.DrawFocusRectangle()
     End Sub
 #End Region

@@ -59,6 +59,12 @@ Public Class DispositionTests
                 Dim l_Libelle As Boolean = (TypeOf c Is Label AndAlso Not TypeOf c Is CalreVo.Controls.VSLine) OrElse TypeOf c Is ButtonBase _
                                            OrElse TypeOf c Is GroupBox OrElse TypeOf c Is TabPage
                 If l_Libelle AndAlso c.Text.Trim = "" Then p_Fautes.Add(c.Name & " : pas de libellé")
+                ' Les parties d'une boîte libellée (libellé, boîte, boutons) restent dans sa largeur, flèche de liste comprise
+                If TypeOf c Is CalreVo.Controls.VSBox Then
+                    For Each l_Partie As Control In c.Controls
+                        If l_Partie.Visible AndAlso (l_Partie.Left < 0 OrElse l_Partie.Right > c.ClientSize.Width) Then p_Fautes.Add(c.Name & " : " & l_Partie.GetType.Name & " " & l_Partie.Bounds.ToString & " dépasse la largeur " & c.ClientSize.Width)
+                    Next
+                End If
             End If
             f_Verifier(c, p_Type, p_Fautes)
         Next
