@@ -335,7 +335,8 @@ Public Class claWinPrint
         _PrintScale = 1
     End Sub
 
-    Public Sub Imprimer_Titre(ByRef e As Printing.PrintPageEventArgs, ByVal p_Titre As String)
+    ''' <summary>Prints the title centred at the top of the margins; returns the height of its line.</summary>
+    Public Function Imprimer_Titre(ByRef e As Printing.PrintPageEventArgs, ByVal p_Titre As String) As Integer
         Dim brsPoliceNoire As New SolidBrush(Color.Black)
         Dim fontTitre As New Font("Arial", 14, FontStyle.Bold)
 
@@ -347,8 +348,9 @@ Public Class claWinPrint
             .LineAlignment = Drawing.StringAlignment.Near
         End With
 
-        e.Graphics.DrawString(p_Titre, fontTitre, brsPoliceNoire, _MarginBounds, _StringFormat)
-    End Sub
+        CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, p_Titre, fontTitre, brsPoliceNoire, _MarginBounds, _StringFormat)
+        Return CInt(Math.Ceiling(fontTitre.GetHeight(e.Graphics)))
+    End Function
 
     Public Sub Imprimer_Annule(ByRef e As Printing.PrintPageEventArgs)
 		Dim rdrTitre As New Rectangle, brsPoliceNoire As New SolidBrush(Color.Black), fontTitre As New Font("Arial", 20, FontStyle.Bold)
@@ -366,7 +368,7 @@ Public Class claWinPrint
             .LineAlignment = Drawing.StringAlignment.Near
         End With
 
-        e.Graphics.DrawString(p_Titre, fontTitre, brsPoliceNoire, rdrTitre, _StringFormat)
+        CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, p_Titre, fontTitre, brsPoliceNoire, rdrTitre, _StringFormat)
     End Sub
 
     Public Sub Imprimer_Trait(ByRef e As Printing.PrintPageEventArgs)
@@ -392,12 +394,12 @@ Public Class claWinPrint
 			.LineAlignment = Drawing.StringAlignment.Near
 		End With
 
-		If Texte.Length > 0 Then e.Graphics.DrawString(Texte, fontHautPage, brsPoliceNoire, rdrHautPage, _StringFormat)
+		If Texte.Length > 0 Then CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Texte, fontHautPage, brsPoliceNoire, rdrHautPage, _StringFormat)
 
 		_StringFormat.Alignment = Drawing.StringAlignment.Far
 
 		Texte = p_Texte_Droite
-		If Texte.Length > 0 Then e.Graphics.DrawString(Texte, fontHautPage, brsPoliceNoire, rdrHautPage, _StringFormat)
+		If Texte.Length > 0 Then CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Texte, fontHautPage, brsPoliceNoire, rdrHautPage, _StringFormat)
 	End Sub
 
 	Public Sub Imprimer_bas_page(ByRef e As Printing.PrintPageEventArgs, Optional ByVal p_ImprimerNumPage As Boolean = False)
@@ -419,7 +421,7 @@ Public Class claWinPrint
 			.LineAlignment = Drawing.StringAlignment.Near
 		End With
 
-		e.Graphics.DrawString(Texte, fontBasPage, brsPoliceNoire, rdrBasPage, _StringFormat)
+		CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Texte, fontBasPage, brsPoliceNoire, rdrBasPage, _StringFormat)
 
 		_StringFormat.Alignment = Drawing.StringAlignment.Far
 		Texte = Today.ToShortDateString
@@ -431,7 +433,7 @@ Public Class claWinPrint
 			End If
 		End If
 
-		e.Graphics.DrawString(Texte, fontBasPage, brsPoliceNoire, rdrBasPage, _StringFormat)
+		CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Texte, fontBasPage, brsPoliceNoire, rdrBasPage, _StringFormat)
 	End Sub
 
 	Public Sub Imprimer_Ligne(ByRef e As Printing.PrintPageEventArgs, ByVal p_Texte As String, Optional ByVal p_FontHeight As Single = 9)
@@ -462,7 +464,7 @@ Public Class claWinPrint
 			' font line.
 			rdrTexte.Height = _MarginBounds.Bottom - rdrTexte.Y
 
-			e.Graphics.DrawString(p_Texte, fontTexte, brsPoliceNoire, rdrTexte, _StringFormat)
+			CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, p_Texte, fontTexte, brsPoliceNoire, rdrTexte, _StringFormat)
 			_Y += fontTexte.Height
 			_Paragraph += 1
 		End If

@@ -34,6 +34,7 @@ Public Class frmDialogNomCubeListe
 
         If _Btn_OK_clic Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
+            _Btn_OK_clic = False ' the dialog may be shown again (a name that exists, not replaced)
         Else
             Me.DialogResult = System.Windows.Forms.DialogResult.Abort
         End If

@@ -510,19 +510,21 @@ Partial Public Class frmListe
 #Region "Impression"
     ''' <summary>
     ''' This runs once per printed page. The footer is drawn before the scale is adjusted to fit
-    ''' the grid, so it is printed at normal scale. The title is printed after scaling.
+    ''' the grid, so it is printed at normal scale. The title is printed after scaling, and the grid below it.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         _Win_Print.NewPage()
         _Win_Print.Annuler_Echelle_impression(e)
         _Win_Print.Imprimer_bas_page(e, False)
         _Win_Print.Ajuster_Echelle_Impression(e, gri_Liste.AllColumnsWidth, gri_Liste.AllRowsHeight)
-        _Win_Print.Imprimer_Titre(e, Text)
+        Dim m As Rectangle = e.MarginBounds
+        Dim l_Grille As New Printing.PrintPageEventArgs(e.Graphics, Rectangle.FromLTRB(m.Left, m.Top + _Win_Print.Imprimer_Titre(e, Text), m.Right, m.Bottom), e.PageBounds, e.PageSettings)
 
         ' Paragraph 0 is the grid. When its last page is reached, the next paragraph starts 24
         ' units below the end of the grid on the same page.
         If _Win_Print.Paragraph = 0 Then
-            gri_Liste.PrintPage(e, _Win_Print.PrintScale)
+            gri_Liste.PrintPage(l_Grille, _Win_Print.PrintScale)
+            e.HasMorePages = l_Grille.HasMorePages
 
             If Not e.HasMorePages Then
                 _Win_Print.NextParagraph()

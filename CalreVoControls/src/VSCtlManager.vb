@@ -33,6 +33,26 @@ Public Class VSCtlManager
     End Function
 
     ''' <summary>
+    ''' Graphics.DrawString on a page. Mono's printer (a page in hundredths of an inch, at a printer's
+    ''' resolution) draws a string as on a page of pixels taken as points, and clips it at its box in
+    ''' hundredths: there the string is drawn at 0.72 (points a hundredth) and clipped by the page's clip,
+    ''' so the paper shows what the preview shows.
+    ''' </summary>
+    Public Shared Sub Imprimer_Chaine(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal sf As StringFormat = Nothing)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.DpiX = 96 Then
+            g.DrawString(s, f, b, r, sf)
+            Return
+        End If
+        Dim l_Etat As Drawing2D.GraphicsState = g.Save()
+        g.IntersectClip(r)
+        g.ScaleTransform(0.72F, 0.72F)
+        sf = CType(If(sf, StringFormat.GenericDefault).Clone, StringFormat)
+        sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoClip
+        g.DrawString(s, f, b, r, sf)
+        g.Restore(l_Etat)
+    End Sub
+
+    ''' <summary>
     ''' Prints the label and the text of each visible box of the controls (and of their
     ''' children) at its place on the form, moved by p_Offset.
     ''' </summary>
@@ -63,8 +83,8 @@ Public Class VSCtlManager
                 Continue For
             End If
             Dim boxLeft As Integer = x + c.Width - l_BoxWidth
-            e.Graphics.DrawString(l_Label, f, Brushes.Black, New RectangleF(x, y, Math.Max(0, boxLeft - x), c.Height))
-            e.Graphics.DrawString(l_Value, f, Brushes.Black, New RectangleF(boxLeft, y, l_BoxWidth, c.Height))
+            Imprimer_Chaine(e.Graphics, l_Label, f, Brushes.Black, New RectangleF(x, y, Math.Max(0, boxLeft - x), c.Height))
+            Imprimer_Chaine(e.Graphics, l_Value, f, Brushes.Black, New RectangleF(boxLeft, y, l_BoxWidth, c.Height))
         Next
     End Sub
 

@@ -450,7 +450,7 @@ Public Class VSDataGrid
         Dim y As Integer = p.Y
         Dim x As Integer = p.X
         For Each c As DataGridColumnStyle In cols
-            g.DrawString(c.HeaderText, New Font(f, FontStyle.Bold), Brushes.Black, New RectangleF(x, y, c.Width, h))
+            VSCtlManager.Imprimer_Chaine(g, c.HeaderText, New Font(f, FontStyle.Bold), Brushes.Black, New RectangleF(x, y, c.Width, h))
             x += c.Width
         Next
         g.DrawLine(Pens.Black, p.X, y + h, x, y + h)
@@ -476,7 +476,7 @@ Public Class VSDataGrid
                 Dim sf As New StringFormat(StringFormatFlags.NoWrap)
                 Dim vc As VSDataGridTextBoxColumn = TryCast(c, VSDataGridTextBoxColumn)
                 If vc IsNot Nothing Then sf.Alignment = vc.TextAlignment
-                g.DrawString(CellText(c, i), f, Brushes.Black, New RectangleF(x, y, c.Width, h), sf)
+                VSCtlManager.Imprimer_Chaine(g, CellText(c, i), f, Brushes.Black, New RectangleF(x, y, c.Width, h), sf)
                 Dim n As Nullable(Of Decimal) = CellNumber(c, i)
                 If n.HasValue Then
                     sums(k) += n.Value
@@ -505,7 +505,7 @@ Public Class VSDataGrid
             If vc IsNot Nothing AndAlso (vc.ColumnType = eTextBoxColumnType.Numeric OrElse vc.ColumnType = eTextBoxColumnType.Integer) Then s = vc.FormatValue(sums(k))
             Dim sf As New StringFormat(StringFormatFlags.NoWrap)
             If vc IsNot Nothing AndAlso k > 0 Then sf.Alignment = vc.TextAlignment
-            g.DrawString(s, fb, Brushes.Black, New RectangleF(x, y, cols(k).Width, h), sf)
+            VSCtlManager.Imprimer_Chaine(g, s, fb, Brushes.Black, New RectangleF(x, y, cols(k).Width, h), sf)
             x += cols(k).Width
         Next
         g.DrawLine(Pens.Black, x0, y, x, y)

@@ -110,41 +110,23 @@ Public Class ActionTests
         Return CInt(p_Print.PageNum)
     End Function
 
-    ''' <summary>Le dernier travail de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
-    Private Shared Function f_Travaux_PDF() As Integer
-        Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
-            l_Lpstat.WaitForExit()
-            ' Le numéro du dernier travail (« PDF-12 ... ») : l'historique de CUPS peut en oublier d'anciens
-            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
-        End Using
-    End Function
-
     ' L'aperçu d'une fiche action enregistrée, imprimé par son bouton, puis celui de la liste des sociétés de la
-    ' fenêtre principale, imprimée ensuite par le menu : sur l'imprimante PDF par défaut.
+    ' fenêtre principale, imprimée ensuite par le menu : sur l'imprimante PDF par défaut, le PDF tient ce que
+    ' l'aperçu montre.
     <Fact>
     Public Sub Apercu_D_Une_Fiche_Puis_De_La_Liste_Des_Societes_Imprimee()
-        ' Ce que le démarrage pose derrière la licence : la couche Win de My.MyApplication et le gestionnaire
-        ' de licence que le pied de page lit (ici sans clé ni contrôle : pas d'évaluation), les réglages que
-        ' le constructeur du sac lit.
-        Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
-        If l_Global.GetField("g_WinLayer").GetValue(Nothing) Is Nothing Then
-            Dim l_Win As New ReflexClient.ClaWin1Layer
-            GetType(ReflexClient.ClaWin1Layer).GetField("_oBag", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(l_Win, F.Bag)
-            Dim l_Licence As claLicenceManager = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claLicenceManager)), claLicenceManager)
-            l_Licence.Eval = New ClaEvaluation(l_Licence)
-            l_Win.LicenceManager = l_Licence
-            l_Global.GetField("g_WinLayer").SetValue(Nothing, l_Win)
-        End If
-        If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
+        Poser_Impression(F)
 
-        ' La fiche, imprimée depuis son aperçu : CUPS en reçoit le travail
+        ' La fiche, imprimée depuis son aperçu : son titre, ses champs et le pied de page
         f_Nouvelle_Action("Visiter la minoterie")
         Dim frm As ReflexClient.frmDetailAction = ReflexClient.frmDetailAction.DefInstance
         Dim l_Travaux As Integer = f_Travaux_PDF()
         Assert.True(f_Apercu(Sub() Cliquer(frm, "mnu_Apercu"), Champ(frm, "_Win_Print"), True) > 0)
         Assert.Empty(F.Messages)
-        Assert.True(f_Travaux_PDF() > l_Travaux)
+        Dim l_Texte As String = f_Texte_PDF(l_Travaux)
+        For Each l_Attendu As String In {frm.Text, "Visiter la minoterie", CType(Champ(frm, "_txt_type_action"), Control).Text, "Compte rendu", "Terminé par", "ReflexClient"}
+            Assert.Contains(f_Espaces(l_Attendu).Trim, l_Texte)
+        Next
         ReflexClient.frmDetailAction.UnloadDefInstance()
 
         ' L'écran des sociétés, choisi depuis aucun écran comme au chargement (l'état de la fixture est rendu à la fin)
@@ -160,15 +142,11 @@ Public Class ActionTests
             Assert.Empty(F.Messages)
             Assert.True(l_Grille.CurrentYPrint > 0) ' les lignes de la liste sont sur la page
             ' Puis imprimée par le menu, la boîte d'impression validée sur l'imprimante par défaut
-            l_Travaux = f_Travaux_PDF()
-            F.Sans_Message(Sub() Cliquer(F.Main, "mnu_Imprimer"), Function(p_Form)
-                                                                     If p_Form.AcceptButton Is Nothing Then Return False
-                                                                     p_Form.AcceptButton.PerformClick()
-                                                                     Return True
-                                                                 End Function)
-            Assert.Empty(F.Messages)
+            l_Texte = f_Imprimer(F, F.Main, "mnu_Imprimer")
             Assert.True(l_Print.PageNum > 0)
-            Assert.True(f_Travaux_PDF() > l_Travaux)
+            For Each l_Attendu As String In f_Colonnes(F.Main, "_gri_ListeSociete").Concat({"Meunerie Petit", "ReflexClient"})
+                Assert.Contains(f_Espaces(l_Attendu).Trim, l_Texte)
+            Next
         Finally
             l_Ecran.SetValue(F.Main, l_EcranAvant)
         End Try

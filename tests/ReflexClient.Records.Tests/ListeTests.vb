@@ -97,6 +97,93 @@ Public Class ListeTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' p_Action sur une nouvelle liste des sociétés, ouverte depuis leur écran (« Nouveau » des listes) et calculée ;
+    ''' les fichiers de champs (xml, que la construction copie à côté du programme) sont posés à côté de l'hôte des
+    ''' tests, que le programme prend pour son dossier de démarrage, puis retirés.
+    ''' </summary>
+    Private Sub Avec_Nouvelle_Liste(ByVal p_Action As Action(Of ReflexClient.frmListe))
+        Poser_Impression(F)
+        Dim l_Xml As String = IO.Path.Combine(Application.StartupPath, "xml")
+        Dim l_Poses As Boolean = Not IO.Directory.Exists(l_Xml)
+        If l_Poses Then
+            IO.Directory.CreateDirectory(l_Xml)
+            For Each l_Fichier As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xml"))
+                IO.File.Copy(l_Fichier, IO.Path.Combine(l_Xml, IO.Path.GetFileName(l_Fichier)))
+            Next
+        End If
+        Dim l_Liste As ReflexClient.frmListe = Nothing
+        Try
+            F.Sans_Message(Sub()
+                               Champ_Clic(F.Main, "_mnu_AllerSocietes")
+                               Champ_Clic(F.Main, "_btn_ts_ListesParam_Nouveau")
+                           End Sub)
+            Assert.Empty(F.Messages)
+            l_Liste = Application.OpenForms.OfType(Of ReflexClient.frmListe).Single
+            Cliquer(l_Liste, "mnu_ListeAfficher")
+            p_Action(l_Liste)
+        Finally
+            If l_Liste IsNot Nothing Then l_Liste.Dispose()
+            If l_Poses Then IO.Directory.Delete(l_Xml, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' La liste imprimée sur l'imprimante PDF : son titre sur sa propre ligne, puis les colonnes que la page
+    ''' montre et la société, que le titre ne couvre plus.
+    ''' </summary>
+    <Fact>
+    Public Sub Liste_Imprimee_Sous_Son_Titre()
+        Avec_Nouvelle_Liste(Sub(l_Liste)
+                                Dim l_Lignes As String() = f_Imprimer(F, l_Liste, "mnu_Imprimer").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                                Dim l_Titre As Integer = Array.FindIndex(l_Lignes, Function(l) l.Trim = f_Espaces(l_Liste.Text).Trim)
+                                Assert.True(l_Titre >= 0, String.Join(vbLf, l_Lignes))
+                                For Each l_Attendu As String In f_Colonnes(l_Liste, "_gri_Liste").Concat({"Meunerie Petit", "ReflexClient"})
+                                    Assert.Contains(f_Espaces(l_Attendu), String.Join(vbLf, l_Lignes.Skip(l_Titre + 1)))
+                                Next
+                            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' « Enregistrer sous » un nom de liste qui existe, Annuler à « remplacer ? », puis Annuler dans le dialogue
+    ''' du nom montré de nouveau : l'enregistrement s'arrête là, la question n'est pas reposée.
+    ''' </summary>
+    <Fact>
+    Public Sub Nom_Existant_Puis_Annuler_Quitte_L_Enregistrement()
+        Dim l_Fichier As String = New ReflexClient.claWinListe(eSchemaTable.crmd_societe, eTypeCube.NULL, False).RepertoireSauvegardeListe & "\Tournee.listecrmd_societe"
+        IO.File.WriteAllText(l_Fichier, "[DOCUMENT]" & vbCrLf & "Version=2" & vbCrLf & "aff_general=True" & vbCrLf)
+        Dim l_Dialogues As Integer = 0, l_Questions As Integer = 0, l_Attente As Boolean = False
+        Try
+            Avec_Nouvelle_Liste(Sub(l_Liste) F.Sans_Message(Sub() Cliquer(l_Liste, "mnu_EnregistrerSous"),
+                Function(l_Form)
+                    If TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe Then
+                        If l_Attente OrElse Not l_Form.Visible Then Return True
+                        l_Dialogues += 1
+                        l_Attente = True
+                        Dim l_Bouton As String = If(l_Dialogues = 1, "_btn_OK", "_btn_Annuler") ' le nom qui existe, puis Annuler
+                        l_Form.BeginInvoke(Sub()
+                                               l_Attente = False
+                                               CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Tournee"
+                                               CType(Champ(l_Form, l_Bouton), Button).PerformClick()
+                                           End Sub)
+                        Return True
+                    End If
+                    ' « remplacer ? » : Annuler, puis Non si elle revient
+                    Dim l_Reponses As String() = If(l_Questions = 0, {"Cancel", "Annuler"}, {"No", "Non"})
+                    Dim l_Reponse As Button = l_Form.Controls.OfType(Of Button).FirstOrDefault(Function(b) l_Reponses.Contains(b.Text.Replace("&", "")))
+                    If l_Reponse Is Nothing Then Return False
+                    l_Questions += 1
+                    l_Reponse.PerformClick()
+                    Return True
+                End Function))
+            Assert.Empty(F.Messages)
+            Assert.Equal(2, l_Dialogues)
+            Assert.Equal(1, l_Questions)
+        Finally
+            IO.File.Delete(l_Fichier)
+        End Try
+    End Sub
+
     Private Shared Sub Champ_Clic(ByVal p_Objet As Object, ByVal p_Nom As String)
         CType(Champ(p_Objet, p_Nom), ToolStripItem).PerformClick()
     End Sub

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Ce que font les tests des fiches sur les formulaires du programme : lire un de leurs champs, y saisir,
-''' cliquer un menu ou un bouton, répondre Oui à une confirmation.
+''' cliquer un menu ou un bouton, répondre Oui à une confirmation, imprimer sur l'imprimante PDF et lire le PDF.
 ''' </summary>
 Friend Module Saisie
 
@@ -28,6 +28,84 @@ Friend Module Saisie
         If l_Oui Is Nothing Then Return False
         l_Oui.PerformClick()
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Avant une impression, ce que le démarrage pose derrière la licence : la couche Win de My.MyApplication et le
+    ''' gestionnaire de licence que le pied de page lit (ici sans clé ni contrôle : pas d'évaluation), les réglages
+    ''' que le constructeur du sac lit.
+    ''' </summary>
+    Friend Sub Poser_Impression(ByVal F As ProgrammeFixture)
+        Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")
+        If l_Global.GetField("g_WinLayer").GetValue(Nothing) Is Nothing Then
+            Dim l_Win As New ReflexClient.ClaWin1Layer
+            GetType(ReflexClient.ClaWin1Layer).GetField("_oBag", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(l_Win, F.Bag)
+            Dim l_Licence As claLicenceManager = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claLicenceManager)), claLicenceManager)
+            l_Licence.Eval = New ClaEvaluation(l_Licence)
+            l_Win.LicenceManager = l_Licence
+            l_Global.GetField("g_WinLayer").SetValue(Nothing, l_Win)
+        End If
+        If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
+    End Sub
+
+    ''' <summary>Le dernier travail de l'imprimante PDF que CUPS connaît (.ci/run en fait l'imprimante par défaut).</summary>
+    Friend Function f_Travaux_PDF() As Integer
+        Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
+            l_Lpstat.WaitForExit()
+            ' Le numéro du dernier travail (« PDF-12 ... ») : l'historique de CUPS peut en oublier d'anciens
+            Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Le texte (pdftotext -layout) du PDF du travail suivant p_Travaux : cups-pdf l'écrit dans le dossier PDF
+    ''' de l'utilisateur (celui de /etc/passwd), sous un nom qui finit par « -job_&lt;numéro&gt;.pdf ».
+    ''' </summary>
+    Friend Function f_Texte_PDF(ByVal p_Travaux As Integer) As String
+        Dim l_Dossier As String = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(c) c(0) = Environment.UserName)(5) & "/PDF"
+        For i As Integer = 1 To 60
+            Threading.Thread.Sleep(500)
+            Dim l_Fichier As String = If(IO.Directory.Exists(l_Dossier), IO.Directory.GetFiles(l_Dossier, "*-job_" & (p_Travaux + 1) & ".pdf").FirstOrDefault, Nothing)
+            If l_Fichier Is Nothing Then Continue For
+            Using l_Pdf As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & l_Fichier & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                Dim l_Texte As String = l_Pdf.StandardOutput.ReadToEnd
+                l_Pdf.WaitForExit()
+                If l_Pdf.ExitCode = 0 Then Return f_Espaces(l_Texte) ' sinon, encore en cours d'écriture
+            End Using
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>Les blancs de suite du texte réduits à un (pdftotext -layout en met entre les colonnes).</summary>
+    Friend Function f_Espaces(ByVal p_Texte As String) As String
+        Return Text.RegularExpressions.Regex.Replace(p_Texte.Normalize(Text.NormalizationForm.FormKC), " +", " ")
+    End Function
+
+    ''' <summary>L'impression par le menu p_Menu de p_Form, la boîte d'impression validée ; rend le texte du PDF.</summary>
+    Friend Function f_Imprimer(ByVal F As ProgrammeFixture, ByVal p_Form As Form, ByVal p_Menu As String) As String
+        Dim l_Travaux As Integer = f_Travaux_PDF()
+        F.Sans_Message(Sub() Cliquer(p_Form, p_Menu), Function(p_Dialogue)
+                                                         If p_Dialogue.AcceptButton Is Nothing Then Return False
+                                                         p_Dialogue.AcceptButton.PerformClick()
+                                                         Return True
+                                                     End Function)
+        Assert.Empty(F.Messages)
+        Return f_Texte_PDF(l_Travaux)
+    End Function
+
+    ''' <summary>
+    ''' Le début des en-têtes des colonnes visibles de la grille p_Grille de p_Form qui commencent entre les marges de
+    ''' la page : l'aperçu coupe ce que la colonne ne tient pas, et ce qui passe la page.
+    ''' </summary>
+    Friend Function f_Colonnes(ByVal p_Form As Form, ByVal p_Grille As String) As IEnumerable(Of String)
+        Dim l_Page As Drawing.Printing.PageSettings = CType(Champ(p_Form, "_PrintDocument1"), Drawing.Printing.PrintDocument).DefaultPageSettings
+        Dim l_Reste As Integer = l_Page.Bounds.Width - l_Page.Margins.Left - l_Page.Margins.Right
+        Return CType(Champ(p_Form, p_Grille), CalreVo.Controls.VSDataGrid).TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle).Where(Function(c) c.Width > 0) _
+            .TakeWhile(Function(c)
+                           l_Reste -= c.Width
+                           Return l_Reste + c.Width > 0
+                       End Function).Select(Function(c) Left(c.HeaderText, 4)).ToList
     End Function
 
 End Module
