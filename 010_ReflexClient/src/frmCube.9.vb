@@ -512,6 +512,8 @@ Partial Public Class frmCube
         If v_Categorie IsNot Nothing Then v_Categorie.TitleDisplay = v_Param.TitleDisplay
 
         If Not v_Param.DoubleEffet Then
+            ' The headers' texts are made when the cube is built: a sort alone keeps the former ones.
+            Formulaire_Demande_Recalcul()
             Cube_MiseAJour()
         End If
 

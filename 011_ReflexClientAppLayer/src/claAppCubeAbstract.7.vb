@@ -299,6 +299,15 @@ Public Class ClaAppCubeOpport
             f_Schema_Ajouter_Mesure(l_Colonne, "t8")
         Next
         f_Schema_Ajouter_Mesure("montant_indicateur", "", "/", "montant", "indicateur")
+        ' The state and the priority show the labels of their fixed-label tables.
+        For Each l_LibFix As KeyValuePair(Of String, eSchemaTableLibFix) In {New KeyValuePair(Of String, eSchemaTableLibFix)("etat_opport", eSchemaTableLibFix.Etat_Opport),
+                                                                             New KeyValuePair(Of String, eSchemaTableLibFix)("priorite", eSchemaTableLibFix.Priorite_Fiche_Action)}
+            Dim l_Row As dsCubeSchema.dtCubeChampRow = _dsCubeSchema.dtCubeChamp.FindByFieldName("id_" & l_LibFix.Key)
+            If l_Row Is Nothing Then Continue For
+            l_Row.Cube_CatStyle = eCubeCatStyle.Categorie_Table_Libelle
+            l_Row.DisplayTableId = l_LibFix.Value
+            l_Row.Cube_DisplayFieldName = "lib_" & l_LibFix.Key
+        Next
     End Sub
 
     Public Overrides Sub Completer_Table_Categories()

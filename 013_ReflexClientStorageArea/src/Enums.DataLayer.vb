@@ -63,8 +63,8 @@ End Enum
 ''' </summary>
 Public Enum eCubeCatStyle As Short
     Categorie_Table_Libelle = 0
-    Categorie_Nombre
-    Category_Boolean
+    Category_Boolean = 1
+    Categorie_Nombre = 2
     eDate
     eTexte
 End Enum

@@ -137,10 +137,10 @@ End Enum
 ''' Fixed label tables (libfix_), each merged into one table of its own name.
 ''' </summary>
 Public Enum eSchemaTableLibFix As Short
-    TypeRelation = 1
-    Etat_Opport = 2
-    Potentiel = 3
-    Priorite_Fiche_Action = 4
+    TypeRelation = 256
+    Etat_Opport = 257
+    Potentiel = 258
+    Priorite_Fiche_Action = 259
 End Enum
 
 ''' <summary>

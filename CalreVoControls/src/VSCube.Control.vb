@@ -541,10 +541,18 @@ Public Class VSCube
         Return If(b = 0, 0, a / b * p_Factor)
     End Function
 
-    ''' <summary>Style of a cell: the calculation's, else the measure's.</summary>
+    ''' <summary>
+    ''' Style of a cell: the calculation's, else the measure's. A plain total of no measure of its own
+    ''' crossing a header that names a measure (measures on the other axis) takes that measure's style.
+    ''' </summary>
     Private Function StyleOf(ByVal p_Row As VSCubeHeader, ByVal p_Col As VSCubeHeader) As VSCubeStyle
-        If p_Col.IsLevelCalc AndAlso (p_Col.Calc.PriorityFormat OrElse Not p_Row.IsLevelCalc OrElse (IsFormula(p_Col.Calc) AndAlso Not IsFormula(p_Row.Calc))) Then Return p_Col.Calc.Style
-        If p_Row.IsLevelCalc Then Return p_Row.Calc.Style
+        Dim calc As VSCubeHeader = If(p_Col.IsLevelCalc AndAlso (p_Col.Calc.PriorityFormat OrElse Not p_Row.IsLevelCalc OrElse (IsFormula(p_Col.Calc) AndAlso Not IsFormula(p_Row.Calc))), p_Col, If(p_Row.IsLevelCalc, p_Row, Nothing))
+        If calc IsNot Nothing Then
+            Dim other As VSCubeHeader = If(calc Is p_Col, p_Row, p_Col)
+            If calc.Calc.PriorityFormat OrElse IsFormula(calc.Calc) OrElse calc.Calc.MeasureFieldName.Length > 0 Then Return calc.Calc.Style
+            If other.IsLevelCalc Then Return If(other.Calc.MeasureFieldName.Length > 0, other.Calc.Style, calc.Calc.Style)
+            If Not other.Axis.Levels.Any(AddressOf IsMeasureLevel) Then Return calc.Calc.Style
+        End If
         Dim m As VSCubeMeasure = _Measures.Find(Function(x) x.FieldName = MeasureOf(p_Row, p_Col))
         Return If(m IsNot Nothing, m.Style, New VSCubeStyle)
     End Function

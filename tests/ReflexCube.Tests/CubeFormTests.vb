@@ -74,12 +74,26 @@ Public Class CubeFormTests
     ''' <summary>
     ''' The opportunity cube ('opp' button, Nouveau) on two opportunities of a two-step scenario: each
     ''' salesperson's amount is that of his opportunity's current step, in the table and in the chart;
-    ''' with all its measures, the indicator that the preferences name and the amount per unit of it.
+    ''' with all its measures, the indicator that the preferences name and the amount per unit of it,
+    ''' and a total row where each measure keeps its own format.
     ''' </summary>
     <Fact>
     Public Sub Cube_Opport_Somme_Les_Montants_Des_Etapes_Courantes()
         Assert.Equal({"montant", "1=120 €=120 €|2=230 €=230 €|Total général=350 €=350 €", "120 230",
-                      "montant|montant_pondere|Tonnage|Tonnage pondéré|Prix à la tonne", "1=48 €|2=46 €|Total général=47 €", ""}, _Fenetre.Opport())
+                      "montant|montant_pondere|Tonnage|Tonnage pondéré|Prix à la tonne", "1=48 €|2=46 €|Total général=47 €",
+                      "Total général=350 €=0 €=7.500 T=0.000 T=350 €=0 €=7.500 T=0.000 T=47 €", ""}, _Fenetre.Opport())
+    End Sub
+
+    ''' <summary>The opportunity cube by state: each state shows its label, from the state's fixed-label table.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Montre_Les_Libelles_Des_Etats()
+        Assert.Equal({"Ouvert=230 €|Gagné=120 €", ""}, _Fenetre.Opport_Par("id_etat_opport", {}))
+    End Sub
+
+    ''' <summary>A number category (the salesperson) filtered on a number typed in a box of the selection panel.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Filtre_Une_Categorie_Nombre()
+        Assert.Equal({"2=230 €", ""}, _Fenetre.Opport_Par("id_commercial", {"id_commercial", "2"}))
     End Sub
 
     ''' <summary>
@@ -356,56 +370,68 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
+        Private _Opport_Donnees As Boolean
+
         ''' <summary>
         ''' A scenario of two steps, two opportunities (salespeople 1 and 2) with their steps' amounts and
-        ''' indicators typed in, then the cube by salesperson and year, its chart along the salespeople,
-        ''' and all its measures on the columns.
+        ''' indicators typed in, written once for the tests of the opportunity cube.
+        ''' </summary>
+        Private Sub f_Opport_Donnees()
+            If _Opport_Donnees Then Exit Sub
+            _Opport_Donnees = True
+            claListeTest.Ajouter_Ligne("crmp_scenario_vent", 1)
+            For Each l_Etape As Integer In {1, 2}
+                claListeTest.Ajouter_Ligne("crmp_etape_vente", l_Etape, Sub(r, c) If c.ColumnName = "num_ordre" Then r(c) = l_Etape)
+                claListeTest.Ajouter_Ligne("crmp_scenario_det", l_Etape, Sub(r, c)
+                                                                            If c.ColumnName = "id_scenario_vente" Then r(c) = 1
+                                                                            If c.ColumnName = "id_etape_vente" Then r(c) = l_Etape
+                                                                        End Sub)
+                claListeTest.Ajouter_Ligne("crmp_commercial", l_Etape)
+            Next
+            ' Opportunity, salesperson, current step, state (won, open); then each step's opportunity, step and amount
+            For Each l_Opport As Integer() In {({1, 1, 2, 5}), ({2, 2, 1, 0})}
+                claListeTest.Ajouter_Ligne("crmd_opport_info", l_Opport(0), Sub(r, c)
+                                                                           Select Case c.ColumnName
+                                                                               Case "objet" : r(c) = "Opportunité " & l_Opport(0)
+                                                                               Case "id_scenario_vente" : r(c) = 1
+                                                                               Case "id_commercial" : r(c) = l_Opport(1)
+                                                                               Case "id_etape_courante" : r(c) = l_Opport(2)
+                                                                               Case "id_etat_opport" : r(c) = l_Opport(3)
+                                                                               Case "date_creation" : r(c) = New Date(2026, 3, 2)
+                                                                           End Select
+                                                                       End Sub)
+            Next
+            ' Step, opportunity, step of the scenario, amount, indicator
+            For Each l_Etape As Decimal() In {New Decimal() {1, 1, 1, 100, 1}, New Decimal() {2, 1, 2, 120, 2.5D}, New Decimal() {3, 2, 1, 230, 5}}
+                claListeTest.Ajouter_Ligne("crmd_opport_etape", l_Etape(0), Sub(r, c)
+                                                                            Select Case c.ColumnName
+                                                                                Case "id_opport" : r(c) = l_Etape(1)
+                                                                                Case "id_etape_vente" : r(c) = l_Etape(2)
+                                                                                Case "montant" : r(c) = l_Etape(3)
+                                                                                Case "indicateur" : r(c) = l_Etape(4)
+                                                                            End Select
+                                                                        End Sub)
+            Next
+            ' The opportunities' indicator and the amount per unit, as the server's preferences name them
+            Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & _Base.AppLayer.Nom_BaseClient & ";User ID=sa;Password=")
+                l_Cnx.Open()
+                For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
+                    Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO crms_registre (cle, valeur) VALUES (@cle, @valeur)", l_Cnx)
+                        l_Cmd.Parameters.AddWithValue("@cle", l_Cle(0))
+                        l_Cmd.Parameters.AddWithValue("@valeur", l_Cle(1))
+                        l_Cmd.ExecuteNonQuery()
+                    End Using
+                Next
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' The opportunity cube by salesperson and year, its chart along the salespeople, and all its
+        ''' measures on the columns.
         ''' </summary>
         Public Function Opport() As String()
             Return f_Sans_Message(Function()
-                                      claListeTest.Ajouter_Ligne("crmp_scenario_vent", 1)
-                                      For Each l_Etape As Integer In {1, 2}
-                                          claListeTest.Ajouter_Ligne("crmp_etape_vente", l_Etape, Sub(r, c) If c.ColumnName = "num_ordre" Then r(c) = l_Etape)
-                                          claListeTest.Ajouter_Ligne("crmp_scenario_det", l_Etape, Sub(r, c)
-                                                                                                      If c.ColumnName = "id_scenario_vente" Then r(c) = 1
-                                                                                                      If c.ColumnName = "id_etape_vente" Then r(c) = l_Etape
-                                                                                                  End Sub)
-                                          claListeTest.Ajouter_Ligne("crmp_commercial", l_Etape)
-                                      Next
-                                      ' Opportunity, salesperson, current step; then each step's opportunity, step and amount
-                                      For Each l_Opport As Integer() In {({1, 1, 2}), ({2, 2, 1})}
-                                          claListeTest.Ajouter_Ligne("crmd_opport_info", l_Opport(0), Sub(r, c)
-                                                                                                     Select Case c.ColumnName
-                                                                                                         Case "objet" : r(c) = "Opportunité " & l_Opport(0)
-                                                                                                         Case "id_scenario_vente" : r(c) = 1
-                                                                                                         Case "id_commercial" : r(c) = l_Opport(1)
-                                                                                                         Case "id_etape_courante" : r(c) = l_Opport(2)
-                                                                                                         Case "date_creation" : r(c) = New Date(2026, 3, 2)
-                                                                                                     End Select
-                                                                                                 End Sub)
-                                      Next
-                                      ' Step, opportunity, step of the scenario, amount, indicator
-                                      For Each l_Etape As Decimal() In {New Decimal() {1, 1, 1, 100, 1}, New Decimal() {2, 1, 2, 120, 2.5D}, New Decimal() {3, 2, 1, 230, 5}}
-                                          claListeTest.Ajouter_Ligne("crmd_opport_etape", l_Etape(0), Sub(r, c)
-                                                                                                      Select Case c.ColumnName
-                                                                                                          Case "id_opport" : r(c) = l_Etape(1)
-                                                                                                          Case "id_etape_vente" : r(c) = l_Etape(2)
-                                                                                                          Case "montant" : r(c) = l_Etape(3)
-                                                                                                          Case "indicateur" : r(c) = l_Etape(4)
-                                                                                                      End Select
-                                                                                                  End Sub)
-                                      Next
-                                      ' The opportunities' indicator and the amount per unit, as the server's preferences name them
-                                      Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & _Base.AppLayer.Nom_BaseClient & ";User ID=sa;Password=")
-                                          l_Cnx.Open()
-                                          For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
-                                              Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO crms_registre (cle, valeur) VALUES (@cle, @valeur)", l_Cnx)
-                                                  l_Cmd.Parameters.AddWithValue("@cle", l_Cle(0))
-                                                  l_Cmd.Parameters.AddWithValue("@valeur", l_Cle(1))
-                                                  l_Cmd.ExecuteNonQuery()
-                                              End Using
-                                          Next
-                                      End Using
+                                      f_Opport_Donnees()
                                       Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
                                       frm.Construction_Deplacer_DispoVersAxe("id_commercial", "pan_R0")
                                       frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
@@ -425,9 +451,37 @@ Public Class CubeFormTests
                                       ' The measures' totals, then the amount per unit of the indicator of each salesperson
                                       l_Resultat.Add(String.Join("|", From l_Col As DataColumn In l_Table.Columns Where l_Col.Caption.StartsWith("Total//") Select l_Col.Caption.Substring(7)))
                                       l_Resultat.Add(String.Join("|", From l_Row As DataRow In l_Table.Rows Select l_Row(0) & "=" & l_Row(l_Table.Columns.Count - 1)))
+                                      ' The total row, each measure in its own format
+                                      l_Resultat.Add(String.Join("=", l_Table.Rows(l_Table.Rows.Count - 1).ItemArray))
                                       l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
                                       Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>
+        ''' The opportunity cube by year and p_Ligne, calculated after p_Filtre (field, value), if any, typed in a
+        ''' box of the selection panel; without it, shown by its labels (row header's menu, "Désignation").
+        ''' </summary>
+        Public Function Opport_Par(ByVal p_Ligne As String, ByVal p_Filtre As String()) As String()
+            Return f_Sans_Message(Function()
+                                      f_Opport_Donnees()
+                                      Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
+                                      frm.Construction_Deplacer_DispoVersAxe(p_Ligne, "pan_R0")
+                                      frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
+                                      If p_Filtre.Length > 0 Then frm.Selection_Remplir_Slot_Filtre(p_Filtre(0), p_Filtre(1))
+                                      CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+                                      If p_Filtre.Length = 0 Then
+                                          Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
+                                          GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
+                                          Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
+                                          Dim l_Afficher As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text.StartsWith("Afficher"))
+                                          l_Menu.Close()
+                                          l_Afficher.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "Désignation").PerformClick()
+                                      End If
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
                                   End Function)
         End Function
 
