@@ -172,8 +172,9 @@ Partial Public Class frmAdminServeur
                 MsgBox(g_Local.GetText("_#0006", "La base %1 a été détruite avec succès.", New String() {sDatabaseName}), MsgBoxStyle.Information)
                 Me.Refresh()
                 ' Marks the database as gone before closing, since this window's data no longer
-                ' exists.
+                ' exists; the lists no longer load (the closing validates the session date boxes).
                 _flag_Base_droppee = True
+                _FormulaireCharge = False
                 Close()
             End If
         End If

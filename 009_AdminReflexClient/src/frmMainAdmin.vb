@@ -85,6 +85,8 @@ Public Class frmMainAdmin
         Dim l_DataBaseScripts As claDataBaseScripts
 
         l_DataBaseScripts = New claDataBaseScripts
+        ' La langue du programme, comme la couche applicative lit la sienne
+        g_Local.ReadLanguage()
 
         SetWaitCursor()
         ' If no connection is possible, the tool cannot work at all, so the process ends after the

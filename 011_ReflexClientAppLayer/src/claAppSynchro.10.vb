@@ -426,9 +426,11 @@ Partial Public Class claAppSynchro
         ' Création 130118
         Dim l_eSchemaTable As eSchemaTable = claTables.Get_eSchemaTable(p_nom_table)
         ' References are recorded only for tables with a simple key. The first column of each
-        ' row is taken as that key.
+        ' row is taken as that key; a code key (crmp_pays, crmp_region_fr, crmp_departem_fr,
+        ' crmp_naf_division) has no place in crmx_reference.
         Select Case claTables.Get_eTypeCle(l_eSchemaTable)
             Case eTypeCle.CleSimple
+                If _dsGenerique_Srv.Tables(0).Columns(0).DataType Is GetType(String) Then Exit Select
                 For Each l_row In _dsGenerique_Srv.Tables(0).Rows
                     ' A failed reference stops the rebuild of this table and returns False.
                     If Not Mise_a_jour_Reference(CShort(l_eSchemaTable), CInt(l_row(0)), 251, _DataServeur.Id_Session, 0) Then Return False

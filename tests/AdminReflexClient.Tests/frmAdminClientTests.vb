@@ -60,7 +60,12 @@ Public Class frmAdminClientTests
                                                  Dim l_Texte As Reflection.FieldInfo = l_Form.GetType.GetField("msgbox_text", Prive)
                                                  l_Textes.Add(l_Form.Text & " : " & If(l_Texte Is Nothing, l_Form.GetType.Name, CStr(l_Texte.GetValue(l_Form))))
                                                  Dim l_Modale As Form = l_Form
-                                                 l_Form.BeginInvoke(Sub() If Not p_Reponse(l_Modale) Then l_Modale.Close())
+                                                 ' Le temps de la réponse (une reconstruction du serveur) ne compte pas
+                                                 l_Form.BeginInvoke(Sub()
+                                                                        l_Vues(l_Modale) = Integer.MinValue
+                                                                        If Not p_Reponse(l_Modale) Then l_Modale.Close()
+                                                                        l_Vues(l_Modale) = 0
+                                                                    End Sub)
                                              Next
                                          End Sub
             l_Minuterie.Start()

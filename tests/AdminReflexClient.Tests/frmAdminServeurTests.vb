@@ -178,6 +178,10 @@ Public Class frmAdminServeurTests
         Try
             Using w As AdminReflexClient.frmAdminServeur = F.Fenetre_Distante()
                 Assert.Equal("Verrou de synchronisation posé", ServeurFixture.Ctl(Of Label)(w, "lbl_Lock").Text)
+                ' Les lignes du verrou, jusqu'au propriétaire, tiennent dans leur étiquette, elle dans son cadre
+                Dim lbl As Label = ServeurFixture.Ctl(Of Label)(w, "lbl_ComMaintenance")
+                Assert.Contains("Nom du propriétaire", lbl.Text)
+                Assert.True(TextRenderer.MeasureText(lbl.Text.TrimEnd(), lbl.Font).Height <= lbl.ClientSize.Height AndAlso lbl.Bottom <= lbl.Parent.ClientSize.Height)
                 Dim btn As Button = f_Bouton(w, "btn_SupprLock")
                 ServeurFixture.Ctl(Of CheckBox)(w, "chk_SupprLock").Checked = True
                 Assert.True(btn.Enabled)

@@ -22,19 +22,23 @@ Public Class frmMainAdminTests
     End Function
 
     ''' <summary>
-    ''' Les options que la licence d'évaluation donne, le temps de p_Action ; les modèles livrés
+    ''' Les options que la licence d'évaluation donne, cubes compris, le temps de p_Action ; les modèles livrés
     ''' (DataInitServer, que la construction copie à côté du programme) sont posés à côté de l'hôte
     ''' des tests, que le programme prend pour son dossier de démarrage, puis retirés.
     ''' </summary>
-    Private Shared Sub f_Avec_Options(ByVal p_Action As Action)
+    Private Sub f_Avec_Options(ByVal p_Action As Action)
         Dim l_Options As Reflection.FieldInfo() = {"g_Option_AdminCreationServeur", "g_Option_GRC"}.Select(Function(o) GetType(AdminReflexClient.frmMainAdmin).Assembly.GetType("AdminReflexClient.Global").GetField(o)).ToArray
         Dim l_Modeles As String = IO.Path.Combine(Application.StartupPath, "DataInitServer")
         Dim l_Poses As Boolean = Not IO.Directory.Exists(l_Modeles)
-        If l_Poses Then My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataInitServer"), l_Modeles)
+        ' (recopiés sur ce qu'une exécution interrompue aurait laissé)
+        My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataInitServer"), l_Modeles, True)
         For Each l_Option In l_Options : l_Option.SetValue(Nothing, True) : Next
+        Assert.Empty(ServeurFixture.Boites(Sub() claAppCubeProvider.Autoriser_Toutes_Options_Cube(F.Bag)))
         Try
             p_Action()
         Finally
+            claAppCubeProvider.Liste_Cube_Licence.Clear()
+            claAppCubeProvider.dt_CubeInfoLicence.Clear()
             For Each l_Option In l_Options : l_Option.SetValue(Nothing, False) : Next
             If l_Poses Then IO.Directory.Delete(l_Modeles, True)
         End Try
@@ -183,13 +187,23 @@ Public Class frmMainAdminTests
                                    Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Poste), F.AppLayer.ErrorMsg)
                                    l_Ids.Add(F.AppLayer.Registry_Id_base)
                                    Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
+                                   ' le modèle de cube livré, proposé sans boîte
+                                   Assert.True(IO.File.Exists(IO.Path.Combine(f_Documents(l_Poste), "Cubes", "CRMOpport", "Opportunites.cubeCRMOpport")))
                                Next
                                Assert.Equal({1, 2}, l_Ids)
                            Finally
+                               For Each l_Poste As String In l_Postes.Where(Function(p) IO.Directory.Exists(f_Documents(p)))
+                                   IO.Directory.Delete(f_Documents(l_Poste), True)
+                               Next
                                f_Detruire(l_Postes.Concat({l_Serveur}).ToArray)
                            End Try
                        End Sub)
     End Sub
+
+    ''' <summary>Dossier des documents (tableaux de cubes, listes) de la base p_Base.</summary>
+    Private Shared Function f_Documents(ByVal p_Base As String) As String
+        Return IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "Mes Programmes", "ReflexClient", p_Base)
+    End Function
 
     ''' <summary>
     ''' frmAdminServeur, ouvert du poste p_Poste dans l'onglet client de frmMainAdmin (super-utilisateur
@@ -279,6 +293,76 @@ Public Class frmMainAdminTests
                                End Using
                            Finally
                                f_Detruire(l_Poste, l_Serveur)
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Le serveur est reconstruit depuis un poste initialisé (InitBaseServeur, ses trois questions) :
+    ''' toutes ses tables, pays (clé en code) et utilisateurs compris, reviennent sans verrou, et un
+    ''' second poste s'y déclare et s'initialise par l'utilisateur principal.
+    ''' </summary>
+    <Fact>
+    Public Sub Reconstruction_Du_Serveur_Depuis_Un_Poste()
+        Dim l_Boites As New List(Of String)
+        Dim l_Serveur As String = Nothing
+        Dim l_Postes As New List(Of String)
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
+                                   l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
+                                   Dim l_Pays As Object = f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmp_pays")
+                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Postes(0), Sub(fm)
+                                                                                           Ctl(Of CheckBox)(fm, "chk_InitBaseServeur").Checked = True
+                                                                                           Ctl(Of Button)(fm, "btn_InitBaseServeur").PerformClick()
+                                                                                       End Sub, AddressOf frmAdminClientTests.f_Oui)
+                                   Assert.Contains(l_Boites, Function(b) b.Contains("La reconstruction du serveur s'est terminée avec succès."))
+                                   Assert.Equal(l_Pays, f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmp_pays"))
+                                   Assert.Equal(0, CInt(f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmx_lock")))
+                                   l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
+                                   Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
+                               End Using
+                               Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Postes(1)), F.AppLayer.ErrorMsg)
+                               Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
+                           Finally
+                               f_Detruire(l_Postes.Concat({l_Serveur}).ToArray)
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Onglet serveur : la base serveur du poste est détruite depuis sa fenêtre (MACHINE\INSTANCE),
+    ''' ses sessions visitées ; la fenêtre se ferme sans erreur.
+    ''' </summary>
+    <Fact>
+    Public Sub Destruction_Du_Serveur_Local()
+        Dim l_Boites As New List(Of String)
+        Dim l_Serveur As String = Nothing
+        Dim l_Fenetre As Form = Nothing
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
+                                   l_Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
+                                                                             Function(fm)
+                                                                                 If TypeOf fm IsNot AdminReflexClient.frmAdminServeur Then Return f_Principal_Ou_Oui(fm)
+                                                                                 l_Fenetre = fm
+                                                                                 Dim ong As TabControl = Ctl(Of TabControl)(fm, "Ongr_AdminServeur")
+                                                                                 ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Sessions")
+                                                                                 GetType(AdminReflexClient.frmAdminServeur).GetMethod("Ongr_AdminServeur_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm, {ong, EventArgs.Empty})
+                                                                                 Ctl(Of Control)(fm, "dat_FiltreSessionDebut").Focus()
+                                                                                 ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
+                                                                                 Ctl(Of CheckBox)(fm, "chk_DropBase").Checked = True
+                                                                                 Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
+                                                                                 Return True
+                                                                             End Function)
+                               End Using
+                               Assert.Contains(l_Boites, Function(b) b.EndsWith("La base " & l_Serveur & " a été détruite avec succès."))
+                               Assert.False(l_Fenetre.Visible)
+                               Assert.False(F.AppLayer.ExisteDataBase(l_Serveur))
+                           Finally
+                               f_Detruire(If(F.AppLayer.ExisteDataBase(l_Serveur), l_Serveur, Nothing))
                            End Try
                        End Sub)
     End Sub
