@@ -129,10 +129,40 @@ Public Class frmMainAdminTests
     Private Sub f_Detruire(ByVal ParamArray p_Bases As String())
         SqlClient.SqlConnection.ClearAllPools()
         Assert.True(F.AppLayer.Connexion_User_ReflexClient("master"), F.AppLayer.ErrorMsg)
-        For Each l_Base As String In p_Bases.Where(Function(b) b IsNot Nothing)
+        For Each l_Base As String In p_Bases.Where(Function(b) b IsNot Nothing AndAlso F.AppLayer.ExisteDataBase(b))
             F.AppLayer.DropDataBase(l_Base)
         Next
         SqlClient.SqlConnection.ClearAllPools()
+    End Sub
+
+    ''' <summary>Un serveur installé par un test : les boîtes vues, son nom, les postes déclarés dessus.</summary>
+    Private Class claServeurInstalle
+        Public Boites As New List(Of String)
+        Public Serveur As String
+        Public ReadOnly Postes As New List(Of String)
+    End Class
+
+    ''' <summary>
+    ''' Les options de la licence, frmMainAdmin ouvert et un serveur installé depuis le modèle : p_Test y agit,
+    ''' p_Apres (s'il est donné) une fois frmMainAdmin fermé. À la fin, les documents des postes sont ôtés,
+    ''' les postes puis le serveur détruits.
+    ''' </summary>
+    Private Sub f_Sur_Un_Serveur(ByVal p_Test As Action(Of AdminReflexClient.frmMainAdmin, claServeurInstalle), Optional ByVal p_Apres As Action(Of claServeurInstalle) = Nothing)
+        Dim s As New claServeurInstalle
+        f_Avec_Options(Sub()
+                           Try
+                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
+                                   s.Serveur = f_Installer_Serveur(l_Main, s.Boites)
+                                   p_Test(l_Main, s)
+                               End Using
+                               If p_Apres IsNot Nothing Then p_Apres(s)
+                           Finally
+                               For Each l_Poste As String In s.Postes.Where(Function(p) IO.Directory.Exists(f_Documents(p)))
+                                   IO.Directory.Delete(f_Documents(l_Poste), True)
+                               Next
+                               f_Detruire(s.Postes.Concat({s.Serveur}).ToArray)
+                           End Try
+                       End Sub)
     End Sub
 
     ''' <summary>
@@ -142,25 +172,16 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Installation_D_Un_Serveur_Depuis_Le_Modele()
-        Dim l_Boites As New List(Of String)
-        Dim l_Nom As String = Nothing
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Nom = f_Installer_Serveur(l_Main, l_Boites)
-                                   Assert.True(Ctl(Of Label)(l_Main, "lbl_Serveur_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
-                               End Using
-                               ' la question de la création, son succès et le dialogue de l'utilisateur principal : aucune erreur
-                               Assert.Equal(3, l_Boites.Count)
-                               Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Nom), F.AppLayer.ErrorMsg)
-                               Dim l_User As New claAppUser(F.Bag)
-                               Assert.True(l_User.Lecture_User_ET_Password(ctLogin, ctMotDePasse), l_User.ErrorMsg)
-                               Assert.True(claUserPrivilege.GetFromRole(F.Bag.UserProfile.Privilege.Roles, 1))
-                               Assert.Equal("Martin", F.Bag.UserProfile.Nom)
-                           Finally
-                               f_Detruire(l_Nom)
-                           End Try
-                       End Sub)
+        f_Sur_Un_Serveur(Sub(l_Main, s) Assert.True(Ctl(Of Label)(l_Main, "lbl_Serveur_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, s.Boites)),
+                         Sub(s)
+                             ' la question de la création, son succès et le dialogue de l'utilisateur principal : aucune erreur
+                             Assert.Equal(3, s.Boites.Count)
+                             Assert.True(F.AppLayer.Connexion_User_ReflexClient(s.Serveur), F.AppLayer.ErrorMsg)
+                             Dim l_User As New claAppUser(F.Bag)
+                             Assert.True(l_User.Lecture_User_ET_Password(ctLogin, ctMotDePasse), l_User.ErrorMsg)
+                             Assert.True(claUserPrivilege.GetFromRole(F.Bag.UserProfile.Privilege.Roles, 1))
+                             Assert.Equal("Martin", F.Bag.UserProfile.Nom)
+                         End Sub)
     End Sub
 
     ''' <summary>
@@ -170,34 +191,23 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Declaration_Et_Initialisation_De_Deux_Postes()
-        Dim l_Boites As New List(Of String)
-        Dim l_Serveur As String = Nothing
-        Dim l_Postes As New List(Of String)
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
-                                   For i As Integer = 1 To 2
-                                       l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
-                                       Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
-                                   Next
-                               End Using
-                               Dim l_Ids As New List(Of Integer)
-                               For Each l_Poste As String In l_Postes
-                                   Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Poste), F.AppLayer.ErrorMsg)
-                                   l_Ids.Add(F.AppLayer.Registry_Id_base)
-                                   Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
-                                   ' le modèle de cube livré, proposé sans boîte
-                                   Assert.True(IO.File.Exists(IO.Path.Combine(f_Documents(l_Poste), "Cubes", "CRMOpport", "Opportunites.cubeCRMOpport")))
-                               Next
-                               Assert.Equal({1, 2}, l_Ids)
-                           Finally
-                               For Each l_Poste As String In l_Postes.Where(Function(p) IO.Directory.Exists(f_Documents(p)))
-                                   IO.Directory.Delete(f_Documents(l_Poste), True)
-                               Next
-                               f_Detruire(l_Postes.Concat({l_Serveur}).ToArray)
-                           End Try
-                       End Sub)
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             For i As Integer = 1 To 2
+                                 s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
+                                 Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, s.Boites))
+                             Next
+                         End Sub,
+                         Sub(s)
+                             Dim l_Ids As New List(Of Integer)
+                             For Each l_Poste As String In s.Postes
+                                 Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Poste), F.AppLayer.ErrorMsg)
+                                 l_Ids.Add(F.AppLayer.Registry_Id_base)
+                                 Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
+                                 ' le modèle de cube livré, proposé sans boîte
+                                 Assert.True(IO.File.Exists(IO.Path.Combine(f_Documents(l_Poste), "Cubes", "CRMOpport", "Opportunites.cubeCRMOpport")))
+                             Next
+                             Assert.Equal({1, 2}, l_Ids)
+                         End Sub)
     End Sub
 
     ''' <summary>Dossier des documents (tableaux de cubes, listes) de la base p_Base.</summary>
@@ -230,34 +240,26 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Purge_De_L_Historique_Avant_Une_Date()
-        Dim l_Boites As New List(Of String)
-        Dim l_Serveur As String = Nothing
-        Dim l_Poste As String = Nothing
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
-                                   f_Historique(l_Serveur, 1, 500, "2020-03-01")
-                                   f_Historique(l_Serveur, 501, 1, Today.ToString("yyyy-MM-dd"))
-                                   l_Poste = f_Declarer_Poste(l_Main, l_Serveur, l_Boites)
-                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Poste, Sub(fm)
-                                                                                     Ctl(Of CheckBox)(fm, "chk_PurgeHisto").Checked = True
-                                                                                     Ctl(Of Button)(fm, "btn_PurgeHisto").PerformClick()
-                                                                                 End Sub,
-                                                                    Function(fm)
-                                                                        If TypeOf fm IsNot AdminReflexClient.frmDialogPurge Then Return False
-                                                                        Ctl(Of CalreVo.Controls.VSDateTimeBox)(fm, "dat_Purge").BoxDate = New Date(2021, 1, 1)
-                                                                        Ctl(Of Button)(fm, "btn_OK").PerformClick()
-                                                                        Return True
-                                                                    End Function)
-                               End Using
-                               Assert.Contains(l_Boites, Function(b) b.Contains("500 modifications ont été purgées."))
-                               Assert.Equal(1, CInt(f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmx_modif_histo")))
-                               Assert.Equal(0.0, f_Place_Libre(l_Serveur))
-                           Finally
-                               f_Detruire(l_Poste, l_Serveur)
-                           End Try
-                       End Sub)
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             f_Historique(s.Serveur, 1, 500, "2020-03-01")
+                             f_Historique(s.Serveur, 501, 1, Today.ToString("yyyy-MM-dd"))
+                             s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
+                             s.Boites = f_Maintenance_Serveur(l_Main, s.Postes(0), Sub(fm)
+                                                                                    Ctl(Of CheckBox)(fm, "chk_PurgeHisto").Checked = True
+                                                                                    Ctl(Of Button)(fm, "btn_PurgeHisto").PerformClick()
+                                                                                End Sub,
+                                                              Function(fm)
+                                                                  If TypeOf fm IsNot AdminReflexClient.frmDialogPurge Then Return False
+                                                                  Ctl(Of CalreVo.Controls.VSDateTimeBox)(fm, "dat_Purge").BoxDate = New Date(2021, 1, 1)
+                                                                  Ctl(Of Button)(fm, "btn_OK").PerformClick()
+                                                                  Return True
+                                                              End Function)
+                         End Sub,
+                         Sub(s)
+                             Assert.Contains(s.Boites, Function(b) b.Contains("500 modifications ont été purgées."))
+                             Assert.Equal(1, CInt(f_Sql(s.Serveur, "SELECT COUNT(*) FROM crmx_modif_histo")))
+                             Assert.Equal(0.0, f_Place_Libre(s.Serveur))
+                         End Sub)
     End Sub
 
     ''' <summary>
@@ -266,35 +268,26 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Compactage_Des_Bases_Serveur_Et_Cliente()
-        Dim l_Boites As New List(Of String)
-        Dim l_Serveur As String = Nothing
-        Dim l_Poste As String = Nothing
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
-                                   l_Poste = f_Declarer_Poste(l_Main, l_Serveur, l_Boites)
-                                   For Each l_Base As String In {l_Serveur, l_Poste}
-                                       f_Sql(l_Base, "CREATE TABLE essai_compactage (id int, texte nvarchar(4000))")
-                                       f_Sql(l_Base, "CREATE INDEX IX_essai_compactage ON essai_compactage (id)")
-                                       f_Sql(l_Base, String.Concat(Enumerable.Range(1, 300).Select(Function(i) "INSERT INTO essai_compactage VALUES (" & i & ", REPLICATE('x', 4000));")))
-                                       f_Sql(l_Base, "DELETE FROM essai_compactage")
-                                       Assert.True(f_Place_Libre(l_Base) > 0)
-                                   Next
-                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Poste, Sub(fm) Ctl(Of Button)(fm, "btn_CompacterBase").PerformClick(), Function(fm) False)
-                                   Assert.Contains(l_Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Serveur & " s'est terminée avec succès."))
-                                   Assert.Equal(0.0, f_Place_Libre(l_Serveur))
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             Dim l_Poste As String = f_Declarer_Poste(l_Main, s.Serveur, s.Boites)
+                             s.Postes.Add(l_Poste)
+                             For Each l_Base As String In {s.Serveur, l_Poste}
+                                 f_Sql(l_Base, "CREATE TABLE essai_compactage (id int, texte nvarchar(4000))")
+                                 f_Sql(l_Base, "CREATE INDEX IX_essai_compactage ON essai_compactage (id)")
+                                 f_Sql(l_Base, String.Concat(Enumerable.Range(1, 300).Select(Function(i) "INSERT INTO essai_compactage VALUES (" & i & ", REPLICATE('x', 4000));")))
+                                 f_Sql(l_Base, "DELETE FROM essai_compactage")
+                                 Assert.True(f_Place_Libre(l_Base) > 0)
+                             Next
+                             s.Boites = f_Maintenance_Serveur(l_Main, l_Poste, Sub(fm) Ctl(Of Button)(fm, "btn_CompacterBase").PerformClick(), Function(fm) False)
+                             Assert.Contains(s.Boites, Function(b) b.Contains("La compression et réorganisation de la base " & s.Serveur & " s'est terminée avec succès."))
+                             Assert.Equal(0.0, f_Place_Libre(s.Serveur))
 
-                                   Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
-                                   Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem = l_Poste
-                                   l_Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CompacterClient").PerformClick(), Function(fm) False)
-                                   Assert.Contains(l_Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Poste & " s'est terminée avec succès."))
-                                   Assert.Equal(0.0, f_Place_Libre(l_Poste))
-                               End Using
-                           Finally
-                               f_Detruire(l_Poste, l_Serveur)
-                           End Try
-                       End Sub)
+                             Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+                             Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem = l_Poste
+                             s.Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CompacterClient").PerformClick(), Function(fm) False)
+                             Assert.Contains(s.Boites, Function(b) b.Contains("La compression et réorganisation de la base " & l_Poste & " s'est terminée avec succès."))
+                             Assert.Equal(0.0, f_Place_Libre(l_Poste))
+                         End Sub)
     End Sub
 
     ''' <summary>
@@ -304,31 +297,23 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Reconstruction_Du_Serveur_Depuis_Un_Poste()
-        Dim l_Boites As New List(Of String)
-        Dim l_Serveur As String = Nothing
-        Dim l_Postes As New List(Of String)
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
-                                   l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
-                                   Dim l_Pays As Object = f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmp_pays")
-                                   l_Boites = f_Maintenance_Serveur(l_Main, l_Postes(0), Sub(fm)
-                                                                                           Ctl(Of CheckBox)(fm, "chk_InitBaseServeur").Checked = True
-                                                                                           Ctl(Of Button)(fm, "btn_InitBaseServeur").PerformClick()
-                                                                                       End Sub, AddressOf frmAdminClientTests.f_Oui)
-                                   Assert.Contains(l_Boites, Function(b) b.Contains("La reconstruction du serveur s'est terminée avec succès."))
-                                   Assert.Equal(l_Pays, f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmp_pays"))
-                                   Assert.Equal(0, CInt(f_Sql(l_Serveur, "SELECT COUNT(*) FROM crmx_lock")))
-                                   l_Postes.Add(f_Declarer_Poste(l_Main, l_Serveur, l_Boites))
-                                   Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, l_Boites))
-                               End Using
-                               Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Postes(1)), F.AppLayer.ErrorMsg)
-                               Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
-                           Finally
-                               f_Detruire(l_Postes.Concat({l_Serveur}).ToArray)
-                           End Try
-                       End Sub)
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
+                             Dim l_Pays As Object = f_Sql(s.Serveur, "SELECT COUNT(*) FROM crmp_pays")
+                             s.Boites = f_Maintenance_Serveur(l_Main, s.Postes(0), Sub(fm)
+                                                                                    Ctl(Of CheckBox)(fm, "chk_InitBaseServeur").Checked = True
+                                                                                    Ctl(Of Button)(fm, "btn_InitBaseServeur").PerformClick()
+                                                                                End Sub, AddressOf frmAdminClientTests.f_Oui)
+                             Assert.Contains(s.Boites, Function(b) b.Contains("La reconstruction du serveur s'est terminée avec succès."))
+                             Assert.Equal(l_Pays, f_Sql(s.Serveur, "SELECT COUNT(*) FROM crmp_pays"))
+                             Assert.Equal(0, CInt(f_Sql(s.Serveur, "SELECT COUNT(*) FROM crmx_lock")))
+                             s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
+                             Assert.True(Ctl(Of Label)(l_Main, "lbl_BaseInstalleeAvecSucces").Visible, String.Join(vbLf, s.Boites))
+                         End Sub,
+                         Sub(s)
+                             Assert.True(F.AppLayer.Connexion_User_ReflexClient(s.Postes(1)), F.AppLayer.ErrorMsg)
+                             Assert.True(New claAppUser(F.Bag).Lecture_User_ET_Password(ctLogin, ctMotDePasse))
+                         End Sub)
     End Sub
 
     ''' <summary>
@@ -337,34 +322,27 @@ Public Class frmMainAdminTests
     ''' </summary>
     <Fact>
     Public Sub Destruction_Du_Serveur_Local()
-        Dim l_Boites As New List(Of String)
-        Dim l_Serveur As String = Nothing
         Dim l_Fenetre As Form = Nothing
-        f_Avec_Options(Sub()
-                           Try
-                               Using l_Main As AdminReflexClient.frmMainAdmin = _Admin.f_Principale()
-                                   l_Serveur = f_Installer_Serveur(l_Main, l_Boites)
-                                   l_Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
-                                                                             Function(fm)
-                                                                                 If TypeOf fm IsNot AdminReflexClient.frmAdminServeur Then Return f_Principal_Ou_Oui(fm)
-                                                                                 l_Fenetre = fm
-                                                                                 Dim ong As TabControl = Ctl(Of TabControl)(fm, "Ongr_AdminServeur")
-                                                                                 ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Sessions")
-                                                                                 GetType(AdminReflexClient.frmAdminServeur).GetMethod("Ongr_AdminServeur_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm, {ong, EventArgs.Empty})
-                                                                                 Ctl(Of Control)(fm, "dat_FiltreSessionDebut").Focus()
-                                                                                 ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
-                                                                                 Ctl(Of CheckBox)(fm, "chk_DropBase").Checked = True
-                                                                                 Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
-                                                                                 Return True
-                                                                             End Function)
-                               End Using
-                               Assert.Contains(l_Boites, Function(b) b.EndsWith("La base " & l_Serveur & " a été détruite avec succès."))
-                               Assert.False(l_Fenetre.Visible)
-                               Assert.False(F.AppLayer.ExisteDataBase(l_Serveur))
-                           Finally
-                               f_Detruire(If(F.AppLayer.ExisteDataBase(l_Serveur), l_Serveur, Nothing))
-                           End Try
-                       End Sub)
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             s.Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
+                                                                       Function(fm)
+                                                                           If TypeOf fm IsNot AdminReflexClient.frmAdminServeur Then Return f_Principal_Ou_Oui(fm)
+                                                                           l_Fenetre = fm
+                                                                           Dim ong As TabControl = Ctl(Of TabControl)(fm, "Ongr_AdminServeur")
+                                                                           ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Sessions")
+                                                                           GetType(AdminReflexClient.frmAdminServeur).GetMethod("Ongr_AdminServeur_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm, {ong, EventArgs.Empty})
+                                                                           Ctl(Of Control)(fm, "dat_FiltreSessionDebut").Focus()
+                                                                           ong.SelectedTab = Ctl(Of TabPage)(fm, "ong_Maintenance")
+                                                                           Ctl(Of CheckBox)(fm, "chk_DropBase").Checked = True
+                                                                           Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
+                                                                           Return True
+                                                                       End Function)
+                         End Sub,
+                         Sub(s)
+                             Assert.Contains(s.Boites, Function(b) b.EndsWith("La base " & s.Serveur & " a été détruite avec succès."))
+                             Assert.False(l_Fenetre.Visible)
+                             Assert.False(F.AppLayer.ExisteDataBase(s.Serveur))
+                         End Sub)
     End Sub
 
 End Class
