@@ -225,6 +225,16 @@ Public Class CubeFormTests
             End Using
         End Function
 
+        ''' <summary>Right click on the header of the first row: in its menu, the item whose text starts with p_Menu, then its choice p_Choix.</summary>
+        Private Shared Sub f_Menu_Premiere_Ligne(ByVal frm As ReflexClient.frmCube, ByVal p_Menu As String, ByVal p_Choix As String)
+            Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
+            GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
+            Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
+            Dim l_Item As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.DropDownItems.Count > 0 AndAlso i.Text.StartsWith(p_Menu))
+            l_Menu.Close()
+            l_Item.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = p_Choix).PerformClick()
+        End Sub
+
         Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
             Return p_Objet.GetType.GetField(p_Nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(p_Objet)
         End Function
@@ -300,12 +310,7 @@ Public Class CubeFormTests
             Return f_Sans_Message(Function()
                                       Dim frm As ReflexClient.frmCube = f_Calculer()
                                       ' Right click on the header of the row C1: its menu, then "Décomposer ... par" the product
-                                      Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
-                                      GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
-                                      Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
-                                      Dim l_Decomposer As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.DropDownItems.Count > 0 AndAlso i.Text.StartsWith("Décomposer"))
-                                      l_Menu.Close()
-                                      l_Decomposer.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "cod_produit").PerformClick()
+                                      f_Menu_Premiere_Ligne(frm, "Décomposer", "cod_produit")
                                       Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
@@ -471,14 +476,7 @@ Public Class CubeFormTests
                                       frm.Construction_Deplacer_DispoVersAxe("Date-Y", "pan_C0")
                                       If p_Filtre.Length > 0 Then frm.Selection_Remplir_Slot_Filtre(p_Filtre(0), p_Filtre(1))
                                       CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
-                                      If p_Filtre.Length = 0 Then
-                                          Dim l_Cube As CalreVo.Controls.VSCube = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube)
-                                          GetType(CalreVo.Controls.VSCube).GetMethod("RaiseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Cube, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)), False})
-                                          Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
-                                          Dim l_Afficher As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text.StartsWith("Afficher"))
-                                          l_Menu.Close()
-                                          l_Afficher.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "Désignation").PerformClick()
-                                      End If
+                                      If p_Filtre.Length = 0 Then f_Menu_Premiere_Ligne(frm, "Afficher", "Désignation")
                                       Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
                                       frm.Close()
                                       Return l_Resultat
