@@ -32,6 +32,8 @@ Public Class VSCtlManager
         Return True
     End Function
 
+    Private Shared ReadOnly _Mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
     ''' <summary>
     ''' Graphics.DrawString on a page. Mono's printer (a page in hundredths of an inch, at a printer's
     ''' resolution) draws a string as on a page of pixels taken as points, and clips it at its box in
@@ -39,7 +41,7 @@ Public Class VSCtlManager
     ''' so the paper shows what the preview shows.
     ''' </summary>
     Public Shared Sub Imprimer_Chaine(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal sf As StringFormat = Nothing)
-        If Type.GetType("Mono.Runtime") Is Nothing OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.DpiX = 96 Then
+        If Not _Mono OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.DpiX = 96 Then
             g.DrawString(s, f, b, r, sf)
             Return
         End If
