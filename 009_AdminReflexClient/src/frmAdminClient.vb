@@ -1162,6 +1162,11 @@ Public Class frmAdminClient
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         _Win_Print.NewPage()
+        ' Paragraph 0 is the first page of a print (the preview, then the printer): the grid starts again from its first row.
+        If _Win_Print.Paragraph = 0 Then
+            Me.gri_ListeTables.InitPrint()
+            _Win_Print.NextParagraph()
+        End If
         If Me.Ongr_AdminClient.SelectedTab Is Me.ong_Stats Then
             Impression_Stats(e)
         ElseIf Me.Ongr_AdminClient.SelectedTab Is Me.ong_Tables Then

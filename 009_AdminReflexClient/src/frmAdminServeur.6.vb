@@ -594,6 +594,12 @@ Partial Public Class frmAdminServeur
         Dim l_Point_controle As Point
 
         _Win_Print.NewPage()
+        ' Paragraph 0 is the first page of a print (the preview, then the printer): the grids start again from their first row.
+        If _Win_Print.Paragraph = 0 Then
+            gri_ListeTables.InitPrint()
+            gri_ListeBases.InitPrint()
+            _Win_Print.NextParagraph()
+        End If
         If Ongr_AdminServeur.SelectedTab Is ong_Stats Then
             _Win_Print.Imprimer_Titre(e, ong_Stats.Text)
             l_Point_controle.X = e.MarginBounds.X - txt_InfoSize.Left

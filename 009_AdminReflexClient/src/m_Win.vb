@@ -319,6 +319,7 @@ Public Class claWin2Print
 		' through NewPage and is reported by Apercu_GetPageCount.
 		_Paragraph = 0
 		_PageNum = 0
+		Dim l_PrintController As Drawing.Printing.PrintController = _PrintDocument.PrintController
 		With vApercu
 			.Icon = Global.AdminReflexClient.frmMainAdmin.DefInstance.Icon
 			.Formulaire_Configurer(_PrintDocument)
@@ -330,6 +331,8 @@ Public Class claWin2Print
 			MsgBox(ex.Message, MsgBoxStyle.Information, "")
 		Finally
 			vApercu.Dispose()
+			' The preview of Mono leaves its own controller on the document: printing goes to the printer again.
+			_PrintDocument.PrintController = l_PrintController
 		End Try
 		vApercu = Nothing
 	End Sub
@@ -416,7 +419,7 @@ Public Class claWin2Print
 			.LineAlignment = StringAlignment.Near
 		End With
 
-		e.Graphics.DrawString(p_Titre, TitleFont, BlackBrush, e.MarginBounds, _StringFormat)
+		CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, p_Titre, TitleFont, BlackBrush, e.MarginBounds, _StringFormat)
 
 	End Sub
 
@@ -463,12 +466,12 @@ Public Class claWin2Print
 			.LineAlignment = StringAlignment.Near
 		End With
 
-		e.Graphics.DrawString(Pied, FontPied, BlackBrush, r2, _StringFormat)
+		CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Pied, FontPied, BlackBrush, r2, _StringFormat)
 
 		' Ecriture 1er PIED - Droit
 		_StringFormat.Alignment = StringAlignment.Far
 		Pied = Today.ToShortDateString
-		e.Graphics.DrawString(Pied, FontPied, BlackBrush, r2, _StringFormat)
+		CalreVo.Controls.VSCtlManager.Imprimer_Chaine(e.Graphics, Pied, FontPied, BlackBrush, r2, _StringFormat)
 	End Sub
 
 	Public Sub Imprimer_Ligne(ByRef e As System.Drawing.Printing.PrintPageEventArgs, ByVal p_Texte As String, Optional ByVal p_FontHeight As Single = 9)

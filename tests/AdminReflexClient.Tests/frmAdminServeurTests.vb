@@ -298,17 +298,23 @@ Public Class frmAdminServeurTests
         End Using
     End Sub
 
-    ''' <summary>Les bases, les tables et les statistiques s'impriment, chacune depuis son onglet, en aperçu.</summary>
+    ''' <summary>
+    ''' Les bases, les tables et les statistiques, chacune depuis son onglet : l'aperçu fermé sans imprimer, puis
+    ''' imprimé depuis l'aperçu sur l'imprimante PDF par défaut ; le PDF tient ce que l'aperçu montre : les lignes
+    ''' (la dernière table sur la seconde page), le titre des statistiques et le pied de page (« fl » et « fi » y
+    ''' sont des ligatures que pdftotext lit mal : les mots attendus n'en ont pas).
+    ''' </summary>
     <Fact>
     Public Sub Impression_Des_Bases_Tables_Et_Statistiques()
         Using w As AdminReflexClient.frmAdminServeur = F.Fenetre_Distante()
             Dim ong As TabControl = ServeurFixture.Ctl(Of TabControl)(w, "Ongr_AdminServeur")
             Dim l_Document As Drawing.Printing.PrintDocument = CType(GetType(AdminReflexClient.frmAdminServeur).GetProperty("PrintDocument1", Prive).GetValue(w), Drawing.Printing.PrintDocument)
+            Dim l_Tables As DataView = CType(ServeurFixture.Ctl(Of DataGrid)(w, "gri_ListeTables").DataSource, DataView)
             ' L'aperçu prend l'icône de la fenêtre principale du programme
             Dim l_Principale As New AdminReflexClient.frmMainAdmin
             GetType(AdminReflexClient.frmMainAdmin).GetField("_DefInstance", Prive Or Reflection.BindingFlags.Static).SetValue(Nothing, l_Principale)
             Try
-                For Each l_Onglet In {({"ong_Bases", "btn_BasesImprimer"}), ({"ong_Tables", "btn_TablesImprimer"}), ({"ong_Stats", "btn_StatsImprimer"})}
+                For Each l_Onglet In {({"ong_Bases", "btn_BasesImprimer", "ATELIER"}), ({"ong_Tables", "btn_TablesImprimer", CStr(l_Tables.Cast(Of DataRowView).Last(Function(r) Not CStr(r("name")).Contains("f"))("name"))}), ({"ong_Stats", "btn_StatsImprimer", ServeurFixture.Ctl(Of TabPage)(w, "ong_Stats").Text})}
                     ong.SelectedTab = ServeurFixture.Ctl(Of TabPage)(w, l_Onglet(0))
                     Dim l_Pages As Integer = 0
                     Dim l_Compter As Drawing.Printing.PrintPageEventHandler = Sub(o, e) l_Pages += 1
@@ -319,6 +325,10 @@ Public Class frmAdminServeurTests
                         RemoveHandler l_Document.PrintPage, l_Compter
                     End Try
                     Assert.True(l_Pages > 0, l_Onglet(1))
+                    Dim l_Texte As String = f_Imprimer_Apercu(f_Bouton(w, l_Onglet(1)))
+                    For Each l_Attendu As String In {l_Onglet(2), "Client-Administration", Today.ToShortDateString}
+                        Assert.True(l_Texte.Contains(l_Attendu), l_Onglet(1) & " : " & l_Attendu & vbLf & l_Texte)
+                    Next
                 Next
             Finally
                 GetType(AdminReflexClient.frmMainAdmin).GetField("_DefInstance", Prive Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
@@ -442,6 +452,54 @@ Public Class frmAdminServeurTests
             l_Parent = l_Parent.Parent
         Loop
         Return btn
+    End Function
+
+    ''' <summary>
+    ''' L'aperçu ouvert par le bouton, imprimé par son premier bouton, la boîte d'impression validée (l'imprimante PDF
+    ''' par défaut, que .ci/run pose) : rend le texte (pdftotext) du PDF que cups-pdf écrit pour le travail suivant le
+    ''' dernier de l'imprimante, dans le dossier PDF de l'utilisateur, ses blancs de suite réduits à un.
+    ''' </summary>
+    Private Shared Function f_Imprimer_Apercu(ByVal btn As Button) As String
+        Dim f_Sortie As Func(Of String, String, String) = Function(p_Programme, p_Arguments)
+                                                              Using l_Process As Process = Process.Start(New ProcessStartInfo(p_Programme, p_Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                                                                  Dim l_Sortie As String = l_Process.StandardOutput.ReadToEnd
+                                                                  l_Process.WaitForExit()
+                                                                  Return If(l_Process.ExitCode = 0, l_Sortie, Nothing)
+                                                              End Using
+                                                          End Function
+        Dim l_Travail As Integer = f_Sortie("lpstat", "-W all -o PDF").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max + 1
+        Dim l_Apercu As Form = Nothing
+        Dim l_Boites As New List(Of String)
+        Using l_Minuterie As New Timer With {.Interval = 300}
+            AddHandler l_Minuterie.Tick, Sub()
+                                             For Each l_Form As Form In Application.OpenForms.Cast(Of Form).Where(Function(fm) fm.Modal AndAlso fm IsNot l_Apercu).ToList
+                                                 If l_Form.AcceptButton IsNot Nothing Then
+                                                     l_Form.AcceptButton.PerformClick()
+                                                 ElseIf TypeOf l_Form Is CalreVo.Kernel.frmPrintPreview Then
+                                                     ' Après la minuterie, qui ne revient pas tant que la boîte d'impression attend
+                                                     l_Apercu = l_Form
+                                                     Dim l_Barre As ToolBar = CType(l_Form.Controls.Find("bar_Outils", True).Single, ToolBar)
+                                                     l_Form.BeginInvoke(New MethodInvoker(Sub() l_Form.GetType.GetMethod("bar_Outils_ButtonClick", Prive).Invoke(l_Form, {l_Barre, New ToolBarButtonClickEventArgs(l_Barre.Buttons(0))})))
+                                                 Else
+                                                     l_Boites.Add(l_Form.Text)
+                                                     l_Form.Close()
+                                                 End If
+                                             Next
+                                         End Sub
+            l_Minuterie.Start()
+            btn.PerformClick()
+        End Using
+        Assert.Empty(l_Boites)
+        Assert.NotNull(l_Apercu)
+        Dim l_Dossier As String = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(c) c(0) = Environment.UserName)(5) & "/PDF"
+        For i As Integer = 1 To 60
+            Threading.Thread.Sleep(500)
+            Dim l_Fichier As String = If(IO.Directory.Exists(l_Dossier), IO.Directory.GetFiles(l_Dossier, "*-job_" & l_Travail & ".pdf").FirstOrDefault, Nothing)
+            ' pdftotext échoue tant que le PDF s'écrit
+            Dim l_Texte As String = If(l_Fichier Is Nothing, Nothing, f_Sortie("pdftotext", "-layout """ & l_Fichier & """ -"))
+            If l_Texte IsNot Nothing Then Return Text.RegularExpressions.Regex.Replace(l_Texte, " +", " ")
+        Next
+        Return ""
     End Function
 
     ''' <summary>
