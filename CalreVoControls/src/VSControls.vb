@@ -395,7 +395,7 @@ Public Class VSRichTextBox
         Dim l_Text As String = Me.Text.Substring(Math.Min(_PrintFrom, Me.Text.Length))
         Dim chars As Integer, lines As Integer
         e.Graphics.MeasureString(l_Text, Me.Font, r.Size, StringFormat.GenericTypographic, chars, lines)
-        e.Graphics.DrawString(l_Text.Substring(0, chars), Me.Font, Brushes.Black, r, StringFormat.GenericTypographic)
+        VSCtlManager.Imprimer_Chaine(e.Graphics, l_Text.Substring(0, chars), Me.Font, Brushes.Black, r, StringFormat.GenericTypographic)
         _PrintFrom += chars
         e.HasMorePages = _PrintFrom < Me.Text.Length AndAlso chars > 0
         If Not e.HasMorePages Then _PrintFrom = 0

@@ -134,4 +134,41 @@ Public Class MemoTests
         IO.File.Delete(l_Copie)
     End Sub
 
+    ' Une société dont la note tient 120 lignes, ouverte depuis sa liste et imprimée avec ses notes : le PDF tient
+    ' chaque ligne de la note, dans l'ordre.
+    <Fact>
+    Public Sub Note_Longue_Imprimee_En_Entier()
+        Poser_Impression(F)
+        Dim l_Societe As New claAppSociete(F.Bag), l_ds As New dsSociete0, l_dsMeta As New dsMetaData0
+        l_Societe.New_Detail_Societe(l_ds, l_dsMeta)
+        l_ds.crmd_societe(0).lib_societe = "Scierie Lebrun"
+        Assert.True(l_Societe.Add_Detail_Societe(l_ds, l_dsMeta), l_Societe.ErrorMsg)
+        Dim l_App As New claAppMemo(F.Bag, eSchemaTable.crmd_societe), ds As New dsMemo0
+        l_App.New_Detail_Memo(ds, l_ds.crmd_societe(0).id_societe)
+        ds.crmd_memo(0).id_categorie_memo = 1
+        ds.crmd_memo(0).memo = String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "Ligne " & i.ToString("000") & " de la note"))
+        Assert.True(l_App.Add_Detail_Memo(ds), l_App.ErrorMsg)
+        Dim l_User As ReflexClient.claWinUser = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing), ReflexClient.claWinUser)
+        Dim l_Pref As Boolean = l_User.Pref_Detail_ImpNotes
+        l_User.Pref_Detail_ImpNotes = True
+        Try
+            F.Sans_Message(Sub()
+                               Cliquer(F.Main, "mnu_AllerSocietes")
+                               F.Main.Societe_Charger_Liste()
+                               Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+                               Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+                               l_Grille.UnSelectAllRows()
+                               l_Grille.Select(Enumerable.Range(0, l_Vue.Count).Single(Function(i) CStr(l_Vue(i)("lib_societe")) = "Scierie Lebrun"))
+                               Cliquer(F.Main, "mnu_ModifierSociete")
+                           End Sub)
+            Assert.Empty(F.Messages)
+            Dim l_Texte As String = f_Imprimer(F, ReflexClient.frmDetailSociete.DefInstance, "mnu_Imprimer")
+            Dim l_Lignes As String() = Text.RegularExpressions.Regex.Matches(l_Texte, "Ligne (\d+) de la note").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value).ToArray
+            Assert.Equal(Enumerable.Range(1, 120).Select(Function(i) i.ToString("000")), l_Lignes)
+        Finally
+            l_User.Pref_Detail_ImpNotes = l_Pref
+            ReflexClient.frmDetailSociete.UnloadDefInstance()
+        End Try
+    End Sub
+
 End Class
