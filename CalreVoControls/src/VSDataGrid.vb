@@ -388,7 +388,7 @@ Public Class VSDataGrid
         Dim v As Object = pd.GetValue(Me.ListManager.List(p_Row))
         Dim vc As VSDataGridTextBoxColumn = TryCast(c, VSDataGridTextBoxColumn)
         If vc IsNot Nothing Then
-            If vc.ColumnType = eTextBoxColumnType.TypeImage Then Return ""
+            If vc.ImageOnly() Then Return ""
             Return vc.FormatValue(v)
         End If
         If v Is Nothing OrElse IsDBNull(v) Then Return ""

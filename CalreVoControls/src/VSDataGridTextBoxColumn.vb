@@ -4,7 +4,7 @@ Imports System.Globalization
 ''' Text column of a VSDataGrid. Before a cell is drawn it raises CellFormat, where the form
 ''' may change the brushes, the font or the image; the value is then written in the column
 ''' type (numbers with DecimalDigits, thousands, zero display and RightUnit; dates; check boxes
-''' for booleans; an image of ImageList for TypeImage).
+''' for booleans; an image of ImageList alone for TypeImage and for a text column given an ImageList).
 ''' </summary>
 Public Class VSDataGridTextBoxColumn
     Inherits DataGridTextBoxColumn
@@ -97,6 +97,11 @@ Public Class VSDataGridTextBoxColumn
         Return l_Text
     End Function
 
+    ''' <summary>The cell shows only its image: a TypeImage column, or a text column the form gives an ImageList.</summary>
+    Friend Function ImageOnly() As Boolean
+        Return ColumnType = eTextBoxColumnType.TypeImage OrElse (ImageList IsNot Nothing AndAlso ColumnType = eTextBoxColumnType.Text)
+    End Function
+
     ''' <summary>Raises CellFormat for a cell and gives back what the handlers set.</summary>
     Public Function FormatCell(ByVal p_Row As Integer, ByVal p_BackBrush As Brush, ByVal p_ForeBrush As Brush) As VSFormatCellEventArgs
         Dim l_State As eDataGridRowState = eDataGridRowState.Normal
@@ -133,7 +138,7 @@ Public Class VSDataGridTextBoxColumn
             l_Value = GetColumnValueAtRow(source, rowNum)
         Catch ex As Exception
         End Try
-        Select Case ColumnType
+        Select Case If(ImageOnly(), eTextBoxColumnType.TypeImage, ColumnType)
             Case eTextBoxColumnType.Boolean
                 Dim b As Boolean = False
                 If l_Value IsNot Nothing AndAlso Not IsDBNull(l_Value) Then b = CBool(l_Value)

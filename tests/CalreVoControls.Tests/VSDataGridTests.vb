@@ -40,6 +40,42 @@ Public Class VSDataGridTests
         Assert.Equal(New String() {"1:Selected:White", "1:Normal:Blue"}, vus.ToArray)
     End Sub
 
+    ''' <summary>Colonne dont une cellule est peinte comme la grille la peint.</summary>
+    Private Class ColonnePeinte
+        Inherits VSDataGridTextBoxColumn
+        Public Sub New()
+            MyBase.New(1)
+        End Sub
+        Public Sub Peindre(ByVal g As Graphics, ByVal p_Cellule As Rectangle, ByVal p_Ligne As Integer)
+            Paint(g, p_Cellule, CType(DataGridTableStyle.DataGrid.BindingContext(DataGridTableStyle.DataGrid.DataSource), CurrencyManager), p_Ligne)
+        End Sub
+    End Class
+
+    ' Une colonne à qui le formulaire donne une liste d'images et pas de type (le sens des actions, l'étape courante)
+    ' montre l'image de sa valeur, sans le texte « True »
+    <Fact>
+    Public Sub Colonne_D_Images_Sans_Type_Montre_L_Image_Seule()
+        Dim col As VSDataGridTextBoxColumn = Nothing
+        Dim gri As VSDataGrid = Grille(col)
+        Dim l_Rouge As New Bitmap(16, 16)
+        Using g As Graphics = Graphics.FromImage(l_Rouge)
+            g.Clear(Color.Red)
+        End Using
+        Dim l_Images As New ImageList With {.ImageSize = New Size(16, 16)}
+        l_Images.Images.Add(l_Rouge)
+        Dim l_Col As New ColonnePeinte With {.MappingName = "favori", .Width = 60, .ImageList = l_Images}
+        AddHandler l_Col.CellFormat, Sub(s, e) e.ImageIndex = 0
+        gri.TableStyles(0).GridColumnStyles.RemoveAt(1)
+        gri.TableStyles(0).GridColumnStyles.Add(l_Col)
+        Using l_Cellule As New Bitmap(60, 20)
+            Using g As Graphics = Graphics.FromImage(l_Cellule)
+                l_Col.Peindre(g, New Rectangle(0, 0, 60, 20), 1)
+            End Using
+            Dim l_Couleurs As List(Of Color) = (From x In Enumerable.Range(0, 60) From y In Enumerable.Range(0, 20) Select l_Cellule.GetPixel(x, y)).Distinct.ToList
+            Assert.Equal({Color.Red.ToArgb, Color.White.ToArgb}, l_Couleurs.Select(Function(c) c.ToArgb).OrderBy(Function(c) c))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Parcours_De_La_Selection()
         Dim col As VSDataGridTextBoxColumn = Nothing
