@@ -449,12 +449,17 @@ Public Class VSDataGrid
         Dim h As Integer = CInt(f.GetHeight(g)) + 4
         Dim y As Integer = p.Y
         Dim x As Integer = p.X
+        ' A header wider than its column wraps: the header band is as high as its longest header.
+        Dim fh As New Font(f, FontStyle.Bold), hh As Integer = h
         For Each c As DataGridColumnStyle In cols
-            VSCtlManager.Imprimer_Chaine(g, c.HeaderText, New Font(f, FontStyle.Bold), Brushes.Black, New RectangleF(x, y, c.Width, h))
+            hh = Math.Max(hh, CInt(Math.Ceiling(g.MeasureString(c.HeaderText, fh, c.Width).Height)) + 4)
+        Next
+        For Each c As DataGridColumnStyle In cols
+            VSCtlManager.Imprimer_Chaine(g, c.HeaderText, fh, Brushes.Black, New RectangleF(x, y, c.Width, hh))
             x += c.Width
         Next
-        g.DrawLine(Pens.Black, p.X, y + h, x, y + h)
-        y += h + 2
+        g.DrawLine(Pens.Black, p.X, y + hh, x, y + hh)
+        y += hh + 2
         Dim sums(cols.Count - 1) As Decimal, breakSums(cols.Count - 1) As Decimal
         Dim breakValue As String = Nothing
         Dim i As Integer = p_From

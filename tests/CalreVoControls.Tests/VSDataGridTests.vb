@@ -76,6 +76,24 @@ Public Class VSDataGridTests
         End Using
     End Sub
 
+    ' Imprimé, un en-tête plus large que sa colonne (« Type de / relation ») tient ses deux lignes au-dessus du trait : les
+    ' lignes de la liste viennent plus bas que sous un en-tête d'une ligne
+    <Fact>
+    Public Sub En_Tete_Replie_Imprime_En_Entier()
+        Dim col As VSDataGridTextBoxColumn = Nothing
+        Dim gri As VSDataGrid = Grille(col)
+        Using l_Page As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(l_Page)
+            Dim e As New Printing.PrintPageEventArgs(g, New Rectangle(50, 50, 750, 1000), New Rectangle(0, 0, 850, 1100), Nothing)
+            col.Width = 200
+            gri.PrintFrame(e, New Point(50, 50), 1)
+            Dim l_Une_Ligne As Integer = gri.CurrentYPrint
+            col.HeaderText = "Type de relation"
+            col.Width = 60
+            gri.PrintFrame(e, New Point(50, 50), 1)
+            Assert.True(gri.CurrentYPrint - l_Une_Ligne >= gri.Font.GetHeight(g), l_Une_Ligne & " / " & gri.CurrentYPrint)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Parcours_De_La_Selection()
         Dim col As VSDataGridTextBoxColumn = Nothing

@@ -130,7 +130,7 @@ Public Class ListeTests
 
     ''' <summary>
     ''' La liste imprimée sur l'imprimante PDF : son titre sur sa propre ligne, puis les colonnes que la page
-    ''' montre et la société, que le titre ne couvre plus.
+    ''' montre, un en-tête replié sur ses deux lignes, et la société, que le titre ne couvre plus.
     ''' </summary>
     <Fact>
     Public Sub Liste_Imprimee_Sous_Son_Titre()
@@ -141,6 +141,9 @@ Public Class ListeTests
                                 For Each l_Attendu As String In f_Colonnes(l_Liste, "_gri_Liste").Concat({"Meunerie Petit", "ReflexClient"})
                                     Assert.Contains(f_Espaces(l_Attendu), String.Join(vbLf, l_Lignes.Skip(l_Titre + 1)))
                                 Next
+                                ' « Type de relation », plus large que sa colonne, sur ses deux lignes
+                                Dim l_Entete As Integer = Array.FindIndex(l_Lignes, Function(l) l.Contains("Type de"))
+                                Assert.Contains("relation", l_Lignes(l_Entete + 1))
                             End Sub)
     End Sub
 
