@@ -351,7 +351,7 @@ Public Class VSTextBox
     End Sub
 
     Public Sub Cut()
-        _TextBox.Cut()
+        If Not _TextBox.ReadOnly Then _TextBox.Cut() ' Mono's TextBox would empty a read-only box
     End Sub
 
     Public Sub Copy()
