@@ -222,6 +222,8 @@ Partial Public Class frmDetailContact
         Me.chk_FiltreAction_Famille5.Checked = True
         Me.chk_FiltreAction_Famille6.Checked = True
         Me.chk_FiltreAction_Retard.Checked = False
+        Me.dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
+        Me.dat_DateEcheanceAction.SetNullDate()
 
         'Etat des checkboxes (Actions)
         Dim intCompteur As Int16

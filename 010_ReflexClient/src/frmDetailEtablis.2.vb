@@ -221,6 +221,8 @@ Partial Public Class frmDetailEtablis
         chk_FiltreAction_Famille5.Checked = True
         chk_FiltreAction_Famille6.Checked = True
         chk_FiltreAction_Retard.Checked = False
+        dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
+        dat_DateEcheanceAction.SetNullDate()
 
         'CARTOTHEQUE ESPIONNE GRATUITE 
         lnk_carto1.Visible = _oBag.UserProfile.Privilege.[Get](ePrivilege.Option_Afficher_les_liens_vers_internet_explorer)

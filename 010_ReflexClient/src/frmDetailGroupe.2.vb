@@ -194,6 +194,8 @@ Partial Public Class frmDetailGroupe
         chk_FiltreAction_Famille5.Checked = True
         chk_FiltreAction_Famille6.Checked = True
         chk_FiltreAction_Retard.Checked = False
+        dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
+        dat_DateEcheanceAction.SetNullDate()
         'Initialisation de la mémorisation de l'état des filtres sur actions
         For n As Integer = 0 To 2
             EtatCheckBoxesAction_Memoriser(CShort(n))

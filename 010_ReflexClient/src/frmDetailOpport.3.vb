@@ -187,6 +187,8 @@ Partial Public Class frmDetailOpport
         chk_FiltreAction_Famille5.Checked = True
         chk_FiltreAction_Famille6.Checked = True
         chk_FiltreAction_Retard.Checked = False
+        dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
+        dat_DateEcheanceAction.SetNullDate()
 
         ' The same default filter is saved for each of the three action types, indexes 0 to 2.
         For iTypeAction As Integer = 0 To 2

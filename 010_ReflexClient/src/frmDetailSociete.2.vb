@@ -234,6 +234,8 @@ Partial Public Class frmDetailSociete
     chk_FiltreAction_Famille5.Checked = True ' EMAIL
     chk_FiltreAction_Famille6.Checked = True ' TACHE
     chk_FiltreAction_Retard.Checked = False ' Action en retard
+    dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
+    dat_DateEcheanceAction.SetNullDate()
     ' The mapping and editing links are shown only when the matching user privilege is granted.
     lnk_carto1.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.Option_Afficher_les_liens_vers_internet_explorer)
     lnk_carto2.Visible = _oBag.UserProfile.Privilege.Get(ePrivilege.Option_Afficher_les_liens_vers_cartes_Mappy)

@@ -79,6 +79,7 @@ Public Class VSDateTimeBox
     Private Sub ApplyFormat()
         If _IsNull Then
             _Picker.CustomFormat = " "
+            _Picker.Invalidate() ' Mono's picker does not paint a new format again by itself
             Return
         End If
         Dim f As String = CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern

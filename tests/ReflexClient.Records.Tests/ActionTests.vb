@@ -91,6 +91,55 @@ Public Class ActionTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
+    ' Ouverte depuis la liste des sociétés, la fiche d'une société montre sur sa page Actions une action de chaque état
+    ' coché au départ : une à faire la semaine prochaine, une en cours sans échéance.
+    <Fact>
+    Public Sub Actions_De_La_Societe_Listees_A_L_Ouverture_De_Sa_Fiche()
+        Dim l_Societe As New claAppSociete(F.Bag), l_ds As New dsSociete0, l_dsMeta As New dsMetaData0
+        l_Societe.New_Detail_Societe(l_ds, l_dsMeta)
+        l_ds.crmd_societe(0).lib_societe = "Moulins Bertin"
+        Assert.True(l_Societe.Add_Detail_Societe(l_ds, l_dsMeta), l_Societe.ErrorMsg)
+        Dim l_Id As Integer = l_ds.crmd_societe(0).id_societe
+        For Each l_Etat As Byte In {0, 1}
+            Dim l_App As New claAppAction(F.Bag, eSchemaContexteAction.utilisateur), ds As New dsAction0
+            l_App.New_Detail_Action(ds)
+            With ds.crmd_action(0)
+                .id_societe = l_Id
+                .id_type_action = 1
+                .id_etat_action = l_Etat
+                .objet = "Moudre le lot " & l_Etat
+                .date_action = Today.AddDays(7 * (1 - l_Etat))
+                If l_Etat = 0 Then .date_echeance = Today.AddDays(8) Else .date_debut_encours = Today
+            End With
+            Assert.True(l_App.Add_Detail_Action(ds), l_App.ErrorMsg)
+        Next
+        ' L'écran des sociétés, choisi depuis aucun écran comme au chargement (l'état de la fixture est rendu à la fin)
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim l_EcranAvant As Object = l_Ecran.GetValue(F.Main)
+        l_Ecran.SetValue(F.Main, CShort(-1))
+        Dim l_Vue As DataView = Nothing
+        Try
+            F.Sans_Message(Sub()
+                               F.Main.Societe_Charger_Liste()
+                               Cliquer(F.Main, "mnu_AllerSocietes")
+                               Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+                               Dim l_Liste As DataView = CType(l_Grille.DataSource, DataView)
+                               Application.DoEvents()
+                               l_Grille.UnSelectAllRows()
+                               l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Liste.Count).Single(Function(i) CInt(l_Liste(i)("id_societe")) = l_Id)
+                               l_Grille.Select(l_Grille.CurrentRowIndex)
+                               Cliquer(F.Main, "mnu_ModifierSociete")
+                               l_Vue = CType(CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_gri_ListeAction"), CalreVo.Controls.VSDataGrid).DataSource, DataView)
+                           End Sub)
+        Finally
+            l_Ecran.SetValue(F.Main, l_EcranAvant)
+        End Try
+        Assert.Empty(F.Messages)
+        Assert.Equal(l_Id, CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe)
+        Assert.Equal({"Moudre le lot 0", "Moudre le lot 1"}, l_Vue.Cast(Of DataRowView).Select(Function(r) CStr(r("objet"))).OrderBy(Function(s) s))
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
     ''' <summary>
     ''' L'aperçu ouvert par p_Ouvrir, une fois peint, fermé ou, avec p_Imprimer, imprimé par son bouton et la boîte
     ''' d'impression validée ; rend le nombre de pages que p_Print a comptées.
