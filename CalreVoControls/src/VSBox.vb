@@ -112,6 +112,12 @@ Public Class VSBox
         If _Box IsNot Nothing AndAlso _Box.CanFocus Then _Box.Focus()
     End Sub
 
+    ''' <summary>A button counts only while it shows: laid out again once shown, the control keeps its room.</summary>
+    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+        MyBase.OnVisibleChanged(e)
+        DoLayout()
+    End Sub
+
     Protected Overridable Sub DoLayout()
         If _Box Is Nothing Then Return
         Dim h As Integer = Me.ClientSize.Height
