@@ -280,7 +280,10 @@ Public Class ClaAppLayer
 
         Terminer()
         _ErrorMsg = ""
+        Dim l_Precedente As ClaDataLayer = g_DataLayer
         g_DataLayer = New ClaDataLayer
+        ' Les plus hauts indices des bases, lus avant un drop, passent à la nouvelle couche : un nom détruit n'est pas redonné
+        If l_Precedente IsNot Nothing Then g_DataLayer.MaxIndiceBase_Client = l_Precedente.MaxIndiceBase_Client : g_DataLayer.MaxIndiceBase_Serveur = l_Precedente.MaxIndiceBase_Serveur
         Try
             If Not g_DataLayer.InitializeAdmin(l_row) Then
                 _ErrorMsg = g_DataLayer.ErrorMsg

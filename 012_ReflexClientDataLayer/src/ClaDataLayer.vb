@@ -1050,6 +1050,8 @@ Public Class ClaDataLayer
             '- Arreter tous les processus utilisant la base
             Me.f_ExecuteCommande("KILL " & CInt(l_spid))
         Next
+        ' SqlClient's pool would hand the killed sessions back, dead, to the next connections.
+        If l_ListeSpid.Count > 0 Then SqlClient.SqlConnection.ClearAllPools()
     End Sub
 
     Private al_ScriptAlterDatabase As ArrayList

@@ -345,4 +345,33 @@ Public Class frmMainAdminTests
                          End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Onglet client : une base créée puis détruite (frmDialogDestruction) ne rend pas son nom ; les deux
+    ''' bases créées ensuite ont chacune un nom neuf et s'ouvrent, sans boîte d'erreur.
+    ''' </summary>
+    <Fact>
+    Public Sub Creation_De_Deux_Bases_Apres_Une_Destruction()
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+                             For i As Integer = 0 To 2
+                                 s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+                                 s.Postes.Add(CStr(Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem))
+                                 If i = 0 Then s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(),
+                                                                                                Function(fm)
+                                                                                                    If TypeOf fm IsNot AdminReflexClient.frmDialogDestruction Then Return frmAdminClientTests.f_Oui(fm)
+                                                                                                    Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
+                                                                                                    Return True
+                                                                                                End Function))
+                             Next
+                         End Sub,
+                         Sub(s)
+                             Assert.True(s.Boites.Any(Function(b) b.Contains("La base " & s.Postes(0) & " a été détruite avec succès.")), String.Join(vbLf, s.Boites))
+                             Assert.Equal(3, s.Postes.Distinct.Count)
+                             Assert.DoesNotContain(s.Boites, Function(b) b.Contains("Erreur"))
+                             For Each l_Poste As String In s.Postes.Skip(1)
+                                 Assert.True(F.AppLayer.Connexion_User_ReflexClient(l_Poste), F.AppLayer.ErrorMsg)
+                             Next
+                         End Sub)
+    End Sub
+
 End Class
