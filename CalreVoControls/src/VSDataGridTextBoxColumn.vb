@@ -104,7 +104,9 @@ Public Class VSDataGridTextBoxColumn
         Dim grid As DataGrid = If(Me.DataGridTableStyle IsNot Nothing, Me.DataGridTableStyle.DataGrid, Nothing)
         If grid IsNot Nothing Then
             l_Font = grid.Font
-            If grid.IsSelected(p_Row) Then l_State = eDataGridRowState.Selected
+            ' Without row selection (RowSelectionEnabled False), the row of the current cell is the selected one
+            Dim l_VSGrid As VSDataGrid = TryCast(grid, VSDataGrid)
+            If If(l_VSGrid IsNot Nothing AndAlso Not l_VSGrid.RowSelectionEnabled, grid.CurrentCell.RowNumber = p_Row, grid.IsSelected(p_Row)) Then l_State = eDataGridRowState.Selected
         End If
         Dim e As New VSFormatCellEventArgs(p_Row, _ColumnIndex, l_State, p_ForeBrush, p_BackBrush, l_Font)
         RaiseEvent CellFormat(Me, e)

@@ -374,4 +374,68 @@ Public Class frmMainAdminTests
                          End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Onglet Bases de frmAdminServeur (serveur local) : une base ERP Prosper déclarée par frmDialogBaseERP
+    ''' (connexion testée, validée) ; un clic sur sa ligne montre Administrer, qui ouvre frmAdminClient sur
+    ''' elle. Fermé, la fenêtre relit toujours sa base serveur.
+    ''' </summary>
+    <Fact>
+    Public Sub Administration_D_Une_Base_ERP_Declaree_Depuis_Sa_Ligne()
+        Dim l_Erp As String = Nothing
+        Dim l_Visible As Boolean
+        Dim l_Titres As New List(Of String)
+        Dim l_Lignes As Integer
+        f_Sur_Un_Serveur(Sub(l_Main, s)
+                             ' un poste standard déclaré (la première ligne, choisie), puis la base de l'ERP : une base neuve du poste
+                             s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
+                             s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
+                             l_Erp = CStr(Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem)
+                             s.Postes.Add(l_Erp)
+                             Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseServeur")
+                             s.Boites = frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_Serveur_AdminServeur").PerformClick(),
+                                 Function(fm)
+                                     If TypeOf fm Is AdminReflexClient.frmDialogBaseERP Then
+                                         Ctl(Of CalreVo.Controls.VSComboBox)(fm, "cbo_ERP").SelectedIndex = 1
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nom_machine").BoxText = "POSTE-ERP"
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Nom_proprietaire").BoxText = "martin"
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Datasourcename").BoxText = Net.Dns.GetHostName() & "," & F.Port
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Databasename").BoxText = l_Erp
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Login").BoxText = "sa"
+                                         Ctl(Of CalreVo.Controls.VSTextBox)(fm, "txt_Password").BoxText = "erp"
+                                         Ctl(Of Button)(fm, "btn_TesterConnexion").PerformClick()
+                                         Ctl(Of Button)(fm, "btn_OK").PerformClick()
+                                         Return True
+                                     End If
+                                     If TypeOf fm Is AdminReflexClient.frmAdminClient Then
+                                         l_Titres.Add(fm.Text)
+                                         Return False
+                                     End If
+                                     If TypeOf fm IsNot AdminReflexClient.frmAdminServeur Then Return f_Principal_Ou_Oui(fm)
+                                     Ctl(Of TabControl)(fm, "Ongr_AdminServeur").SelectedTab = Ctl(Of TabPage)(fm, "ong_Bases")
+                                     CType(fm.GetType.GetProperty("pop_ts_NouveauBase", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fm), ToolStripMenuItem).PerformClick()
+                                     ' un clic sur la ligne de la base ERP
+                                     Dim gri As CalreVo.Controls.VSDataGrid = Ctl(Of CalreVo.Controls.VSDataGrid)(fm, "gri_ListeBases")
+                                     Dim l_Ligne As Integer = CType(gri.DataSource, DataView).Cast(Of DataRowView).ToList.FindIndex(Function(r) CStr(r("type_client")) = "prosper")
+                                     Dim l_Cellule As Drawing.Rectangle = gri.GetCellBounds(Math.Max(l_Ligne, 0), 1)
+                                     Dim l_Clic As New MouseEventArgs(MouseButtons.Left, 1, l_Cellule.X + 2, l_Cellule.Y + 2, 0)
+                                     For Each l_Evenement As String In {"OnMouseDown", "OnMouseUp"}
+                                         GetType(CalreVo.Controls.VSDataGrid).GetMethod(l_Evenement, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(gri, {l_Clic})
+                                     Next
+                                     Application.DoEvents()
+                                     l_Visible = l_Ligne >= 0 AndAlso Ctl(Of Button)(fm, "btn_Administrer").Visible
+                                     If l_Visible Then Ctl(Of Button)(fm, "btn_Administrer").PerformClick()
+                                     ' les listes relues depuis la base serveur : la base ERP y est
+                                     fm.GetType.GetMethod("Base_Charger_liste", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fm, Nothing)
+                                     l_Lignes = CType(gri.DataSource, DataView).Count
+                                     fm.Close()
+                                     Return True
+                                 End Function)
+                         End Sub,
+                         Sub(s)
+                             Assert.True(l_Visible, String.Join(vbLf, s.Boites))
+                             Assert.Equal({"Administration de la base cliente " & l_Erp}, l_Titres)
+                             Assert.Equal(2, l_Lignes)
+                         End Sub)
+    End Sub
+
 End Class
