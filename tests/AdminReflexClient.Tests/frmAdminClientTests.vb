@@ -167,9 +167,6 @@ Public Class frmAdminClientTests
             Assert.False(F.AppLayer.ExisteDataBase(l_Nom))
             Assert.DoesNotContain(l_Nom, lst.Items.Cast(Of String))
         End Using
-        ' Les connexions que le drop a tuées restent dans le pool de SqlClient, que Mono rendrait
-        ' telles quelles à la base suivante du même nom (voir le rapport)
-        SqlClient.SqlConnection.ClearAllPools()
     End Sub
 
     ''' <summary>
@@ -186,10 +183,6 @@ Public Class frmAdminClientTests
             Assert.False(l_Avant.Contains(l_Nom), String.Join(vbLf, l_Boites))
             Assert.Contains(l_Boites, Function(b) b.Contains("La création de la base " & l_Nom & " a été réalisée avec succès."))
             Assert.True(Ctl(Of Button)(l_Main, "btn_DeclarerBase").Visible)
-
-            ' La création a laissé au pool de SqlClient une connexion placée sur la base neuve, que le
-            ' drop tue ; Mono la rendrait telle quelle à la connexion suivante (voir le rapport)
-            SqlClient.SqlConnection.ClearAllPools()
 
             l_Boites = f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(),
                                   Function(fm)
