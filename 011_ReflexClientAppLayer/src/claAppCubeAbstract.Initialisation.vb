@@ -142,6 +142,15 @@ Partial Public MustInherit Class claAppCubeAbstract
                     If _rowCubeInfo.Def_Measure_FieldName.Trim = "" Then _rowCubeInfo.Def_Measure_FieldName = l_Nom
                 Case TypeCode.String
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                Case TypeCode.Boolean
+                    ' Un bit : catégorie oui / non, dont la requête du cube donne le libellé sous BoolFieldName ;
+                    ' la liste en garde la valeur.
+                    l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                    l_Row.Cube_CatStyle = eCubeCatStyle.Category_Boolean
+                    l_Row.BoolFieldName = "lib_" & l_Nom
+                    l_Row.TextTrue = g_Local.GetText("_#0819", "OUI")
+                    l_Row.TextFalse = g_Local.GetText("_#0946", "NON")
+                    l_Row.List_Id_Style = eSchemaStyleChampListe.seChampListe_Num_Entier
                 Case Else
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
                     l_Row.Cube_CatStyle = eCubeCatStyle.Categorie_Nombre

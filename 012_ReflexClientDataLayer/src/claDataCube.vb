@@ -1621,7 +1621,8 @@ Public Class claDataCube
                 CodeSQLchampdatecube = " CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-01'  AS datetime)"
             ElseIf ChargerUniquementMoisAxeTemporel Then
 
-                CodeSQLchampdatecube = " CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-' + CAST(month(" & _Champ_Lib_Table & ") as varchar)  AS datetime)"
+                ' The first of the month, counted from January 1st: 'yyyy-01-' + month read under DATEFORMAT mdy is January the month-th.
+                CodeSQLchampdatecube = " DATEADD(month, month(" & _Champ_Lib_Table & ") - 1, CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-01' AS datetime))"
             Else
 
                 CodeSQLchampdatecube = " " & _Champ_Lib_Table

@@ -218,7 +218,39 @@ Public Class VSCube
         Return If(m.Count > 0, m(0).FieldName, "")
     End Function
 
+    ''' <summary>
+    ''' Key of a Date- level, from the row's DateFieldName: year, quarter and month counted from the
+    ''' fiscal start (MonthLag 3: April is month 1 of the fiscal year that starts in its year), as
+    ''' the time filters count them; Y0, Y1, Y2 for the fiscal years N, N-1, N-2 of DateRef.
+    ''' </summary>
+    Private Function DateKeyOf(ByVal r As DataRow, ByVal l As VSCubeLevel) As VSCubeKey
+        Dim k As New VSCubeKey
+        If Not _Table.Columns.Contains(DateFieldName) OrElse IsDBNull(r(DateFieldName)) Then Return k
+        Dim d As Date = CDate(r(DateFieldName))
+        Dim f As Date = d.AddMonths(-MonthLag)
+        Dim q As Integer = (f.Month - 1) \ 3 + 1
+        Dim mois As String = CultureInfo.CurrentCulture.DateTimeFormat.GetMonthName(d.Month)
+        Select Case l.FieldName
+            Case "Date-Y" : k.Code = f.Year.ToString : k.Text = k.Code
+            Case "Date-QQ" : k.Code = "Q" & q : k.Text = QuarterShortText & " " & q
+            Case "Date-QQY" : k.Code = f.Year & "-Q" & q : k.Text = f.Year & " " & QuarterShortText & " " & q
+            Case "Date-MMM" : k.Code = "M" & f.Month.ToString("00") : k.Text = mois
+            Case "Date-MMMY" : k.Code = f.Year & "-M" & f.Month.ToString("00") : k.Text = f.Year & " " & mois
+            Case "Date-W"
+                Dim w As Integer = CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(d, CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
+                k.Code = "W" & w.ToString("00") : k.Text = WeekShortText & " " & w
+            Case "Date-D"
+                ' the day as the day filter counts it: of the year, of the month, or of the week
+                Dim n As Integer = If(DayNumbering = eCubeDayNumbering.Relative, d.DayOfYear, If(DayNumbering = eCubeDayNumbering.Both, (d.DayOfWeek + 6) Mod 7 + 1, d.Day))
+                k.Code = "Day" & n.ToString("000") : k.Text = If(DisplayDayAndMonth, d.ToString("dd/MM"), n.ToString)
+            Case Else ' Date-Y0, Date-Y1, Date-Y2, Date-Y0-Y1, Date-Y0-Y1-Y2
+                k.Code = "Y" & (DateRef.AddMonths(-MonthLag).Year - f.Year) : k.Text = f.Year.ToString
+        End Select
+        Return k
+    End Function
+
     Private Function KeyOf(ByVal r As DataRow, ByVal l As VSCubeLevel) As VSCubeKey
+        If l.FieldName.StartsWith("Date-") Then Return DateKeyOf(r, l)
         Dim k As New VSCubeKey
         Dim v As Object = If(_Table.Columns.Contains(l.FieldName), r(l.FieldName), DBNull.Value)
         k.Code = If(IsDBNull(v), "", Convert.ToString(v, CultureInfo.InvariantCulture))
@@ -293,7 +325,8 @@ Public Class VSCube
                     ' value of the group of h at this level, in the headers of the other axis named by SortValue
                     Dim total As Double = 0
                     For Each o As VSCubeHeader In p_Other.Headers
-                        If o.IsLevelCalc OrElse Not o.Matches(l.SortValue) Then Continue For
+                        ' a calculation (the total) only when SortValue names it
+                        If Not o.Matches(l.SortValue) OrElse (o.IsLevelCalc AndAlso Not l.SortValue.Contains(o.Calc.CalcName)) Then Continue For
                         For Each g As VSCubeHeader In data
                             If SameGroup(g, h, lv) Then total += CellValue(If(a Is _RowAxis, g, o), If(a Is _RowAxis, o, g))
                         Next
@@ -302,7 +335,8 @@ Public Class VSCube
                 End If
                 Dim d As Double
                 If Double.TryParse(h.Key(lv).Code, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
-                Return h.Key(lv).Text
+                ' the codes of a date level (Q1, 2025-M04...) stand in the order of the time
+                Return If(l.FieldName.StartsWith("Date-"), h.Key(lv).Code, h.Key(lv).Text)
             End Function
         data.Sort(Function(x, y)
                       For lv As Integer = 0 To 2
@@ -334,8 +368,8 @@ Public Class VSCube
     Private Sub AddCalcHeaders(ByVal a As VSCubeAxis, ByVal p_Report As String)
         Dim data As List(Of VSCubeHeader) = a.Headers.FindAll(Function(h) Not h.IsLevelCalc)
         If TopRows > 0 AndAlso a Is _RowAxis Then
-            For i As Integer = TopRows To data.Count - 1
-                data(i).Visible = False
+            For i As Integer = 0 To data.Count - 1
+                data(i).Visible = i < TopRows
             Next
         End If
         Dim result As New List(Of VSCubeHeader)(data)
@@ -585,10 +619,11 @@ Public Class VSCube
             If e.Cancel Then Return False
             _NoDrawing = e.NoDrawing
         End If
-        Sort()
-        If StepCancelled(CubeStepMessage, 60) Then Return False
+        ' the totals first: a sort by a total reads them
         AddCalcHeaders(_RowAxis, "REPORT_R")
         AddCalcHeaders(_ColumnAxis, "REPORT_C")
+        If StepCancelled(CubeStepMessage, 60) Then Return False
+        SortAxes()
         If StepCancelled(CalcStepMessage, 80) Then Return False
         FillReport()
         If StepCancelled(SortStepMessage, 100) Then Return False
@@ -596,10 +631,20 @@ Public Class VSCube
         Return True
     End Function
 
-    ''' <summary>Orders the rows and columns again by their SortValue.</summary>
-    Public Sub Sort()
+    ''' <summary>Orders the rows and columns by their SortValue, each axis' calculations put back among them.</summary>
+    Private Sub SortAxes()
         SortAxis(_RowAxis, _ColumnAxis)
+        AddCalcHeaders(_RowAxis, "REPORT_R")
         SortAxis(_ColumnAxis, _RowAxis)
+        AddCalcHeaders(_ColumnAxis, "REPORT_C")
+    End Sub
+
+    ''' <summary>Orders the rows and columns of the built cube again by their SortValue, and shows them.</summary>
+    Public Sub Sort()
+        If _Table Is Nothing OrElse _Table.Rows.Count = 0 Then Return
+        SortAxes()
+        FillReport()
+        If Not _NoDrawing Then ShowReport()
     End Sub
 
     Private Sub FillReport()
@@ -801,13 +846,13 @@ Public Class VSCube
         Dim w As Integer = CellWidth
         Dim x0 As Integer = CInt(m.Left / p_Scale)
         For k As Integer = 0 To _ReportTable.Columns.Count - 1
-            g.DrawString(_ReportTable.Columns(k).Caption, New Font(f, FontStyle.Bold), Brushes.Black, New RectangleF(x0 + k * w, y, w, h))
+            VSCtlManager.Imprimer_Chaine(g, _ReportTable.Columns(k).Caption, New Font(f, FontStyle.Bold), Brushes.Black, New RectangleF(x0 + k * w, y, w, h))
         Next
         y += h
         While _PrintRow < _ReportTable.Rows.Count AndAlso y + h <= bottom
             For k As Integer = 0 To _ReportTable.Columns.Count - 1
                 Dim sf As New StringFormat With {.Alignment = If(_ReportTable.Columns(k).ColumnName.StartsWith("C"), StringAlignment.Far, StringAlignment.Near)}
-                g.DrawString(CStr(_ReportTable.Rows(_PrintRow)(k)), f, Brushes.Black, New RectangleF(x0 + k * w, y, w, h), sf)
+                VSCtlManager.Imprimer_Chaine(g, CStr(_ReportTable.Rows(_PrintRow)(k)), f, Brushes.Black, New RectangleF(x0 + k * w, y, w, h), sf)
             Next
             y += h
             _PrintRow += 1

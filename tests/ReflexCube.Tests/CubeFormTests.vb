@@ -96,6 +96,12 @@ Public Class CubeFormTests
         Assert.Equal({"2=230 €", ""}, _Fenetre.Opport_Par("id_commercial", {"id_commercial", "2"}))
     End Sub
 
+    ''' <summary>A bit (annule) filtered on its "no" value, typed in a box of the selection panel: the cube keeps all its rows.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Filtre_Un_Bit_Sur_Non()
+        Assert.Equal({"1=120 €|2=230 €", ""}, _Fenetre.Opport_Par("id_commercial", {"annule", "NON"}))
+    End Sub
+
     ''' <summary>
     ''' The quote cube, whose first decimal column is a parameter zone that its settings leave off:
     ''' its default measure is the first one still a measure.
@@ -128,6 +134,7 @@ Public Class CubeFormTests
         Private ReadOnly _Repondus As New HashSet(Of Form)
         Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
+        Private _Exercice_Mois As Integer
         Private ReadOnly _Base As New BaseFixture
 
         ''' <summary>
@@ -157,7 +164,16 @@ Public Class CubeFormTests
                                _Base.Bag.UserProfile.EnvironnementDefini = True
                                _Base.Bag.UserGlobalSettings = New claUserGlobalSettings(_Base.Bag.GlobalInfo) ' as the bag's constructor makes them
                                Dim l_User As New ReflexClient.claWinUser(_Base.Bag)
+                               ' and the user of the login, through whom the print preferences are written
+                               GetType(ReflexClient.claWinUser).GetField("_AppUser", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(l_User, New claAppUser(_Base.Bag))
                                l_Global.GetField("g_WinUser").SetValue(Nothing, l_User)
+                               ' The window layer, whose licence manager the page footer reads (as tests/ReflexClient.Records.Tests/Saisie.vb sets it)
+                               Dim l_Win As New ReflexClient.ClaWin1Layer
+                               GetType(ReflexClient.ClaWin1Layer).GetField("_oBag", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(l_Win, _Base.Bag)
+                               Dim l_Licence As claLicenceManager = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(claLicenceManager)), claLicenceManager)
+                               l_Licence.Eval = New ClaEvaluation(l_Licence)
+                               l_Win.LicenceManager = l_Licence
+                               l_Global.GetField("g_WinLayer").SetValue(Nothing, l_Win)
                                _Base.AppLayer.UserBaseSettings.Load_File_Of_Base(_Base.AppLayer.Nom_BaseClient) ' as ClaAppLayer.Initialize
                                _Base.AppLayer.UserBaseSettings.Load_User(l_User.ID_Env, l_User.Option_CRM_Acceder)
                                ' The lists that frmMain.Formulaire_Init_User loads
@@ -216,7 +232,10 @@ Public Class CubeFormTests
                                                          CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmCubeConfig AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_chk_CacherUnites"), CheckBox).Checked = True
+                                                         CType(Champ(l_Form, "_upd_Exercice_Mois"), NumericUpDown).Value = _Exercice_Mois
                                                          CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
+                                                     ElseIf TypeOf l_Form Is ReflexClient.frmDialogImprimer AndAlso l_Form.Visible Then
+                                                         CType(l_Form, ReflexClient.frmDialogImprimer).btn_OK.PerformClick()
                                                      End If
                                                  Next
                                              End Sub
@@ -232,7 +251,7 @@ Public Class CubeFormTests
             Dim l_Menu As ContextMenuStrip = CType(Champ(frm, "_cms_Cube"), ContextMenuStrip)
             Dim l_Item As ToolStripMenuItem = l_Menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.DropDownItems.Count > 0 AndAlso i.Text.StartsWith(p_Menu))
             l_Menu.Close()
-            l_Item.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = p_Choix).PerformClick()
+            l_Item.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text.TrimEnd = p_Choix).PerformClick()
         End Sub
 
         Private Shared Function Champ(ByVal p_Objet As Object, ByVal p_Nom As String) As Object
@@ -483,6 +502,125 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
+        Private _Opport_Dates As Boolean
+
+        ''' <summary>
+        ''' With the two opportunities of f_Opport_Donnees (salespeople 1 and 2, March 2026), three more
+        ''' at the first step: salesperson 1 in April 2025, 2 in December 2025, 12 in May 2026.
+        ''' </summary>
+        Private Sub f_Opport_Dates_Donnees()
+            f_Opport_Donnees()
+            If _Opport_Dates Then Exit Sub
+            _Opport_Dates = True
+            claListeTest.Ajouter_Ligne("crmp_commercial", 12)
+            ' Opportunity, salesperson, creation date, amount of its step
+            For Each l_Opport As Object() In {New Object() {3, 1, New Date(2025, 4, 10), 380D}, New Object() {4, 2, New Date(2025, 12, 20), 70D}, New Object() {5, 12, New Date(2026, 5, 10), 700D}}
+                claListeTest.Ajouter_Ligne("crmd_opport_info", l_Opport(0), Sub(r, c)
+                                                                           Select Case c.ColumnName
+                                                                               Case "objet" : r(c) = "Opportunité " & l_Opport(0)
+                                                                               Case "id_scenario_vente", "id_etape_courante" : r(c) = 1
+                                                                               Case "id_commercial" : r(c) = l_Opport(1)
+                                                                               Case "date_creation" : r(c) = l_Opport(2)
+                                                                           End Select
+                                                                       End Sub)
+                claListeTest.Ajouter_Ligne("crmd_opport_etape", CInt(l_Opport(0)) + 1, Sub(r, c)
+                                                                                       Select Case c.ColumnName
+                                                                                           Case "id_opport" : r(c) = l_Opport(0)
+                                                                                           Case "id_etape_vente" : r(c) = 1
+                                                                                           Case "montant" : r(c) = l_Opport(3)
+                                                                                       End Select
+                                                                                   End Sub)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' The opportunity cube of five opportunities by salesperson and p_Colonne, both totals ticked, the
+        ''' start of the fiscal year (p_Exercice_Mois) and the units hidden in its settings (frmCubeConfig).
+        ''' </summary>
+        Private Function f_Opport_Calculer(ByVal p_Colonne As String, ByVal p_Exercice_Mois As Integer) As ReflexClient.frmCube
+            f_Opport_Dates_Donnees()
+            Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
+            frm.Construction_Deplacer_DispoVersAxe("id_commercial", "pan_R0")
+            frm.Construction_Deplacer_DispoVersAxe(p_Colonne, "pan_C0")
+            CType(Champ(frm, "_Chk_Sum_R_Report"), CheckBox).Checked = True
+            CType(Champ(frm, "_Chk_Sum_C_Report"), CheckBox).Checked = True
+            _Exercice_Mois = p_Exercice_Mois
+            CType(Champ(frm, "_btn_ts_Actions_Configurer"), ToolStripButton).PerformClick()
+            CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
+            Return frm
+        End Function
+
+        ''' <summary>For each column category and fiscal start (category:months), the columns' captions, then the rows.</summary>
+        Public Function Opport_Dates(ByVal p_Colonnes As String()) As String()
+            Return f_Sans_Message(Function()
+                                      Dim l_Resultat As New List(Of String)
+                                      For Each l_Colonne As String In p_Colonnes
+                                          Dim frm As ReflexClient.frmCube = f_Opport_Calculer(l_Colonne.Split(":"c)(0), CInt(l_Colonne.Split(":"c)(1)))
+                                          Dim l_Table As DataTable = CType(Champ(frm, "_vs_Cube"), CalreVo.Controls.VSCube).ReportTable
+                                          l_Resultat.Add(String.Join(";", From l_Col As DataColumn In l_Table.Columns Select l_Col.Caption) & " " & f_Tableau(frm))
+                                          frm.Close()
+                                      Next
+                                      l_Resultat.Add(String.Join(" ", _Messages))
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>The cube by salesperson and year, then sorted from the menu of a row header (p_Choix, descending).</summary>
+        Public Function Opport_Trier(ByVal p_Choix As String) As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Opport_Calculer("Date-Y", 0)
+                                      f_Menu_Premiere_Ligne(frm, "Trier", p_Choix)
+                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      frm.Close()
+                                      Return l_Resultat
+                                  End Function)
+        End Function
+
+        ''' <summary>
+        ''' The cube by salesperson and year printed (tool bar, the print dialog validated) on the PDF printer:
+        ''' the lines of the PDF's text that begin with a caption or a row of the cube.
+        ''' </summary>
+        Public Function Opport_Imprimer() As String()
+            Return f_Sans_Message(Function()
+                                      Dim frm As ReflexClient.frmCube = f_Opport_Calculer("Date-Y", 0)
+                                      Dim l_Travaux As Integer = f_Travaux_PDF()
+                                      CType(Champ(frm, "_btn_ts_Actions_Imprimer"), ToolStripButton).PerformClick()
+                                      frm.Close()
+                                      Dim l_Lignes As String() = f_Texte_PDF(l_Travaux).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                                      ' (without the mark that pdftotext puts where a caption wraps)
+                                      Return l_Lignes.Select(Function(l) New String(l.Where(Function(c) Not Char.IsControl(c)).ToArray).Trim).Where(Function(l) l.StartsWith("id_commerci") OrElse l.StartsWith("1 ") OrElse l.StartsWith("2 ") OrElse l.StartsWith("12 ") OrElse l.StartsWith("Total")).
+                                          Concat({String.Join(" ", _Messages)}).ToArray
+                                  End Function)
+        End Function
+
+        ''' <summary>The last job of the PDF printer that CUPS knows.</summary>
+        Private Shared Function f_Travaux_PDF() As Integer
+            Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
+                l_Lpstat.WaitForExit()
+                Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' The text (pdftotext -layout, runs of blanks cut to one) of the PDF of the job after p_Travaux, which
+        ''' cups-pdf writes in the user's PDF folder, as tests/ReflexClient.Records.Tests/Saisie.vb reads it.
+        ''' </summary>
+        Private Shared Function f_Texte_PDF(ByVal p_Travaux As Integer) As String
+            Dim l_Dossier As String = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(c) c(0) = Environment.UserName)(5) & "/PDF"
+            For i As Integer = 1 To 60
+                Threading.Thread.Sleep(500)
+                Dim l_Fichier As String = If(IO.Directory.Exists(l_Dossier), IO.Directory.GetFiles(l_Dossier, "*-job_" & (p_Travaux + 1) & ".pdf").FirstOrDefault, Nothing)
+                If l_Fichier Is Nothing Then Continue For
+                Using l_Pdf As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & l_Fichier & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                    Dim l_Texte As String = l_Pdf.StandardOutput.ReadToEnd
+                    l_Pdf.WaitForExit()
+                    If l_Pdf.ExitCode = 0 Then Return Text.RegularExpressions.Regex.Replace(l_Texte.Normalize(Text.NormalizationForm.FormKC), " +", " ")
+                End Using
+            Next
+            Return ""
+        End Function
+
         ''' <summary>
         ''' An ERP base on the stand-in (Prileza: the cube tables, its company and its cubes' versions)
         ''' holding a line in each table of the four plug-in cubes that the synchro updates, the local
@@ -622,6 +760,47 @@ Public Class CubeMajTests
     Public Sub Synchroniser_Garde_La_Coche_De_Chaque_Cube_Et_Les_Met_A_Jour()
         Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", "crmk_devis=1 crmk_commande=1 crmk_facture=1 crmk_commande_ach=1"},
                      _Fenetre.Synchroniser())
+    End Sub
+
+End Class
+
+''' <summary>
+''' The opportunity cube on five opportunities dated in 2025 and 2026 (salespeople 1, 2 and 12), in a
+''' program domain of its own: its date axes, its sort by total and its print.
+''' </summary>
+Public Class CubeOpportDatesTests
+    Implements IClassFixture(Of CubeFormTests.Domaine)
+
+    Private ReadOnly _Fenetre As CubeFormTests.Fenetre
+
+    Public Sub New(ByVal p_Domaine As CubeFormTests.Domaine)
+        _Fenetre = p_Domaine.Fenetre
+    End Sub
+
+    ''' <summary>
+    ''' The year, quarter and month axes split the data by the opportunities' dates; with the fiscal year
+    ''' starting in April (offset 3), March 2026 stands in the fiscal year of April 2025.
+    ''' </summary>
+    <Fact>
+    Public Sub Cube_Opport_Axes_Dates_Partagent_Par_La_Date()
+        Assert.Equal({"id_commercial;2025;2026;Total général 1=380=120=500|2=70=230=300|12==700=700|Total général=450=1,050=1,500",
+                      "id_commercial;Trim. 1;Trim. 2;Trim. 4;Total général 1=120=380==500|2=230==70=300|12==700==700|Total général=350=1,080=70=1,500",
+                      "id_commercial;March;April;May;December;Total général 1=120=380===500|2=230===70=300|12===700==700|Total général=350=380=700=70=1,500",
+                      "id_commercial;2025;2026;Total général 1=500==500|2=300==300|12==700=700|Total général=800=700=1,500", ""},
+                     _Fenetre.Opport_Dates({"Date-Y:0", "Date-QQ:0", "Date-MMM:0", "Date-Y:3"}))
+    End Sub
+
+    ''' <summary>Sorted by its totals, descending, from the menu of a row header: the totals stay.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Trie_Par_Total_Garde_Les_Totaux()
+        Assert.Equal({"12==700=700|1=380=120=500|2=70=230=300|Total général=450=1,050=1,500", ""}, _Fenetre.Opport_Trier("Sous-totaux"))
+    End Sub
+
+    ''' <summary>The printed cube shows its captions (the first one cut at the cell's width), its rows, their values and the totals.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Imprime_Ses_Cellules()
+        Assert.Equal({"id_commerci 2025 2026 Total général", "1 380 120 500", "2 70 230 300", "12 700 700", "Total général 450 1,050 1,500", ""},
+                     _Fenetre.Opport_Imprimer())
     End Sub
 
 End Class
