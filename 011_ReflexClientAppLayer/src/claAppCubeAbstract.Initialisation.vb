@@ -109,8 +109,8 @@ Partial Public MustInherit Class claAppCubeAbstract
 
     ''' <summary>
     ''' Champs standards du cube : les colonnes de sa table dans la base, hors colonnes techniques.
-    ''' Une date est un axe temporel, un nombre décimal une mesure, le reste une catégorie ; la
-    ''' première date et la première mesure sont celles du cube par défaut.
+    ''' Une date est un axe temporel, un nombre décimal une mesure, un bit une catégorie oui / non, le
+    ''' reste une catégorie ; la première date et la première mesure sont celles du cube par défaut.
     ''' </summary>
     Private Sub f_Schema_Ajouter_Champs_Table()
         Dim l_ds As New DataSet
