@@ -109,8 +109,8 @@ Partial Public MustInherit Class claAppCubeAbstract
 
     ''' <summary>
     ''' Champs standards du cube : les colonnes de sa table dans la base, hors colonnes techniques.
-    ''' Une date est un axe temporel, un nombre décimal une mesure, le reste une catégorie ; la
-    ''' première date et la première mesure sont celles du cube par défaut.
+    ''' Une date est un axe temporel, un nombre décimal une mesure, un bit une catégorie oui / non, le
+    ''' reste une catégorie ; la première date et la première mesure sont celles du cube par défaut.
     ''' </summary>
     Private Sub f_Schema_Ajouter_Champs_Table()
         Dim l_ds As New DataSet
@@ -142,6 +142,15 @@ Partial Public MustInherit Class claAppCubeAbstract
                     If _rowCubeInfo.Def_Measure_FieldName.Trim = "" Then _rowCubeInfo.Def_Measure_FieldName = l_Nom
                 Case TypeCode.String
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                Case TypeCode.Boolean
+                    ' Un bit : catégorie oui / non, dont la requête du cube donne le libellé sous BoolFieldName ;
+                    ' la liste en garde la valeur.
+                    l_Row.Cube_Axis = eCubeAxe.eLigneVariable
+                    l_Row.Cube_CatStyle = eCubeCatStyle.Category_Boolean
+                    l_Row.BoolFieldName = "lib_" & l_Nom
+                    l_Row.TextTrue = g_Local.GetText("_#0819", "OUI")
+                    l_Row.TextFalse = g_Local.GetText("_#0946", "NON")
+                    l_Row.List_Id_Style = eSchemaStyleChampListe.seChampListe_Num_Entier
                 Case Else
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
                     l_Row.Cube_CatStyle = eCubeCatStyle.Categorie_Nombre
