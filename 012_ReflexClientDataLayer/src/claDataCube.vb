@@ -1621,8 +1621,7 @@ Public Class claDataCube
                 CodeSQLchampdatecube = " CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-01'  AS datetime)"
             ElseIf ChargerUniquementMoisAxeTemporel Then
 
-                ' The first of the month, added to January 1st: 'yyyy-01-01' reads the same under any DATEFORMAT.
-                CodeSQLchampdatecube = " DATEADD(month, month(" & _Champ_Lib_Table & ") - 1, CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-01' AS datetime))"
+                CodeSQLchampdatecube = " CAST(CAST(year(" & _Champ_Lib_Table & ") AS varchar) + '-01-' + CAST(month(" & _Champ_Lib_Table & ") as varchar)  AS datetime)"
             Else
 
                 CodeSQLchampdatecube = " " & _Champ_Lib_Table

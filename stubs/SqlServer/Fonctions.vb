@@ -161,7 +161,11 @@ Public Class claFonctions
         Select Case l_Base
             Case "datetime", "smalldatetime", "date", "datetime2"
                 Dim d As DateTime
-                If TypeOf v Is String AndAlso Not claConversion.EstTexteDate(v) AndAlso FormatStyle(l_Style) IsNot Nothing Then
+                Dim l_Ydm As RegularExpressions.Match = RegularExpressions.Regex.Match(If(TypeOf v Is String, CStr(v).Trim, ""), "^(\d{4})-(\d{1,2})-(\d{1,2})$")
+                If l_Ydm.Success AndAlso l_Style = 0 AndAlso (l_Base = "datetime" OrElse l_Base = "smalldatetime") Then
+                    ' Les connexions sont en français (DATEFORMAT dmy) : SQL Server y lit 'aaaa-jj-mm' dans un datetime
+                    d = New DateTime(CInt(l_Ydm.Groups(1).Value), CInt(l_Ydm.Groups(3).Value), CInt(l_Ydm.Groups(2).Value))
+                ElseIf TypeOf v Is String AndAlso Not claConversion.EstTexteDate(v) AndAlso FormatStyle(l_Style) IsNot Nothing Then
                     Dim s As String = CStr(v).Trim
                     If Not DateTime.TryParseExact(s, {FormatStyle(l_Style), FormatStyle(l_Style).Split(" "c)(0)}, _Inv, DateTimeStyles.None, d) Then d = claConversion.VersDate(s)
                 Else
