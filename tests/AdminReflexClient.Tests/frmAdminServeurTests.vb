@@ -456,18 +456,10 @@ Public Class frmAdminServeurTests
 
     ''' <summary>
     ''' L'aperçu ouvert par le bouton, imprimé par son premier bouton, la boîte d'impression validée (l'imprimante PDF
-    ''' par défaut, que .ci/run pose) : rend le texte (pdftotext) du PDF que cups-pdf écrit pour le travail suivant le
-    ''' dernier de l'imprimante, dans le dossier PDF de l'utilisateur, ses blancs de suite réduits à un.
+    ''' par défaut) : rend le texte du PDF.
     ''' </summary>
     Private Shared Function f_Imprimer_Apercu(ByVal btn As Button) As String
-        Dim f_Sortie As Func(Of String, String, String) = Function(p_Programme, p_Arguments)
-                                                              Using l_Process As Process = Process.Start(New ProcessStartInfo(p_Programme, p_Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-                                                                  Dim l_Sortie As String = l_Process.StandardOutput.ReadToEnd
-                                                                  l_Process.WaitForExit()
-                                                                  Return If(l_Process.ExitCode = 0, l_Sortie, Nothing)
-                                                              End Using
-                                                          End Function
-        Dim l_Travail As Integer = f_Sortie("lpstat", "-W all -o PDF").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max + 1
+        Dim l_Travaux As Integer = f_Travaux_PDF()
         Dim l_Apercu As Form = Nothing
         Dim l_Boites As New List(Of String)
         Using l_Minuterie As New Timer With {.Interval = 300}
@@ -491,15 +483,7 @@ Public Class frmAdminServeurTests
         End Using
         Assert.Empty(l_Boites)
         Assert.NotNull(l_Apercu)
-        Dim l_Dossier As String = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(c) c(0) = Environment.UserName)(5) & "/PDF"
-        For i As Integer = 1 To 60
-            Threading.Thread.Sleep(500)
-            Dim l_Fichier As String = If(IO.Directory.Exists(l_Dossier), IO.Directory.GetFiles(l_Dossier, "*-job_" & l_Travail & ".pdf").FirstOrDefault, Nothing)
-            ' pdftotext échoue tant que le PDF s'écrit
-            Dim l_Texte As String = If(l_Fichier Is Nothing, Nothing, f_Sortie("pdftotext", "-layout """ & l_Fichier & """ -"))
-            If l_Texte IsNot Nothing Then Return Text.RegularExpressions.Regex.Replace(l_Texte, " +", " ")
-        Next
-        Return ""
+        Return f_Texte_PDF(l_Travaux)
     End Function
 
     ''' <summary>

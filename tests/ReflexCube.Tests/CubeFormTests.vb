@@ -593,34 +593,6 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
-        ''' <summary>The last job of the PDF printer that CUPS knows.</summary>
-        Private Shared Function f_Travaux_PDF() As Integer
-            Using l_Lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Dim l_Sortie As String = l_Lpstat.StandardOutput.ReadToEnd
-                l_Lpstat.WaitForExit()
-                Return l_Sortie.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) CInt(Val(l.Split(" "c)(0).Substring(4)))).DefaultIfEmpty(0).Max
-            End Using
-        End Function
-
-        ''' <summary>
-        ''' The text (pdftotext -layout, runs of blanks cut to one) of the PDF of the job after p_Travaux, which
-        ''' cups-pdf writes in the user's PDF folder, as tests/ReflexClient.Records.Tests/Saisie.vb reads it.
-        ''' </summary>
-        Private Shared Function f_Texte_PDF(ByVal p_Travaux As Integer) As String
-            Dim l_Dossier As String = IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(c) c(0) = Environment.UserName)(5) & "/PDF"
-            For i As Integer = 1 To 60
-                Threading.Thread.Sleep(500)
-                Dim l_Fichier As String = If(IO.Directory.Exists(l_Dossier), IO.Directory.GetFiles(l_Dossier, "*-job_" & (p_Travaux + 1) & ".pdf").FirstOrDefault, Nothing)
-                If l_Fichier Is Nothing Then Continue For
-                Using l_Pdf As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & l_Fichier & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-                    Dim l_Texte As String = l_Pdf.StandardOutput.ReadToEnd
-                    l_Pdf.WaitForExit()
-                    If l_Pdf.ExitCode = 0 Then Return Text.RegularExpressions.Regex.Replace(l_Texte.Normalize(Text.NormalizationForm.FormKC), " +", " ")
-                End Using
-            Next
-            Return ""
-        End Function
-
         ''' <summary>
         ''' An ERP base on the stand-in (Prileza: the cube tables, its company and its cubes' versions)
         ''' holding a line in each table of the four plug-in cubes that the synchro updates, the local
