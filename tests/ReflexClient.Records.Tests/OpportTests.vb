@@ -73,16 +73,6 @@ Public Class OpportTests
         CType(GetType(CalreVo.Controls.VSTextBox).GetField("__TextBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Box), TextBox).Text = p_Texte
     End Sub
 
-    ''' <summary>Un clic sur la ligne de la grille dont la colonne a la valeur donnée.</summary>
-    Private Shared Sub Choisir_Ligne(ByVal p_Form As Object, ByVal p_Grille As String, ByVal p_Colonne As String, ByVal p_Valeur As Object)
-        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(p_Form, "_" & p_Grille), CalreVo.Controls.VSDataGrid)
-        Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
-        Application.DoEvents()
-        l_Grille.UnSelectAllRows()
-        l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) l_Vue(i)(p_Colonne).Equals(p_Valeur))
-        l_Grille.Select(l_Grille.CurrentRowIndex)
-    End Sub
-
     ''' <summary>Le sélecteur de société : la société cherchée par son nom, sa ligne choisie (la société interne vient en tête), OK.</summary>
     Private Shared Function f_Choisir_Societe(ByVal p_Form As Form, ByVal p_Nom As String) As Boolean
         If Not TypeOf p_Form Is ReflexClient.frmPickerSociete Then Return False

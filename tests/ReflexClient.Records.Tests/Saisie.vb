@@ -48,6 +48,16 @@ Friend Module Saisie
         If F.Bag.UserGlobalSettings Is Nothing Then F.Bag.UserGlobalSettings = New claUserGlobalSettings(F.Bag.GlobalInfo)
     End Sub
 
+    ''' <summary>Un clic sur la ligne de la grille dont la colonne a la valeur donnée.</summary>
+    Friend Sub Choisir_Ligne(ByVal p_Form As Object, ByVal p_Grille As String, ByVal p_Colonne As String, ByVal p_Valeur As Object)
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(p_Form, "_" & p_Grille), CalreVo.Controls.VSDataGrid)
+        Dim l_Vue As DataView = CType(l_Grille.DataSource, DataView)
+        Application.DoEvents()
+        l_Grille.UnSelectAllRows()
+        l_Grille.CurrentRowIndex = Enumerable.Range(0, l_Vue.Count).Single(Function(i) l_Vue(i)(p_Colonne).Equals(p_Valeur))
+        l_Grille.Select(l_Grille.CurrentRowIndex)
+    End Sub
+
     ''' <summary>L'impression par le menu p_Menu de p_Form, la boîte d'impression validée ; rend le texte du PDF.</summary>
     Friend Function f_Imprimer(ByVal F As ProgrammeFixture, ByVal p_Form As Form, ByVal p_Menu As String) As String
         Dim l_Travaux As Integer = f_Travaux_PDF()
