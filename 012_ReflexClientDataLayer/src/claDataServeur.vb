@@ -1410,7 +1410,19 @@ Public Class claDataServeur
     ''' <returns>True ou False</returns>
     Public Function Supprimer_BaseCliente(ByVal p_id_base As Int32) As Boolean
 
-        ' Deleting the row with the highest id_base lets Get_ID_Base hand out that id again.
+        ' Deleting the row with the highest id_base lets Get_ID_Base hand out that id again. Its
+        ' registry and lock rows go first, as their foreign keys name the crmx_base row.
+        For Each l_Table As String In New String() {"crmx_base_registre", "crmx_lock"}
+            With _DataObjectProviderServeur.NewDataCommand
+                .CommandText = "DELETE FROM " & l_Table & " WHERE id_base = @id_base"
+                .AddParameter("@id_base", "id_base", eDataType.Smallint, False)
+                .Parameters("@id_base") = p_id_base
+                If Not .ExecuteNonQuery Then
+                    f_Catch_Error(.ErrorMsg, "SupprimerBaseCliente")
+                    Return False
+                End If
+            End With
+        Next
         Dim w_DataCommand_Delete_EnregBase As claDataCommand
         w_DataCommand_Delete_EnregBase = _DataObjectProviderServeur.NewDataCommand
         With w_DataCommand_Delete_EnregBase

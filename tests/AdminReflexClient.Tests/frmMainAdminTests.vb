@@ -345,6 +345,13 @@ Public Class frmMainAdminTests
                          End Sub)
     End Sub
 
+    ''' <summary>Confirme frmDialogDestruction, Oui aux autres boîtes.</summary>
+    Private Shared Function f_Destruction_Ou_Oui(ByVal p_Form As Form) As Boolean
+        If TypeOf p_Form IsNot AdminReflexClient.frmDialogDestruction Then Return frmAdminClientTests.f_Oui(p_Form)
+        Ctl(Of Button)(p_Form, "btn_DropBase").PerformClick()
+        Return True
+    End Function
+
     ''' <summary>
     ''' Onglet client : une base créée puis détruite (frmDialogDestruction) ne rend pas son nom ; les deux
     ''' bases créées ensuite ont chacune un nom neuf et s'ouvrent, sans boîte d'erreur.
@@ -356,12 +363,7 @@ Public Class frmMainAdminTests
                              For i As Integer = 0 To 2
                                  s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_CreerBase").PerformClick(), AddressOf frmAdminClientTests.f_Oui))
                                  s.Postes.Add(CStr(Ctl(Of ListBox)(l_Main, "lst_BasesLocales").SelectedItem))
-                                 If i = 0 Then s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(),
-                                                                                                Function(fm)
-                                                                                                    If TypeOf fm IsNot AdminReflexClient.frmDialogDestruction Then Return frmAdminClientTests.f_Oui(fm)
-                                                                                                    Ctl(Of Button)(fm, "btn_DropBase").PerformClick()
-                                                                                                    Return True
-                                                                                                End Function))
+                                 If i = 0 Then s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(), AddressOf f_Destruction_Ou_Oui))
                              Next
                          End Sub,
                          Sub(s)
@@ -377,7 +379,8 @@ Public Class frmMainAdminTests
     ''' <summary>
     ''' Onglet Bases de frmAdminServeur (serveur local) : une base ERP Prosper déclarée par frmDialogBaseERP
     ''' (connexion testée, validée) ; un clic sur sa ligne montre Administrer, qui ouvre frmAdminClient sur
-    ''' elle. Fermé, la fenêtre relit toujours sa base serveur.
+    ''' elle. Fermé, la fenêtre relit toujours sa base serveur. La base ERP, la dernière déclarée, est ensuite
+    ''' détruite depuis l'onglet client avec ses lignes de registre, et la liste relue des bases ne la montre plus.
     ''' </summary>
     <Fact>
     Public Sub Administration_D_Une_Base_ERP_Declaree_Depuis_Sa_Ligne()
@@ -385,6 +388,7 @@ Public Class frmMainAdminTests
         Dim l_Visible As Boolean
         Dim l_Titres As New List(Of String)
         Dim l_Lignes As Integer
+        Dim l_Restantes As List(Of String) = Nothing
         f_Sur_Un_Serveur(Sub(l_Main, s)
                              ' un poste standard déclaré (la première ligne, choisie), puis la base de l'ERP : une base neuve du poste
                              s.Postes.Add(f_Declarer_Poste(l_Main, s.Serveur, s.Boites))
@@ -430,11 +434,23 @@ Public Class frmMainAdminTests
                                      fm.Close()
                                      Return True
                                  End Function)
+                             Dim l_Id As Integer = CInt(f_Sql(s.Serveur, "SELECT id_base FROM crmx_base WHERE type_client = 'prosper'"))
+                             Assert.NotEqual(0, CInt(f_Sql(s.Serveur, "SELECT COUNT(*) FROM crmx_base_registre WHERE id_base = " & l_Id)))
+                             Ctl(Of TabControl)(l_Main, "ongr_Admin").SelectedTab = Ctl(Of TabPage)(l_Main, "ong_AdminBaseClient")
+                             Dim lst As ListBox = Ctl(Of ListBox)(l_Main, "lst_BasesLocales")
+                             lst.SelectedItem = l_Erp
+                             s.Boites.AddRange(frmAdminClientTests.f_Repondre(Sub() Ctl(Of Button)(l_Main, "btn_AnnulerCreationBase").PerformClick(), AddressOf f_Destruction_Ou_Oui))
+                             l_Restantes = lst.Items.Cast(Of String).ToList
+                             Assert.Equal(CStr(lst.SelectedItem), Ctl(Of CalreVo.Controls.VSTextBox)(l_Main, "txt_NomBase").BoxText)
+                             Assert.Null(f_Sql(s.Serveur, "SELECT id_base FROM crmx_base WHERE id_base = " & l_Id))
                          End Sub,
                          Sub(s)
                              Assert.True(l_Visible, String.Join(vbLf, s.Boites))
                              Assert.Equal({"Administration de la base cliente " & l_Erp}, l_Titres)
                              Assert.Equal(2, l_Lignes)
+                             Assert.Contains(s.Boites, Function(b) b.Contains("La base " & l_Erp & " a été détruite avec succès."))
+                             Assert.DoesNotContain(l_Erp, l_Restantes)
+                             Assert.Contains(s.Postes(0), l_Restantes)
                          End Sub)
     End Sub
 
