@@ -3,7 +3,7 @@ Imports System.Globalization
 ''' <summary>
 ''' Text column of a VSDataGrid. Before a cell is drawn it raises CellFormat, where the form
 ''' may change the brushes, the font or the image; the value is then written in the column
-''' type (numbers with DecimalDigits, thousands, zero display and RightUnit; dates; check boxes
+''' type (numbers with DecimalDigits, thousands, zero display and RightUnit; dates, in Format when the column has one; check boxes
 ''' for booleans; an image of ImageList alone for TypeImage and for a text column given an ImageList).
 ''' </summary>
 Public Class VSDataGridTextBoxColumn
@@ -87,9 +87,11 @@ Public Class VSDataGridTextBoxColumn
             Case eTextBoxColumnType.DateOnly
                 If Not TypeOf p_Value Is Date Then Return p_Value.ToString
                 l_Text = CDate(p_Value).ToShortDateString
+                If Not String.IsNullOrEmpty(Format) Then l_Text = CDate(p_Value).ToString(Format, FormatInfo)
             Case eTextBoxColumnType.DateTime
                 If Not TypeOf p_Value Is Date Then Return p_Value.ToString
                 l_Text = CDate(p_Value).ToShortDateString & " " & CDate(p_Value).ToString("HH:mm")
+                If Not String.IsNullOrEmpty(Format) Then l_Text = CDate(p_Value).ToString(Format, FormatInfo)
             Case Else
                 l_Text = p_Value.ToString
         End Select
@@ -117,6 +119,13 @@ Public Class VSDataGridTextBoxColumn
         RaiseEvent CellFormat(Me, e)
         Return e
     End Function
+
+    ''' <summary>A check box or an image-only cell opens no text box over itself; a text cell opens DataGridTextBoxColumn's.</summary>
+    Protected Overloads Overrides Sub Edit(ByVal source As CurrencyManager, ByVal rowNum As Integer, ByVal bounds As Rectangle, ByVal [readOnly] As Boolean, _
+                                           ByVal displayText As String, ByVal cellIsVisible As Boolean)
+        If ColumnType = eTextBoxColumnType.Boolean OrElse ImageOnly() Then Return
+        MyBase.Edit(source, rowNum, bounds, [readOnly], displayText, cellIsVisible)
+    End Sub
 
     Protected Overloads Overrides Sub Paint(ByVal g As Graphics, ByVal bounds As Rectangle, ByVal source As CurrencyManager, ByVal rowNum As Integer)
         Paint(g, bounds, source, rowNum, Brushes.White, Brushes.Black, False)

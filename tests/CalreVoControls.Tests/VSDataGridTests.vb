@@ -109,6 +109,35 @@ Public Class VSDataGridTests
         Assert.Equal(0, gri.GetSelection_Count())
     End Sub
 
+    ' La cellule courante d'une case à cocher ou d'une colonne d'images n'ouvre pas de zone de texte (« rue », « lse »
+    ' sur la page des actions) ; une colonne de texte garde la sienne
+    <Fact>
+    Public Sub Cellule_Courante_Sans_Zone_De_Texte_Pour_Case_Et_Image()
+        Dim dt As New DataTable("t")
+        dt.Columns.Add("lib", GetType(String))
+        dt.Columns.Add("favori", GetType(Boolean))
+        dt.Columns.Add("recu", GetType(Boolean))
+        dt.Rows.Add("a", False, True)
+        Dim l_Cols() As VSDataGridTextBoxColumn = {New VSDataGridTextBoxColumn(0) With {.MappingName = "lib"},
+            New VSDataGridTextBoxColumn(1) With {.MappingName = "favori", .ColumnType = eTextBoxColumnType.Boolean},
+            New VSDataGridTextBoxColumn(2) With {.MappingName = "recu", .ImageList = New ImageList}}
+        Dim ts As New DataGridTableStyle With {.MappingName = "t", .ReadOnly = True}
+        ts.GridColumnStyles.AddRange(l_Cols)
+        Using f As New Form
+            Dim gri As New VSDataGrid With {.Dock = DockStyle.Fill}
+            gri.TableStyles.Add(ts)
+            f.Controls.Add(gri)
+            f.Show()
+            gri.DataSource = dt
+            Dim l_Ouvertes As New List(Of Boolean)
+            For Each k As Integer In {1, 2, 0}
+                gri.CurrentCell = New DataGridCell(0, k)
+                l_Ouvertes.Add(l_Cols(k).TextBox.Visible)
+            Next
+            Assert.Equal({False, False, True}, l_Ouvertes)
+        End Using
+    End Sub
+
     ''' <summary>Grille d'une fenêtre montrée, dont le clic est celui de l'utilisateur.</summary>
     Private Class GrilleCliquee
         Inherits VSDataGrid

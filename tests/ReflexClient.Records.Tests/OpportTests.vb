@@ -297,6 +297,20 @@ Public Class OpportTests
         ReflexClient.frmDetailOpport.UnloadDefInstance()
     End Sub
 
+    ' Les dates des étapes s'écrivent au format de leur colonne (« dd/MM/yy »), que leurs 55 px montrent en entier
+    <Fact>
+    Public Sub Opport_Etapes_Datees_Au_Format_De_Leur_Colonne()
+        Dim l_Textes() As String = Nothing
+        f_Dans_La_Fiche("Tamis", Sub(frm)
+                                     Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(frm, "_gri_ListeOpportEtape"), CalreVo.Controls.VSDataGrid)
+                                     Dim l_Col As CalreVo.Controls.VSDataGridTextBoxColumn = CType(l_Grille.TableStyles(0).GridColumnStyles("date_deb_etape"), CalreVo.Controls.VSDataGridTextBoxColumn)
+                                     Dim l_Date As Object = CType(l_Grille.DataSource, DataView)(0)("date_deb_etape")
+                                     l_Textes = {CDate(l_Date).ToString("dd/MM/yy"), l_Col.FormatValue(l_Date)}
+                                 End Sub, Function(p_Form) False)
+        Assert.Equal(l_Textes(0), l_Textes(1))
+        ReflexClient.frmDetailOpport.UnloadDefInstance()
+    End Sub
+
     <Fact>
     Public Sub Opport_Produit_Ajoute()
         Dim l_Id As Integer = f_Dans_La_Fiche("Turbine", Sub(frm) Cliquer(frm, "btn_ts_Produit_Nouveau"),
