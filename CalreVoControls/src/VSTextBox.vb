@@ -359,7 +359,7 @@ Public Class VSTextBox
     End Sub
 
     Public Sub Paste()
-        _TextBox.Paste()
+        If Not _TextBox.ReadOnly Then _TextBox.Paste() ' Mono's TextBox would paste into a read-only box
     End Sub
 
     Public Shadows Function Focus() As Boolean

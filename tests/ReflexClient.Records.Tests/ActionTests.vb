@@ -67,13 +67,15 @@ Public Class ActionTests
                            Choisir_Et_Quitter(frm, "cbo_Priorite", l_Cache.LibFix_Priorite(2))
                            Choisir_Et_Quitter(frm, "cbo_Etat_action", l_Cache.LibFix_EtatAction(3))
                            Cliquer(frm, "mnu_Enregistrer")
-                           ' Édition > Couper dans « Créée par », en lecture seule, la laisse telle quelle
+                           ' Édition > Couper puis Coller dans « Créée par », en lecture seule, la laissent telle quelle
                            CType(Champ(frm, "_ongr_Action"), TabControl).SelectedTab = CType(Champ(frm, "_ong_Detail"), TabPage)
                            Dim l_Creee As CalreVo.Controls.VSTextBox = CType(Champ(frm, "_txt_recap_User_creation"), CalreVo.Controls.VSTextBox)
                            Dim l_Texte As String = l_Creee.BoxText
                            l_Creee.Select()
                            l_Creee.SelectAll()
                            Cliquer(frm, "mnu_Couper")
+                           Clipboard.SetText("Presse-papiers")
+                           Cliquer(frm, "mnu_Coller")
                            Assert.NotEqual("", l_Texte)
                            Assert.Equal(l_Texte, l_Creee.BoxText)
                        End Sub)
