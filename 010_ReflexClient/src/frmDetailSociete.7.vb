@@ -59,7 +59,7 @@ Partial Public Class frmDetailSociete
                 End If
 
                 .lib_dern_etat = CStr(cbo_Dern_Etat.SelectedDisplayMember)
-                .lib_type_relation = g_AppCache.LibFix_TypeRelation(_Formulaire_Type_Relation)
+                .lib_type_relation = g_AppCache.LibFix_TypeRelation(Row_DetailSociete.id_type_relation)
                 .lib_suivi_affaire = g_AppCache.Get_Lib_SuiviAffaire(Row_DetailSociete.id_suivi_affaire)
                 .lib_commercial = g_AppCache.Get_Lib_Commercial(Row_DetailSociete.id_commercial)
                 _App_Societe.Set_Filter_Row(drwliste)

@@ -9,13 +9,18 @@ Public Class FichesTests
 
     Public Sub New(ByVal p_Fixture As ProgrammeFixture)
         F = p_Fixture
+        ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
     End Sub
 
+    ' Nouvelle depuis l'écran Sociétés (Fichier > Nouveau), elle est enregistrée Suspect et sa ligne de liste le dit.
     <Fact>
     Public Sub Societe_Nouvelle_Enregistree_Par_Sa_Fiche()
         Dim frm As ReflexClient.frmDetailSociete = Nothing
         F.Sans_Message(Sub()
-                           F.Main.Societe_Nouveau(eSchemaTypeRelation.Prospect, 0)
+                           Cliquer(F.Main, "mnu_AllerSocietes")
+                           Cliquer(F.Main, "mnu_NouveauSociete")
                            frm = ReflexClient.frmDetailSociete.DefInstance
                            f_Saisir(frm, "txt_Societe", "Tissages Durand")
                            CType(Champ(frm, "_mnu_Enregistrer"), ToolStripMenuItem).PerformClick()
@@ -24,7 +29,8 @@ Public Class FichesTests
         Dim ds As New dsSociete0
         Call New claAppSociete(F.Bag).Fill_Detail_Societe(ds, New dsMetaData0, CType(Champ(frm, "ds_DetailSociete"), dsSociete0).crmd_societe(0).id_societe)
         Assert.Equal("Tissages Durand", ds.crmd_societe(0).lib_societe)
-        Assert.NotNull(F.Main.ds_ListeSociete.crmd_societe.FindByid_societe(ds.crmd_societe(0).id_societe))
+        Assert.Equal(CByte(eSchemaTypeRelation.Suspect), ds.crmd_societe(0).id_type_relation)
+        Assert.Equal("Suspect", F.Main.ds_ListeSociete.crmd_societe.FindByid_societe(ds.crmd_societe(0).id_societe).lib_type_relation)
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
