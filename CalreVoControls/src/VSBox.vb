@@ -30,7 +30,7 @@ Public Class VSBox
         For Each b As Button In New Button() {_Lbtn, _Rbtn, _Rbtn2}
             b.Visible = False
             b.FlatStyle = FlatStyle.Flat
-            b.FlatAppearance.BorderSize = 0
+            b.FlatAppearance.BorderSize = 1
             b.TabStop = False
             b.Width = 20
         Next

@@ -62,12 +62,13 @@ Public Class DispositionTests
                 ' Une case à cocher montre son libellé entier : son texte et 15 px de case et d'écart (sous Mono, moins coupe le mot)
                 If TypeOf c Is CheckBox AndAlso TextRenderer.MeasureText(c.Text, c.Font).Width + 15 > c.Width Then p_Fautes.Add(c.Name & " : « " & c.Text & " » coupé à " & c.Width)
                 ' Les parties d'une boîte libellée (libellé, boîte, boutons) restent dans sa largeur, flèche de liste comprise,
-                ' côte à côte : un bouton visible a sa place à côté de la boîte
+                ' côte à côte : un bouton visible a sa place à côté de la boîte, et son contour quelle que soit son image
                 If TypeOf c Is CalreVo.Controls.VSBox Then
                     Dim l_Parties As List(Of Control) = c.Controls.Cast(Of Control).Where(Function(p) p.Visible).ToList
                     For Each l_Partie As Control In l_Parties
                         If l_Partie.Left < 0 OrElse l_Partie.Right > c.ClientSize.Width Then p_Fautes.Add(c.Name & " : " & l_Partie.GetType.Name & " " & l_Partie.Bounds.ToString & " dépasse la largeur " & c.ClientSize.Width)
                         If l_Parties.Any(Function(p) p IsNot l_Partie AndAlso p.Bounds.IntersectsWith(l_Partie.Bounds)) Then p_Fautes.Add(c.Name & " : " & l_Partie.GetType.Name & " " & l_Partie.Bounds.ToString & " chevauche une autre partie")
+                        If TypeOf l_Partie Is Button AndAlso CType(l_Partie, Button).FlatStyle = FlatStyle.Flat AndAlso CType(l_Partie, Button).FlatAppearance.BorderSize = 0 Then p_Fautes.Add(c.Name & " : bouton sans contour")
                     Next
                 End If
             End If
