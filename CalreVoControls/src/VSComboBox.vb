@@ -197,10 +197,11 @@ Public Class VSComboBox
     End Property
 
     Private Sub _Combo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _Combo.SelectedIndexChanged
-        RaiseEvent SelectedIndexChanged(Me, e)
         ' The row's value that the binding shows is not written back to the row: Mono's binding would, while
-        ' the row is still being added or changed.
+        ' the row is still being added or changed. A choice is written to the row before SelectedIndexChanged,
+        ' as Windows Forms does.
         If Not _Pushing Then RaiseEvent SelectedValueChanged(Me, e)
+        RaiseEvent SelectedIndexChanged(Me, e)
     End Sub
 
     ''' <summary>Binds the selected value to "table.column" of a data source.</summary>

@@ -144,6 +144,34 @@ Public Class ParametresTests
     End Sub
 
     ''' <summary>
+    ''' Un champ « Région » de type Liste : la boîte de la liste paraît dès ce type choisi, « Nombre entier »
+    ''' la cache aussitôt ; la liste « Régions » choisie, le champ part au serveur avec elle.
+    ''' </summary>
+    <Fact>
+    Public Sub Champ_Parametrable_Liste_Garde_Sa_Liste()
+        Dim l_Fenetre As New ReflexClient.frmAdminMeta
+        Dim l_Visible As New List(Of Boolean)
+        f_Administrer(Of ReflexClient.frmAdminMetaSaisie)(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            Sub()
+                claListeTest.Ajouter_Ligne("crmp_meta_list", 7, Sub(r, c) If c.ColumnName = "lib_meta_list" Then r(c) = "Régions")
+                CType(Champ(l_Fenetre, "_btn_ts_Param1_Nouveau"), ToolStripButton).PerformClick()
+            End Sub,
+            Sub(p_Saisie)
+                CType(Champ(p_Saisie, "_txt_lib_champ"), CalreVo.Controls.VSTextBox).BoxText = "Région"
+                Dim l_Type As CalreVo.Controls.VSComboBox = CType(Champ(p_Saisie, "_cbo_Type_champ"), CalreVo.Controls.VSComboBox)
+                Dim l_Liste As CalreVo.Controls.VSComboBox = CType(Champ(p_Saisie, "_cbo_Meta_list"), CalreVo.Controls.VSComboBox)
+                For Each l_Choix As String In {"Liste", "Nombre entier", "Liste"}
+                    l_Type.SelectedIndex = l_Type.GetIndexOf(l_Choix)
+                    l_Visible.Add(l_Liste.Visible)
+                Next
+                l_Liste.SelectedIndex = l_Liste.GetIndexOf("Régions")
+            End Sub,
+            Sub() Assert.Contains("Région", CType(Champ(l_Fenetre, "dv_ListeMetaChamp1"), DataView).Cast(Of DataRowView).Select(Function(r) r("lib_champ").ToString)))
+        Assert.Equal({True, False, True}, l_Visible)
+        Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_meta_champ c JOIN crmp_meta_list l ON l.id_meta_list = c.id_meta_list WHERE c.lib_champ = @lib AND l.lib_meta_list = 'Régions'", "Région"))
+    End Sub
+
+    ''' <summary>
     ''' L'onglet Maintenance des paramètres, que seul le super-utilisateur voit : un traitement
     ''' manuel n'est créé qu'avec le mot de passe du jour ; sans lui, rien n'est ajouté.
     ''' </summary>
