@@ -394,9 +394,9 @@ Public Class VSRichTextBox
     Public Sub Print(ByVal e As Printing.PrintPageEventArgs)
         Dim r As Rectangle = e.MarginBounds
         Dim l_Text As String = Me.Text.Substring(Math.Min(_PrintFrom, Me.Text.Length))
-        Dim chars As Integer, lines As Integer
-        e.Graphics.MeasureString(l_Text, Me.Font, r.Size, StringFormat.GenericTypographic, chars, lines)
-        VSCtlManager.Imprimer_Chaine(e.Graphics, l_Text.Substring(0, chars), Me.Font, Brushes.Black, r, StringFormat.GenericTypographic)
+        Dim sf As StringFormat = CType(StringFormat.GenericTypographic.Clone, StringFormat)
+        sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.LineLimit
+        Dim chars As Integer = VSCtlManager.Imprimer_Chaine(e.Graphics, l_Text, Me.Font, Brushes.Black, r, sf)
         _PrintFrom += chars
         e.HasMorePages = _PrintFrom < Me.Text.Length AndAlso chars > 0
         If Not e.HasMorePages Then _PrintFrom = 0

@@ -38,21 +38,25 @@ Public Class VSCtlManager
     ''' Graphics.DrawString on a page. Mono's printer (a page in hundredths of an inch, at a printer's
     ''' resolution) draws a string as on a page of pixels taken as points, and clips it at its box in
     ''' hundredths: there the string is drawn at 0.72 (points a hundredth) and clipped by the page's clip,
-    ''' so the paper shows what the preview shows.
+    ''' so the paper shows what the preview shows. Returns the characters of s that fit in r, measured as drawn.
     ''' </summary>
-    Public Shared Sub Imprimer_Chaine(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal sf As StringFormat = Nothing)
+    Public Shared Function Imprimer_Chaine(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal r As RectangleF, Optional ByVal sf As StringFormat = Nothing) As Integer
+        Dim chars As Integer, lines As Integer
         If Not _Mono OrElse g.PageUnit <> GraphicsUnit.Display OrElse g.DpiX = 96 Then
+            g.MeasureString(s, f, r.Size, sf, chars, lines)
             g.DrawString(s, f, b, r, sf)
-            Return
+            Return chars
         End If
         Dim l_Etat As Drawing2D.GraphicsState = g.Save()
         g.IntersectClip(r)
         g.ScaleTransform(0.72F, 0.72F)
         sf = CType(If(sf, StringFormat.GenericDefault).Clone, StringFormat)
         sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.NoClip
+        g.MeasureString(s, f, r.Size, sf, chars, lines)
         g.DrawString(s, f, b, r, sf)
         g.Restore(l_Etat)
-    End Sub
+        Return chars
+    End Function
 
     ''' <summary>
     ''' Prints the label and the text of each visible box of the controls (and of their

@@ -134,8 +134,8 @@ Public Class MemoTests
         IO.File.Delete(l_Copie)
     End Sub
 
-    ' Une société dont la note tient 120 lignes, ouverte depuis sa liste et imprimée avec ses notes : le PDF tient
-    ' chaque ligne de la note, dans l'ordre.
+    ' Une société dont la note tient 120 lignes et quelques lignes vides, ouverte depuis sa liste et imprimée avec ses
+    ' notes : le PDF tient chaque ligne de la note, dans l'ordre.
     <Fact>
     Public Sub Note_Longue_Imprimee_En_Entier()
         Poser_Impression(F)
@@ -146,7 +146,7 @@ Public Class MemoTests
         Dim l_App As New claAppMemo(F.Bag, eSchemaTable.crmd_societe), ds As New dsMemo0
         l_App.New_Detail_Memo(ds, l_ds.crmd_societe(0).id_societe)
         ds.crmd_memo(0).id_categorie_memo = 1
-        ds.crmd_memo(0).memo = String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "Ligne " & i.ToString("000") & " de la note"))
+        ds.crmd_memo(0).memo = String.Join(vbCrLf, Enumerable.Range(1, 120).Select(Function(i) "Ligne " & i.ToString("000") & " de la note" & If(i Mod 13 = 0, vbCrLf, "")))
         Assert.True(l_App.Add_Detail_Memo(ds), l_App.ErrorMsg)
         Dim l_User As ReflexClient.claWinUser = CType(GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing), ReflexClient.claWinUser)
         Dim l_Pref As Boolean = l_User.Pref_Detail_ImpNotes
