@@ -246,6 +246,9 @@ Public Class VSDataGrid
     End Function
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        ' Mono's grid fails half way when it moves off a deleted last row, and stays "setting its current cell": it would
+        ' take no current row any more.
+        GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(Me, False)
         _LastMouse = e.Location
         _LastButton = e.Button
         Dim hit As HitTestInfo = Me.HitTest(e.X, e.Y)
@@ -418,9 +421,11 @@ Public Class VSDataGrid
         End Get
     End Property
 
-    ''' <summary>Prints on the page the rows not printed yet, with the group and report sums.</summary>
+    ''' <summary>Prints on the page the rows not printed yet, with the group and report sums; a grid wider than the
+    ''' margins is drawn at the scale that fits it between them.</summary>
     Public Sub PrintPage(ByVal e As Printing.PrintPageEventArgs)
-        PrintPage(e, 1.0F)
+        Dim w As Integer = Linq.Enumerable.Sum(VisibleColumns(), Function(c) c.Width)
+        PrintPage(e, If(w > e.MarginBounds.Width, CSng(e.MarginBounds.Width / w), 1.0F))
     End Sub
 
     ''' <summary>Same as PrintPage, the grid drawn at the scale p_Scale.</summary>

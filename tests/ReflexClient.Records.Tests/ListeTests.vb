@@ -187,6 +187,54 @@ Public Class ListeTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Trois sociétés dans la liste de la fenêtre principale ; la dernière, la ligne courante, supprimée, un clic sur
+    ''' la première puis « Modifier » ouvre la première.
+    ''' </summary>
+    <Fact>
+    Public Sub Clic_Apres_Suppression_De_La_Derniere_Ligne_Modifie_La_Ligne_Cliquee()
+        For Each l_Nom As String In {"Vitrerie Durand", "Vitrerie Martin", "Vitrerie Zola"}
+            Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+            l_App.New_Detail_Societe(ds, dsMeta)
+            ds.crmd_societe(0).lib_societe = l_Nom
+            ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+            Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Next
+        Dim l_Grille As CalreVo.Controls.VSDataGrid = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid)
+        Dim l_Chercher As Action(Of String) = Sub(p_Texte)
+                                                  Champ(F.Main, "_cbo_VoirSociete").SelectedIndex = 0
+                                                  CType(Champ(F.Main, "_chk_FiltreSociete_RechercheIntelligente"), CheckBox).Checked = False
+                                                  CType(Champ(F.Main, "_chk_FiltreSociete_Clients"), CheckBox).Checked = True
+                                                  CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox).BoxText = p_Texte
+                                                  CType(Champ(F.Main, "_btn_RechercherSociete"), Button).PerformClick()
+                                              End Sub
+        F.Sans_Message(Sub()
+                           Champ_Clic(F.Main, "_mnu_AllerSocietes")
+                           F.Main.Societe_Charger_Liste()
+                           l_Chercher("Vitrerie")
+                           Assert.Equal(3, l_Grille.RowCount)
+                           l_Grille.UnSelectAllRows()
+                           l_Grille.Select(2)
+                           Cliquer(F.Main, "mnu_SupprimerSociete")
+                           Dim l_Case = l_Grille.GetCellBounds(0, 0)
+                           GetType(CalreVo.Controls.VSDataGrid).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Grille, {New MouseEventArgs(MouseButtons.Left, 1, l_Case.X + 2, l_Case.Y + 2, 0)})
+                           Cliquer(F.Main, "mnu_ModifierSociete")
+                           Assert.Equal("Vitrerie Durand", CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_txt_Societe"), CalreVo.Controls.VSTextBox).BoxText)
+                           l_Chercher("")
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
+    ''' <summary>La liste des sociétés de la fenêtre principale, plus large que la page, imprimée : sa dernière colonne est sur le papier.</summary>
+    <Fact>
+    Public Sub Liste_Des_Societes_Imprimee_Avec_Sa_Derniere_Colonne()
+        Poser_Impression(F)
+        F.Sans_Message(Sub() Champ_Clic(F.Main, "_mnu_AllerSocietes"))
+        Dim l_Derniere As DataGridColumnStyle = CType(Champ(F.Main, "_gri_ListeSociete"), CalreVo.Controls.VSDataGrid).TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle).Last(Function(c) c.Width > 0)
+        Assert.Contains(Left(l_Derniere.HeaderText, 4), f_Imprimer(F, F.Main, "mnu_Imprimer")) ' un en-tête plus large que sa colonne se replie
+    End Sub
+
     Private Shared Sub Champ_Clic(ByVal p_Objet As Object, ByVal p_Nom As String)
         CType(Champ(p_Objet, p_Nom), ToolStripItem).PerformClick()
     End Sub
