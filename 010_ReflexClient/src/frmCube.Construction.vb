@@ -104,7 +104,7 @@ Partial Public Class frmCube
         If _Win_Cube._Config_AnneeRef_Forcee Then
             l_AnneeRef = _Win_Cube._Config_AnneeRef
         Else
-            l_AnneeRef = Today.Year
+            l_AnneeRef = Today.AddMonths(-_Win_Cube._Config_Exercice_Mois).Year
         End If
 
         If Cube_Existe_Categorie("Date-Y0-Y1-Y2") Then
@@ -122,12 +122,6 @@ Partial Public Class frmCube
         ElseIf Cube_Existe_Categorie("Date-Y2") Then
             p_AnneeDeb = l_AnneeRef - 2
             p_AnneeFin = l_AnneeRef - 2
-        End If
-
-        If _Win_Cube._Config_Exercice_Mois > 0 Then
-            p_AnneeDeb -= 1
-        ElseIf _Win_Cube._Config_Exercice_Mois < 0 Then
-            p_AnneeFin += 1
         End If
 
         Return (p_AnneeDeb > 0)

@@ -144,9 +144,11 @@ Partial Public MustInherit Class claAppCubeAbstract
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
                 Case TypeCode.Boolean
                     ' Un bit : catégorie oui / non, dont la requête du cube donne le libellé sous BoolFieldName ;
-                    ' la liste en garde la valeur.
+                    ' la liste en garde la valeur. La colonne est nommée sous l'alias de la table du cube (cub),
+                    ' une table jointe pouvant avoir une colonne du même nom.
                     l_Row.Cube_Axis = eCubeAxe.eLigneVariable
                     l_Row.Cube_CatStyle = eCubeCatStyle.Category_Boolean
+                    l_Row.Cube_SQLSelect = "cub." & l_Nom
                     l_Row.BoolFieldName = "lib_" & l_Nom
                     l_Row.TextTrue = g_Local.GetText("_#0819", "OUI")
                     l_Row.TextFalse = g_Local.GetText("_#0946", "NON")

@@ -190,7 +190,7 @@ Public Class VSFilterTextBox
                     Case "0", "NON", "N", "NO", "FALSE", "FAUX" : b = False
                     Case Else : Return Nothing
                 End Select
-                Dim lit As String = If(Engine = eFilterTextBoxEngine.SqlEngine, If(b, "1", "0"), If(b, "True", "False"))
+                Dim lit As String = If(Engine = eFilterTextBoxEngine.SqlEngine OrElse ColumnType = eFilterTextBoxColumnType.RefUsualBit, If(b, "1", "0"), If(b, "True", "False"))
                 Return p_Col & " " & If(op = "<>", "<>", "=") & " " & lit
             Case Else
                 Dim s As String = v.Replace("'", "''")

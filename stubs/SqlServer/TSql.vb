@@ -41,7 +41,8 @@ End Class
 ''' <summary>
 ''' Lecture du T-SQL en jetons, découpage d'un lot en instructions et réécriture pour SQLite : [dbo].,
 ''' ON [PRIMARY], TEXTIMAGE_ON, CLUSTERED, WITH (NOLOCK) ôtés ; TOP n en LIMIT n ; + en tsql_plus ;
-''' CONVERT/CAST en tsql_convert ; LEFT/RIGHT ; parties de date en chaînes ; @@IDENTITY.
+''' CONVERT/CAST en tsql_convert ; LEFT/RIGHT ; parties de date en chaînes ; @@IDENTITY ;
+''' alias = expression d'une liste de SELECT en expression AS alias.
 ''' </summary>
 Public Class claTSql
 
@@ -250,6 +251,24 @@ Public Class claTSql
             i += 1
         End While
 
+        ' alias = expression, dans la liste d'un SELECT, devient expression AS alias
+        i = 0
+        While i + 1 < t.Count
+            If i > 0 AndAlso t(i).EstNom AndAlso t(i + 1).Est("=") AndAlso t(i - 1).Est("SELECT", "DISTINCT", ",") AndAlso DansListeSelect(t, i) Then
+                Dim l_Alias As claJeton = t(i)
+                Dim k As Integer = i + 2, l_Niveau As Integer = 0
+                While k < t.Count
+                    If t(k).Est("(") Then l_Niveau += 1
+                    If t(k).Est(")") Then l_Niveau -= 1 : If l_Niveau < 0 Then Exit While
+                    If l_Niveau = 0 AndAlso t(k).Est(",", ";", "FROM", "INTO", "WHERE", "GROUP", "ORDER", "HAVING", "UNION", "EXCEPT", "INTERSECT", "LIMIT") Then Exit While
+                    k += 1
+                End While
+                t.InsertRange(k, {New claJeton(eGenreJeton.Mot, "AS", "AS"), l_Alias})
+                t.RemoveRange(i, 2)
+            End If
+            i += 1
+        End While
+
         Dim r As New List(Of claJeton)
         i = 0
         While i < t.Count
@@ -359,6 +378,18 @@ Public Class claTSql
             i += 1
         End While
         Return ReecrirePlus(r)
+    End Function
+
+    ''' <summary>Vrai quand le jeton p_Index est au premier niveau de la liste d'un SELECT (non d'un SET, d'un VALUES...).</summary>
+    Private Shared Function DansListeSelect(ByVal p_Jetons As List(Of claJeton), ByVal p_Index As Integer) As Boolean
+        Dim l_Niveau As Integer = 0
+        For k As Integer = p_Index - 1 To 0 Step -1
+            If p_Jetons(k).Est(")") Then l_Niveau += 1
+            If p_Jetons(k).Est("(") Then l_Niveau -= 1 : If l_Niveau < 0 Then Return False
+            If l_Niveau = 0 AndAlso p_Jetons(k).Est("SELECT") Then Return True
+            If l_Niveau = 0 AndAlso p_Jetons(k).Est("FROM", "WHERE", "SET", "ON", "VALUES", "BY", "HAVING", "JOIN", "INTO", "UPDATE", "DELETE", "INSERT", "UNION", "EXCEPT", "INTERSECT", ";") Then Return False
+        Next
+        Return False
     End Function
 
     ''' <summary>Remplace chaque a + b par tsql_plus(a, b), qui concatène ou additionne selon les valeurs.</summary>

@@ -90,16 +90,25 @@ Public Class CubeFormTests
         Assert.Equal({"Ouvert=230 €|Gagné=120 €", ""}, _Fenetre.Opport_Par("id_etat_opport", {}))
     End Sub
 
+    ''' <summary>A bit of the cube's table (annule) on the rows, though a joined table has a column of its name: its NON row holds the cube's total.</summary>
+    <Fact>
+    Public Sub Cube_Opport_Met_Un_Bit_En_Lignes()
+        Assert.Equal({"NON=350 €", ""}, _Fenetre.Opport_Par("annule", {}))
+    End Sub
+
     ''' <summary>A number category (the salesperson) filtered on a number typed in a box of the selection panel.</summary>
     <Fact>
     Public Sub Cube_Opport_Filtre_Une_Categorie_Nombre()
         Assert.Equal({"2=230 €", ""}, _Fenetre.Opport_Par("id_commercial", {"id_commercial", "2"}))
     End Sub
 
-    ''' <summary>A bit (annule) filtered on its "no" value, typed in a box of the selection panel: the cube keeps all its rows.</summary>
+    ''' <summary>
+    ''' A bit (annule) filtered on its "no" value, typed in a box of the selection panel: the cube keeps all its rows,
+    ''' and its SQL compares the bit with 0, as SQL Server reads it.
+    ''' </summary>
     <Fact>
     Public Sub Cube_Opport_Filtre_Un_Bit_Sur_Non()
-        Assert.Equal({"1=120 €|2=230 €", ""}, _Fenetre.Opport_Par("id_commercial", {"annule", "NON"}))
+        Assert.Equal({"1=120 €|2=230 €", "(cub.annule) = 0", ""}, _Fenetre.Opport_Par("id_commercial", {"annule", "NON"}, True))
     End Sub
 
     ''' <summary>
@@ -485,9 +494,10 @@ Public Class CubeFormTests
 
         ''' <summary>
         ''' The opportunity cube by year and p_Ligne, calculated after p_Filtre (field, value), if any, typed in a
-        ''' box of the selection panel; without it, shown by its labels (row header's menu, "Désignation").
+        ''' box of the selection panel; without it, shown by its labels (row header's menu, "Désignation"). With p_SQL,
+        ''' the filter that the boxes add to the cube's SQL.
         ''' </summary>
-        Public Function Opport_Par(ByVal p_Ligne As String, ByVal p_Filtre As String()) As String()
+        Public Function Opport_Par(ByVal p_Ligne As String, ByVal p_Filtre As String(), Optional ByVal p_SQL As Boolean = False) As String()
             Return f_Sans_Message(Function()
                                       f_Opport_Donnees()
                                       Dim frm As ReflexClient.frmCube = f_Ouvrir("", eTypeCube.CRMOpport)
@@ -496,9 +506,11 @@ Public Class CubeFormTests
                                       If p_Filtre.Length > 0 Then frm.Selection_Remplir_Slot_Filtre(p_Filtre(0), p_Filtre(1))
                                       CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
                                       If p_Filtre.Length = 0 Then f_Menu_Premiere_Ligne(frm, "Afficher", "Désignation")
-                                      Dim l_Resultat As String() = {f_Tableau(frm), String.Join(" ", _Messages)}
+                                      Dim l_Resultat As New List(Of String) From {f_Tableau(frm)}
+                                      If p_SQL Then l_Resultat.Add(frm._App_Cube.Filtre_Avance)
+                                      l_Resultat.Add(String.Join(" ", _Messages))
                                       frm.Close()
-                                      Return l_Resultat
+                                      Return l_Resultat.ToArray
                                   End Function)
         End Function
 
@@ -535,7 +547,8 @@ Public Class CubeFormTests
 
         ''' <summary>
         ''' The opportunity cube of five opportunities by salesperson and p_Colonne, both totals ticked, the
-        ''' start of the fiscal year (p_Exercice_Mois) and the units hidden in its settings (frmCubeConfig).
+        ''' start of the fiscal year (p_Exercice_Mois) and the units hidden in its settings (frmCubeConfig), the
+        ''' reference year N forced to 2026 (temporal panel).
         ''' </summary>
         Private Function f_Opport_Calculer(ByVal p_Colonne As String, ByVal p_Exercice_Mois As Integer) As ReflexClient.frmCube
             f_Opport_Dates_Donnees()
@@ -546,6 +559,8 @@ Public Class CubeFormTests
             CType(Champ(frm, "_Chk_Sum_C_Report"), CheckBox).Checked = True
             _Exercice_Mois = p_Exercice_Mois
             CType(Champ(frm, "_btn_ts_Actions_Configurer"), ToolStripButton).PerformClick()
+            CType(Champ(frm, "_txt_AnneeRef"), CalreVo.Controls.VSTextBox).BoxText = "2026"
+            CType(Champ(frm, "_rad_AnneeRef_Forcee"), RadioButton).Checked = True
             CType(Champ(frm, "_btn_ts_Actions_Calculer"), ToolStripButton).PerformClick()
             Return frm
         End Function
@@ -751,15 +766,18 @@ Public Class CubeOpportDatesTests
 
     ''' <summary>
     ''' The year, quarter and month axes split the data by the opportunities' dates; with the fiscal year
-    ''' starting in April (offset 3), March 2026 stands in the fiscal year of April 2025.
+    ''' starting in April (offset 3), March 2026 stands in the fiscal year of April 2025, and the years N and
+    ''' N-1 (N forced to 2026) keep their fiscal year alone.
     ''' </summary>
     <Fact>
     Public Sub Cube_Opport_Axes_Dates_Partagent_Par_La_Date()
         Assert.Equal({"id_commercial;2025;2026;Total général 1=380=120=500|2=70=230=300|12==700=700|Total général=450=1,050=1,500",
                       "id_commercial;Trim. 1;Trim. 2;Trim. 4;Total général 1=120=380==500|2=230==70=300|12==700==700|Total général=350=1,080=70=1,500",
                       "id_commercial;March;April;May;December;Total général 1=120=380===500|2=230===70=300|12===700==700|Total général=350=380=700=70=1,500",
-                      "id_commercial;2025;2026;Total général 1=500==500|2=300==300|12==700=700|Total général=800=700=1,500", ""},
-                     _Fenetre.Opport_Dates({"Date-Y:0", "Date-QQ:0", "Date-MMM:0", "Date-Y:3"}))
+                      "id_commercial;2025;2026;Total général 1=500==500|2=300==300|12==700=700|Total général=800=700=1,500",
+                      "id_commercial;2026;Total général 12=700=700|Total général=700=700",
+                      "id_commercial;2025;Total général 1=500=500|2=300=300|Total général=800=800", ""},
+                     _Fenetre.Opport_Dates({"Date-Y:0", "Date-QQ:0", "Date-MMM:0", "Date-Y:3", "Date-Y0:3", "Date-Y1:3"}))
     End Sub
 
     ''' <summary>Sorted by its totals, descending, from the menu of a row header: the totals stay.</summary>
