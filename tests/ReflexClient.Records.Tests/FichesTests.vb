@@ -9,9 +9,7 @@ Public Class FichesTests
 
     Public Sub New(ByVal p_Fixture As ProgrammeFixture)
         F = p_Fixture
-        ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
-        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
+        F.Sans_Ecran_Choisi()
     End Sub
 
     ' Nouvelle depuis l'écran Sociétés (Fichier > Nouveau), elle est enregistrée Suspect et sa ligne de liste le dit.

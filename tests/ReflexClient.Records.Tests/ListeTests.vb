@@ -13,9 +13,7 @@ Public Class ListeTests
 
     Public Sub New(ByVal p_Fixture As ProgrammeFixture)
         F = p_Fixture
-        ' Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load)
-        Dim l_Ecran As FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If CShort(l_Ecran.GetValue(F.Main)) = 0 Then l_Ecran.SetValue(F.Main, -1S)
+        F.Sans_Ecran_Choisi()
         If F.AppLayer.UserBaseSettings.XmlManager Is Nothing Then
             ' Le fichier de réglages de la base (dossier d'échange), comme ClaAppLayer.Initialize et ClaWin1Layer le lisent
             ' (sa lecture montre la boîte des clés cachées du mot de passe retenu, que Sans_Message ferme)

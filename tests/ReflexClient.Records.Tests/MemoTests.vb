@@ -18,7 +18,7 @@ Public Class MemoTests
         F = p_Fixture
         _Ecran = Champ(F.Main, "_EcranCourant")
         _Charge = Champ(F.Main, "_FormulaireCharge")
-        If CShort(_Ecran) = 0 Then GetType(ReflexClient.frmMain).GetField("_EcranCourant", s_Prive).SetValue(F.Main, -1S)
+        F.Sans_Ecran_Choisi()
         For Each l_Objet As String In {"Societe", "Contact", "Groupe", "Opport", "Action"}
             Champ(F.Main, "_chk_ListeNotes_Filtre_" & l_Objet).Checked = True
         Next

@@ -101,6 +101,12 @@ Public Class ProgrammeFixture
         GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
     End Sub
 
+    ''' <summary>Aucun écran choisi, comme Formulaire_Configurer le pose au chargement (le fixture ne passe pas par Load).</summary>
+    Public Sub Sans_Ecran_Choisi()
+        Dim l_Ecran As Reflection.FieldInfo = GetType(ReflexClient.frmMain).GetField("_EcranCourant", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If CShort(l_Ecran.GetValue(Main)) = 0 Then l_Ecran.SetValue(Main, -1S)
+    End Sub
+
     ''' <summary>Ferme les boîtes de message que le travail ouvre et les garde dans Messages.</summary>
     Public Sub Sans_Message(ByVal p_Action As Action, Optional ByVal p_Repondre As Func(Of Form, Boolean) = Nothing)
         Messages.Clear()
