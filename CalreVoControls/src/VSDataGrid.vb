@@ -187,8 +187,11 @@ Public Class VSDataGrid
         If Me.IsHandleCreated Then Me.CurrentRowIndex = p_Row
     End Sub
 
-    ''' <summary>Takes away from the selection the row that has just been deleted.</summary>
+    ''' <summary>Takes away from the selection the row that has just been deleted. Mono's grid fails half way when it moves
+    ''' off a deleted last row, and stays "setting its current cell": it would take no current row any more, from the arrow
+    ''' keys or a click.</summary>
     Public Sub UnselectRemovedRow(ByVal p_Row As Integer)
+        GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(Me, False)
         If p_Row >= 0 AndAlso p_Row < Me.RowCount AndAlso Me.IsSelected(p_Row) Then Me.UnSelect(p_Row)
     End Sub
 
@@ -246,9 +249,7 @@ Public Class VSDataGrid
     End Function
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-        ' Mono's grid fails half way when it moves off a deleted last row, and stays "setting its current cell": it would
-        ' take no current row any more.
-        GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(Me, False)
+        UnselectRemovedRow(-1) ' no row: only frees the grid a delete left stuck, where the delete did not
         _LastMouse = e.Location
         _LastButton = e.Button
         Dim hit As HitTestInfo = Me.HitTest(e.X, e.Y)

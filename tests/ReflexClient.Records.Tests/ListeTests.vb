@@ -186,11 +186,12 @@ Public Class ListeTests
     End Sub
 
     ''' <summary>
-    ''' Trois sociétés dans la liste de la fenêtre principale ; la dernière, la ligne courante, supprimée, un clic sur
-    ''' la première puis « Modifier » ouvre la première.
+    ''' Trois sociétés dans la liste de la fenêtre principale ; la dernière, la ligne courante, supprimée, la flèche haute
+    ''' (reçue comme le programme reçoit une touche : prétraitée, où le DataGrid de Mono traite les flèches, puis remise à
+    ''' la grille) puis « Modifier » ouvre la première ; un clic sur la deuxième puis « Modifier » ouvre la deuxième.
     ''' </summary>
     <Fact>
-    Public Sub Clic_Apres_Suppression_De_La_Derniere_Ligne_Modifie_La_Ligne_Cliquee()
+    Public Sub Fleche_Ou_Clic_Apres_Suppression_De_La_Derniere_Ligne_Modifie_La_Ligne_Choisie()
         For Each l_Nom As String In {"Vitrerie Durand", "Vitrerie Martin", "Vitrerie Zola"}
             Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
             l_App.New_Detail_Societe(ds, dsMeta)
@@ -213,11 +214,18 @@ Public Class ListeTests
                            Assert.Equal(3, l_Grille.RowCount)
                            l_Grille.UnSelectAllRows()
                            l_Grille.Select(2)
+                           l_Grille.Focus()
                            Cliquer(F.Main, "mnu_SupprimerSociete")
-                           Dim l_Case = l_Grille.GetCellBounds(0, 0)
-                           GetType(CalreVo.Controls.VSDataGrid).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Grille, {New MouseEventArgs(MouseButtons.Left, 1, l_Case.X + 2, l_Case.Y + 2, 0)})
+                           For Each l_Message As Integer In {&H100, &H101} ' WM_KEYDOWN, WM_KEYUP
+                               Dim m As Message = Message.Create(l_Grille.Handle, l_Message, New IntPtr(Keys.Up), IntPtr.Zero)
+                               If l_Grille.PreProcessControlMessage(m) <> PreProcessControlState.MessageProcessed Then GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Grille, {m})
+                           Next
                            Cliquer(F.Main, "mnu_ModifierSociete")
                            Assert.Equal("Vitrerie Durand", CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_txt_Societe"), CalreVo.Controls.VSTextBox).BoxText)
+                           Dim l_Case = l_Grille.GetCellBounds(1, 0)
+                           GetType(CalreVo.Controls.VSDataGrid).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Grille, {New MouseEventArgs(MouseButtons.Left, 1, l_Case.X + 2, l_Case.Y + 2, 0)})
+                           Cliquer(F.Main, "mnu_ModifierSociete")
+                           Assert.Equal("Vitrerie Martin", CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_txt_Societe"), CalreVo.Controls.VSTextBox).BoxText)
                            l_Chercher("")
                        End Sub, AddressOf f_Oui)
         Assert.Empty(F.Messages)
