@@ -154,7 +154,12 @@ Public Class VSComboBox
             ElseIf _Combo.DataSource Is Nothing Then
                 Me.SelectedKey = CStr(value)
             Else
+                ' Mono gives the list its entries only when the box is created (Windows Forms as soon as the box has
+                ' a binding context), and finds an entry only by a value of the list's own type ("2" is not 2).
+                If _Combo.Items.Count = 0 Then _Combo.BindingContext = Me.BindingContext
                 _Combo.SelectedValue = value
+                Dim l_Valeur As PropertyDescriptor = ListBindingHelper.GetListItemProperties(_Combo.DataSource).Find(_ValueMember, True)
+                If _Combo.SelectedIndex < 0 AndAlso l_Valeur IsNot Nothing Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
             End If
             _Pushing = False
         End Set

@@ -114,4 +114,53 @@ Public Class FichesTests
         Assert.True(ds.crmd_societe(0).annule)
     End Sub
 
+    ' La page Champs personnalisés de la fiche ouverte, choisie comme d'un clic : sa liste « Région ».
+    Private Shared Function f_Region() As CalreVo.Controls.VSComboBox
+        Dim l_Page As TabPage = CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_ong_Meta"), TabPage)
+        CType(Champ(ReflexClient.frmDetailSociete.DefInstance, "_ongr_Societe"), TabControl).SelectedTab = l_Page
+        Return l_Page.Controls.OfType(Of CalreVo.Controls.VSComboBox).Single
+    End Function
+
+    ' Un champ personnalisé « Région » de type Liste (liste « Régions ») : la valeur choisie sur la page Champs
+    ' personnalisés et enregistrée est gardée en texte ; la fiche rouverte la montre, Normandie puis Bretagne.
+    <Fact>
+    Public Sub Champ_Liste_Montre_Sa_Valeur_A_La_Reouverture()
+        claListeTest.Ajouter_Ligne("crmp_meta_list", 7, Sub(r, c) If c.ColumnName = "lib_meta_list" Then r(c) = "Régions")
+        claListeTest.Ajouter_Ligne("crmp_meta_list_elt", 1, Sub(r, c) If c.ColumnName = "id_meta_list" Then r(c) = 7 Else If c.ColumnName = "lib_meta_list_elt" Then r(c) = "Bretagne")
+        claListeTest.Ajouter_Ligne("crmp_meta_list_elt", 2, Sub(r, c) If c.ColumnName = "id_meta_list" Then r(c) = 7 Else If c.ColumnName = "lib_meta_list_elt" Then r(c) = "Normandie")
+        claListeTest.Ajouter_Ligne("crmp_meta_champ", 4, Sub(r, c)
+                                                            Dim l_Valeurs As New Dictionary(Of String, Object) From {{"id_table", eSchemaTable.crmd_societe}, {"num_champ", 4}, {"actif", True},
+                                                                {"lib_champ", "Région"}, {"type_champ", eMetaTypeChamp.LISTE}, {"id_meta_list", 7}, {"ecran_num_colonne", 1}}
+                                                            If l_Valeurs.ContainsKey(c.ColumnName) Then r(c) = l_Valeurs(c.ColumnName)
+                                                        End Sub)
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Scierie Morel"
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Dim l_Lus As New List(Of String)
+        Try
+            For Each l_Region As String In {"Normandie", "Bretagne", ""}
+                F.Sans_Message(Sub()
+                                   Cliquer(F.Main, "mnu_AllerSocietes")
+                                   F.Main.Societe_Charger_Liste()
+                                   Choisir_Ligne(F.Main, "gri_ListeSociete", "lib_societe", "Scierie Morel")
+                                   Cliquer(F.Main, "mnu_ModifierSociete")
+                                   Dim l_Combo As CalreVo.Controls.VSComboBox = f_Region()
+                                   l_Lus.Add(l_Combo.SelectedDisplayMember)
+                                   If l_Region = "" Then Return
+                                   l_Combo.SelectedIndex = l_Combo.GetIndexOf(l_Region)
+                                   Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
+                                   ReflexClient.frmDetailSociete.UnloadDefInstance()
+                               End Sub)
+                Assert.Empty(F.Messages)
+            Next
+        Finally
+            ReflexClient.frmDetailSociete.UnloadDefInstance()
+        End Try
+        ' La fiche nouvelle ne montre rien ; chaque réouverture, la région enregistrée avant, gardée en texte
+        Assert.Equal({"", "Normandie", "Bretagne"}, l_Lus)
+        l_App.Fill_Detail_Societe(ds, dsMeta, ds.crmd_societe(0).id_societe)
+        Assert.Equal("1", dsMeta.crmd_meta_data(0).val_champ_4)
+    End Sub
+
 End Class
