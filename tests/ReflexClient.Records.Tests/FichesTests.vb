@@ -136,12 +136,18 @@ Public Class FichesTests
         Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
         l_App.New_Detail_Societe(ds, dsMeta)
         ds.crmd_societe(0).lib_societe = "Scierie Morel"
+        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
         Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        ReflexClient.frmDetailSociete.UnloadDefInstance() ' la fiche qu'un autre test a laissée ouverte n'a pas le champ
         Dim l_Lus As New List(Of String)
         Try
             For Each l_Region As String In {"Normandie", "Bretagne", ""}
                 F.Sans_Message(Sub()
                                    Cliquer(F.Main, "mnu_AllerSocietes")
+                                   ' Toutes les sociétés clientes, sans la recherche que d'autres tests laissent
+                                   Champ(F.Main, "_cbo_VoirSociete").SelectedIndex = 0
+                                   CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox).BoxText = ""
+                                   CType(Champ(F.Main, "_chk_FiltreSociete_Clients"), CheckBox).Checked = True
                                    F.Main.Societe_Charger_Liste()
                                    Choisir_Ligne(F.Main, "gri_ListeSociete", "lib_societe", "Scierie Morel")
                                    Cliquer(F.Main, "mnu_ModifierSociete")
