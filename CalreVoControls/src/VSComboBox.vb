@@ -159,7 +159,7 @@ Public Class VSComboBox
                 If _Combo.Items.Count = 0 Then _Combo.BindingContext = Me.BindingContext
                 _Combo.SelectedValue = value
                 Dim l_Valeur As PropertyDescriptor = ListBindingHelper.GetListItemProperties(_Combo.DataSource).Find(_ValueMember, True)
-                If _Combo.SelectedIndex < 0 AndAlso l_Valeur IsNot Nothing Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
+                If _Combo.SelectedIndex < 0 AndAlso l_Valeur IsNot Nothing AndAlso IsNumeric(value) Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
             End If
             _Pushing = False
         End Set
