@@ -187,7 +187,9 @@ Public Class frmMainAdminTests
     ''' <summary>
     ''' Deux postes se déclarent sur le serveur installé (le verrou de déclaration est pris au nom
     ''' de la ligne de base -1 du modèle) et s'initialisent depuis lui : chacun reçoit son
-    ''' identifiant et les lignes du serveur, dont son utilisateur principal.
+    ''' identifiant et les lignes du serveur, dont son utilisateur principal. Sur le second, une
+    ''' société sans groupe et une action de la société s'enregistrent comme leurs fiches les
+    ''' enregistrent, sur les seules lignes « zéro » venues du modèle.
     ''' </summary>
     <Fact>
     Public Sub Declaration_Et_Initialisation_De_Deux_Postes()
@@ -207,6 +209,19 @@ Public Class frmMainAdminTests
                                  Assert.True(IO.File.Exists(IO.Path.Combine(f_Documents(l_Poste), "Cubes", "CRMOpport", "Opportunites.cubeCRMOpport")))
                              Next
                              Assert.Equal({1, 2}, l_Ids)
+                             Dim l_Societe As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+                             l_Societe.New_Detail_Societe(ds, dsMeta)
+                             ds.crmd_societe(0).lib_societe = "Scierie Roux"
+                             Assert.True(l_Societe.Add_Detail_Societe(ds, dsMeta), l_Societe.ErrorMsg)
+                             Dim l_Action As New claAppAction(F.Bag, eSchemaContexteAction.utilisateur), dsA As New dsAction0
+                             l_Action.New_Detail_Action(dsA)
+                             With dsA.crmd_action(0)
+                                 .id_user_creation = F.Bag.UserProfile.Id_User
+                                 .id_user_action = F.Bag.UserProfile.Id_User
+                                 .id_societe = ds.crmd_societe(0).id_societe
+                                 .date_action = Today
+                             End With
+                             Assert.True(l_Action.Add_Detail_Action(dsA), l_Action.ErrorMsg)
                          End Sub)
     End Sub
 
