@@ -107,6 +107,9 @@ Public Class SynchroTests
         Next
         claListeTest.Ajouter_Ligne("crmp_scenario_det", 1, Sub(r, c) If c.ColumnName = "id_scenario_vente" OrElse c.ColumnName = "id_etape_vente" Then r(c) = 1)
         l_Param.Termine_Administration_Parametres(True)
+        ' Le second poste, initialisé avant les fiches : il ne les a que par sa synchronisation
+        Dim l_Poste As String = F.Declarer_Poste()
+        F.Ouvrir(F.Base_Cliente)
         Dim l_Societe As New claAppSociete(F.Bag), dsS As New dsSociete0, dsMeta As New dsMetaData0
         Dim l_Ids As New List(Of Integer)
         For Each l_Nom As String In {"Tonnellerie Morel", "Cuves Henry"}
@@ -140,7 +143,7 @@ Public Class SynchroTests
         Assert.True(New claAppOpportPart(1, 1).Add_Detail_Opport_Part(dsPart))
         F.Synchroniser(True)
 
-        F.Declarer_Poste()
+        F.Ouvrir(l_Poste)
         Try
             F.Synchroniser(True)
             l_Memo = New claAppMemo(F.Bag, eSchemaTable.crmd_societe)

@@ -314,7 +314,10 @@ Public Class OpportTests
     <Fact>
     Public Sub Opport_Produit_Ajoute()
         Dim l_Id As Integer = f_Dans_La_Fiche("Turbine", Sub(frm) Cliquer(frm, "btn_ts_Produit_Nouveau"),
-                                              f_Dialogue(Of ReflexClient.frmDialogOpportProd)(Sub(d) Choisir(d, "cbo_Niv_interet", "Fort")))
+                                              f_Dialogue(Of ReflexClient.frmDialogOpportProd)(Sub(d)
+                                                                                                  Choisir(d, "cbo_Produit_serv", "Meule")
+                                                                                                  Choisir(d, "cbo_Niv_interet", "Fort")
+                                                                                              End Sub))
         Assert.Empty(F.Messages)
         Dim ds As New dsOpportProd1
         Call New claAppOpportProd(1, 1).Fill_Liste_opport_prod(ds, l_Id)

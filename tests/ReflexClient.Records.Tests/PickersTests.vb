@@ -19,12 +19,10 @@ Public Class PickersTests
         s_EcranCourant.SetValue(F.Main, CShort(-1))
         If s_Parametres Then Return
         s_Parametres = True
-        ' Une division NAF et deux codes, un type d'action émis de la famille 2
-        ' (la ligne nouvelle naît sous le code vide, déjà pris : la liste lue est vidée avant, sans rien effacer de la base)
+        ' Une division NAF et deux codes (le second sous la division « zéro » du modèle), un type d'action émis de la famille 2
         Dim l_App As New claAppGenerique(1, 1), ds As New DataSet
         ds.Tables.Add("crmp_naf_division")
         l_App.Fill_Liste_Generique_Triee(ds, "cod_naf_division")
-        ds.Tables(0).Rows.Clear()
         Dim l_Division As DataRow = l_App.Add_Row_Liste_Generique(ds, 0)
         l_Division("cod_naf_division") = "A"
         l_Division("lib_naf_division") = "Agriculture"
@@ -33,7 +31,7 @@ Public Class PickersTests
             claListeTest.Ajouter_Ligne("crmp_naf", l_Naf, Sub(r, c)
                                                              If c.ColumnName = "cod_naf" Then r(c) = "01.1" & l_Naf
                                                              If c.ColumnName = "lib_naf" Then r(c) = If(l_Naf = 1, "Culture de céréales", "Culture de légumes")
-                                                             If c.ColumnName = "cod_naf_division" Then r(c) = If(l_Naf = 1, "A", "")
+                                                             If c.ColumnName = "cod_naf_division" Then r(c) = If(l_Naf = 1, "A", "0")
                                                          End Sub)
         Next
         claListeTest.Ajouter_Ligne("crmp_type_action", 3, Sub(r, c)

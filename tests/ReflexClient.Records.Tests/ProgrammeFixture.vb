@@ -1,8 +1,9 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Le programme derrière sa licence : une base cliente sur le remplaçant de SQL Server
-''' (comme tests/ReflexClientAppLayer.Tests/BaseFixture.vb), les globales de Global.vb posées
+''' Le programme derrière sa licence : une base cliente sur le remplaçant de SQL Server, déclarée
+''' et initialisée depuis une base serveur du modèle livré (tests/Commun/claBasesModeleTest.vb)
+''' où l'utilisateur « martin » est ajouté, les globales de Global.vb posées
 ''' comme claWin1Layer et le login les posent, puis la fenêtre principale chargée par
 ''' Formulaire_Init_User. Un chien de garde ferme les boîtes modales et arrête tout au bout de 2 min.
 ''' </summary>
@@ -36,27 +37,12 @@ Public Class ProgrammeFixture
         Bag.UserProfile.Id_Env = 1
         Bag.UserProfile.Id_User = 1
         AppLayer = New ClaAppLayer(Bag)
-        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base("master"), True, False), AppLayer.ErrorMsg)
-        Assert.True(AppLayer.CreateDataBase(eConnexion.cnxCliente), AppLayer.ErrorMsg)
-        Assert.True(AppLayer.Connexion_Base_ERP(_Serveur.Ligne_Base(AppLayer.Nom_BaseCree), True, False), AppLayer.ErrorMsg)
-        AppLayer.CreateDataBaseWriteRegistry()
-        AppLayer.SauvegarderIDBase(1)
-        f_Ligne("crmp_env", 1)
-        f_Ligne("crmp_pays", "FR")
-        f_Ligne("crmp_naf_division", "")
-        f_Ligne("crmp_region_fr", "0")
-        f_Ligne("crmp_departem_fr", "0")
-        For Each l_Table As String In ("crmp_ambiance crmp_categorie crmp_equipecom crmp_commercial crmp_dern_etat crmp_forme_juridi " & _
-                                      "crmp_nationalite crmd_groupe crmp_naf crmp_origine crmp_score crmp_sect_activite crmp_sect_geo " & _
-                                      "crmp_suivi_affaire crmp_echeance crmp_mode_reglem crmp_validite crmd_societe crmp_civilite crmp_type_etablis " & _
-                                      "crmd_etablissement crmp_service crmp_titre crmd_contact crmp_etape_vente crmp_motif_cloture crmp_scenario_vent " & _
-                                      "crmp_fam_opport crmd_projet crmd_opport_info crmp_type_action crmp_profil crmp_user crmp_relation").Split(" "c)
-            f_Ligne(l_Table, 0)
-        Next
+        Dim l_Bases As New claBasesModeleTest(Bag, AppLayer, _Serveur)
         f_Ligne("crmp_user", 1)
         f_Ligne("crmp_type_action", 1)
         f_Ligne("crmp_type_action", 2)
         f_Ligne("crmp_categorie_mem", 1)
+        l_Bases.Declarer_Poste()
 
         ' Ce que claWin1Layer et le login (claWinUser, login « martin ») posent avant la fenêtre principale
         Dim l_Global As Type = GetType(ReflexClient.frmMain).Assembly.GetType("ReflexClient.Global")

@@ -68,8 +68,6 @@ Public Class DemarrageTests
         Dim l_App As New ClaAppLayer(F.Bag)
         GetType(ClaAppLayer).GetField("_SQLServer_Instance", Prive).SetValue(l_App, l_Instance)
         If Not _Login_Cree Then
-            Assert.True(l_App.Connexion_Base_ERP(F.Serveur.Ligne_Base("master"), True, False), l_App.ErrorMsg)
-            Assert.True(l_App.Create_UserReflexClient(), l_App.ErrorMsg)
             _Login_Cree = True
             ' La base cliente nomme sa base serveur, comme l'administration le règle
             Assert.True(l_App.Connexion_User_ReflexClient(F.AppLayer.Nom_BaseClient), l_App.ErrorMsg)

@@ -445,11 +445,12 @@ Public Class CubeFormTests
                                                                             End Select
                                                                         End Sub)
             Next
-            ' The opportunities' indicator and the amount per unit, as the server's preferences name them
+            ' The opportunities' indicator, its unit (tonnes) and the amount per unit, as the server's preferences
+            ' name them (its administration saves the three together); the client's initialisation wrote their keys
             Using l_Cnx As New SqlClient.SqlConnection("Data Source=127.0.0.1," & _Base.Serveur.Port & ";Initial Catalog=" & _Base.AppLayer.Nom_BaseClient & ";User ID=sa;Password=")
                 l_Cnx.Open()
-                For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
-                    Using l_Cmd As New SqlClient.SqlCommand("INSERT INTO crms_registre (cle, valeur) VALUES (@cle, @valeur)", l_Cnx)
+                For Each l_Cle As String() In {({"autosync_pref_opport_indic_lib", "Tonnage"}), ({"autosync_pref_opport_indic_unite", "2"}), ({"autosync_pref_opport_indic_calcule_lib", "Prix à la tonne"})}
+                    Using l_Cmd As New SqlClient.SqlCommand("UPDATE crms_registre SET valeur = @valeur WHERE cle = @cle", l_Cnx)
                         l_Cmd.Parameters.AddWithValue("@cle", l_Cle(0))
                         l_Cmd.Parameters.AddWithValue("@valeur", l_Cle(1))
                         l_Cmd.ExecuteNonQuery()
