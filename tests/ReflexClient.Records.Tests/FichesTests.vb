@@ -163,8 +163,8 @@ Public Class FichesTests
         Finally
             ReflexClient.frmDetailSociete.UnloadDefInstance()
         End Try
-        ' La fiche nouvelle ne montre rien ; chaque réouverture, la région enregistrée avant, gardée en texte
-        Assert.Equal({"", "Normandie", "Bretagne"}, l_Lus)
+        ' La fiche nouvelle montre l'élément 0 du modèle ; chaque réouverture, la région enregistrée avant, gardée en texte
+        Assert.Equal({"<non renseigné>", "Normandie", "Bretagne"}, l_Lus)
         l_App.Fill_Detail_Societe(ds, dsMeta, ds.crmd_societe(0).id_societe)
         Assert.Equal("1", dsMeta.crmd_meta_data(0).val_champ_4)
     End Sub
