@@ -158,8 +158,10 @@ Public Class VSComboBox
                 ' a binding context), and finds an entry only by a value of the list's own type ("2" is not 2).
                 If _Combo.Items.Count = 0 Then _Combo.BindingContext = Me.BindingContext
                 _Combo.SelectedValue = value
-                Dim l_Valeur As PropertyDescriptor = ListBindingHelper.GetListItemProperties(_Combo.DataSource).Find(_ValueMember, True)
-                If _Combo.SelectedIndex < 0 AndAlso l_Valeur IsNot Nothing AndAlso IsNumeric(value) Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
+                If _Combo.SelectedIndex < 0 AndAlso IsNumeric(value) Then
+                    Dim l_Valeur As PropertyDescriptor = ListBindingHelper.GetListItemProperties(_Combo.DataSource).Find(_ValueMember, True)
+                    If l_Valeur IsNot Nothing Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
+                End If
             End If
             _Pushing = False
         End Set

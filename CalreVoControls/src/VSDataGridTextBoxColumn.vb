@@ -86,12 +86,10 @@ Public Class VSDataGridTextBoxColumn
                 If l_Text.Length = 0 Then Return ""
             Case eTextBoxColumnType.DateOnly
                 If Not TypeOf p_Value Is Date Then Return p_Value.ToString
-                l_Text = CDate(p_Value).ToShortDateString
-                If Not String.IsNullOrEmpty(Format) Then l_Text = CDate(p_Value).ToString(Format, FormatInfo)
+                l_Text = If(String.IsNullOrEmpty(Format), CDate(p_Value).ToShortDateString, CDate(p_Value).ToString(Format, FormatInfo))
             Case eTextBoxColumnType.DateTime
                 If Not TypeOf p_Value Is Date Then Return p_Value.ToString
-                l_Text = CDate(p_Value).ToShortDateString & " " & CDate(p_Value).ToString("HH:mm")
-                If Not String.IsNullOrEmpty(Format) Then l_Text = CDate(p_Value).ToString(Format, FormatInfo)
+                l_Text = If(String.IsNullOrEmpty(Format), CDate(p_Value).ToShortDateString & " " & CDate(p_Value).ToString("HH:mm"), CDate(p_Value).ToString(Format, FormatInfo))
             Case Else
                 l_Text = p_Value.ToString
         End Select
