@@ -68,10 +68,10 @@ Public Class claDataModif
 
 
             .AddInsertParameter("@id_table", "id_table", eDataType.Tinyint, False)
-            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Smallint, False)
+            .AddInsertParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
             .AddInsertParameter("@id_colonne", "id_colonne", eDataType.Tinyint, False)
 
-            .AddInsertParameter("@val_entiere", "val_entiere", eDataType.Smallint, False)
+            .AddInsertParameter("@val_entiere", "val_entiere", eDataType.Integer, False)
             .AddInsertParameter("@val_text", "val_text", eDataType.STRING, False)
             .AddInsertParameter("@val_datetime", "val_datetime", eDataType.Date, False)
             .AddInsertParameter("@date_modif", "date_modif", eDataType.Date, False)
@@ -95,7 +95,7 @@ Public Class claDataModif
                            "or id_colonne = 250)"
 
             .AddParameter("@id_table", "id_table", eDataType.Tinyint, False)
-            .AddParameter("@id_cle_table", "id_cle_table", eDataType.Smallint, False)
+            .AddParameter("@id_cle_table", "id_cle_table", eDataType.Integer, False)
             .AddParameter("@id_colonne", "id_colonne", eDataType.Tinyint, False)
 
 

@@ -155,13 +155,14 @@ Public Class VSComboBox
                 Me.SelectedKey = CStr(value)
             Else
                 ' Mono gives the list its entries only when the box is created (Windows Forms as soon as the box has
-                ' a binding context), and finds an entry only by a value of the list's own type ("2" is not 2).
+                ' a binding context), and finds an entry only by a value of the list's own type ("2" is not 2), so a
+                ' number is converted before it is handed on.
                 If _Combo.Items.Count = 0 Then _Combo.BindingContext = Me.BindingContext
-                _Combo.SelectedValue = value
-                If _Combo.SelectedIndex < 0 AndAlso IsNumeric(value) Then
+                If IsNumeric(value) Then
                     Dim l_Valeur As PropertyDescriptor = ListBindingHelper.GetListItemProperties(_Combo.DataSource).Find(_ValueMember, True)
-                    If l_Valeur IsNot Nothing Then _Combo.SelectedValue = Convert.ChangeType(value, l_Valeur.PropertyType)
+                    If l_Valeur IsNot Nothing Then value = Convert.ChangeType(value, l_Valeur.PropertyType)
                 End If
+                _Combo.SelectedValue = value
             End If
             _Pushing = False
         End Set

@@ -122,7 +122,8 @@ Public Class FichesTests
     End Function
 
     ' Un champ personnalisé « Région » de type Liste (liste « Régions ») : la valeur choisie sur la page Champs
-    ' personnalisés et enregistrée est gardée en texte ; la fiche rouverte la montre, Normandie puis Bretagne.
+    ' personnalisés et enregistrée est gardée en texte ; la fiche, cachée puis rouverte sur une autre société entre-temps,
+    ' la montre à chaque ouverture, Normandie puis Bretagne.
     <Fact>
     Public Sub Champ_Liste_Montre_Sa_Valeur_A_La_Reouverture()
         claListeTest.Ajouter_Ligne("crmp_meta_list", 7, Sub(r, c) If c.ColumnName = "lib_meta_list" Then r(c) = "Régions")
@@ -134,14 +135,19 @@ Public Class FichesTests
                                                             If l_Valeurs.ContainsKey(c.ColumnName) Then r(c) = l_Valeurs(c.ColumnName)
                                                         End Sub)
         Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
-        l_App.New_Detail_Societe(ds, dsMeta)
-        ds.crmd_societe(0).lib_societe = "Scierie Morel"
-        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
-        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        For Each l_Nom As String In {"Menuiserie Petit", "Scierie Morel"}
+            ds = New dsSociete0 : dsMeta = New dsMetaData0
+            l_App.New_Detail_Societe(ds, dsMeta)
+            ds.crmd_societe(0).lib_societe = l_Nom
+            ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+            Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Next
         ReflexClient.frmDetailSociete.UnloadDefInstance() ' la fiche qu'un autre test a laissée ouverte n'a pas le champ
+        ' La même fiche (fermée, elle est cachée) montre tour à tour Scierie et une société sans valeur ou avec une autre
         Dim l_Lus As New List(Of String)
         Try
-            For Each l_Region As String In {"Normandie", "Bretagne", ""}
+            For Each l_Etape As String() In {({"Scierie Morel", "Normandie"}), ({"Menuiserie Petit", ""}), ({"Scierie Morel", "Bretagne"}),
+                                              ({"Menuiserie Petit", "Normandie"}), ({"Scierie Morel", ""}), ({"Menuiserie Petit", ""}), ({"Scierie Morel", ""})}
                 F.Sans_Message(Sub()
                                    Cliquer(F.Main, "mnu_AllerSocietes")
                                    ' Toutes les sociétés clientes, sans la recherche que d'autres tests laissent
@@ -149,22 +155,23 @@ Public Class FichesTests
                                    CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox).BoxText = ""
                                    CType(Champ(F.Main, "_chk_FiltreSociete_Clients"), CheckBox).Checked = True
                                    F.Main.Societe_Charger_Liste()
-                                   Choisir_Ligne(F.Main, "gri_ListeSociete", "lib_societe", "Scierie Morel")
+                                   Choisir_Ligne(F.Main, "gri_ListeSociete", "lib_societe", l_Etape(0))
                                    Cliquer(F.Main, "mnu_ModifierSociete")
                                    Dim l_Combo As CalreVo.Controls.VSComboBox = f_Region()
                                    l_Lus.Add(l_Combo.SelectedDisplayMember)
-                                   If l_Region = "" Then Return
-                                   l_Combo.SelectedIndex = l_Combo.GetIndexOf(l_Region)
-                                   Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
-                                   ReflexClient.frmDetailSociete.UnloadDefInstance()
+                                   If l_Etape(1) <> "" Then
+                                       l_Combo.SelectedIndex = l_Combo.GetIndexOf(l_Etape(1))
+                                       Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
+                                   End If
+                                   Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Quitter")
                                End Sub)
                 Assert.Empty(F.Messages)
             Next
         Finally
             ReflexClient.frmDetailSociete.UnloadDefInstance()
         End Try
-        ' La fiche nouvelle montre l'élément 0 du modèle ; chaque réouverture, la région enregistrée avant, gardée en texte
-        Assert.Equal({"<non renseigné>", "Normandie", "Bretagne"}, l_Lus)
+        ' Une société jamais renseignée montre l'élément 0 du modèle ; chaque ouverture, la région enregistrée en texte
+        Assert.Equal({"<non renseigné>", "<non renseigné>", "Normandie", "<non renseigné>", "Bretagne", "Normandie", "Bretagne"}, l_Lus)
         l_App.Fill_Detail_Societe(ds, dsMeta, ds.crmd_societe(0).id_societe)
         Assert.Equal("1", dsMeta.crmd_meta_data(0).val_champ_4)
     End Sub

@@ -58,6 +58,21 @@ Public Class FichesTests
         Assert.Contains("Meunerie Petit", l_App.ErrorMsg)
     End Sub
 
+    ' Les clés d'un poste avancent de 1000 en 1000 : dès la 33e société, la clé passe 32767 et le journal
+    ' (crms_modif.id_cle_table, un int) trace encore sa création et sa modification.
+    <Fact>
+    Public Sub Societe_De_Cle_Au_Dela_De_32767_Creee_Et_Modifiee()
+        Dim l_Base As Integer = f_Creer_Societe("Moulins Roux") Mod 1000
+        claListeTest.Ajouter_Ligne("crmd_societe", 40000 + l_Base, Sub(r, c) If c.ColumnName = "lib_societe" Then r(c) = "Moulins Anciens")
+        Dim l_Id As Integer = f_Creer_Societe("Moulins Neufs")
+        Assert.True(l_Id > 40000)
+        Dim l_App As New claAppSociete(F.Bag)
+        Dim ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.Fill_Detail_Societe(ds, dsMeta, l_Id)
+        ds.crmd_societe(0).lib_societe = "Moulins Neufs et Fils"
+        Assert.True(l_App.Update_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+    End Sub
+
     <Fact>
     Public Sub Societe_Avec_Un_Contact_N_Est_Pas_Supprimee()
         Dim l_Id As Integer = f_Creer_Societe("Forges Martin")
