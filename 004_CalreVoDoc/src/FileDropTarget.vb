@@ -99,7 +99,7 @@ Partial Friend Class FileDropTarget
                     ' But in reality this data can be retrieved by using the CFSTR_FILECONTENTS
                     'retrieving the first file from the stream
                     Dim listOfFiles As String = GetFilename(dataObject)
-                    Me.owner.DragEnter(CStr(listOfFiles(0)))
+                    Me.owner.DragEnter(listOfFiles)
                 End If
             End If
 
