@@ -173,6 +173,7 @@ Public Class claDocument
             Dim stmReader As FileStream = New FileStream(p_strChemin, FileMode.Open, FileAccess.Read)
 
             If stmReader.Length > (MAX_LENGTH_FILE_KO * 1024) Then
+                stmReader.Close()
                 Throw New Exception("La taille du fichier dépasse la limite autorisée")
             End If
 
@@ -213,11 +214,12 @@ Public Class claDocument
             End If
 
             'Ecriture du fichier
-            Dim stmWriter As FileStream = New FileStream(p_strChemin, FileMode.CreateNew)
-            stmWriter.Write(_bytData, 0, _bytData.Length)
+            Using stmWriter As FileStream = New FileStream(p_strChemin, FileMode.CreateNew)
+                stmWriter.Write(_bytData, 0, _bytData.Length)
 
-            'Fermer le stream
-            stmWriter.Close()
+                'Fermer le stream
+                stmWriter.Close()
+            End Using
 
         Catch ex As Exception
             'Remonter l'erreur 
@@ -564,12 +566,13 @@ Public Class claDocument
         Dim bytEmptyByte(-1) As Byte
 
         Try
-            Dim objMD5 As New System.Security.Cryptography.MD5CryptoServiceProvider
+            Using objMD5 As New System.Security.Cryptography.MD5CryptoServiceProvider
 
-            'Hashage du tableau d'octets
-            If p_Data.Length > 0 Then
-                bytEmptyByte = objMD5.ComputeHash(p_Data)
-            End If
+                'Hashage du tableau d'octets
+                If p_Data.Length > 0 Then
+                    bytEmptyByte = objMD5.ComputeHash(p_Data)
+                End If
+            End Using
 
             'Retourner la valeur ou un tableau vide si rien à calculer.
             Return bytEmptyByte
