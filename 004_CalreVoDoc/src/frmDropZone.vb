@@ -21,8 +21,8 @@ Public Class frmDropZone
     Private Sub frmDropZone_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Anchors to the bottom-right of the primary screen's working area, which leaves out the
         ' taskbar.
-        Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
-        Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
+        Me.Left = Screen.PrimaryScreen.WorkingArea.Right - Me.Width
+        Me.Top = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height
     End Sub
 
     ''' <summary>
