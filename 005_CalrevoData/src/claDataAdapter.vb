@@ -115,6 +115,7 @@ Public Class claDataAdapter
 #Region " New "
    Public Sub New(ByVal Connection As claDataConnection)
       MyBase.New()
+      _Connection = Connection
    End Sub
 
 #End Region
