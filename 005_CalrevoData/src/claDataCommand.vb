@@ -88,6 +88,7 @@ Public Class claDataCommand
 #Region " New "
    Public Sub New(ByVal Connection As claDataConnection)
       MyBase.New()
+      _Connection = Connection
    End Sub
 
 #End Region
