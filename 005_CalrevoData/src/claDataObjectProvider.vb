@@ -305,12 +305,13 @@ Public Class claDataObjectProvider
 
         Try
             _ProviderAssembly = System.Reflection.Assembly.LoadFrom(P_Path)
+            _ProviderAssemblyTypes = _ProviderAssembly.GetTypes
         Catch
+            _ProviderAssembly = Nothing
             MsgBox("Internal error : loading " & P_Path & " failed", MsgBoxStyle.Critical)
             Return False
         End Try
 
-        _ProviderAssemblyTypes = _ProviderAssembly.GetTypes
         Return True
 
     End Function
@@ -344,9 +345,9 @@ Public Class claDataObjectProvider
             End If
         End If
 
-        ' The library is loaded at most once per provider object. Later calls search the types
-        ' already cached, whatever code they pass.
-        If _ProviderAssembly Is Nothing Then
+        ' The library is loaded once per code. A call with another code loads that code's
+        ' library in place of the cached one.
+        If _ProviderAssembly Is Nothing OrElse _ProviderAssemblyName <> "CyteRio" & p_Code_Provider & ".dll" Then
             If Not f_Charger_ProviderAssembly(p_Code_Provider) Then Return Nothing
         End If
 
