@@ -186,13 +186,19 @@ Public Class claODBCConnection
             _ErrorMsg = SetErrorMsg(e)
             ' After a failed commit the transaction is rolled back and the flag cleared, so a
             ' new transaction can be started.
-            _oODBCTransaction.Rollback()
             _TransactionStarted = False
+            Try
+                _oODBCTransaction.Rollback()
+            Catch
+            End Try
             Return False
         Catch e As Exception
             _ErrorMsg = e.Message
-            _oODBCTransaction.Rollback()
             _TransactionStarted = False
+            Try
+                _oODBCTransaction.Rollback()
+            Catch
+            End Try
             Return False
         End Try
 
@@ -239,11 +245,12 @@ Public Class claODBCConnection
         Dim sKey As String
         Dim sPattern As String
         Dim oParameter As OdbcParameter
+        Dim oFound As New Hashtable
 
         Dim SQLText As String
         Dim ix, iEnd As Integer
 
-        Dim delimiter(11) As Char
+        Dim delimiter(15) As Char
         delimiter(0) = " "
         delimiter(1) = ","
         delimiter(2) = ")"
@@ -256,6 +263,10 @@ Public Class claODBCConnection
         delimiter(9) = "<"
         delimiter(10) = ">"
         delimiter(11) = "!"
+        delimiter(12) = ControlChars.Cr
+        delimiter(13) = ControlChars.Lf
+        delimiter(14) = ControlChars.Tab
+        delimiter(15) = ";"c
 
         SQLText = p_SQLText
         ix = p_SQLText.IndexOf("@")
@@ -284,6 +295,7 @@ Public Class claODBCConnection
                 ' on n'ajoute le parametre que si il a ete passer par l'utilisateur
                 ' sinon c'est une erreur de prog.
                 p_Command.Parameters.Add(oParameter)
+                oFound(sKey) = True
             End If
 
             ' Every @ token is replaced, whether or not it is in the bag. A count of 1
@@ -299,7 +311,7 @@ Public Class claODBCConnection
         '------------------------------------------------------------------------------------
         'Vérification du nombre de parametres et de paramètres remplacés
         '------------------------------------------------------------------------------------
-        If p_BagParameters.Count <> p_Command.Parameters.Count Then
+        If p_BagParameters.Count <> oFound.Count Then
             ' This fails when a registered name never appears in the text, because no
             ' parameter is then added for it.
             Return False
