@@ -248,7 +248,7 @@ Public Class claOraReader
         If i >= _oOracleDataReader.FieldCount Then Return False
         If _oOracleDataReader.IsDBNull(i) Then Return False
 
-        Return _oOracleDataReader.GetBoolean(i)
+        Return CBool(_oOracleDataReader.GetValue(i))
     End Function
 
     ''' -----------------------------------------------------------------------------
