@@ -59,11 +59,14 @@ Public Class claSQLConnection
         ' database file is attached under Windows authentication in a user instance, and UserId
         ' and Password are not used.
         If String.IsNullOrEmpty(_FileName) Then
-            _oSQLConnection.ConnectionString = "Data Source=" & _
-              _DataSourceName & "; Database=" & _DataBaseName & "; User ID=" & _
-              _UserId & "; Password=" & Chr(34) & _UserPassword & Chr(34) & _
-              "; Connect Timeout=" & _TimeOut.ToString & _
-              "; Trusted_Connection=False;"
+            Dim oBuilder As New SqlClient.SqlConnectionStringBuilder
+            oBuilder.DataSource = _DataSourceName
+            oBuilder.InitialCatalog = _DataBaseName
+            oBuilder.UserID = _UserId
+            oBuilder.Password = _UserPassword
+            oBuilder.ConnectTimeout = CInt(_TimeOut)
+            oBuilder.IntegratedSecurity = False
+            _oSQLConnection.ConnectionString = oBuilder.ConnectionString
         Else
             _oSQLConnection.ConnectionString = "Data Source=" & _
               _DataSourceName & "; attachdbfilename=" & _FileName & _
@@ -152,13 +155,19 @@ Public Class claSQLConnection
 
         Catch e As SqlClient.SqlException
             _ErrorMsg = SetErrorMsg(e)
-            _oSQLTransaction.Rollback()
             _TransactionStarted = False
+            Try
+                _oSQLTransaction.Rollback()
+            Catch
+            End Try
             Return False
         Catch exp As Exception
             _ErrorMsg = exp.Message
-            _oSQLTransaction.Rollback()
             _TransactionStarted = False
+            Try
+                _oSQLTransaction.Rollback()
+            Catch
+            End Try
             Return False
         End Try
 
