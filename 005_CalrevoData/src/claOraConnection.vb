@@ -179,15 +179,20 @@ Public Class claOraConnection
         Catch err As OracleException
             _ErrorMsg = SetErrorMsg(err)
             ' If the commit fails, a rollback is tried and the flag is cleared so BeginTransaction
-            ' can run again. _ErrorMsg keeps the commit error. An exception from Rollback itself
-            ' leaves this function.
-            _oOracleTransaction.Rollback()
+            ' can run again. _ErrorMsg keeps the commit error.
             _TransactionStarted = False
+            Try
+                _oOracleTransaction.Rollback()
+            Catch
+            End Try
             Return False
         Catch err As Exception
             _ErrorMsg = err.Message
-            _oOracleTransaction.Rollback()
             _TransactionStarted = False
+            Try
+                _oOracleTransaction.Rollback()
+            Catch
+            End Try
             Return False
         End Try
     End Function
