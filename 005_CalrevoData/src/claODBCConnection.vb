@@ -83,11 +83,12 @@ Public Class claODBCConnection
             'requête avec un DSN creer dans ODBC de window (panneau de config)
             'on n'a pas besoin de specifier le driver
             '-----------------------------------------------------------------------
-            _oODBCConnection.ConnectionString _
-                = "DSN=" & _DataSourceName & ";" _
-                & "DB=" & _DataBaseName & ";" _
-                & "UID=" & _UserId & ";" _
-                & "PWD=" & _UserPassword
+            Dim oBuilder As New OdbcConnectionStringBuilder
+            oBuilder.Dsn = _DataSourceName
+            oBuilder("DB") = _DataBaseName
+            oBuilder("UID") = _UserId
+            oBuilder("PWD") = _UserPassword
+            _oODBCConnection.ConnectionString = oBuilder.ConnectionString
 
         Else
             '-----------------------------------------------------------------------
@@ -97,15 +98,16 @@ Public Class claODBCConnection
             '       utilise l'acces direct a un fichier. on est presque sur d'avoir un
             '       serveur quelquepart
             '-----------------------------------------------------------------------
-            _oODBCConnection.ConnectionString _
-                = "DRIVER={" & Me._DriverName.Trim & "};" _
-                & "DB=" & _DataBaseName & ";" _
-                & "HOST=" & _HostName & ";" _
-                & "SRVR=" & _ServerName & ";" _
-                & "SERV=" & _ServiceName & ";" _
-                & "PRO=" & _ProtocolName & ";" _
-                & "UID=" & _UserId & ";" _
-                & "PWD=" & _UserPassword
+            Dim oBuilder As New OdbcConnectionStringBuilder
+            oBuilder.Driver = Me._DriverName.Trim
+            oBuilder("DB") = _DataBaseName
+            oBuilder("HOST") = _HostName
+            oBuilder("SRVR") = _ServerName
+            oBuilder("SERV") = _ServiceName
+            oBuilder("PRO") = _ProtocolName
+            oBuilder("UID") = _UserId
+            oBuilder("PWD") = _UserPassword
+            _oODBCConnection.ConnectionString = oBuilder.ConnectionString
 
         End If
 

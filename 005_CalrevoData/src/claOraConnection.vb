@@ -78,7 +78,12 @@ Public Class claOraConnection
         ' and ignores the password. _UserId must not be Nothing, because this check runs outside
         ' the Try.
         If _UserId.Length > 0 Then
-            _oOracleConnection.ConnectionString = "Data Source=" & _DataSourceName & ";User ID=" & _UserId & ";Password=" & _UserPassword & ";Integrated Security=no"
+            Dim oBuilder As New Common.DbConnectionStringBuilder
+            oBuilder("Data Source") = _DataSourceName
+            oBuilder("User ID") = _UserId
+            oBuilder("Password") = _UserPassword
+            oBuilder("Integrated Security") = "no"
+            _oOracleConnection.ConnectionString = oBuilder.ConnectionString
         Else
             _oOracleConnection.ConnectionString = "Data Source=" & _DataSourceName & ";Integrated Security=yes;"
         End If

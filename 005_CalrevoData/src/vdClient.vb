@@ -370,14 +370,13 @@ Public Class claOLEdbConnection
         ' A new connection has no transaction.
         _TransactionStarted = False
 
-        With _oOleDbConnection
-            .ConnectionString _
-                = "Provider=" & _Provider _
-                & ";Data Source=" & _DataSourceName _
-                & ";User ID=" & _UserId _
-                & ";Password=""" & _UserPassword _
-                & """;Jet OLEDB:Database Password=""" & _DataBasePassword & """;"
-        End With
+        Dim oBuilder As New OleDbConnectionStringBuilder
+        oBuilder.Provider = _Provider
+        oBuilder.DataSource = _DataSourceName
+        oBuilder("User ID") = _UserId
+        oBuilder("Password") = _UserPassword
+        oBuilder("Jet OLEDB:Database Password") = _DataBasePassword
+        _oOleDbConnection.ConnectionString = oBuilder.ConnectionString
 
         Try
             _oOleDbConnection.Open()
