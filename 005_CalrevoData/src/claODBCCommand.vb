@@ -79,7 +79,9 @@ Public Class claODBCReader
                 ' Keys are the lowercased names, which match the ParameterName set during
                 ' extraction. Each value starts as "" from AddParameter until the caller sets
                 ' it.
-                _oODBCCommand.Parameters.Item(en.Key).value = en.Value
+                For Each oParameter As OdbcParameter In _oODBCCommand.Parameters
+                    If oParameter.ParameterName = CStr(en.Key) Then oParameter.Value = en.Value
+                Next
             Loop
         End If
 
@@ -359,7 +361,9 @@ Public Class claODBCCommand
             Dim en As IDictionaryEnumerator
             en = _ValParameters.GetEnumerator
             Do While en.MoveNext
-                _oodbcCommand.Parameters.Item(en.Key).value = en.Value
+                For Each oParameter As OdbcParameter In _oodbcCommand.Parameters
+                    If oParameter.ParameterName = CStr(en.Key) Then oParameter.Value = en.Value
+                Next
             Loop
         End If
 
@@ -405,7 +409,9 @@ Public Class claODBCCommand
             Dim en As IDictionaryEnumerator
             en = _ValParameters.GetEnumerator
             Do While en.MoveNext
-                _oodbcCommand.Parameters.Item(en.Key).value = en.Value
+                For Each oParameter As OdbcParameter In _oodbcCommand.Parameters
+                    If oParameter.ParameterName = CStr(en.Key) Then oParameter.Value = en.Value
+                Next
             Loop
         End If
 

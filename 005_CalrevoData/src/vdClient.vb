@@ -64,7 +64,9 @@ Public Class claODBCAdapter
         If _ValSelectParameters.Count > 0 Then
             Dim s As IDictionaryEnumerator = _ValSelectParameters.GetEnumerator
             Do While s.MoveNext
-                _oODBCSelect.Parameters.Item(s.Key).value = s.Value
+                For Each oParameter As OdbcParameter In _oODBCSelect.Parameters
+                    If oParameter.ParameterName = CStr(s.Key) Then oParameter.Value = s.Value
+                Next
             Loop
         End If
 
