@@ -120,4 +120,20 @@ Public Class claSQLConnectionTests
         l_Cnx.Close()
     End Sub
 
+    <Fact>
+    Public Sub Ouvre_Avec_Un_Mot_De_Passe_Contenant_Un_Guillemet()
+        Dim l_Provider As New claDataObjectProvider
+        Dim l_Sa As claDataConnection = Connecter(l_Provider)
+        Executer(l_Provider, "EXEC sp_addlogin 'commercial', 'mot""passe'")
+        l_Sa.Close()
+
+        Dim l_Cnx As claDataConnection = New claDataObjectProvider().NewDataConnection(eDataProvider.SqlClient, eDataEngine.SQLServer)
+        l_Cnx.DataSourceName = "127.0.0.1," & _Serveur.Port
+        l_Cnx.DataBaseName = "master"
+        l_Cnx.UserId = "commercial"
+        l_Cnx.UserPassword = "mot""passe"
+        Assert.True(l_Cnx.Open(), l_Cnx.ErrorMsg)
+        l_Cnx.Close()
+    End Sub
+
 End Class
