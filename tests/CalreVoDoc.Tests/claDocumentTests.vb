@@ -57,6 +57,18 @@ Public Class claDocumentTests
     End Sub
 
     <Fact>
+    Public Sub Un_Fichier_Refuse_Pour_Sa_Taille_Reste_Libre()
+        Dim strDossier As String = NouveauDossier()
+        Dim strSource As String = Path.Combine(strDossier, "gros.bin")
+        File.WriteAllBytes(strSource, New Byte(2097152) {})
+        Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Function() New claDocument("gros.bin").ChargerDonnees(strSource, False))
+        Assert.Equal("La taille du fichier dépasse la limite autorisée", ex.Message)
+
+        File.WriteAllBytes(strSource, New Byte(2047) {})
+        Directory.Delete(strDossier, True)
+    End Sub
+
+    <Fact>
     Public Sub Donnees_Compressees_Illisibles_Echouent_Sans_Changer_Le_Document()
         Dim oDoc As New claDocument("corrompu.zip")
         Dim bytData() As Byte = {1, 2, 3, 4, 5, 6, 7, 8}
