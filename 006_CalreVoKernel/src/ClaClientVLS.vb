@@ -40,6 +40,7 @@ Public Class claClientVLS
        Private _Titre_MsgBox As String = ""
 
        Private _TimerKeepAlive As Timers.Timer
+       Private ReadOnly _VerrouTimer As New Object
 
 	Public Event Evt_Arret_Application()
 	''' <summary>
@@ -383,19 +384,23 @@ Public Class claClientVLS
            ' Waits TPS_DECONNEXION_SLEEP (1000 ms) before reconnecting.
            System.Threading.Thread.Sleep(CInt(TPS_DECONNEXION_SLEEP))
 
-           ' A server that cannot be reached on close is not reported.
-           If Not (_oClientTCP.Connexion_Serveur()) Then
+           SyncLock _oClientTCP
+               ' A server that cannot be reached on close is not reported.
+               If Not (_oClientTCP.Connexion_Serveur()) Then
+                   _oClientTCP.Deconnexion_Serveur()
+                   Return
+               End If
+
+               l_Return = f_Envoi_Demande_Client("040")
+
                _oClientTCP.Deconnexion_Serveur()
-               Return
-           End If
-
-           l_Return = f_Envoi_Demande_Client("040")
-
-           _oClientTCP.Deconnexion_Serveur()
+           End SyncLock
 
        End Sub
 
        Private Sub f_Demarrer_KeepAlive()
+
+           f_Arreter_KeepAlive()
 
            _Nb_KeepAlive_Manques = 0
 
@@ -411,14 +416,16 @@ Public Class claClientVLS
 
        Private Sub f_Arreter_KeepAlive()
 
-           If Not (_TimerKeepAlive Is Nothing) Then
-               ' AutoReset False before Close so no further Elapsed is queued. Setting the field
-               ' to Nothing makes a second call a no-op.
-               _TimerKeepAlive.AutoReset = False
-               _TimerKeepAlive.Close()
-               _TimerKeepAlive.Dispose()
-               _TimerKeepAlive = Nothing
-           End If
+           SyncLock _VerrouTimer
+               If Not (_TimerKeepAlive Is Nothing) Then
+                   ' AutoReset False before Close so no further Elapsed is queued. Setting the field
+                   ' to Nothing makes a second call a no-op.
+                   _TimerKeepAlive.AutoReset = False
+                   _TimerKeepAlive.Close()
+                   _TimerKeepAlive.Dispose()
+                   _TimerKeepAlive = Nothing
+               End If
+           End SyncLock
 
        End Sub
        ''' <summary>
@@ -428,8 +435,10 @@ Public Class claClientVLS
        ''' </summary>
        Private Sub OnTimer_KeepAlive(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
 
+           Dim l_Timer As Timers.Timer = CType(source, Timers.Timer)
+
            ' Arreter le timer
-           _TimerKeepAlive.Enabled = False
+           l_Timer.Enabled = False
 
            If _Session_Etablie Then
                Dim oBGW As New System.ComponentModel.BackgroundWorker()
@@ -445,7 +454,9 @@ Public Class claClientVLS
            End If
 
            ' Activer le timer
-           _TimerKeepAlive.Enabled = True
+           SyncLock _VerrouTimer
+               If l_Timer Is _TimerKeepAlive Then l_Timer.Enabled = True
+           End SyncLock
 
 
            If _Arret_Programme Then
@@ -458,6 +469,7 @@ Public Class claClientVLS
 
            Dim l_Reponse_Serveur As String = ""
 
+           SyncLock _oClientTCP
            ' Si on est ici, c'est que la session est etablie et il faut donc envoyer
            ' une demande de keepalive a Volume Licence Server
 
@@ -512,6 +524,7 @@ Public Class claClientVLS
            If _oProtocole_client.Redemarrage_Session_Necessaire Then
                Demarrer_Session(_Jetons)
            End If
+           End SyncLock
 
        End Sub
 
