@@ -48,8 +48,7 @@ Public Class ClaCryptographie
 
         ' Vérification longueur clé 8 caractères
         If p_Cle8.Length <> 8 Then
-            MsgBox("[Internal error] Longueur clé erronée !")
-            Exit Sub
+            Throw New ArgumentException("[Internal error] Longueur clé erronée !", "p_Cle8")
         End If
 
         ' Clé de cryptage spécifique
@@ -120,7 +119,8 @@ Public Class ClaCryptographie
             _chaine_encryptee = System.Convert.ToBase64String(vEncryptedStream.ToArray)
             Return True
 
-        Catch
+        Catch ex As Exception
+            _ErrorMsg = ex.Message
             Return False
         End Try
 
@@ -150,7 +150,8 @@ Public Class ClaCryptographie
             _chaine_decryptee = System.Text.Encoding.UTF8.GetString(vEncryptedStream.ToArray)
             Return True
 
-        Catch
+        Catch ex As Exception
+            _ErrorMsg = ex.Message
             Return False
         End Try
 
