@@ -91,10 +91,10 @@ Public Class ClaLocalisation
             'Un Msgbox doit rester en français
             GetText = p_DefautValue
         Else
-            ' GetString without a culture argument resolves against the thread's
-            ' CurrentUICulture, not _CultureInfo. This branch is also reached while _Language
+            ' GetString resolves against _CultureInfo, or the thread's CurrentUICulture while
+            ' it is still Nothing. This branch is also reached while _Language
             ' is still "".
-            GetText = _RessourceManager.GetString(p_ResourceKey)
+            GetText = _RessourceManager.GetString(p_ResourceKey, _CultureInfo)
             If GetText Is Nothing Then GetText = p_DefautValue
         End If
 
