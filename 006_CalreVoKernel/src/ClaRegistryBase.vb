@@ -48,7 +48,7 @@ Public Class ClaRegistryBase
                     ReDim v_Res(v_Names.GetUpperBound(0), 1)
                     For i = 0 To v_Names.GetUpperBound(0)
                         v_Res(i, 0) = v_Names(i)
-                        v_Res(i, 1) = v_Reg.GetValue(v_Names(i), "")
+                        v_Res(i, 1) = Convert.ToString(v_Reg.GetValue(v_Names(i), ""))
                     Next
                 End If
 
@@ -102,7 +102,7 @@ Public Class ClaRegistryBase
     End Function
 
     Public Function DeleteValue(ByRef p_RegRoot As RegistryKey, ByRef p_Path As String, ByRef p_Name As String) As Boolean
-        Dim RegKey As RegistryKey
+        Dim RegKey As RegistryKey = Nothing
 
         Try
             RegKey = p_RegRoot.OpenSubKey(p_Path, True)
@@ -112,6 +112,7 @@ Public Class ClaRegistryBase
             RegKey.Close()
             Return True
         Catch
+            If RegKey IsNot Nothing Then RegKey.Close()
             Return False
         End Try
     End Function
