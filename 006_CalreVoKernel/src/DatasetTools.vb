@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 Public Class DatasetTools
 
     ''' <summary>
-    ''' Unlike DataSet.HasChanges, reports True only for an added row or a value that differs
+    ''' Unlike DataSet.HasChanges, reports True only for an added or deleted row or a value that differs
     ''' from its original. An edit set back to its original value does not count.
     ''' </summary>
     Public Shared Function HasChanges(ByVal ds As System.Data.DataSet) As Boolean
@@ -21,7 +21,7 @@ Public Class DatasetTools
         For Each l_dt As DataTable In ds.Tables
 
             For Each l_row As DataRow In l_dt.Rows
-                If l_row.RowState = DataRowState.Added Then
+                If l_row.RowState = DataRowState.Added OrElse l_row.RowState = DataRowState.Deleted Then
                     l_HasRealChanges = True
                     Exit For
 
