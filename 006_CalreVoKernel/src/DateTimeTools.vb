@@ -176,7 +176,7 @@ Public Class DateTimeTools
 
         l_DayOfWeek = CType(p_Date.DayOfWeek, Integer)
 
-        If l_DayOfWeek = 7 Then
+        If l_DayOfWeek = DayOfWeek.Sunday Then
             Return p_Date.Date
         Else
             ' A Wednesday (3) moves forward 4 days to the Sunday. The time part is dropped.
@@ -195,7 +195,11 @@ Public Class DateTimeTools
 
 
         ' FirstFourDayWeek with Monday as the first day matches the ISO rule that week 1 holds
-        ' the year's first Thursday.
+        ' the year's first Thursday, once Monday to Wednesday are moved on to the Thursday of their week.
+        Dim l_day As DayOfWeek = l_gc.GetDayOfWeek(p_date)
+        If l_day >= DayOfWeek.Monday AndAlso l_day <= DayOfWeek.Wednesday Then
+            p_date = p_date.AddDays(3)
+        End If
         l_WeekOfYear = l_gc.GetWeekOfYear(p_date, Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
         Return l_WeekOfYear
 
