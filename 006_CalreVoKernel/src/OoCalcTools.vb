@@ -21,14 +21,16 @@ Public Class OoCalcTools
 
     '=========================================================================
 	Public Shared Function GetFormatId(ByRef p_oDoc As Object, ByVal p_NumberFormat As String) As Integer
-		' Only the last format string and its id are kept, shared by every caller and every
-		' document. Repeating the same string returns the cached id without asking p_oDoc.
+		' Only the last format string, its document and its id are kept, shared by every caller.
+		' Repeating the same string for the same document returns the cached id without asking p_oDoc.
 		Static t_LastFormatId As Integer = 0
 		Static t_LastFormat As String = ""
+		Static t_LastDoc As Object = Nothing
 
-		If p_NumberFormat = t_LastFormat Then Return t_LastFormatId
+		If p_NumberFormat = t_LastFormat AndAlso p_oDoc Is t_LastDoc Then Return t_LastFormatId
 
 		t_LastFormat = p_NumberFormat
+		t_LastDoc = p_oDoc
 		' queryKey gives -1 when the format is unknown in the document's character locale. p_oDoc
 		' is late-bound.
 		t_LastFormatId = p_oDoc.getNumberFormats.queryKey(p_NumberFormat, p_oDoc.CharLocale, True)
