@@ -135,11 +135,11 @@ Public Class SqlTools
 
     Public Shared Function PrepareDate(ByVal p_Date As Date) As String
         ' The month comes before the day in the literal.
-        Return "#" + p_Date.ToString("MM/dd/yyyy") + "#"
+        Return "#" + p_Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "#"
     End Function
 
     Public Shared Function PrepareDateTime(ByVal p_Date As DateTime) As String
-        Return "#" + p_Date.ToString("MM/dd/yyyy HH:mm:ss") + "#"
+        Return "#" + p_Date.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "#"
     End Function
 
 End Class
