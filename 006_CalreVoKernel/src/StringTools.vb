@@ -119,12 +119,12 @@ Public Class StringTools
     End Function
 
     ''' <summary>
-    ''' Removes text from each # to the end of its line. Line breaks must be CRLF to end a comment.
+    ''' Removes text from each comment symbol (# by default) to the end of its line. Line breaks must be CRLF to end a comment.
     ''' </summary>
     Public Shared Function Retirer_Lignes_Commentaire(ByVal p_Chaine As String, Optional ByVal p_Symbole As String = "#") As String
         Dim l_FireWall_index As Integer
         Dim l_Return_Carriage_index As Integer
-        l_FireWall_index = p_Chaine.IndexOf("#")
+        l_FireWall_index = p_Chaine.IndexOf(p_Symbole)
         While l_FireWall_index > -1
             l_Return_Carriage_index = p_Chaine.IndexOf(vbNewLine, l_FireWall_index)
             Select Case l_Return_Carriage_index
@@ -148,8 +148,8 @@ Public Class StringTools
                         p_Chaine = p_Chaine.Substring(0, l_FireWall_index) + p_Chaine.Substring(l_Return_Carriage_index)
                     End If
             End Select
-            ' Searching again from the start ends because each pass removes the # it found.
-            l_FireWall_index = p_Chaine.IndexOf("#")
+            ' Searching again from the start ends because each pass removes the symbol it found.
+            l_FireWall_index = p_Chaine.IndexOf(p_Symbole)
         End While
         Return p_Chaine
     End Function
