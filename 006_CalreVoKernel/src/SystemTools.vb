@@ -78,7 +78,7 @@ Public Class SystemTools
 
     ''' <summary>
     ''' Returns 0 for non-NT platforms and for NT before 5.1. It returns 5 for 5.1 and 5.2, 6 for
-    ''' 6.0 and 7 for 6.1. Any other minor of major 5 or 6 gives 99.
+    ''' 6.0 and 7 for 6.1. Any other minor of major 5 or 6, and any later major, gives 99.
     ''' </summary>
     Public Shared Function SupportedWindowsVersion() As Short
         Dim osInfo As System.OperatingSystem
@@ -113,7 +113,7 @@ Public Class SystemTools
                                 Return 99
                         End Select
                     Case Else
-                        Return 0
+                        Return 99
                 End Select
             Case Else
                 Return 0
