@@ -316,6 +316,7 @@ Public Class claAutoUpdate
             oJournal1.AjouterInfo(" Chemin : " & _WaitingUpdate_FilePath)
             f_RAZ_Fichier_XML_Update_Auto()
             f_ShowFailedLaunchPopup()
+            oJournal1.Dispose()
             Return False
         End If
         oFic = New System.IO.FileInfo(_WaitingUpdate_FilePath)
@@ -326,6 +327,7 @@ Public Class claAutoUpdate
             oJournal1.AjouterInfo(" Taille attendue : " & lFileSize_Attendue & " - Taille téléchargée : " & oFic.Length)
             f_RAZ_Fichier_XML_Update_Auto()
             f_ShowFailedLaunchPopup()
+            oJournal1.Dispose()
             Return False
         End If
 
@@ -342,6 +344,7 @@ Public Class claAutoUpdate
         Else
             Process.Start(_WaitingUpdate_FilePath)
         End If
+        oJournal1.Dispose()
 
         Return True
 
