@@ -169,6 +169,8 @@ Public Class ClaIniFile
         w_Index = -1
         ReDim v_Section(-1)
         v_Tampon = ""
+        FileError = 0
+        FileDescription = ""
 
         Try
             '--- Chercher la ligne de la section
@@ -208,8 +210,8 @@ Public Class ClaIniFile
             End If
 
         Catch
-            ' Only the first error is recorded. While FileError is nonzero, later failures
-            ' here show that first code and description.
+            ' FileError is cleared at the start of each load, so the message shows the error
+            ' of this load.
             If FileError = 0 Then
                 FileError = Err.Number
                 FileDescription = Err.Description
