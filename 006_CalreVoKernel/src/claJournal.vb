@@ -91,7 +91,11 @@ Public Class claJournal : Implements IDisposable
     ''' <remarks></remarks>
     Public Overrides Function ToString() As String
         If Not My.Computer.FileSystem.FileExists(_Fichier) Then Return ""
-        Return File.ReadAllText(_Fichier)
+        Using w_fs As New FileStream(_Fichier, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            Using w_sr As New StreamReader(w_fs)
+                Return w_sr.ReadToEnd()
+            End Using
+        End Using
     End Function
 
 
@@ -246,6 +250,8 @@ Public Class claJournal : Implements IDisposable
                 Exit Sub
             End Try
         End If
+
+        If _SW Is Nothing Then Exit Sub
 
         If _Chrono IsNot Nothing Then
             If _Chrono.IsRunning Then
