@@ -51,7 +51,7 @@ Public Class DataviewTools
 
         For Each l_DataRowView As DataRowView In p_DataView
             l_Idx = l_Idx + 1
-            l_Compare = String.Compare(CType(l_DataRowView.Item(p_Column), String), p_Chaine, True)
+            l_Compare = String.Compare(If(IsDBNull(l_DataRowView.Item(p_Column)), Nothing, CType(l_DataRowView.Item(p_Column), String)), p_Chaine, True)
 
             If l_Compare = 0 Then
                 'La valeur est egale
