@@ -1,17 +1,16 @@
 Public Class DateTimeTools
 
     ''' <summary>
-    ''' The "/" in the format is replaced by the current culture's date separator. The literal
-    ''' therefore has slashes only where that separator is "/", as under French settings.
+    ''' The literal has slashes and the month first, whatever the thread's culture.
     ''' </summary>
     Public Shared Function DateToLitteral(ByVal p_Date As DateTime) As String
         'transforme une date en masque US pour les requetes Access
-        Return "#" + p_Date.ToString("MM/dd/yyyy") + "#"
+        Return "#" + p_Date.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "#"
     End Function
 
     Public Shared Function DateTimeToLitteral(ByVal p_Date As DateTime) As String
         'transforme une date/heure en masque US pour les requetes Access
-        Return "#" + p_Date.ToString("MM/dd/yyyy HH:mm:ss") + "#"
+        Return "#" + p_Date.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) + "#"
     End Function
 
     ''' <summary>
@@ -20,7 +19,7 @@ Public Class DateTimeTools
     ''' </summary>
     Public Shared Function DateToSQLServer(ByVal p_Date As DateTime) As String
         'transforme une date en masque Microsoft SQL Server
-        Return "CONVERT(datetime,'" + p_Date.ToString("dd/MM/yyyy") + "',103)"
+        Return "CONVERT(datetime,'" + p_Date.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) + "',103)"
     End Function
 
     ''' <summary>
