@@ -158,13 +158,13 @@ Public Class DateTimeTools
         'retourne le changement de lundi le plus proche de p_Date
         Dim l_DayOfWeek As Integer
 
-        l_DayOfWeek = CType(p_Date.DayOfWeek, Integer)
+        l_DayOfWeek = GetDayOfWeek(p_Date)
 
         If l_DayOfWeek = DayOfWeek.Monday Then
             Return p_Date.Date
         Else
-            ' DayOfWeek gives Sunday 0. A Wednesday (3) moves back 2 days to its Monday, while
-            ' a Sunday moves forward 1 day to the following Monday. The time part is dropped.
+            ' A Wednesday (3) moves back 2 days to its Monday, and a Sunday (7) 6 days. The time
+            ' part is dropped.
             Return p_Date.Date.AddDays(1 - l_DayOfWeek)
         End If
     End Function
