@@ -270,6 +270,8 @@ Public Class claMailService
             End If
             Return False
         Finally
+            v_Mail.Dispose()
+            If v_SmtpClient IsNot Nothing Then v_SmtpClient.Dispose()
             v_Mail = Nothing
             v_SmtpClient = Nothing
         End Try
