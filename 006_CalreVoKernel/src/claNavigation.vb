@@ -99,10 +99,11 @@ Public Class claNavigation
         _al_Navigation.Clear()
         ' Clear must come before Capacity, which cannot be set below the current count.
         _al_Navigation.Capacity = Capacity
-        _Idx_Navigation = 0
+        _Idx_Navigation = -1
     End Sub
 
     Public Function Add(ByVal Key As Integer) As Integer
+        If _Idx_Navigation = -1 Then _Idx_Navigation = 0
         Return _al_Navigation.Add(Key)
     End Function
     Public Function GetCurrentKey(ByVal Depuis_LivreBord As Boolean) As Integer
@@ -151,7 +152,7 @@ Public Class claNavigation
 
 
         ' Returns False both when there was nothing to remove and when the list is now empty.
-        If _al_Navigation.Count = 0 Then : Return False : End If
+        If _al_Navigation.Count = 0 Then : _Idx_Navigation = -1 : Return False : End If
 
         ' Removing the last key moves the position to the new last key. Otherwise the position
         ' now points at the key that followed.
@@ -221,7 +222,7 @@ Public Class claNavigation
 
         For idx = _al_Navigation.Count - 1 To 0 Step -1
 
-            If _al_Navigation.Item(idx) <> p_KeyToRemove Then : Exit For : End If
+            If _al_Navigation.Item(idx) <> p_KeyToRemove Then : Continue For : End If
 
             ' On supprime la cle dans la navigation
             _al_Navigation.RemoveAt(idx)
