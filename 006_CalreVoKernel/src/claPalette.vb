@@ -132,6 +132,13 @@ Public Class claPalette
                     v_ArrayEloignee.Add(v_Couleur2)
                 End If
             Next
+            'sans couleur de base, prend une couleur quelconque de la palette
+            If v_ArrayEloignee.Count = 0 Then
+                v_ArrayEloignee.AddRange(_Couleurs.Values)
+            End If
+            If v_ArrayEloignee.Count = 0 Then
+                Return Nothing
+            End If
             v_Random = New System.Random
             Return v_ArrayEloignee(v_Random.Next(v_ArrayEloignee.Count))
         ElseIf v_ArrayRefColor.Count = _Couleurs.Count Then
