@@ -228,7 +228,7 @@ Public Class claProtocoleClientVMC
         Cle_Cryptage = _Cle4_Crypto_Demande & "EGKJ"
         _Crypto = New ClaCryptographie(eDomaineCrypto.client_serveur, Cle_Cryptage)
         If _Crypto.EncrypteChaine(_Demande_Client) Then
-            _Demande_Client = _Cle4_Crypto_Demande & _Crypto.ChaineEncryptee
+            _Demande_Client = "1" & _Cle4_Crypto_Demande & _Crypto.ChaineEncryptee ' flag pour indiquer que la demande est cryptée
             Return True
         End If
         Return False
