@@ -799,7 +799,7 @@ Public Class claSoundex
       Return iArrChaineVide
     End If
 
-    Return iMots.Split
+    Return iMots.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
   End Function
 
@@ -1097,10 +1097,10 @@ Public Class claSoundex
       ' starts a successive pair.
       If iMotRefTrouve AndAlso iIndexMotFind < iNbMotsFindMax AndAlso iIndexMotRef < iNbMotsRef Then
         ' A successive pair is counted when the next found word begins with the next reference
-        ' word, or with that word's stored soundex code. The next found word is not claimed here
-        ' and is still matched on its own turn.
+        ' word, or when its soundex code begins with that word's non-empty stored soundex code. The
+        ' next found word is not claimed here and is still matched on its own turn.
         If iArrFindExactly(iIndexMotFind + 1).StartsWith(_Ref_Exactly(iIndexMotRef + 1)) OrElse _
-        iArrFindExactly(iIndexMotFind + 1).StartsWith(_Ref_Soundex(iIndexMotRef + 1)) Then
+        (_Ref_Soundex(iIndexMotRef + 1).Length > 0 AndAlso CalcSoundex(iArrFindExactly(iIndexMotFind + 1)).StartsWith(_Ref_Soundex(iIndexMotRef + 1))) Then
           iNbItemsSuccessif = iNbItemsSuccessif + 1
         End If
       End If
