@@ -54,10 +54,13 @@ Public Class claWebClient
             Return False
         Catch v_Ex As Net.WebException
             _Message = v_Ex.Message
+            If v_Ex.Response IsNot Nothing Then v_Ex.Response.Close()
             Return False
         Catch v_Ex As Exception
             _Message = v_Ex.Message
             Return False
+        Finally
+            If v_Response IsNot Nothing Then v_Response.Close()
         End Try
     End Function
 
