@@ -307,10 +307,11 @@ Public Class claXmlIniManager
                 ' missing INI file leaves an empty document that is initialized but not saved.
                 _XmlDoc.Save(_FilePath)
             End If
-            ' In the Catch path this line is skipped, so _Initialized keeps its earlier value
-            ' while the document has already been replaced.
+            ' In the Catch path this line is skipped and _Initialized is set to False, since
+            ' the document has already been replaced.
             _Initialized = True
         Catch ex As Exception
+            _Initialized = False
             If TR IsNot Nothing Then
                 TR.Close()
             End If
@@ -1030,19 +1031,21 @@ Public Class claXmlIniManager
     Private Sub f_ParseLineXml(ByVal w_LigneIni As String)
         ' Static keeps the current section between calls on this instance, so each key line
         ' goes under the last "[" header read. Key lines read while it is still Nothing are
-        ' dropped. It is not reset when ImportIniFile starts again.
+        ' dropped. It is cleared when it belongs to an earlier document.
         Static w_XmlElementCurrentSection As XmlElement = Nothing
+        If w_XmlElementCurrentSection IsNot Nothing AndAlso w_XmlElementCurrentSection.OwnerDocument IsNot _XmlDoc Then w_XmlElementCurrentSection = Nothing
 
         w_LigneIni = w_LigneIni.TrimStart()
         If w_LigneIni.Length = 0 Then
         Else
             Select Case w_LigneIni.Substring(0, 1)
+                Case ";"
                 Case "["
                     ' Strips every leading "[" and trailing "]", so "[[Main]]" gives "Main".
-                    ' f_CreateSection lowers it to "main". A header repeated in the file adds
-                    ' a second section element, and lookups only ever find the first one.
+                    ' The name is lowered to "main". A header repeated in the file reuses
+                    ' the existing section element.
                     w_LigneIni = w_LigneIni.TrimStart("[").TrimEnd("]")
-                    w_XmlElementCurrentSection = f_CreateSection(w_LigneIni)
+                    w_XmlElementCurrentSection = f_GetOrCreateSection(w_LigneIni)
                 Case Else
                     Dim w_Key As String
                     Dim w_Value As String
@@ -1050,10 +1053,9 @@ Public Class claXmlIniManager
                     Dim w_XmlItem As XmlElement
                     ' Only an "=" after the first character splits the line. A line starting
                     ' with "=" or with no "=" becomes a key with an empty value. With "a=b=c"
-                    ' the value is "b", because only the first two parts of the split are
-                    ' kept.
+                    ' the value is "b=c", because the split stops after the first "=".
                     If w_LigneIni.IndexOf("=") > 0 Then
-                        w_values = w_LigneIni.Split("=")
+                        w_values = w_LigneIni.Split(New Char() {"="c}, 2)
                         w_Key = w_values(0).Trim
                         w_Value = w_values(1).Trim
                     Else
