@@ -84,6 +84,9 @@ Public Class ClaTcpClient
 
                 ' Each attempt starts from a fresh TcpClient, because one closed by the timer
                 ' cannot connect again.
+                If _TcpClient IsNot Nothing Then
+                    _TcpClient.Close()
+                End If
                 _TcpClient = New TcpClient
                 _TcpClient.SendBufferSize = ctSendBufferSize
                 _TcpClient.SendTimeout = ctSendTimeout
@@ -233,6 +236,7 @@ Public Class ClaTcpClient
                 Try
 
                     ' Traitement Cas nominal
+                    Dim dec As Decoder = Encoding.GetEncoding(_CodePageData).GetDecoder()
 
                     Do
 
@@ -245,11 +249,12 @@ Public Class ClaTcpClient
                         ' reply.
                         If bytesReadedCount > 0 Then
                             Reply_Flag = True
-                            Dim enc As Encoding = Encoding.GetEncoding(_CodePageData)
-                            Readed = enc.GetString(BytesReaded)
-                            ' As on the server side, each byte gives one character in the default
-                            ' Windows-1252.
-                            p_Reponse_Serveur = p_Reponse_Serveur & Readed.Substring(0, bytesReadedCount)
+                            Dim chars As Char() = New Char(dec.GetCharCount(BytesReaded, 0, bytesReadedCount)) {}
+                            Dim nChars As Integer = dec.GetChars(BytesReaded, 0, bytesReadedCount, chars, 0)
+                            ' Only the bytes read are decoded; a character split between two reads
+                            ' is kept by the decoder until its last bytes arrive.
+                            Readed = New String(chars, 0, nChars)
+                            p_Reponse_Serveur = p_Reponse_Serveur & Readed
                         End If
 
                     Loop While _NetworkStream.DataAvailable
