@@ -141,6 +141,7 @@ Public Class ClaTcpServeur
         Dim Nb_Bytes_Readed As Integer = 0
         Dim Client_Request_flag As Boolean = False
         Dim Can_Read As Boolean = False
+        Dim dec As Decoder = Nothing
 
         p_Demande_Client = ""
         Dim i As Integer = 1
@@ -175,10 +176,13 @@ Public Class ClaTcpServeur
                     If Nb_Bytes_Readed > 0 Then
                         Client_Request_flag = True
                         Dim enc As Encoding = Encoding.GetEncoding(_CodePageData)
-                        readed = enc.GetString(bytesReaded)
-                        ' With the default Windows-1252, each byte decodes to one character, so
-                        ' the first Nb_Bytes_Readed characters are exactly the bytes read.
-                        p_Demande_Client = p_Demande_Client & readed.Substring(0, Nb_Bytes_Readed)
+                        If dec Is Nothing Then dec = enc.GetDecoder()
+                        ' Only the bytes read are decoded; the decoder keeps a character split
+                        ' across reads until its remaining bytes arrive.
+                        Dim chars As Char() = New Char(dec.GetCharCount(bytesReaded, 0, Nb_Bytes_Readed)) {}
+                        Dim nbChars As Integer = dec.GetChars(bytesReaded, 0, Nb_Bytes_Readed, chars, 0)
+                        readed = New String(chars, 0, nbChars)
+                        p_Demande_Client = p_Demande_Client & readed
                     End If
 
                 Loop While _NetworkStream.DataAvailable
