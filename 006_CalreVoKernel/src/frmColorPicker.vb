@@ -160,6 +160,7 @@ Public Class frmColorPicker
 
         monBrush = New SolidBrush(_MatriceCouleurs(i - 1, j - 1))
         e.Graphics.FillPolygon(monBrush, p)
+        monBrush.Dispose()
 
     End Sub
     Private Sub f_Dessiner_Un_Contour(ByVal i As Short, ByVal j As Short, ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -171,6 +172,7 @@ Public Class frmColorPicker
 
         monPen = New Pen(Color.Black)
         e.Graphics.DrawPolygon(monPen, p)
+        monPen.Dispose()
 
     End Sub
     Private Sub PicDessin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pic_Dessin.MouseDown
