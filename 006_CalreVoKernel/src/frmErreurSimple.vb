@@ -104,6 +104,7 @@ Public Class frmErreurSimple
     Private Sub btn_Details_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Details.Click
 
         Me.AutoSizeMode = Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.AutoSize = True
 
         If Me._isDetailVisible Then
 
