@@ -226,9 +226,13 @@ Public Class frmHatchPicker
         ' Same highlight rule as for the squares: dark blue for the chosen state, blue for the
         ' current one.
         If Me._MotifChoisi = -1 Then
-            g.DrawRectangle(New Drawing.Pen(Color.DarkBlue, 3), l_Rectangle)
+            Using l_Pen As New Drawing.Pen(Color.DarkBlue, 3)
+                g.DrawRectangle(l_Pen, l_Rectangle)
+            End Using
         ElseIf Me._MotifAncien = -1 Then
-            g.DrawRectangle(New Drawing.Pen(Color.Blue, 3), l_Rectangle)
+            Using l_Pen As New Drawing.Pen(Color.Blue, 3)
+                g.DrawRectangle(l_Pen, l_Rectangle)
+            End Using
         Else
             g.DrawRectangle(Pens.Black, l_Rectangle)
         End If
@@ -255,12 +259,17 @@ Public Class frmHatchPicker
         End With
 
         g.FillRectangle(l_Hatch, l_Rectangle)
+        l_Hatch.Dispose()
 
         ' The chosen style wins over the current one, so a square that is both is drawn dark blue.
         If p_Motif = Me._MotifChoisi Then
-            g.DrawRectangle(New Drawing.Pen(Color.DarkBlue, 3), l_Rectangle)
+            Using l_Pen As New Drawing.Pen(Color.DarkBlue, 3)
+                g.DrawRectangle(l_Pen, l_Rectangle)
+            End Using
         ElseIf p_Motif = Me._MotifAncien Then
-            g.DrawRectangle(New Drawing.Pen(Color.Blue, 3), l_Rectangle)
+            Using l_Pen As New Drawing.Pen(Color.Blue, 3)
+                g.DrawRectangle(l_Pen, l_Rectangle)
+            End Using
         Else
             g.DrawRectangle(Pens.Black, l_Rectangle)
         End If
@@ -362,6 +371,7 @@ Public Class frmHatchPicker
                 Color.Black, Color.White)
         End If
         e.Graphics.FillRectangle(f, Me.pic_Ancien.ClientRectangle)
+        f.Dispose()
     End Sub
 
     Private Sub pic_nouveau_Paint(ByVal sender As Object, _
@@ -377,6 +387,7 @@ Public Class frmHatchPicker
                 Color.Black, Color.White)
         End If
         e.Graphics.FillRectangle(f, Me.pic_Nouveau.ClientRectangle)
+        f.Dispose()
     End Sub
 
     Private Sub Pic_Dessin_Paint(ByVal sender As Object, _
