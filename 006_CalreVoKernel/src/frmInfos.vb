@@ -263,7 +263,7 @@ Public Class frmInfos
                         Case 0
                             fm_Get_Version_OS = "Windows 95"
                         Case 10
-                            If .Version.Revision.ToString() = "2222A" Then
+                            If .Version.Build = 2222 Then
                                 fm_Get_Version_OS = _oLocal.GetText("_#0014", "Windows 98 Deuxieme Edition")
                             Else
                                 fm_Get_Version_OS = "Windows 98"
@@ -512,7 +512,7 @@ Public Class frmInfos
         m = Dir(lDossierApp & "\", FileAttribute.Directory)
         Do While m <> ""
             ' A Directory search also returns plain files; GetAttr keeps only folders.
-            If (GetAttr(lDossierApp & "\" & m) And vbDirectory) = vbDirectory Then
+            If m <> "." AndAlso m <> ".." AndAlso (GetAttr(lDossierApp & "\" & m) And vbDirectory) = vbDirectory Then
                 ' k is a Short, so more than 32767 subfolders would overflow.
                 k = CType(k + 1, Short)
                 ReDim Preserve SousDossierApp(k)
@@ -617,7 +617,9 @@ Public Class frmInfos
 
         ' Prints the built text with a header drawn at (50, 50) on one page.
         TextFois = TextFois & Me._InfosText
-        e.Graphics.DrawString(TextFois, New Font(Me.Lis_Infos.Font.Name, 9, FontStyle.Bold), Brushes.Black, 50, 50)
+        Using lFont As New Font(Me.Lis_Infos.Font.Name, 9, FontStyle.Bold)
+            e.Graphics.DrawString(TextFois, lFont, Brushes.Black, 50, 50)
+        End Using
         'texte, police, coloration, position
     End Sub
 
