@@ -229,6 +229,7 @@ Public Class frmPrintPreview
             lZoom = ctl_Preview.Zoom
             ' Supprimer
             Controls.Remove(ctl_Preview)
+            ctl_Preview.Dispose()
         End If
         ' Créer le contrôle
         ctl_Preview = New PrintPreviewControl()
@@ -422,9 +423,9 @@ Public Class frmPrintPreview
     End Sub
 
     ''' <summary>
-    ''' Returns True once the print dialog returns OK. An error while opening the dialog is shown
-    ''' and gives False. OnReBuild is raised just before Print so the printed pages match the
-    ''' current settings.
+    ''' Returns True once the print dialog returns OK and printing succeeds. An error while opening
+    ''' the dialog or printing is shown and gives False. OnReBuild is raised just before Print so
+    ''' the printed pages match the current settings.
     ''' </summary>
     Public Function Impression_Lancer() As Boolean
         Dim lPrintDialog As New PrintDialog()
@@ -454,6 +455,8 @@ Public Class frmPrintPreview
                 ctl_Preview.Document.PrintController = _PrintController
                 ctl_Preview.Document.Print()
             Catch Ex As Exception
+                MsgBox(Ex.Message, MsgBoxStyle.Information, "")
+                Return False
             End Try
             Return True
         Else
