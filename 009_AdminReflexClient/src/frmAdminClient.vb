@@ -336,8 +336,9 @@ Public Class frmAdminClient
 
         ' execution du drop base
         If g_AppLayer.DropDataBase(l_name_base) = False Then
-            ' After a failed drop, the user sees the error message only if reconnecting to the
-            ' local base also fails.
+            ' After a failed drop, the user sees the drop error message, then the local base is
+            ' reconnected.
+            MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical, g_Local.GetText("_#0114", "Connexion"))
             If g_AppLayer.ReConnexion_Base_Locale() = False Then MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical, g_Local.GetText("_#0114", "Connexion"))
             Exit Sub
         End If
