@@ -165,6 +165,7 @@ Partial Public Class frmAdminServeur
             End If
         Else
             If Not g_AppLayer.DropDataBase(sDatabaseName) Then
+                MsgBox(g_AppLayer.ErrorMsg, vbCritical, g_Local.GetText("_#0114", "Connexion"))
                 If Not g_AppLayer.ReConnexion_Base_Locale() Then
                     MsgBox(g_AppLayer.ErrorMsg, vbCritical, g_Local.GetText("_#0114", "Connexion"))
                 End If
@@ -427,13 +428,13 @@ Partial Public Class frmAdminServeur
     Public Sub Base_Nouveau()
         Dim oFormBase As frmDialogBaseERP
 
-        oFormBase = New frmDialogBaseERP
-
         ' Same rule as Base_Chercher_ERP: nothing is created while an active ERP base exists, even
         ' if this is called directly.
         If _Flag_Base_ERP_declaree Then
             Exit Sub
         End If
+
+        oFormBase = New frmDialogBaseERP
 
         With oFormBase
             .Id_base = 0
