@@ -249,7 +249,7 @@ Public Class frmDialogBase
                     l_Msg &= vbCrLf & g_Local.GetText("_#0080", "Les éventuelles modifications apportées dans cette base qui n'ont%1pas été synchronisées avec le serveur seront définitivement%2perdues.", vbCrLf, vbCrLf)
                     l_Msg &= vbCrLf & vbCrLf & g_Local.GetText("_#0081", "Voulez-vous continuer et désactiver cette base ?")
 
-                    If MsgBox(l_Msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, l_msg_title) = MsgBoxResult.No Then
+                    If MsgBox(l_Msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, l_msg_title) = MsgBoxResult.No Then
                         ' Row and checkbox are both reset so they agree, and the dialog stays open
                         ' with the base still active.
                         Me.row_DetailBase.actif = True
