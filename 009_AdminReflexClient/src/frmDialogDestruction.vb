@@ -54,7 +54,7 @@ Public Class frmDialogDestruction
         Me.Text = ""
         lbl_NomBase.Text = p_Nom_Base
         ' Focus starts on Annuler, so pressing Enter cancels rather than destroying the database.
-        btn_Annuler.Focus()
+        Me.ActiveControl = btn_Annuler
     End Sub
 
     Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_DropBase.Click
