@@ -148,6 +148,8 @@ Public Class frmDialogUserPrincipal
 
         _oBag = p_Bag
 
+        Me._App_User = New claAppUser(_oBag)
+
         _SaisieEnregistree = False        ' Tant que la saisie n'est pas enregistree.
 
         Formulaire_Configurer = User_Saisie_Initialiser()
