@@ -1460,7 +1460,7 @@ Public Class frmMainAdmin
                 Me.Refresh()
                 SetWaitCursor()
                 l_msg = g_Local.GetText("_#0251", "ATTENTION ! Etes-vous certain de vouloir RESTAURER la base serveur %1 ?", CStr(lst_Serveur_BasesLocales.SelectedItem))
-                If MsgBox(l_msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "ReflexClient") = MsgBoxResult.Yes Then
+                If MsgBox(l_msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "ReflexClient") = MsgBoxResult.Yes Then
                     l_appServeur.RestoreBase(CStr(lst_Serveur_BasesLocales.SelectedItem), l_BaseDir, .Fichier_Choisi)
                 End If
             Else
@@ -1949,14 +1949,16 @@ Public Class frmMainAdmin
         ' *****************************************************************
         ' *****************************************************************
         ' *****************************************************************
+        If l_Avec_Arg_Demo Then
+            _frmSynchro.ModifieEtatProgression1(100, g_Local.GetText("_#0107", "La création de la base de DEMONSTRATION est terminée."))
+            Threading.Thread.Sleep(2000)
+        End If
         ' Fin de la création, on ferme la fenêtre
         _frmSynchro.Close()
         _frmSynchro.Dispose()
 
         ' Et on lance le client
         If l_Avec_Arg_Demo Then
-            _frmSynchro.ModifieEtatProgression1(100, g_Local.GetText("_#0107", "La création de la base de DEMONSTRATION est terminée."))
-            Threading.Thread.Sleep(2000)
             Lancer_ReflexClient()
         Else
             MsgBox(g_Local.GetText("_#0097", "La création de la base %1 a été réalisée avec succès.", l_Nom_BaseClient), MsgBoxStyle.Information, "ReflexClient")
