@@ -103,7 +103,7 @@ Partial Class frmPickerSauvegarde
         Me.btn_Annuler.Name = "btn_Annuler"
         Me.btn_Annuler.Size = New System.Drawing.Size(75, 23)
         Me.btn_Annuler.TabIndex = 25
-        Me.btn_Annuler.Text = "Sélectionner"
+        Me.btn_Annuler.Text = "Annuler"
         Me.btn_Annuler.UseVisualStyleBackColor = False
         '
         'frmPickerSauvegarde
