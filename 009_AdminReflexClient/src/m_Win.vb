@@ -372,6 +372,7 @@ Public Class claWin2Print
 			Try
 				_PrintDocument.Print()
 			Catch Err
+				MsgBox(Err.Message, MsgBoxStyle.Information, "")
 			End Try
 		End If
 	End Sub
@@ -484,6 +485,8 @@ Public Class claWin2Print
 		If _Y + TitleFont.Height > e.MarginBounds.Bottom Then
 			e.HasMorePages = True
 			_Y = e.MarginBounds.Top
+			BlackBrush.Dispose()
+			TitleFont.Dispose()
 			Exit Sub
 		End If
 
@@ -501,8 +504,10 @@ Public Class claWin2Print
 		RectangleToPrint.Height = e.MarginBounds.Bottom - RectangleToPrint.Y
 		e.Graphics.DrawString(p_Texte, TitleFont, BlackBrush, RectangleToPrint, _StringFormat)
 
-		_Y += TitleFont.Height
+		_Y += Math.Max(TitleFont.Height, CInt(Math.Ceiling(e.Graphics.MeasureString(p_Texte, TitleFont, New SizeF(RectangleToPrint.Width, RectangleToPrint.Height), _StringFormat).Height)))
 		_Paragraph += 1
+		BlackBrush.Dispose()
+		TitleFont.Dispose()
 
 	End Sub
 
