@@ -231,7 +231,6 @@ Partial Public Class claAppSynchro
     ''' </summary>
     Public Sub Termine_Synchro_Client_Serveur_Ponctuelle()
         f_Deconnexion_Serveur(g_Local.GetText("_#0181", "Fin de la synchronisation"))
-        f_Deconnexion_Serveur("")
     End Sub
 
     Public Sub Reconstruction_Complete_du_Serveur()
