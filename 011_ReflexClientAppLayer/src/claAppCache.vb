@@ -1380,7 +1380,7 @@ Public Class claAppCache
         drA = _ds_CategorieMem.crmp_categorie_mem.FindByid_categorie_memo(Id_ds_CategorieMem)
 
         If drA Is Nothing Then
-            Return CInt(TEXT_ERROR)
+            Return 0
         End If
         Return drA.code_couleur
     End Function
