@@ -56,9 +56,8 @@ Partial Public MustInherit Class claAppCubeAbstract
                 ' incremented, so the next measure leaves a gap in positions.
                 If _Row_camp Is Nothing Then Continue For
 
-                ' Unlike the other measure kinds, the root stored here is the shared prefix,
-                ' without the index.
-                _Row_camp.RacineCle = _Pref
+                ' As for the other measure kinds, the root stored here includes the measure index.
+                _Row_camp.RacineCle = _Pref & CStr(i)
 
                 _Row_camp.Standard = False
 
