@@ -165,9 +165,8 @@ Partial Public MustInherit Class claAppCubeAbstract
         l_Ecart = 0
         l_DebutParam = p_MotCleSource.IndexOf("(") '$M(x)
         l_FinParam = p_MotCleSource.IndexOf(")") '$M(x)
-        ' Uppercased after the parenthesis positions are read; String.Replace is
-        ' case-sensitive, so a keyword is only replaced where the name already holds it in
-        ' upper case.
+        ' Uppercased after the parenthesis positions are read; the replacement below ignores
+        ' case, so a keyword is replaced whatever case the name holds it in.
         p_MotCleSource = p_MotCleSource.ToUpper
         ' "(" must sit at index 2 or later and ")" after it, e.g. "$Y(1)" has them at 2 and 4.
         If l_DebutParam < 2 Then Exit Sub
@@ -228,7 +227,7 @@ Partial Public MustInherit Class claAppCubeAbstract
         ' An empty result leaves the keyword in the name, so unknown keywords and rejected
         ' parameters stay visible.
         If l_MotCleDest.Length > 0 Then
-            p_Nom = p_Nom.Replace(p_MotCleSource, l_MotCleDest)
+            p_Nom = Strings.Replace(p_Nom, p_MotCleSource, l_MotCleDest, 1, -1, CompareMethod.Text)
         End If
 
     End Sub
