@@ -175,7 +175,7 @@ Public Class claAppCubeProvider
 
         'sauvegarder une liste des cube "Synchro", c'est à dire les cube sont les données sont paramétrées avec une synchro automatique
         '--> les cubes secondaires n'ont pas besoin d'être compris dans la synchro
-        If ob_cube.Info.TypeCubeParent = 0 Then
+        If ob_cube.Info.TypeCubeParent = 0 AndAlso Not _Liste_Cube_Synchro.Contains(p_Id_TypeCube) Then
             _Liste_Cube_Synchro.Add(p_Id_TypeCube)
         End If
 
