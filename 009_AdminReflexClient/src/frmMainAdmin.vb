@@ -1104,6 +1104,7 @@ Public Class frmMainAdmin
         Else
             If Not g_AppLayer.DropDataBase(l_nom_base) Then
                 _ChargementListeEnCours = False
+                MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, g_Local.GetText("_#0114", "Connexion"))
                 If Not g_AppLayer.ReConnexion_Base_Locale Then
                     MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, g_Local.GetText("_#0114", "Connexion"))
                     Exit Sub
@@ -1623,6 +1624,7 @@ Public Class frmMainAdmin
         Else
             If Not g_AppLayer.DropDataBase(l_Nom_BaseLocale) Then
                 _ChargementListeEnCours = False
+                MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, g_Local.GetText("_#0114", "Connexion"))
                 If Not g_AppLayer.ReConnexion_Base_Locale Then
                     MsgBox(g_AppLayer.ErrorMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, g_Local.GetText("_#0114", "Connexion"))
                     Exit Sub
