@@ -596,7 +596,7 @@ Public Class frmDialogBaseERP
                       g_Local.GetText("_#0081", "Voulez-vous continuer et désactiver cette base ?")
             ' Answering No restores "actif" and returns False, so the close is cancelled.
             ' Answering Yes also turns off remote sync and skips the connection test.
-            If MsgBox(message, (MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question), g_Local.GetText("_#0076", "Désactivation d'une base")) = MsgBoxResult.No Then
+            If MsgBox(message, (MsgBoxStyle.YesNo + MsgBoxStyle.Critical), g_Local.GetText("_#0076", "Désactivation d'une base")) = MsgBoxResult.No Then
                 Me.row_DetailBase.actif = True
                 Me.chk_Actif.Checked = True
                 Return False
