@@ -147,4 +147,12 @@ Public Class FichesTests
         Assert.NotEqual("", l_App.ErrorMsg)
     End Sub
 
+    ' Une catégorie de note absente de la liste en cache (créée depuis son chargement) donne la
+    ' couleur par défaut d'une note.
+    <Fact>
+    Public Sub Categorie_De_Note_Absente_Du_Cache_Donne_La_Couleur_Par_Defaut()
+        Dim l_Cache As New claAppCache(1, 1, False)
+        Assert.Equal(0, l_Cache.Get_couleur_CategorieMem(5))
+    End Sub
+
 End Class
