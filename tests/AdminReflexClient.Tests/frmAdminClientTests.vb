@@ -259,6 +259,22 @@ Public Class frmAdminClientTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' La confirmation de destruction, configurée puis montrée comme frmMainAdmin le fait : Entrée
+    ''' presse le bouton qui a le focus : Annuler, et la destruction n'est pas confirmée.
+    ''' </summary>
+    <Fact>
+    Public Sub Entree_Sur_La_Confirmation_De_Destruction_Annule()
+        Using l_Dialogue As New AdminReflexClient.frmDialogDestruction
+            l_Dialogue.Formulaire_Configurer("base_essai")
+            f_Repondre(Sub() Assert.Equal(DialogResult.Cancel, l_Dialogue.ShowDialog()),
+                       Function(fm)
+                           CType(fm.ActiveControl, IButtonControl).PerformClick()
+                           Return True
+                       End Function)
+        End Using
+    End Sub
+
     ''' <summary>Répond Oui à une boîte Oui/Non.</summary>
     Friend Shared Function f_Oui(ByVal p_Boite As Form) As Boolean
         Dim l_Oui As Button = p_Boite.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
