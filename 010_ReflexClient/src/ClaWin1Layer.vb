@@ -145,7 +145,11 @@ Public Class ClaWin1Layer
 
   Public ReadOnly Property Argument_NumBaseCliente() As Integer
     Get
-      Return _Argument_Nom_BaseClient
+      Dim iNumBase As Integer = 0
+      If _Argument_Nom_BaseClient.StartsWith("reflexclient") Then
+        Integer.TryParse(_Argument_Nom_BaseClient.Substring("reflexclient".Length), iNumBase)
+      End If
+      Return iNumBase
     End Get
   End Property
 
@@ -564,7 +568,7 @@ Public Class ClaWin1Layer
                g_Local.GetText("_#1225", "Cette opération peut prendre quelques minutes.") & vbCrLf & _
                g_Local.GetText("_#1226", "Souhaitez-vous mettre à jour votre base immédiatement ?")
 
-    If MsgBox(sMessage, MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "ReflexClient") <> MsgBoxResult.Ok Then
+    If MsgBox(sMessage, MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "ReflexClient") <> MsgBoxResult.Ok Then
       sMessage = g_Local.GetText("_#1236", "Une mise à jour de votre base de données est nécessaire avant d'utiliser %1.", System.Windows.Forms.Application.ProductName) & vbCrLf & _
                  g_Local.GetText("_#1227", "Merci de la relancer ultérieurement à votre convenance.")
       MsgBox(sMessage, MsgBoxStyle.Information, "ReflexClient")
@@ -1171,10 +1175,10 @@ Public Class ClaWin1Layer
     Dim claListes As claWinListe
     Dim sFichier As String
 
-    claListes = New claWinListe(claCubeAbstract.IdTableCube, p_TypeCube, False)
-
     Synchro_RAZ_Fichiers_Cube_Liste = 0
     If claCubeAbstract Is Nothing Then Return 0
+
+    claListes = New claWinListe(claCubeAbstract.IdTableCube, p_TypeCube, False)
 
     If My.Computer.FileSystem.DirectoryExists(claCubeAbstract.RepertoireSauvegardeCube_TypeCube) Then
       For Each sFichier In My.Computer.FileSystem.GetFiles(claCubeAbstract.RepertoireSauvegardeCube_TypeCube, FileIO.SearchOption.SearchTopLevelOnly, "*" & claCubeAbstract.ExtensionFichier)
@@ -1207,10 +1211,10 @@ Public Class ClaWin1Layer
     Dim claListes As claWinListe
     Dim sPath_Synchro_Source As String
 
-    claListes = New claWinListe(claCubeAbstract.IdTableCube, p_TypeCube, False)
-
     Synchro_Auto_Fichiers_Cube_Liste = 0
     If claCubeAbstract Is Nothing Then Return 0
+
+    claListes = New claWinListe(claCubeAbstract.IdTableCube, p_TypeCube, False)
     If _oBag.GlobalInfo.ModeTrace Then
       _oBag.Trace.AjouterInfo("Début Méthode : claWin1Layer.Synchro_Auto_Fichiers_Cube_Liste() : Cube " & claCubeAbstract.Info.NomCube)
     End If
