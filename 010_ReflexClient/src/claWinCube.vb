@@ -336,9 +336,9 @@ Partial Public Class claWinCube
         _frmCube.Construction_RAZ()
 
         _Path_Fichier_Tableau = _App_Cube.RepertoireSauvegardeCube_TypeCube & "\" & p_NomFichier
-        ' The layout name is everything before the first dot, e.g. "Ventes.Nord.ext" gives
-        ' "Ventes".
-        _Nom_Tableau = p_NomFichier.Substring(0, p_NomFichier.IndexOf("."))
+        ' The layout name is the file name without its extension, e.g. "Ventes.Nord.ext" gives
+        ' "Ventes.Nord".
+        _Nom_Tableau = IO.Path.GetFileNameWithoutExtension(p_NomFichier)
 
         ' A file saved under the default name is titled as a new layout rather than by its name.
         If _Nom_Tableau = _ctFichierDefaut Then
@@ -1006,6 +1006,8 @@ Partial Public Class claWinCube
 
         Dim file_path As String
         file_path = _Path_Fichier_Tableau
+        Dim nom_avant As String = _Nom_Tableau
+        Dim titre_avant As String = _frmCube.Text
 
         Dim IsOk As Boolean
         IsOk = (Me.Fichier_Saisie_Nom(_Nom_Tableau, True) <> 0)
@@ -1013,7 +1015,13 @@ Partial Public Class claWinCube
             Try
                 ' If the write fails the old file is kept and the lists are not refreshed.
                 Me.Fichier_Ecrire()
-            Catch
+            Catch ex As Exception
+                _Serial = Nothing
+                _Nom_Tableau = nom_avant
+                _Path_Fichier_Tableau = file_path
+                _frmCube.Text = titre_avant
+                Cursor.Current = Cursors.Default
+                MsgBox(ex.Message, MsgBoxStyle.Critical, g_Local.GetText("_#0790", "Renommer le tableau"))
                 Exit Sub
             End Try
             ' Ne pas supprimer le fichier qui vient d'être écrit (même nom, à la casse près)
