@@ -446,6 +446,7 @@ Public Class claWinMemo
         ' Ouverture session de synchronisation
         '**********************************
         If Not _AppSynchro.Debute_Synchro_Client_Serveur_Ponctuelle() Then
+            RemoveHandler _AppSynchro.RafraichirFenetreProgression, AddressOf PJ_Synchro_Rafraichir_Fenetre_Progression
             _frmProg.Close()
             _frmProg.Dispose()
             Cursor.Current = Cursors.Default
@@ -462,6 +463,7 @@ Public Class claWinMemo
             ' When the document sync fails, the session is ended with
             ' Termine_Synchro_Client_Serveur(True) instead of the closing call used on success.
             _AppSynchro.Termine_Synchro_Client_Serveur(True)
+            RemoveHandler _AppSynchro.RafraichirFenetreProgression, AddressOf PJ_Synchro_Rafraichir_Fenetre_Progression
             _frmProg.Close()
             _frmProg.Dispose()
             Cursor.Current = Cursors.Default
@@ -475,6 +477,7 @@ Public Class claWinMemo
         ' Clore la session de synchronisation
         '**********************************
         _AppSynchro.Termine_Synchro_Client_Serveur_Ponctuelle()
+        RemoveHandler _AppSynchro.RafraichirFenetreProgression, AddressOf PJ_Synchro_Rafraichir_Fenetre_Progression
         _frmProg.Close()
         _frmProg.Dispose()
         Return True
@@ -689,7 +692,10 @@ Public Class claWinMemo
                             MsgBoxStyle.YesNo, sQuestion) = MsgBoxResult.No Then Exit Sub
 
         If _App_Memo.Remove_Memo(oDRM.id_memo) Then
+            ' The deleted row is unselected while the grid still shows it, as Mono's grid keeps the selection of a list it no longer has.
+            _gri_ListeMemo.UnSelectAllRows()
             Charger_Liste(_Id_Cle)
+            Filtrer_Liste()
         Else
             sQuestion = g_Local.GetText("_#0279", "Suppression d'une note")
             sMsg = g_Local.GetText("_#0051", "Suppression impossible") & " : " & _App_Memo.ErrorMsg
