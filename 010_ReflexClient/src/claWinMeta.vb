@@ -107,9 +107,9 @@ Public Class claWinMeta
         Dim l_Num_Ligne_ecran() As Integer = {0, -1, -1}
         Dim l_row As StorageArea.dsMetaChamp0.crmp_meta_champRow
 
-        ' Room for _ctMax_champs (30) controls, so at most 30 active fields can be generated
+        ' Room for one control per field row, which is at least as many as can be generated
         ' across all columns.
-        ReDim _Controls(_ctMax_champs - 1)
+        ReDim _Controls(_App_Meta.ds_ListeMetaChamp.crmp_meta_champ.Rows.Count - 1)
 
         '-- champ standard --
         For Each l_row In _App_Meta.ds_ListeMetaChamp.crmp_meta_champ.Rows
