@@ -277,7 +277,7 @@ Public Class claWinUser
 
         Me._Pref_Impression_Paysage = CBool(_AppUser.LireRegistre("pref_impression_paysage", "0"))
 
-        Me._Pref_Impression_Ajustement = CType(Val(_AppUser.LireRegistre("pref_impression_ajustement", "1")), ePrintAdjustment)
+        Me._Pref_Impression_Ajustement = CType([Enum].Parse(GetType(ePrintAdjustment), _AppUser.LireRegistre("pref_impression_ajustement", "1")), ePrintAdjustment)
     End Sub
 
     Private Sub f_Definir_Options_Cube()
@@ -440,8 +440,10 @@ Public Class claWinUser
 
                     Me.f_Lire_Registre()
 
-                    ' The alerts run after f_Lire_Registre, because the sync warning uses the
-                    ' date it loads.
+                    Me.Definir_Options()
+
+                    ' The alerts run after f_Lire_Registre and Definir_Options, because the sync
+                    ' warning uses the date and the CRM option they load.
                     f_Alerte_changement_password()
                     f_Alerte_derniere_synchro()
 
