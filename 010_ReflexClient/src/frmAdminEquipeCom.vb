@@ -289,7 +289,7 @@ Public Class frmAdminEquipeCom
         End If
 
         ' Sauvegarde des données effectuée
-        _SaisieEnregistree = True
+        If OK Then _SaisieEnregistree = True
 
         ' A False result makes OnClosing cancel the close.
         Return OK
@@ -772,7 +772,14 @@ Public Class frmAdminEquipeCom
                     tvNodeCommercial.SelectedImageIndex = _cIndex_Commercial
                     ' Any id_equipecom of 0 or less puts the commercial in the unassigned list
                     ' instead.
-                    tvNodeEquipeCom.Nodes.Add(tvNodeCommercial)
+                    If tvNodeEquipeCom Is Nothing Then
+                        lvItem = New ListViewItem(dr.lib_commercial)
+                        lvItem.Tag = dr.id_commercial
+                        lvItem.ImageIndex = _cIndex_Commercial
+                        lvw_Commercial.Items.Add(lvItem)
+                    Else
+                        tvNodeEquipeCom.Nodes.Add(tvNodeCommercial)
+                    End If
 
                 Else
 
@@ -1123,7 +1130,8 @@ Public Class frmAdminEquipeCom
         ' Nothing means the edit was cancelled or left unchanged, so the old label stays.
         If e.Label Is Nothing Then
 
-            ' Ne rien faire
+            ' Désactiver la saisie du libellé
+            tvw_EquipeCom.LabelEdit = False
 
         Else
             If e.Label.Length > 0 Then
