@@ -743,6 +743,11 @@ PB:
         _Result = _AppSynchro.Debute_Administration_Parametres()
 
         If _Result = False Then
+            ' Destruction de la fenetre de progression
+            With _frmSynchro
+                .Close()
+                .Dispose()
+            End With
             Me.Refresh()
             Return False
         End If
