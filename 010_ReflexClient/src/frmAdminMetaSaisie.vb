@@ -332,12 +332,15 @@ Public Class frmAdminMetaSaisie
                         & g_Local.GetText("_#0980", "Confirmez vous les modifications apportées à ce champ ?")
 
                 If MsgBox(lbl_msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, lbl_msgbox) = MsgBoxResult.No Then
+                    Me._Flag_RAZ_Meta_Necessaire = False
                     Me.Meta_champ_Data_Annuler()
                     Return True
                 End If
             End If
 
-            Return Me.Meta_champ_Data_Modifier()
+            If Me.Meta_champ_Data_Modifier() Then Return True
+            Me._Flag_RAZ_Meta_Necessaire = False
+            Return False
         End If
     End Function
 
