@@ -829,7 +829,7 @@ Public Class frmAdminParam
         _Flag_Id_0_Existe = False
         With table_orig.Rows
             For Each ligneListe In table_orig.Rows
-                If ligneListe(0) = 0 Then
+                If ligneListe(0).ToString() = "0" Then
                     _Flag_Id_0_Existe = True
                     Exit For
                 End If
@@ -2067,6 +2067,10 @@ Public Class frmAdminParam
         End With
 
         If Not _App_Synchro.Debute_Administration_Parametres() Then
+            With _frmSynchro
+                .Close()
+                .Dispose()
+            End With
             Me.Refresh()
             Return False
         End If
