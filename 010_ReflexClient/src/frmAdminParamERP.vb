@@ -364,6 +364,7 @@ Public Class frmAdminParamERP
             l_Title = g_Local.GetText("_#0507", "Import depuis une base ERP")
             l_ErrorMsg = g_Local.GetText("_#0509", "La table '%1' ne peut pas être importé depuis un ERP %2", _Nom_Table_Param, _App_ERP.Type_Client)
             MsgBox(l_ErrorMsg, MsgBoxStyle.Critical, l_Title)
+            _App_ERP.Terminate()
             Return False
         End If
 
@@ -371,6 +372,7 @@ Public Class frmAdminParamERP
             l_Title = g_Local.GetText("_#0507", "Import depuis une base ERP")
             l_ErrorMsg = g_Local.GetText("_#0569", "L'import de la table '%1' a échoué :%/%2", _Nom_Table_Param, _App_ERP.ErrorMsg)
             MsgBox(l_ErrorMsg, MsgBoxStyle.Critical, l_Title)
+            _App_ERP.Terminate()
             Return False
         End If
 
@@ -427,8 +429,8 @@ Public Class frmAdminParamERP
         For Each rowListeParam2 In ds_ListeParam2.Tables(0).Rows
             ' Local rows with no ERP code are skipped. The lookup goes through
             ' FindBycod_param_erp, which relies on cod_param_erp being the key of param_erp.
-            If Not IsDBNull(rowListeParam2("cod_erp")) Then
-                rowListeParam1 = ds_ListeParam1.param_erp.FindBycod_param_erp(CType(rowListeParam2("cod_erp"), String))
+            If Not IsDBNull(rowListeParam2(_ColumnName_Cod_ERP)) Then
+                rowListeParam1 = ds_ListeParam1.param_erp.FindBycod_param_erp(CType(rowListeParam2(_ColumnName_Cod_ERP), String))
                 If Not rowListeParam1 Is Nothing Then
                     ds_ListeParam1.param_erp.Removeparam_erpRow(rowListeParam1)
                 End If
@@ -498,7 +500,7 @@ Public Class frmAdminParamERP
 
         ' Enregistrement des modifications dans la base locale
         Param_Saisie_Enregistrer = _App_Generique.Update_Liste_Generique(ds_ListeParam2)
-        _SaisieEnregistree = True
+        If Param_Saisie_Enregistrer Then _SaisieEnregistree = True
 
     End Function
 
