@@ -34,15 +34,15 @@ Public Class frmAdminParamRemp
 
     Public Sub Formulaire_Configurer()
 
-        ' Shifts the form left or up when it would pass the width or height of its screen's
+        ' Shifts the form left or up when it would pass the right or bottom edge of its screen's
         ' working area.
         Dim rectTravail As Rectangle = Screen.GetWorkingArea(Me.Location)
-        If Me.Left + Me.Width > rectTravail.Width Then
-            Me.Left = rectTravail.Width - Me.Width
+        If Me.Left + Me.Width > rectTravail.Right Then
+            Me.Left = rectTravail.Right - Me.Width
         End If
 
-        If Me.Top + Me.Height > rectTravail.Height Then
-            Me.Top = rectTravail.Height - Me.Height
+        If Me.Top + Me.Height > rectTravail.Bottom Then
+            Me.Top = rectTravail.Bottom - Me.Height
         End If
 
         Me.Text = g_Local.GetText("_#1335", "Suppression du paramètre") & " : " & _Libelle_Annule & " (id=" & _Id_Annule & ")"
