@@ -720,8 +720,10 @@ Public Class frmAdminParamSaisie
         ' Pour la table commune_fr, on calcule le soundex de la ville
         If _Flag_Commune_fr = True Then
             ' Recomputed on every save so that it always follows the current ville. A null ville
-            ' makes CStr throw.
-            row_ListeParam("soundex_ville") = _oSoundex.CalcSpellingSoundex(CStr(row_ListeParam("ville")), 100)
+            ' is left to validation.
+            If Not IsDBNull(row_ListeParam("ville")) Then
+                row_ListeParam("soundex_ville") = _oSoundex.CalcSpellingSoundex(CStr(row_ListeParam("ville")), 100)
+            End If
         End If
 
     End Sub
@@ -820,7 +822,7 @@ Public Class frmAdminParamSaisie
     ''' the added row. Rows saved earlier are unaffected because they were accepted.
     ''' </summary>
     Private Sub Param_Saisie_Abandonner()
-        Me.BindingContext(ds_ListeParam.Tables(0)).CancelCurrentEdit()
+        Me.BindingContext(ds_ListeParam, ds_ListeParam.Tables(0).TableName).CancelCurrentEdit()
         Param_Data_Annuler()
     End Sub
 
@@ -842,13 +844,18 @@ Public Class frmAdminParamSaisie
                 Return True
             Else
                 Dspl = g_Local.GetText("_#0214", "Création d'un paramètre")
-                Msg = g_Local.GetText("_#0058", "Création impossible") & " : " & _App_Cache.ErrorMsg
+                Msg = g_Local.GetText("_#0058", "Création impossible") & " : " & _App_OpportEtape.ErrorMsg
                 MsgBox(Msg, MsgBoxStyle.Critical, Dspl)
                 _FormulaireCharge = True
                 Return False
             End If
         Else
             If _App_Generique.Update_Liste_Generique(ds_ListeParam.GetChanges()) Then
+                If _Flag_Commune_fr = True Then
+                    ' After a successful addition to the towns table, the town version is
+                    ' incremented.
+                    _App_Geo.Increment_Version_Communes(False)
+                End If
                 ds_ListeParam.AcceptChanges()
                 _SaisieEnregistree = True
                 _FormulaireCharge = True
@@ -878,7 +885,7 @@ Public Class frmAdminParamSaisie
             Else
                 ' Erreur SQL
                 Dspl = g_Local.GetText("_#0218", "Modification d'un paramètre")
-                Msg = g_Local.GetText("_#0059", "Modification impossible") & " : " & _App_Cache.ErrorMsg
+                Msg = g_Local.GetText("_#0059", "Modification impossible") & " : " & _App_OpportEtape.ErrorMsg
                 MsgBox(Msg, MsgBoxStyle.Critical, Dspl)
                 _FormulaireCharge = True
                 Return False
