@@ -202,6 +202,7 @@ Public Class frmAdminProfil
         Dim drv As DataRowView
         Dim dr As dsProfil1.crmp_profilRow
         Dim lnumindex As Integer
+        Dim lidProfil As Object
 
         If gri_ListeProfil.CurrentRowIndex = -1 Then
             Return False
@@ -211,8 +212,8 @@ Public Class frmAdminProfil
         ' _dvListeProfil, not from the table.
         drv = _dvListeProfil.Item(gri_ListeProfil.CurrentRowIndex())
         dr = CType(drv.Row(), dsProfil1.crmp_profilRow)
-        ' The selection is restored by position, not by id_profil.
-        lnumindex = gri_ListeProfil.CurrentRowIndex()
+        ' The selection is restored by id_profil.
+        lidProfil = drv("id_profil")
 
         With foSai
 
@@ -225,7 +226,12 @@ Public Class frmAdminProfil
                         .Dispose()
                         Return False
                     End If
-                    gri_ListeProfil.Select(lnumindex)
+                    For lnumindex = 0 To _dvListeProfil.Count - 1
+                        If _dvListeProfil.Item(lnumindex)("id_profil").Equals(lidProfil) Then
+                            gri_ListeProfil.Select(lnumindex)
+                            Exit For
+                        End If
+                    Next
                 End If
 
             End If
@@ -259,6 +265,10 @@ Public Class frmAdminProfil
         End With
 
         If Not _AppSynchro.Debute_Administration_Profils() Then
+            With _frmSynchro
+                .Close()
+                .Dispose()
+            End With
             Me.Refresh()
             Return False
         End If
