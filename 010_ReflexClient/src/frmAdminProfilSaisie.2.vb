@@ -238,18 +238,18 @@ Partial Public Class frmAdminProfilSaisie
         End With
         With oDGT(2)
             .HeaderText = [Global].g_Local.GetText("_#1111", "Type relation")
-            .MappingName = "id_profil"
+            .MappingName = Me._dsDetailProfil.Relations("data_Type_Relation_crmp_profil_champ").ChildColumns(0).ColumnName
             .Width = 90
         End With
         With oDGT(3)
             .HeaderText = [Global].g_Local.GetText("_#1112", "Fiche")
-            .MappingName = "id_type_relation"
+            .MappingName = Me._dsDetailProfil.Relations("data_Table_crmp_profil_champ").ChildColumns(0).ColumnName
             .Width = 90
             .Autosize = True
         End With
         With oDGT(4)
             .HeaderText = [Global].g_Local.GetText("_#0296", "Champ")
-            .MappingName = "habilitation"
+            .MappingName = Me._dsDetailProfil.Relations("data_Champ_crmp_profil_champ").ChildColumns(0).ColumnName
             .Width = 80
             .Autosize = True
         End With
