@@ -636,6 +636,7 @@ Partial Public Class frmAdminProfilSaisie
             prectClipBounds.Width() = 27
             prectClipBounds.Height() = 24
             scg.DrawRectangle(colPen, prectClipBounds)
+            scg.Dispose()
         End If
 
         ' Redraws the same 27×24 rectangle in light gray around the previously focused box,
@@ -650,7 +651,12 @@ Partial Public Class frmAdminProfilSaisie
             prectClipBounds.Width() = 27
             prectClipBounds.Height() = 24
             scgPrec.DrawRectangle(pen, prectClipBounds)
+            scgPrec.Dispose()
+            pen.Dispose()
         End If
+
+        colPen.Dispose()
+        pfnt_PoliceTexte.Dispose()
 
 
     End Sub
