@@ -24,13 +24,23 @@ Partial Public Class frmAdminProfilSaisie
         Dim lGauche As Long
         Dim lSize As SizeF
 
-        If p_Font Is Nothing Then p_Font = New System.Drawing.Font("Arial", p_Taille)
-        If p_Brush Is Nothing Then p_Brush = New System.Drawing.SolidBrush(Color.Black)
+        Dim lFontDefaut As System.Drawing.Font = Nothing
+        Dim lBrushDefaut As System.Drawing.Brush = Nothing
+        If p_Font Is Nothing Then
+            lFontDefaut = New System.Drawing.Font("Arial", p_Taille)
+            p_Font = lFontDefaut
+        End If
+        If p_Brush Is Nothing Then
+            lBrushDefaut = New System.Drawing.SolidBrush(Color.Black)
+            p_Brush = lBrushDefaut
+        End If
 
         ' The size is measured with the Font at p_Taille, but the path below is built at p_Taille
         ' * 1.35. The positions computed from lSize are therefore close to the drawn size but not
         ' exact.
-        lSize = CType(p_objet.CreateGraphics.MeasureString(p_strTexte.Trim, p_Font), SizeF)
+        Using lGraphics As System.Drawing.Graphics = p_objet.CreateGraphics
+            lSize = CType(lGraphics.MeasureString(p_strTexte.Trim, p_Font), SizeF)
+        End Using
         ' lGauche and lBas are the insertion point of the path and also the pivot of the rotation.
         ' Any case that sets only the angle places and turns the text around the control's origin
         ' (0,0).
@@ -97,7 +107,7 @@ Partial Public Class frmAdminProfilSaisie
                         Case VerticalAlignment.Center
                             lBas = CLng(p_objet.Height / 2 - lSize.Height / 2)
                         Case VerticalAlignment.Bottom
-                            lBas = CLng(p_objet.Height - p_objet.Height * 2 / 100)
+                            lBas = CLng(p_objet.Height - lSize.Height - p_objet.Height * 2 / 100)
                         Case VerticalAlignment.Top
                             lBas = CLng(lSize.Height + p_objet.Height * 2 / 100)
                     End Select
@@ -107,7 +117,7 @@ Partial Public Class frmAdminProfilSaisie
                         Case VerticalAlignment.Center
                             lBas = CLng(p_objet.Height / 2 - lSize.Height / 2)
                         Case VerticalAlignment.Bottom
-                            lBas = CLng(p_objet.Height - p_objet.Height * 2 / 100)
+                            lBas = CLng(p_objet.Height - lSize.Height - p_objet.Height * 2 / 100)
                         Case VerticalAlignment.Top
                             lBas = CLng(lSize.Height + p_objet.Height * 2 / 100)
                     End Select
@@ -127,10 +137,15 @@ Partial Public Class frmAdminProfilSaisie
             ' point. The text therefore turns about its own start rather than about the control.
             lMatrix.RotateAt(lRotateMatrix, New Drawing.Point(CInt(lGauche), CInt(lBas)), Drawing2D.MatrixOrder.Append)
             lGraphicsPath.Transform(lMatrix)
+            lMatrix.Dispose()
         End If
 
-        p_objet.CreateGraphics.FillPath(p_Brush, lGraphicsPath)
+        Using lGraphics As System.Drawing.Graphics = p_objet.CreateGraphics
+            lGraphics.FillPath(p_Brush, lGraphicsPath)
+        End Using
         lGraphicsPath.Dispose()
+        If lFontDefaut IsNot Nothing Then lFontDefaut.Dispose()
+        If lBrushDefaut IsNot Nothing Then lBrushDefaut.Dispose()
     End Sub
 #End Region
 
@@ -193,7 +208,7 @@ Partial Public Class frmAdminProfilSaisie
                 chk_Prospect_Fournisseur.Checked = CBool(IIf(p_Val = "O", True, False))
             Case "autorisation_transfo_prospect_partenaire"
                 chk_Prospect_Partenaire.Checked = CBool(IIf(p_Val = "O", True, False))
-            Case "autorisation_transfo_ prospect_concurrent"
+            Case "autorisation_transfo_prospect_concurrent"
                 chk_Prospect_Concurrent.Checked = CBool(IIf(p_Val = "O", True, False))
             Case "autorisation_transfo_client_suspect"
                 chk_Client_Suspect.Checked = CBool(IIf(p_Val = "O", True, False))
