@@ -152,7 +152,7 @@ Partial Public Class frmAdminProfilSaisie
                     v_Valeur_Registre = "O"
                 End If
 
-            Case "autorisation_transfo_ prospect_concurrent"
+            Case "autorisation_transfo_prospect_concurrent"
                 If chk_Prospect_Concurrent.Checked = True Then
                     v_Valeur_Registre = "O"
                 End If
@@ -294,6 +294,7 @@ Partial Public Class frmAdminProfilSaisie
             Formulaire_Charge_Liste_Champs()
         End If
         _IdentifiantProfilChampAjout = v_frmProfil_champ_saisie.IdentifiantAjout
+        v_frmProfil_champ_saisie.Dispose()
 
     End Sub
 
@@ -311,6 +312,7 @@ Partial Public Class frmAdminProfilSaisie
         ' CurrentRowIndex is -1 when the grid has no current row, and nothing is opened then.
         If gri_ListeChampProfil.CurrentRowIndex = -1 Then
             Profil_Champ_Modifier = False
+            v_frmProfil_champ_saisie.Dispose()
             Exit Function
         End If
         'Initialisation des données à partir de la sélection
@@ -329,6 +331,7 @@ Partial Public Class frmAdminProfilSaisie
             ' dialog.
             gri_ListeChampProfil.Select(v_Index)
         End If
+        v_frmProfil_champ_saisie.Dispose()
     End Function
 
 
