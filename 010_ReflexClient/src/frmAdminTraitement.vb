@@ -69,6 +69,9 @@ Public Class frmAdminTraitement
         Else
             If Formulaire_Saisie_Enregistrer((Not (_Btn_OK_clic))) = True Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
+            ElseIf _Btn_Escape_clic = True Then
+                ' No to the save prompt closes without saving.
+                Me.DialogResult = Windows.Forms.DialogResult.Abort
             Else
                 ' Cleared so a later close attempt does not arrive still marked as started by OK.
                 _Btn_OK_clic = False
@@ -133,6 +136,12 @@ Public Class frmAdminTraitement
     ''' </summary>
     Private Function Formulaire_Saisie_Enregistrer(ByVal p_Confirmer As Boolean) As Boolean
 
+        If p_Confirmer = True AndAlso Me.txt_ComplementSelect.Text <> _Chaine_SQL Then
+            If MsgBox("Enregistrer les modifications ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "") <> MsgBoxResult.Yes Then
+                _Btn_Escape_clic = True
+                Return False
+            End If
+        End If
         ' Tester la syntaxe SQL :
         If _App_Synchro.Tester_Syntaxe_Traitement(Me.txt_ComplementSelect.Text) = True Then
             _Chaine_SQL = Me.txt_ComplementSelect.Text
