@@ -268,7 +268,10 @@ Public Class frmAdminUser
         Dim i_LineNo As Integer
 
         ' -1 means there is no current row, for example when the grid is empty.
-        If gri_ListeUser.CurrentRowIndex = -1 Then Return False
+        If gri_ListeUser.CurrentRowIndex = -1 Then
+            f.Dispose()
+            Return False
+        End If
         ' CurrentRowIndex counts rows of the filtered and sorted view, so the row is read through
         ' dv_ListeUser, not the table.
         oRow = dv_ListeUser.Item(gri_ListeUser.CurrentRowIndex)
@@ -312,6 +315,8 @@ Public Class frmAdminUser
         End With
 
         If Not _AppSynchro.Debute_Administration_Users Then
+            _frmSynchro.Close()
+            _frmSynchro.Dispose()
             ' Repaint this form after the call, on both the failure path and the success path.
             Me.Refresh()
             Return False
