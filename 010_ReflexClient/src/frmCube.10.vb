@@ -537,7 +537,7 @@ Partial Public Class frmCube
     Dim lefp As New frmPickerTreeView
 
     ' Nothing happens until the form has finished loading.
-    If _FormulaireCharge = False Then Exit Sub
+    If _FormulaireCharge = False Then lefp.Dispose() : Exit Sub
 
     ' Validate commits the text typed so far before the picker opens.
     _tab_txt_Filtre(p_Index).Validate()
