@@ -79,7 +79,7 @@ Partial Public Class frmCube
         Dim row_parentCategory As dsCubeConfig.dtCubeCategorieRow
         '>
         '<
-        Dim frm_PickerCodeLib As New frmPickerCodeLib
+        Dim frm_PickerCodeLib As frmPickerCodeLib
         '>
         Dim ll_PosX As System.Drawing.Rectangle
 
@@ -162,6 +162,7 @@ Partial Public Class frmCube
 
         '<Pose des references du filtre
 
+        frm_PickerCodeLib = New frmPickerCodeLib
         With frm_PickerCodeLib
             ._DataTableName = ls_DisplayTable
             ._SelectionLibelle = False
@@ -687,7 +688,11 @@ Partial Public Class frmCube
                 ls_filtre_courant = txt_FiltreSemDeb.BoxText
             Case "Date-D"
                 ls_filtre_courant = txt_FiltreJourDeb.BoxText
-            Case "Date-Y"
+            Case "Date-QQY"
+                ls_filtre_courant = txt_FiltreAnneeDeb.BoxText & ";" & txt_FiltreTrimestreDeb.BoxText
+            Case "Date-MMMY"
+                ls_filtre_courant = txt_FiltreAnneeDeb.BoxText & ";" & txt_FiltreMoisDeb.BoxText
+            Case "Date-Y" To "Date-Z"
                 ls_filtre_courant = txt_FiltreAnneeDeb.BoxText
             Case Else
                 ' If no slot carries this field name, the current filter stays "" and matches an
