@@ -485,6 +485,7 @@ Partial Public Class frmCube
                         dte_periode = DateTimeTools.GetFirstDayOfYear(Today)
                         If Me._Win_Cube._Config_Exercice_Mois <> 0 Then
                             dte_periode = dte_periode.AddMonths(Me._Win_Cube._Config_Exercice_Mois)
+                            If dte_periode > Today Then dte_periode = dte_periode.AddYears(-1)
                         End If
                         dte_periode = dte_periode.AddYears(CInt(-Me.upd_FiltreNbPeriodes.Value))
                     Case 1
@@ -520,6 +521,7 @@ Partial Public Class frmCube
                             dte_periode = DateTimeTools.GetFirstDayOfYear(Today)
                             If Me._Win_Cube._Config_Exercice_Mois <> 0 Then
                                 dte_periode = dte_periode.AddMonths(Me._Win_Cube._Config_Exercice_Mois)
+                                If dte_periode > Today Then dte_periode = dte_periode.AddYears(-1)
                             End If
                         Case 1
                             dte_periode = DateTimeTools.GetFirstDayOfQuarter(Today)
