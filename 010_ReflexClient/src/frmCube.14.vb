@@ -127,6 +127,7 @@ Partial Public Class frmCube
                         If l_MesureOperandeA IsNot Nothing Then
 
                             l_OperandeA = Cube_Parametrer_Code_Total_Mesure(l_MesureOperandeA.MeasureName)
+                            l_OperandeB = ""
 
                             If l_Mesure.OperandB.Length > 0 Then
 
