@@ -291,6 +291,9 @@ Partial Public Class frmCube
         If _Flag_chk_Sum_R0_Visible = False Then Chk_Sum_R0.Checked = False
         If _Flag_chk_Sum_R1_Visible = False Then Chk_Sum_R1.Checked = False
 
+        If _Flag_chk_Sum_R_Report_Visible = False Then Chk_Sum_R_Report.Checked = False
+        If _Flag_chk_Sum_C_Report_Visible = False Then Chk_Sum_C_Report.Checked = False
+
         '----------------------------------------------------------------------
         'Affichage des champs-agrégats "Score" et "Répartition"
         '----------------------------------------------------------------------
