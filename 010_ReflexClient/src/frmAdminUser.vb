@@ -266,6 +266,7 @@ Public Class frmAdminUser
         Dim oRow As DataRowView
         Dim f As New frmAdminUserSaisie
         Dim i_LineNo As Integer
+        Dim i_IdUser As Object
 
         ' -1 means there is no current row, for example when the grid is empty.
         If gri_ListeUser.CurrentRowIndex = -1 Then
@@ -277,8 +278,8 @@ Public Class frmAdminUser
         oRow = dv_ListeUser.Item(gri_ListeUser.CurrentRowIndex)
 
         Dim oUser As StorageArea.dsUser1.crmp_userRow = CType(oRow.Row, StorageArea.dsUser1.crmp_userRow)
-        ' The selection is restored by position, not by login, after the list is reloaded.
-        i_LineNo = gri_ListeUser.CurrentRowIndex
+        ' The selection is restored by id_user after the list is reloaded.
+        i_IdUser = oRow("id_user")
 
         With f
             .StartPosition = FormStartPosition.CenterParent
@@ -288,7 +289,12 @@ Public Class frmAdminUser
                         .Dispose()
                         Return False
                     Else
-                        gri_ListeUser.Select(i_LineNo)
+                        For i_LineNo = 0 To dv_ListeUser.Count - 1
+                            If dv_ListeUser.Item(i_LineNo)("id_user").Equals(i_IdUser) Then
+                                gri_ListeUser.Select(i_LineNo)
+                                Exit For
+                            End If
+                        Next
                     End If
                 End If
             End If
