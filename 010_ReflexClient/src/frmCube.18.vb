@@ -293,6 +293,7 @@ Partial Public Class frmCube
 
         If _Flag_chk_Sum_R_Report_Visible = False Then Chk_Sum_R_Report.Checked = False
         If _Flag_chk_Sum_C_Report_Visible = False Then Chk_Sum_C_Report.Checked = False
+        If _Flag_chk_Sum_C_Report_Visible = False Then Chk_Cum_C_Report.Checked = False
 
         '----------------------------------------------------------------------
         'Affichage des champs-agrégats "Score" et "Répartition"
