@@ -284,4 +284,42 @@ Public Class UsersTests
         f_Verrou_Libre()
     End Sub
 
+    ' Le droit de transformer un prospect en concurrent, coché sur un profil existant, va au serveur et se
+    ' relit coché quand le profil est rouvert.
+    <Fact>
+    Public Sub Profil_Garde_Le_Droit_Prospect_Vers_Concurrent()
+        Dim l_Cache As New claAppCache(1, 1, True)
+        l_Cache.Fill_Listes_frontales()
+        GetType(ReflexClient.frmAdminProfil).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        Dim l_Relu As Boolean = False
+        Dim l_Fenetre As New ReflexClient.frmAdminProfil
+        Dim l_Ouvrir As Func(Of Form, Boolean) = Sur(Of ReflexClient.frmAdminProfil)(Sub(p)
+                                                                                          Choisir(p, "gri_ListeProfil", "_dvListeProfil", "lib_profil", "Acheteurs")
+                                                                                          Cliquer(p, "btn_ts_AdminProfil_Modifier")
+                                                                                      End Sub)
+        Dim l_Messages As List(Of String) = f_Administrer(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            Sur(Of ReflexClient.frmAdminProfil)(Sub(p)
+                                                     p.ActiveControl = CType(Champ(p, "_gri_ListeProfil"), Control)
+                                                     Cliquer(p, "btn_ts_AdminProfil_Nouveau")
+                                                 End Sub),
+            f_Saisie_Profil("Acheteurs"),
+            l_Ouvrir,
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p)
+                                                           ' la case ne s'ouvre qu'avec la création des concurrents
+                                                           CType(Champ(p, "_chk_crea_Concurrent"), CheckBox).Checked = True
+                                                           CType(Champ(p, "_chk_Prospect_Concurrent"), CheckBox).Checked = True
+                                                           Cliquer(p, "btn_Valider")
+                                                       End Sub),
+            l_Ouvrir,
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p)
+                                                           l_Relu = CType(Champ(p, "_chk_Prospect_Concurrent"), CheckBox).Checked
+                                                           Cliquer(p, "btn_Valider")
+                                                       End Sub),
+            Sur(Of ReflexClient.frmAdminProfil)(Sub(p) Cliquer(p, "btn_Terminer")))
+        Assert.Empty(l_Messages)
+        Assert.True(l_Relu)
+        Assert.Equal("O", f_Serveur("SELECT r.valeur FROM crmp_profil_regis r JOIN crmp_profil p ON p.id_profil = r.id_profil WHERE p.lib_profil = @val AND r.cle = 'autorisation_transfo_prospect_concurrent'", "Acheteurs"))
+        f_Verrou_Libre()
+    End Sub
+
 End Class
