@@ -171,6 +171,29 @@ Public Class ParametresTests
         Assert.Equal(1, f_Compter_Serveur("SELECT COUNT(*) FROM crmp_meta_champ c JOIN crmp_meta_list l ON l.id_meta_list = c.id_meta_list WHERE c.lib_champ = @lib AND l.lib_meta_list = 'Régions'", "Région"))
     End Sub
 
+    ''' <summary>La liste des pays, dont la clé est un code en lettres, paraît dans la grille de frmAdminParam.</summary>
+    <Fact>
+    Public Sub Liste_Des_Pays_Parait_Dans_La_Grille()
+        ' Les listes de la GRC, que la licence et le serveur ouvrent (claWinUser.Definir_Options)
+        Dim l_User As Object = GetType(ReflexClient.frmAdminParam).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing)
+        GetType(ReflexClient.claWinUser).GetField("_Option_CRM_Acceder", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(l_User, True)
+        Dim l_Messages As New List(Of String)
+        Dim l_Fenetre As New ReflexClient.frmAdminParam
+        Try
+            Sans_Message(Of Form)(Sub()
+                                      Assert.True(l_Fenetre.Formulaire_Configurer(F.Bag))
+                                      l_Fenetre.Show()
+                                      Dim l_Liste As ListBox = CType(Champ(l_Fenetre, "_lis_Param1"), ListBox)
+                                      l_Liste.SelectedIndex = l_Liste.Items.Cast(Of DataRowView).ToList.FindIndex(Function(r) CInt(r("id")) = eSchemaTable.crmp_pays)
+                                  End Sub, Nothing, l_Messages)
+            Assert.Contains("FR", CType(CType(Champ(l_Fenetre, "_gri_Param"), CalreVo.Controls.VSDataGrid).DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("cod_pays").ToString))
+        Finally
+            Sans_Message(Of Form)(Sub() l_Fenetre.Close(), Nothing, l_Messages)
+            l_Fenetre.Dispose()
+        End Try
+        Assert.Empty(l_Messages)
+    End Sub
+
     ''' <summary>
     ''' L'onglet Maintenance des paramètres, que seul le super-utilisateur voit : un traitement
     ''' manuel n'est créé qu'avec le mot de passe du jour ; sans lui, rien n'est ajouté.
