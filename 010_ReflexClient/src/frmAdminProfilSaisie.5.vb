@@ -342,7 +342,6 @@ Partial Public Class frmAdminProfilSaisie
     ''' </summary>
     Private Function Profil_Champ_Supprimer() As Boolean
 
-        Dim v_frmProfil_champ_saisie As frmAdminProfilChampSaisie = New frmAdminProfilChampSaisie
         Dim v_drvProfil_Champ As DataRowView
         Dim v_drwProfil_Champ As StorageArea.dsProfil1.crmp_profil_champRow
 
