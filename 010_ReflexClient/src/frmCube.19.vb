@@ -221,9 +221,11 @@ Partial Public Class frmCube
 
     If Not v_pan Is Nothing Then
       'puis : liberer la categorie
-      Dim v_tab As TreeNode() = tvw_Disponible.Nodes.Find(v_pan.Tag.ToString, True)
-      If v_tab.Length > 0 Then
-        v_tab(0).BackColor = Color.Empty
+      If v_pan.Tag.ToString.Length > 0 Then
+        Dim v_tab As TreeNode() = tvw_Disponible.Nodes.Find(v_pan.Tag.ToString, True)
+        If v_tab.Length > 0 Then
+          v_tab(0).BackColor = Color.Empty
+        End If
       End If
       ' An empty Tag marks the panel as free; pan_xx_MouseDown starts no drag from it.
       v_pan.Tag = ""
