@@ -21,6 +21,8 @@ Partial Class frmCube
 
     Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
 
+        MyBase.OnKeyDown(e)
+
         Select Case e.KeyCode
 
             Case Keys.Escape
@@ -104,6 +106,7 @@ Partial Class frmCube
         If _Btn_Escape_clic = True Then
             Me.DialogResult = Windows.Forms.DialogResult.Abort
         End If
+        MyBase.OnClosing(e)
     End Sub
 #End Region
 
