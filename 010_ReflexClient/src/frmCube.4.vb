@@ -546,6 +546,7 @@ Partial Public Class frmCube
 
         Me.lbl_Graphic_Message.Visible = False
         ' Any graph already drawn is dropped, whether graphs are being allowed or blocked.
+        If _zgh IsNot Nothing Then _zgh.Dispose() : _zgh = Nothing
         pan_Zedgraph.Controls.Clear()
 
         tvw_Graphic.Enabled = p_Autoriser
@@ -690,6 +691,7 @@ Partial Public Class frmCube
 
     Private Sub Graphic_Nouveau()
 
+        If _zgh IsNot Nothing Then _zgh.Dispose()
         Me.pan_Zedgraph.Controls.Clear()
 
         ' A new control is created for every graph, replacing whatever the panel held.
