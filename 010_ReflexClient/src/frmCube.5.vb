@@ -357,9 +357,9 @@ Partial Public Class frmCube
             End If
 
             ' GetUpperBound(1) is the series count minus one, so with _ctZedgraph_Max_Detail at 10
-            ' up to 11 detail series pass. Dimension 0 holds the three key levels that are copied
+            ' up to 10 detail series pass. Dimension 0 holds the three key levels that are copied
             ' into mCle_M1.
-            If mGraduationsD.GetUpperBound(1) > _ctZedgraph_Max_Detail Then
+            If mGraduationsD.GetUpperBound(1) >= _ctZedgraph_Max_Detail Then
                 pan_Zedgraph.Controls.Clear()
                 MsgBox(g_Local.GetText("_#0651", "Le nombre de barres de détail par élément de l'axe horizontal ne doit pas dépasser %1.", CStr(_ctZedgraph_Max_Detail)))
                 Exit Sub
