@@ -296,7 +296,7 @@ Partial Public Class frmCube
                 If vs_Cube.RowLevel(v_Ilvl).IsFilterable Then
                     v_CubeCateg = vs_Cube.RowLevel(v_Ilvl).FieldName
                     v_dr_cat = CType(_dt_CatRef.Rows.Find(v_CubeCateg), dtCubeCategorieRow)
-                    If Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue Then
+                    If Not v_dr_cat Is Nothing AndAlso (Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue) Then
                         v_Retirer_Filtre = False
                     End If
                 End If
@@ -308,7 +308,7 @@ Partial Public Class frmCube
                 If Not _CellClic.RowHeader.IsLevelCalc And vs_Cube.RowLevel(v_Ilvl).IsFilterable Then
                     v_CubeCateg = vs_Cube.RowLevel(v_Ilvl).FieldName
                     v_dr_cat = CType(_dt_CatRef.Rows.Find(v_CubeCateg), dtCubeCategorieRow)
-                    If Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue Then
+                    If Not v_dr_cat Is Nothing AndAlso (Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue) Then
                         v_Retirer_Filtre = False
                         Exit For
                     End If
@@ -325,7 +325,7 @@ Partial Public Class frmCube
                     If vs_Cube.ColumnLevel(v_Ilvl).IsFilterable Then
                         v_CubeCateg = vs_Cube.ColumnLevel(v_Ilvl).FieldName
                         v_dr_cat = CType(_dt_CatRef.Rows.Find(v_CubeCateg), dtCubeCategorieRow)
-                        If Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue Then
+                        If Not v_dr_cat Is Nothing AndAlso (Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue) Then
                             v_Retirer_Filtre = False
                         End If
                     End If
@@ -335,7 +335,7 @@ Partial Public Class frmCube
                     If Not _CellClic.ColumnHeader.IsLevelCalc And vs_Cube.ColumnLevel(v_Ilvl).IsFilterable Then
                         v_CubeCateg = vs_Cube.ColumnLevel(v_Ilvl).FieldName
                         v_dr_cat = CType(_dt_CatRef.Rows.Find(v_CubeCateg), dtCubeCategorieRow)
-                        If Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue Then
+                        If Not v_dr_cat Is Nothing AndAlso (Not v_dr_cat.IsFiltered OrElse Not v_dr_cat.FilterContainsOneValue) Then
                             v_Retirer_Filtre = False
                             Exit For
                         End If
