@@ -370,7 +370,7 @@ Public Class frmCubeConfig
             ' Options de construction du tableau
             ._Config_Classement = Me.chk_Classement.Checked
             ._Config_LimiterLignes = Me.chk_LimiterLignes.Checked
-            ._Config_Limite_NbLignes = CInt(Me.txt_Limite_NbLignes.Text)
+            ._Config_Limite_NbLignes = CInt(Val(Me.txt_Limite_NbLignes.Text))
             ' Options pour les tableaux ou les dessins
             ._Config_CacherUnites = Me.chk_CacherUnites.Checked
             ._Config_ColorisationBarres = Me.chk_ColorisationBarres.Checked
@@ -380,10 +380,10 @@ Public Class frmCubeConfig
             ' Valeurs de la synthèse / valeurs de la période de comparaison
             ._Config_Score_CompAnnee = Me.rad_Score_CompAnnee.Checked
             ' The sign is restored here, so 10 typed in Score2 is stored as -10.
-            ._Config_Score_Progression2 = -CDbl(Me.txt_Score2.Text)
-            ._Config_Score_Progression3 = -CDbl(Me.txt_Score3.Text)
-            ._Config_Score_Progression4 = CInt(Me.txt_Score4.Text)
-            ._Config_Score_Progression5 = CInt(Me.txt_Score5.Text)
+            ._Config_Score_Progression2 = -Val(Me.txt_Score2.Text)
+            ._Config_Score_Progression3 = -Val(Me.txt_Score3.Text)
+            ._Config_Score_Progression4 = CInt(Val(Me.txt_Score4.Text))
+            ._Config_Score_Progression5 = CInt(Val(Me.txt_Score5.Text))
 
         End With
 
