@@ -372,7 +372,7 @@ Partial Public Class frmCubeMaj
     Private Sub Action_Ouvrir_Picker_Restriction()
 
         Dim _screenSize As Rectangle
-        Dim _Ctrl_Frm As frmPickerCodeLib = New frmPickerCodeLib
+        Dim _Ctrl_Frm As frmPickerCodeLib
 
         ' The picker opens only once the form has finished loading and a restriction table is
         ' configured.
@@ -382,6 +382,7 @@ Partial Public Class frmCubeMaj
 
         Dim _Rect As Rectangle
 
+        _Ctrl_Frm = New frmPickerCodeLib
         With _Ctrl_Frm
 
             ' Controler que la table restriction existe dans l'ERP (car c'est cette table qui servira de modele de donnée)
@@ -401,12 +402,12 @@ Partial Public Class frmCubeMaj
             _screenSize = Screen.GetWorkingArea(_Rect)
 
             ' The position is pulled back when the right or bottom edge would exceed the working
-            ' area's width or height.
-            If _Rect.X + .Width > _screenSize.Width Then
-                _Rect.X = _screenSize.Width - .Width
+            ' area's right or bottom edge.
+            If _Rect.X + .Width > _screenSize.Right Then
+                _Rect.X = _screenSize.Right - .Width
             End If
-            If _Rect.Y + .Height > _screenSize.Height Then
-                _Rect.Y = _screenSize.Height - .Height
+            If _Rect.Y + .Height > _screenSize.Bottom Then
+                _Rect.Y = _screenSize.Bottom - .Height
             End If
             .Location = _Rect.Location
 
