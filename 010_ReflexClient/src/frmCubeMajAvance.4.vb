@@ -142,6 +142,8 @@ Partial Public Class frmCubeMajAvance
 
         If Me._App_ERPMaj.Fill_Liste_Mesures_ERP(dt_MesuERP_lecture, Me._App_cube.Info.AbreviationTableCube, Me._App_cube.Info.Abreviation) = False Then
 
+            Me.Deconnexion_Base_PrileZa()
+            Cursor.Current = Cursors.Default
             MsgBox(g_Local.GetText("_#0814", "Une anomalie a été rencontrée lors de la lecture de la table '%1' depuis PrileZa ", "par02note"), MsgBoxStyle.Critical, "")
             Return
         End If
