@@ -178,9 +178,9 @@ Partial Public Class frmCubeMajAvance
             ' comparisons for every other view over dt_MesuCalc.
             dv_MesuCalc.Table.CaseSensitive = False
             dv_MesuCalc.RowFilter = t_StrCondition
-            ' Clearing Sort here replaces the field-code sort set when the view was built, so
-            ' after every filter pass the rows appear in table order.
-            dv_MesuCalc.Sort = ""
+            ' Sort is set here to the same field-code sort used when the view was built, so
+            ' after every filter pass the rows appear in field-code order.
+            dv_MesuCalc.Sort = dt_MesuCalc.FieldNameColumn.ColumnName
         Catch
             ' If the built expression cannot be parsed, the filter is dropped and all rows are
             ' shown rather than leaving the view in a failed state.
