@@ -549,7 +549,7 @@ Public Class frmCubeMajAvanceColonne
         Dim v_NewRow As DataRow
         v_Formulaire.txt_Condition.Text = ""
         v_Formulaire.txt_Valeur.Text = ""
-        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then Exit Sub
+        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then v_Formulaire.Dispose() : Exit Sub
         If v_Formulaire.ShowDialog = Windows.Forms.DialogResult.OK Then
             v_NewRow = _dtReq.NewRow
             v_NewRow("val") = v_Formulaire.txt_Valeur.Text
@@ -568,7 +568,7 @@ Public Class frmCubeMajAvanceColonne
         v_RowRequete = _dvReq(gri_Req.CurrentRowIndex).Row
         v_Formulaire.txt_Valeur.Text = v_RowRequete("val")
         v_Formulaire.txt_Condition.Text = v_RowRequete("cond")
-        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then Exit Sub
+        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then v_Formulaire.Dispose() : Exit Sub
         If v_Formulaire.ShowDialog = Windows.Forms.DialogResult.OK Then
             v_RowRequete("val") = v_Formulaire.txt_Valeur.Text
             v_RowRequete("cond") = v_Formulaire.txt_Condition.Text
@@ -589,7 +589,7 @@ Public Class frmCubeMajAvanceColonne
         v_RowRequete = _dvReq(gri_Req.CurrentRowIndex).Row
         v_Formulaire.txt_Valeur.Text = v_RowRequete("val")
         v_Formulaire.txt_Condition.Text = v_RowRequete("cond")
-        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then Exit Sub
+        If Not v_Formulaire.Formulaire_Configurer(_oBag, _TypeCube, _NomCol) Then v_Formulaire.Dispose() : Exit Sub
         If v_Formulaire.ShowDialog = Windows.Forms.DialogResult.OK Then
             v_RowRequete = _dtReq.NewRow
             v_RowRequete("val") = v_Formulaire.txt_Valeur.Text
