@@ -854,6 +854,8 @@ Public Class frmCubeMajAvanceGroupe
         ' allow nothing.
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
+            tvw_Groupe.SelectedNode = Nd
+
             If Nd Is Nothing Then
 
                 tvw_Groupe.SelectedNode = Nothing
@@ -949,7 +951,10 @@ Public Class frmCubeMajAvanceGroupe
 
         ' Label is Nothing when the edit ended without a change. An empty label is refused and
         ' editing reopens; an accepted name is stored as LongName on save.
-        If e.Label Is Nothing Then Exit Sub
+        If e.Label Is Nothing Then
+            tvw_Groupe.LabelEdit = False
+            Exit Sub
+        End If
 
         If e.Label.Length > 0 Then
 
