@@ -29,6 +29,6 @@ Public Class frmCubeMajAvanceGroupe_NodeSorter
         End If
 
         'Renvoi le résultat du tri
-        Return CInt(IIf(Val(tx.Tag) < Val(ty.Tag), -1, 1))
+        Return Val(tx.Tag).CompareTo(Val(ty.Tag))
     End Function
 End Class
