@@ -554,7 +554,7 @@ Public Class frmCubeMajAvanceMesucalc
         '
         Select Case oRowMesure.Colorization
             Case 0 ' auto
-                rad_ColorNormal.Checked = True
+                rad_NoColor.Checked = True
             Case -1 ' inversé
                 rad_ColorInverted.Checked = True
             Case 1 ' normal
