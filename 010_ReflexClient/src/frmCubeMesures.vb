@@ -571,6 +571,8 @@ Public Class frmCubeMesures
             If Not (l_MesureInSelect Is Nothing) Then
                 ret_Mesure_Select = ret_Mesure_Select + 1
                 l_MesureInSelect.PositionSelect = ret_Mesure_Select
+                l_Tab_Nodes = Me.tvw_MesureSelect.Nodes.Find(l_fld_Mesure_Select, False)
+                If l_Tab_Nodes.Length > 0 Then l_Tab_Nodes(0).Tag = ret_Mesure_Select
             End If
         Next
         Me._frmCube._dt_MesureSelect.AcceptChanges()
