@@ -24,6 +24,6 @@ Public Class frmCubeMesures_NodeSorter_Dispo
         End If
 
         ' Within the same group, order by Tag read through Val, so non-numeric tags rank as 0.
-        Return CInt(  IIf(Val(TreeNode_X.Tag) < Val(TreeNode_Y.Tag), -1, 1) )
+        Return Val(TreeNode_X.Tag).CompareTo(Val(TreeNode_Y.Tag))
     End Function
 End Class
