@@ -13,7 +13,7 @@ Public Class frmCubeMesures_NodeSorter_Select
         Dim TreeNode_Y As TreeNode = CType(y, TreeNode)
 
         ' Only the Tag rank matters here; unlike the Dispo sorter, image index is ignored.
-        Return CInt(IIf(Val(TreeNode_X.Tag) < Val(TreeNode_Y.Tag), -1, 1))
+        Return Val(TreeNode_X.Tag).CompareTo(Val(TreeNode_Y.Tag))
     End Function
 
 End Class
