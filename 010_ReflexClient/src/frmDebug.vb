@@ -21,8 +21,10 @@ Public Class frmDebug
 
         If e.Control AndAlso (e.KeyCode = Keys.C) Then
             ' Copies only the selected text.
-            My.Computer.Clipboard.Clear()
-            My.Computer.Clipboard.SetText(txt_Console.SelectedText)
+            If txt_Console.SelectionLength > 0 Then
+                My.Computer.Clipboard.Clear()
+                My.Computer.Clipboard.SetText(txt_Console.SelectedText)
+            End If
             Return
         End If
 
