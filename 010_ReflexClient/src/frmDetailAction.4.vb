@@ -673,7 +673,7 @@ Partial Public Class frmDetailAction
         End If
 
         'Annulation de l'action 
-        If Not row_DetailAction Is Nothing Then row_DetailAction.annule = True
+        If Not row_DetailAction Is Nothing AndAlso row_DetailAction.id_action = p_Id_Action Then row_DetailAction.annule = True
 
         'Rafraichissement de toutes les listes dépendantes de la Société dans les autres formulaires
         Action_Rafraichir_Autres_formulaires()
@@ -766,7 +766,12 @@ Partial Public Class frmDetailAction
             'Initialisation du 'picker'
             ._Id_choix_Famille_action = row_DetailAction.id_famille_action
             If _ModeSaisie = eModeSaisie.Creation Then .Text = g_Local.GetText("_#0255", "Nouvelle Action")
-            If Not .Formulaire_Configurer Then Exit Sub
+            If Not .Formulaire_Configurer Then
+                _Retour_dialog_Type_action = Windows.Forms.DialogResult.Cancel
+                .Dispose()
+                ControlBox = True
+                Exit Sub
+            End If
 
             'Affiche le formulaire 'picker' et attends le retour
             _Retour_dialog_Type_action = .ShowDialog
