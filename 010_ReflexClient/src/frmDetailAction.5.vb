@@ -1045,7 +1045,9 @@ Partial Public Class frmDetailAction
         Me.mnut_Contacts.Visible = True
         Me.ts_btn_ListeContact.Checked = True
 
-        gri_ListeContact.Select(0)
+        If dv_ListeContact.Count > 0 Then
+            gri_ListeContact.Select(0)
+        End If
 
         _EcranCourant = ECRAN_CONTACTS
 
