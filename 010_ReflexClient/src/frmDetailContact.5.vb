@@ -403,7 +403,7 @@ Partial Public Class frmDetailContact
 
     ''' <summary>
     ''' This handler runs for every cell drawn. It sets the row brushes, the status, priority and
-    ''' relation icons, and the text colour taken from the values in columns 8 and 12.
+    ''' relation icons, and the text colour taken from the values in columns 9 and 12.
     ''' </summary>
     Private Sub Opport_Formatter_Cellules(ByVal sender As Object, ByVal e As CalreVo.Controls.VSFormatCellEventArgs)
         ' Sert à définir la couleur de fond des lignes
@@ -424,7 +424,7 @@ Partial Public Class frmDetailContact
 
         End Select
 
-        If gri_ListeOpport.Item(e.Row, 8) > 0 Then
+        If gri_ListeOpport.Item(e.Row, 9) > 0 Then
             ' Opport de retard
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
                  New System.Drawing.SolidBrush(System.Drawing.Color.LightGray), _
