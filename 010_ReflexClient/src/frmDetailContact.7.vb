@@ -515,10 +515,12 @@ Partial Public Class frmDetailContact
     End Sub
 
     Private Sub btn_ts_Outils_Apercu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ts_Outils_Apercu.Click
+        Call Impression_Init()
         _Win_Print.Ouvrir_Apercu()
     End Sub
 
     Private Sub btn_ts_Outils_Imprimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ts_Outils_Imprimer.Click
+        Call Impression_Init()
         _Win_Print.Impression_Directe()
     End Sub
 
