@@ -146,6 +146,7 @@ Partial Public Class frmDetailEtablis
     Private Sub Etablis_Rafraichir_Liste_Delete(ByVal p_Id_etablissement As Integer)
 
         If ds_ListeEtablis Is Nothing Then
+            frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_etablissement, p_Id_etablissement)
             Exit Sub
         End If
 
@@ -162,8 +163,7 @@ Partial Public Class frmDetailEtablis
             ds_ListeEtablis.AcceptChanges()
         End If
 
-        ' Recent-item removal is also skipped when no site list is open, because of the early exit
-        ' above.
+        ' Recent-item removal is also done in the early exit above when no site list is open.
         frmMain.DefInstance.Recents_SupprimerElement(eSchemaTable.crmd_etablissement, p_Id_etablissement)
 
         frmMain.DefInstance.Formulaire_Rafraichir_Bar_Statut()
