@@ -553,9 +553,9 @@ Partial Public Class frmDetailEtablis
         ' orange, 2 or more gives red, and a selected row turns light pink either way. Any other
         ' value keeps the brush set by SetRowBrushes, which must run first.
         If gri_ListeAction(e.Row, 18) = 1 Then
-            e.ForeBrush = CType(IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Orange)), Brush)
+            e.ForeBrush = CType(IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, Brushes.LightPink, Brushes.Orange), Brush)
         ElseIf gri_ListeAction(e.Row, 18) >= 2 Then
-            e.ForeBrush = CType(IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Red)), Brush)
+            e.ForeBrush = CType(IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, Brushes.LightPink, Brushes.Red), Brush)
         End If
 
     End Sub
