@@ -371,7 +371,7 @@ Partial Public Class frmDetailGroupe
 
                 ' Only a result of -1 leads to the update; any other result closes the picker
                 ' without change.
-                li_row_Subordonnee = dv_ListeSociete.Find(._Id_Choisi)
+                li_row_Subordonnee = New DataView(dv_ListeSociete.Table, dv_ListeSociete.RowFilter, "id_societe", DataViewRowState.CurrentRows).Find(._Id_Choisi)
                 If li_row_Subordonnee = -1 Then
 
                     'Mise à jour dans la BD
