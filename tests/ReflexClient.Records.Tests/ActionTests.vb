@@ -88,6 +88,31 @@ Public Class ActionTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
+    ' Une autre action, supprimée depuis la grille « A faire » de l'accueil pendant que la fiche en montre une :
+    ' celle de la fiche, modifiée puis enregistrée ensuite, n'est pas annulée.
+    <Fact>
+    Public Sub Autre_Action_Supprimee_Depuis_L_Accueil_Laisse_Celle_De_La_Fiche()
+        Dim l_Autre As Integer = f_Nouvelle_Action("Goûter la farine")
+        Dim l_Id As Integer = f_Nouvelle_Action("Peser les sacs")
+        Dim frm As ReflexClient.frmDetailAction = ReflexClient.frmDetailAction.DefInstance
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerAccueil")
+                           Choisir_Ligne(F.Main, "gri_ListeAction_AFaire", "id_action", l_Autre)
+                           Cliquer(F.Main, "btn_ts_AccueilActionsAFaire_Supprimer")
+                           f_Saisir(frm, "txt_Objet", "Peser tous les sacs")
+                           Cliquer(frm, "mnu_Enregistrer")
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        Dim l_App As New claAppAction(F.Bag, eSchemaContexteAction.utilisateur)
+        Dim ds As New dsAction0, dsAutre As New dsAction0
+        l_App.Fill_Detail_Action(ds, l_Id)
+        l_App.Fill_Detail_Action(dsAutre, l_Autre)
+        Assert.Equal("Peser tous les sacs", ds.crmd_action(0).objet)
+        Assert.False(ds.crmd_action(0).annule)
+        Assert.True(dsAutre.crmd_action(0).annule)
+        ReflexClient.frmDetailAction.UnloadDefInstance()
+    End Sub
+
     ' Ouverte depuis la liste des sociétés, la fiche d'une société montre sur sa page Actions une action de chaque état
     ' coché au départ : une à faire la semaine prochaine, une en cours sans échéance.
     <Fact>
