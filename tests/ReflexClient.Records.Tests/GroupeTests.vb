@@ -422,6 +422,28 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' Un site ouvert depuis la fiche d'un contact, sans liste de sites ouverte, puis supprimé par sa fiche : il quitte les récents
+    <Fact>
+    Public Sub Etablis_Ouvert_Depuis_Un_Contact_Supprime_Quitte_Les_Recents()
+        Dim l_Societe As Integer = f_Societe("Sucrerie Vautrin", eSchemaTypeRelation.Client)
+        Dim l_App As New claAppEtablis(F.Bag), ds As New dsEtablissement0
+        l_App.New_Detail_Etablis(ds, l_Societe)
+        ds.crmd_etablissement(0).lib_etablis = "Dépôt de Vienne"
+        Assert.True(l_App.Add_Detail_Etablis(ds), l_App.ErrorMsg)
+        Dim l_Id As Integer = ds.crmd_etablissement(0).id_etablissement
+        F.Sans_Message(Sub()
+                           F.Main.Contact_Nouveau(l_Societe, l_Id, "")
+                           Dim frm As ReflexClient.frmDetailContact = ReflexClient.frmDetailContact.DefInstance
+                           frm.GetType.GetMethod("txt_lib_Etablis_LeftButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Nothing, Nothing})
+                           Assert.NotNull(F.Main.ds_ListeRecents.crmc_recents.FindByid_tableid_recent(eSchemaTable.crmd_etablissement, l_Id))
+                           Cliquer(ReflexClient.frmDetailEtablis.DefInstance, "mnu_Supprimer")
+                       End Sub, AddressOf f_Oui)
+        Assert.Empty(F.Messages)
+        Assert.Null(F.Main.ds_ListeRecents.crmc_recents.FindByid_tableid_recent(eSchemaTable.crmd_etablissement, l_Id))
+        ReflexClient.frmDetailEtablis.UnloadDefInstance()
+        ReflexClient.frmDetailContact.UnloadDefInstance()
+    End Sub
+
     ' Une filiale déclarée, modifiée puis supprimée depuis la fiche de sa société mère
     <Fact>
     Public Sub Filiale_Declaree_Modifiee_Supprimee_Depuis_Sa_Societe()
