@@ -238,12 +238,12 @@ Partial Public Class frmDetailContact
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
 
             'Action en avertissement...
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), New System.Drawing.SolidBrush(System.Drawing.Color.Orange))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, System.Drawing.Brushes.LightPink, System.Drawing.Brushes.Orange)
 
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
 
             'Action en retard...
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), New System.Drawing.SolidBrush(System.Drawing.Color.Red))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, System.Drawing.Brushes.LightPink, System.Drawing.Brushes.Red)
 
         End If
 

@@ -432,13 +432,13 @@ Partial Public Class frmDetailGroupe
         ' the default brush.
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
             e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, _
-                                New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                            New System.Drawing.SolidBrush(System.Drawing.Color.Orange))
+                                System.Drawing.Brushes.LightPink, _
+                            System.Drawing.Brushes.Orange)
 
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
             e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, _
-                                New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                            New System.Drawing.SolidBrush(System.Drawing.Color.Red))
+                                System.Drawing.Brushes.LightPink, _
+                            System.Drawing.Brushes.Red)
         End If
 
     End Sub

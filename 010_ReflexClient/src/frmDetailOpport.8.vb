@@ -314,12 +314,12 @@ Partial Public Class frmDetailOpport
             ' A delay of 1 draws the text orange and 2 or more draws it red. Selected rows use
             ' light pink in both cases. A delay of 0 keeps the brush set by SetRowBrushes.
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                                New System.Drawing.SolidBrush(Color.LightPink), _
-                                New System.Drawing.SolidBrush(Color.Orange))
+                                System.Drawing.Brushes.LightPink, _
+                                System.Drawing.Brushes.Orange)
         ElseIf gri_ListeAction.Item(e.Row, 17) >= 2 Then 'échéance dépassée
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                                New System.Drawing.SolidBrush(Color.LightPink), _
-                                New System.Drawing.SolidBrush(Color.Red))
+                                System.Drawing.Brushes.LightPink, _
+                                System.Drawing.Brushes.Red)
         End If
 
     End Sub

@@ -243,9 +243,9 @@ Partial Public Class frmMain
 
         ' Mettre en rouge si retard
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
-            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(LightPink), New SolidBrush(Orange))
+            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Orange)
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
-            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(LightPink), New SolidBrush(Red))
+            e.ForeBrush = VB.IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Red)
         End If
     End Sub
 
