@@ -36,6 +36,12 @@ Public Class CubeFormTests
         Assert.Equal({"C1=30=30|C2=5=5|Total général=35=35", ""}, _Fenetre.Configurer())
     End Sub
 
+    ''' <summary>Its settings applied with the row-limit box left empty, the limit unticked: the cube is recalculated.</summary>
+    <Fact>
+    Public Sub Cube_Configure_Limite_De_Lignes_Vide()
+        Assert.Equal({"C1=30=30|C2=5=5|Total général=35=35", ""}, _Fenetre.Configurer_Limite_Vide())
+    End Sub
+
     ''' <summary>
     ''' All the measures chosen in frmCubeMesures (tool bar), then the measures put on the columns
     ''' under the year: each measure has its column, and the total column adds each once.
@@ -144,6 +150,7 @@ Public Class CubeFormTests
         Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
         Private _Exercice_Mois As Integer
+        Private _Limite_Vide As Boolean
         Private ReadOnly _Base As New BaseFixture
 
         ''' <summary>
@@ -242,6 +249,13 @@ Public Class CubeFormTests
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmCubeConfig AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_chk_CacherUnites"), CheckBox).Checked = True
                                                          CType(Champ(l_Form, "_upd_Exercice_Mois"), NumericUpDown).Value = _Exercice_Mois
+                                                         If _Limite_Vide Then
+                                                             ' The row limit ticked, its box emptied, then unticked
+                                                             Dim l_Limiter As CheckBox = CType(Champ(l_Form, "_chk_LimiterLignes"), CheckBox)
+                                                             l_Limiter.Checked = True
+                                                             CType(Champ(l_Form, "_txt_Limite_NbLignes"), CalreVo.Controls.VSTextBox).BoxText = ""
+                                                             l_Limiter.Checked = False
+                                                         End If
                                                          CType(Champ(l_Form, "_btn_Appliquer"), Button).PerformClick()
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogImprimer AndAlso l_Form.Visible Then
                                                          CType(l_Form, ReflexClient.frmDialogImprimer).btn_OK.PerformClick()
@@ -699,6 +713,15 @@ Public Class CubeFormTests
                                       frm.Close()
                                       Return l_Resultat
                                   End Function)
+        End Function
+
+        Public Function Configurer_Limite_Vide() As String()
+            _Limite_Vide = True
+            Try
+                Return Configurer()
+            Finally
+                _Limite_Vide = False
+            End Try
         End Function
 
         Public Function Enregistrer_Rouvrir_Supprimer() As String()
