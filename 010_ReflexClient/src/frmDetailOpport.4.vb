@@ -1056,7 +1056,7 @@ Partial Public Class frmDetailOpport
 
         _Sujet = g_Local.GetText("_#0155", "Suppression d'une opportunité")
 
-        If MsgBox(_Question, MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, _Sujet) = MsgBoxResult.No Then
+        If MsgBox(_Question, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, _Sujet) = MsgBoxResult.No Then
             Return False
         End If
 
