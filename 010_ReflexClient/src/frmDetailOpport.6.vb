@@ -375,6 +375,7 @@ Partial Public Class frmDetailOpport
                     ' The list is refreshed only after OK. The current stage is re-read first
                     ' because the list fill depends on it.
                     If Opport_Data_Lire_Etape_courante() = False Then
+                        .Dispose()
                         Return
                     End If
 
