@@ -172,7 +172,7 @@ Partial Public Class frmDetailOpport
                     ' The current stage is read again from data after the dialog closes with OK.
                     ' If that read fails, the inputs, the stage list and the main list are all
                     ' left as they were.
-                    If Not Opport_Data_Lire_Etape_courante() Then Exit Sub
+                    If Not Opport_Data_Lire_Etape_courante() Then .Dispose() : Exit Sub
                     Opport_Saisie_Charger_Etape_courante()
                     Opport_Etape_Charger_Liste()
                     ' Mise à jour de la liste
