@@ -203,9 +203,9 @@ Partial Public Class frmDetailSociete
 
         'colorer les actions en retard
         If gri_ListeAction.Item(e.Row, 18) = 1 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Orange))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Orange)
         ElseIf gri_ListeAction.Item(e.Row, 18) >= 2 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Red))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Red)
         End If
 
     End Sub
