@@ -338,7 +338,7 @@ Partial Public Class frmDetailSociete
                 claWebClient.Atteindre_URL("http://www.societe.com/cgi-bin/recherche?rncs=" + .cod_siren)
             ElseIf txt_Societe.BoxText.Length > 0 Then
                 Dim l_url As String
-                l_url = "http://www.societe.com/cgi-bin/liste?nom=" + txt_Societe.BoxText
+                l_url = "http://www.societe.com/cgi-bin/liste?nom=" + System.Uri.EscapeDataString(txt_Societe.BoxText)
                 If txt_Code_postal.BoxText.Length >= 2 Then
                     l_url += "&dep=" + txt_Code_postal.BoxText.Substring(0, 2)
                 End If
