@@ -703,7 +703,7 @@ Partial Public Class frmDetailSociete
                             ' Un code postal de plus de 2 caracteres est necessaire pour faire gagner du temps de recherche
                             f_Communes_Charger_par_Code_Postal(True)
                         End If
-                        f_Communes_Chercher_Ville()
+                        If txt_Ville.Text.Length > 0 Then f_Communes_Chercher_Ville()
                     End If
                 End If
             End If
