@@ -112,7 +112,7 @@ Partial Public Class frmDetailSociete
             New claStoElement(22, "cbo_Score"),
             New claStoElement(22, "txt_Annee_score"),
             New claStoElement(22, "txt_Financier"),
-            New claStoElement(22, "txt_Plafond _Autorise"),
+            New claStoElement(22, "txt_Plafond_Autorise"),
             New claStoElement(22, "txt_Montant_Encours"),
             New claStoElement(-1, "txt_Etat_Province"),
             New claStoElement(-1, "dat_date_creation"),
