@@ -655,6 +655,7 @@ Partial Public Class frmDetailSociete
         ' Reloads from storage in every case, including Cancel and a failed update, so the form
         ' shows what was actually saved.
         Societe_Saisie_Charger(False)
+        obj.Dispose()
         obj = Nothing
 
     End Sub
