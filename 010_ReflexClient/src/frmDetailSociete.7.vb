@@ -159,7 +159,7 @@ Partial Public Class frmDetailSociete
             Opport_Charger_Liste()
             Opport_Filtrer_Liste()
 
-            frmMain.Opport_Externe_Rafraichir_Liste(-1)
+            frmMain.DefInstance.Opport_Externe_Rafraichir_Liste(-1)
 
         End If
 
@@ -200,7 +200,7 @@ Partial Public Class frmDetailSociete
             Action_Charger_Liste()
             Action_Filtrer_Liste()
 
-            frmMain.Action_Externe_Rafraichir_Liste()
+            frmMain.DefInstance.Action_Externe_Rafraichir_Liste()
 
         End If
 
