@@ -698,7 +698,7 @@ Partial Public Class frmDetailSociete
         btn_ts_Filiale_Modifier.Enabled = False
         ' Boxes at level 1 can be neither deleted nor recentred. Only on them can a new relation
         ' be added from the popup.
-        btn_ts_Filiale_Supprimer.Enabled = (e.Box.Level <> 1)
+        btn_ts_Filiale_Supprimer.Enabled = (e.Box.Level <> 1) And Not (_ModeSaisie = eModeSaisie.Consultation)
         btn_ts_Filiale_Recentrer.Enabled = (e.Box.Level <> 1)
 
         mnu_NouveauFiliale.Enabled = btn_ts_Filiale_Nouveau.Enabled
@@ -714,7 +714,7 @@ Partial Public Class frmDetailSociete
             pop_ts_RecentrerFiliale.Visible = bRecentrer
 
             pop_ts_ModifierFiliale.Visible = False
-            pop_ts_SupprimerFiliale.Visible = (e.Box.Level <> 1)
+            pop_ts_SupprimerFiliale.Visible = (e.Box.Level <> 1) And Not (_ModeSaisie = eModeSaisie.Consultation)
 
             ' On affiche le menu popup que si un menu nouveau / recentrer est active
             If bAdd OrElse bRecentrer Then
