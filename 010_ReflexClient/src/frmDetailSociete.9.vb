@@ -519,6 +519,8 @@ Partial Public Class frmDetailSociete
                     l_Nb_Supprime += 1
                 End If
             Next
+
+            AddHandler ds_ListeOpport_Soc.crmd_opport_info.RowDeleted, AddressOf ds_ListeOpport_RowDeleted
         End With
     End Sub
 
