@@ -556,7 +556,7 @@ Partial Class frmDetailSociete
         'btn_ts_ListesCube_Modifier
         '
         Me.btn_ts_ListesCube_Modifier.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.btn_ts_ListesCube_Modifier.Image = resImages.creer
+        Me.btn_ts_ListesCube_Modifier.Image = resImages.modifier
         resources.ApplyResources(Me.btn_ts_ListesCube_Modifier, "btn_ts_ListesCube_Modifier")
         Me.btn_ts_ListesCube_Modifier.Name = "btn_ts_ListesCube_Modifier"
         '
