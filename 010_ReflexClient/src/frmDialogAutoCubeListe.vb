@@ -289,7 +289,7 @@ Public Class frmDialogAutoCubeListe
         Me.Select(True, True)
 
         'RAZ Question
-        If MsgBox(g_Local.GetText("_#1315", "Voulez-vous vraiment supprimer tous les modèles locaux ?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
+        If MsgBox(g_Local.GetText("_#1315", "Voulez-vous vraiment supprimer tous les modèles locaux ?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.Yes Then
             ' Deletion runs only after Yes, and the dialog stays open afterwards.
             Formulaire_RAZ()
         End If
