@@ -237,9 +237,11 @@ Public Class frmDialogCopieCubeListe
         Me.lis_choix.Items.Clear()
         Me.lis_selectionnes.Items.Clear()
 
-        For Each l_Ligne_Modele_Existant In Me.dt_ListeModeles.Rows
-            Me.lis_choix.Items.Add(l_Ligne_Modele_Existant.Item("nom"))
-        Next
+        If Me.dt_ListeModeles IsNot Nothing Then
+            For Each l_Ligne_Modele_Existant In Me.dt_ListeModeles.Rows
+                Me.lis_choix.Items.Add(l_Ligne_Modele_Existant.Item("nom"))
+            Next
+        End If
 
         Me.lis_choix.SelectedIndex = -1
     End Sub
