@@ -168,7 +168,7 @@ Public Class frmDialogFichier
 
         'Propriétés génériques de la boite de dialog
         With l_Dialog
-            .InitialDirectory = Me._Path_Fichier
+            .InitialDirectory = If(My.Computer.FileSystem.FileExists(Me._Path_Fichier), System.IO.Path.GetDirectoryName(Me._Path_Fichier), Me._Path_Fichier)
             .Filter = "All files (*.*)|*.*"
             .FilterIndex = 1
             .RestoreDirectory = False
@@ -183,6 +183,7 @@ Public Class frmDialogFichier
                 Me.btn_OK.Enabled = True
             End If
         End With
+        l_Dialog.Dispose()
 
     End Sub
 
