@@ -33,6 +33,7 @@ Public Class frmDialogFiliale
 
     Private _Btn_OK_clic As Boolean = False
     Private _Btn_Escape_clic As Boolean = False
+    Private _ComboBoxCharge As Boolean = False
 
     Private _ToolTip As New ToolTip
 
@@ -78,7 +79,7 @@ Public Class frmDialogFiliale
         End If
         If (Not _Btn_OK_clic) And _
             (_ModeSaisie = eModeSaisie.Creation And _
-                _Id_Societe_Filiale = 0) Then
+                (_Id_Societe_Mere = 0 Or _Id_Societe_Filiale = 0)) Then
             Me.DialogResult = Windows.Forms.DialogResult.Abort
             Exit Sub
         End If
@@ -129,6 +130,8 @@ Public Class frmDialogFiliale
     Public Function Formulaire_Configurer(ByVal p_Mode As eModeSaisie) As Boolean
 
         _SaisieEnregistree = False
+        _Btn_OK_clic = False
+        _Btn_Escape_clic = False
 
         If p_Mode = eModeSaisie.Creation Then
             Return Filiale_Saisie_Initialiser()
@@ -163,6 +166,7 @@ Public Class frmDialogFiliale
     ''' id_relation &lt;= 0 are left out of both lists.
     ''' </summary>
     Private Sub Formulaire_Charger_ComboBox()
+        If _ComboBoxCharge Then Exit Sub
         Dim row As dsRelation0.crmp_relationRow
         For Each row In [Global].g_AppCache.ds_Relation.crmp_relation.Rows
             If row.id_relation > 0 Then
@@ -191,6 +195,7 @@ Public Class frmDialogFiliale
         Next
         cbo_Relation.ImageList = ima_Relation
         cbo_Relation.ImageItemVisible = True
+        _ComboBoxCharge = True
     End Sub
 
 #End Region
