@@ -174,6 +174,8 @@ Public Class frmDialogNomCubeListe
 
             If _Fichier.Length = 0 Then
                 MsgBox("internal error - Nom fichier non trouvé")
+
+                Exit Sub
             End If
         End If
 
