@@ -92,10 +92,12 @@ Public Class frmDialogOpportConc
       ' OK means a record was written. Ignore means nothing was written, either because there were
       ' no changes or because the user answered No.
       Me.DialogResult = CType(IIf(_SaisieEnregistree, Windows.Forms.DialogResult.OK, Windows.Forms.DialogResult.Ignore), DialogResult)
+      If _Id_Societe_Zoom > 0 Then frmMain.DefInstance.Societe_show_formulaire_detail()
     Else
       ' Reset so that a later close from the title bar asks for confirmation again instead of
       ' saving silently.
       _Btn_OK_clic = False
+      _Id_Societe_Zoom = 0
       e.Cancel = True
     End If
   End Sub
@@ -132,6 +134,8 @@ Public Class frmDialogOpportConc
 
     ' Init des variables 
     _SaisieEnregistree = False
+    _Btn_OK_clic = False
+    _Btn_Escape_clic = False
     ' Cleared on each configuration so a zoom chosen in an earlier use of this dialog is not
     ' reported again.
     _Id_Societe_Zoom = 0
@@ -412,9 +416,8 @@ Public Class frmDialogOpportConc
 
     _Id_Societe_Zoom = row_DetailOpportConc.id_societe
     ' Goes through the OK path, so the record is saved without confirmation before the company
-    ' detail is shown. The zoom id is set first so it is already filled when the dialog closes.
+    ' detail is shown by the close. The zoom id is set first so it is already filled when the dialog closes.
     btn_OK_Click(Me, New System.EventArgs)
-    frmMain.DefInstance.Societe_show_formulaire_detail()
   End Sub
 
   Private Sub txt_Lib_Societe_RightButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Lib_Societe.RightButtonClick
