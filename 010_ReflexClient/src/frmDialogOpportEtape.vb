@@ -479,7 +479,7 @@ Public Class frmDialogOpportEtape
 		' read it.
 		Me.BindingContext(ds_DetailOpportEtape.crmd_opport_etape).EndCurrentEdit()
 		' The indicator box is not data-bound, so its value has to be copied into the row by hand.
-		row_DetailOpportEtape.indicateur = CInt(Val(txt_Indicateur.BoxText) * _Indicateur_Multiplicateur)
+		row_DetailOpportEtape.indicateur = CInt(txt_Indicateur.GetDoubleValue() * _Indicateur_Multiplicateur)
 		' Traiter le mode Creation
 		If _ModeSaisie = eModeSaisie.Creation Then
 			If p_Confirmer Then
