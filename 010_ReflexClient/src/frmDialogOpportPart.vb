@@ -87,6 +87,7 @@ Public Class frmDialogOpportPart
                 ' The save failed or validation refused it, so the form stays open. Clearing the
                 ' flag makes a later close by the cross ask for confirmation again.
                 _Btn_OK_clic = False
+                _Id_Societe_Zoom = 0 : _Id_Contact_Zoom = 0
                 e.Cancel = True
             End If
         End If
@@ -122,6 +123,7 @@ Public Class frmDialogOpportPart
     Public Function Formulaire_Configurer(ByVal p_oBag As StorageArea.claBag, ByVal p_Mode As eModeSaisie) As Boolean
         _oBag = p_oBag
         _SaisieEnregistree = False
+        _Btn_OK_clic = False : _Btn_Escape_clic = False
         ' Reset so a reused form does not report a zoom from an earlier session.
         _Id_Societe_Zoom = 0 : _Id_Contact_Zoom = 0
 
