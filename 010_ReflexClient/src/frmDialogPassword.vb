@@ -209,6 +209,11 @@ Public Class frmDialogPassword
         Application.DoEvents()
 
         If Me._AppSynchro.Debute_Changement_Password() = False Then
+            RemoveHandler Me._AppSynchro.RafraichirFenetreProgression, AddressOf f_Rafraichir_Fenetre_Progression
+            With Me._frmSynchro
+                .Close()
+                .Dispose()
+            End With
             Me.Refresh()
             Return False
         End If
