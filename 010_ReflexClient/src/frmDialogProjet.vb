@@ -67,8 +67,8 @@ Public Class frmDialogProjet
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
 
-        ' Both Escape and Annuler set this flag. It is never cleared, so once it is set every
-        ' later close abandons the entry.
+        ' Both Escape and Annuler set this flag. It is cleared each time the dialog is
+        ' configured, so it only applies to the current session.
         If _Btn_Escape_clic = True Then
             Projet_Saisie_Abandonner()
             Me.DialogResult = DialogResult.Abort
@@ -129,6 +129,8 @@ Public Class frmDialogProjet
         _oBag = p_oBag
         ' Reset so that the DialogResult reflects only saves made in this session.
         _SaisieEnregistree = False
+        _Btn_OK_clic = False
+        _Btn_Escape_clic = False
 
         _App_Projet = New AppLayer.claAppProjet(_oBag)
 
