@@ -245,7 +245,7 @@ Public Class frmDialogTypeRelation
     End Function
 
     ''' <summary>
-    ''' Any exception is read as "not synchronised", which leaves the code editable.
+    ''' Any exception is read as "synchronised", which keeps a non-empty code locked.
     ''' </summary>
     Private Function Code_Erp_Synchoniser() As Boolean
         Dim claAppModif As AppLayer.claAppModif = New AppLayer.claAppModif
@@ -253,7 +253,7 @@ Public Class frmDialogTypeRelation
         Try
             Return claAppModif.Enregistrement_Est_Synchroniser(1, 1, _rowSociete.id_societe)
         Catch ex As Exception
-            'Rien ici
+            Return True
 
         Finally
             claAppModif = Nothing
