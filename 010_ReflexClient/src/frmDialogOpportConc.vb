@@ -97,7 +97,7 @@ Public Class frmDialogOpportConc
       ' Reset so that a later close from the title bar asks for confirmation again instead of
       ' saving silently.
       _Btn_OK_clic = False
-      _Id_Societe_Zoom = 0
+      _Id_Societe_Zoom = 0 : _Id_Contact_Zoom = 0
       e.Cancel = True
     End If
   End Sub
