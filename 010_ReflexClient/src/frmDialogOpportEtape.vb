@@ -137,6 +137,8 @@ Public Class frmDialogOpportEtape
 
 		' Initialiser les variables globales du formulaire
 		_SaisieEnregistree = False
+		_Btn_OK_clic = False
+		_Btn_Escape_clic = False
 
 		' Localiser le formulaire
 		Formulaire_Localiser()

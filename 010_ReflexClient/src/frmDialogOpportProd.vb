@@ -159,6 +159,7 @@ Public Class frmDialogOpportProd
 
         ' Without this reset, a save from an earlier session would turn the next result into OK.
         _SaisieEnregistree = False
+        _Btn_OK_clic = False
         _Btn_Escape_clic = False
 
         If p_Mode = eModeSaisie.Creation Then
