@@ -72,7 +72,7 @@ Partial Public Class frmDetailOpport
 		l_MsgBoxPrompt = [Global].g_Local.GetText("_#0154", "%1 va être supprimé de la liste des opportunités.", row_DetailOpport.objet) & vbCrLf & [Global].g_Local.GetText("_#0044", "Confirmez-vous ?")
 		l_MsgBoxTitle = [Global].g_Local.GetText("_#0155", "Suppression d'une opportunité")
 
-		l_Rep = MsgBox(l_MsgBoxPrompt, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, l_MsgBoxTitle)
+		l_Rep = MsgBox(l_MsgBoxPrompt, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, l_MsgBoxTitle)
 		If l_Rep = MsgBoxResult.No Then
 			Return False
 		End If
