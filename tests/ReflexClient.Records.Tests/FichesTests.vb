@@ -86,6 +86,43 @@ Public Class FichesTests
         ReflexClient.frmDetailAction.UnloadDefInstance()
     End Sub
 
+    ' Renommée par sa fiche, une société qui a une action : la page d'accueil de la fenêtre principale, rechargée, montre
+    ' l'action sous le nouveau nom.
+    <Fact>
+    Public Sub Societe_Renommee_Dans_Les_Actions_De_L_Accueil()
+        Dim l_App As New claAppSociete(F.Bag), ds As New dsSociete0, dsMeta As New dsMetaData0
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Corderie Roy"
+        ds.crmd_societe(0).id_type_relation = eSchemaTypeRelation.Client
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Dim l_Id As Integer = ds.crmd_societe(0).id_societe
+        Dim l_Action As New claAppAction(F.Bag, eSchemaContexteAction.utilisateur), dsAction As New dsAction0
+        l_Action.New_Detail_Action(dsAction)
+        With dsAction.crmd_action(0)
+            .id_societe = l_Id
+            .id_type_action = 1
+            .id_user_action = 1
+            .objet = "Livrer les cordes"
+            .date_action = Today
+            .date_echeance = Today.AddDays(1)
+        End With
+        Assert.True(l_Action.Add_Detail_Action(dsAction), l_Action.ErrorMsg)
+        F.Sans_Message(Sub()
+                           Cliquer(F.Main, "mnu_AllerSocietes")
+                           Champ(F.Main, "_cbo_VoirSociete").SelectedIndex = 0
+                           CType(Champ(F.Main, "_txt_RechercherSociete"), CalreVo.Controls.VSTextBox).BoxText = ""
+                           CType(Champ(F.Main, "_chk_FiltreSociete_Clients"), CheckBox).Checked = True
+                           F.Main.Societe_Charger_Liste()
+                           Choisir_Ligne(F.Main, "gri_ListeSociete", "id_societe", l_Id)
+                           Cliquer(F.Main, "mnu_ModifierSociete")
+                           f_Saisir(ReflexClient.frmDetailSociete.DefInstance, "txt_Societe", "Corderie Roy et Fils")
+                           Cliquer(ReflexClient.frmDetailSociete.DefInstance, "mnu_Enregistrer")
+                       End Sub)
+        Assert.Empty(F.Messages)
+        Assert.Equal("Corderie Roy et Fils", F.Main.ds_ListeAction_Accueil.crmd_action.FindByid_action(dsAction.crmd_action(0).id_action).lib_societe)
+        ReflexClient.frmDetailSociete.UnloadDefInstance()
+    End Sub
+
     ' Supprimer, depuis la liste des sociétés de la fenêtre principale, la ligne choisie.
     <Fact>
     Public Sub Societe_Supprimee_Depuis_La_Liste()
