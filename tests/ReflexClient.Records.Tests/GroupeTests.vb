@@ -481,6 +481,42 @@ Public Class GroupeTests
         ReflexClient.frmDetailSociete.UnloadDefInstance()
     End Sub
 
+    ' Sans le droit de modifier, la fiche de la société mère s'ouvre en consultation : un clic sur la boîte de sa filiale
+    ' n'y offre pas la suppression du lien.
+    <Fact>
+    Public Sub Filiale_Non_Supprimable_En_Consultation()
+        Dim l_App As New claAppFiliale(1, 1), ds As New dsFiliale0
+        l_App.New_Detail_Filiale(ds)
+        ds.crmd_filiale(0).id_societe_mere = f_Societe("Morel Holding", eSchemaTypeRelation.Client)
+        ds.crmd_filiale(0).id_societe_filiale = f_Societe("Tuiles Morel", eSchemaTypeRelation.Client)
+        ds.crmd_filiale(0).pourcentage = 50
+        Assert.True(l_App.Add_Detail_Filiale(ds), l_App.ErrorMsg)
+        F.Main.Societe_Charger_Liste()
+        Dim l_Modifier As Boolean = F.Bag.UserProfile.Privilege.ModificationAutorisee
+        F.Bag.UserProfile.Privilege.ModificationAutorisee = False
+        Try
+            F.Sans_Message(Sub()
+                               F.Main.Societe_plug_formulaire_detail()
+                               Dim frmSoc As ReflexClient.frmDetailSociete = ReflexClient.frmDetailSociete.DefInstance
+                               frmSoc._oNavigation.Reset(0)
+                               frmSoc._oNavigation.Add(ds.crmd_filiale(0).id_societe_mere)
+                               Assert.True(frmSoc.Formulaire_Configurer(eModeSaisie.Modification, CType(0, eSchemaTypeRelation), False))
+                               F.Main.Societe_show_formulaire_detail()
+                               ' Un clic sur le milieu de la boîte de la filiale
+                               Dim l_Diagramme As CalreVo.Controls.VSDiagram1 = CType(Champ(frmSoc, "_dia_Filiale"), CalreVo.Controls.VSDiagram1)
+                               Dim l_Boite As CalreVo.Controls.VSDiagramBox = CType(Champ(l_Diagramme, "_Boxes"), List(Of CalreVo.Controls.VSDiagramBox)).Single(Function(b) b.Level = 2)
+                               GetType(CalreVo.Controls.VSDiagram1).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l_Diagramme,
+                                   {New MouseEventArgs(MouseButtons.Left, 1, l_Boite.X + l_Boite.Width \ 2 + l_Diagramme.AutoScrollPosition.X, l_Boite.Y + l_Boite.Height \ 2 + l_Diagramme.AutoScrollPosition.Y, 0)})
+                               Assert.False(CType(Champ(frmSoc, "_btn_ts_Filiale_Supprimer"), ToolStripItem).Enabled)
+                               Assert.False(CType(Champ(frmSoc, "_mnu_SupprimerFiliale"), ToolStripItem).Enabled)
+                           End Sub)
+            Assert.Empty(F.Messages)
+        Finally
+            F.Bag.UserProfile.Privilege.ModificationAutorisee = l_Modifier
+            ReflexClient.frmDetailSociete.UnloadDefInstance()
+        End Try
+    End Sub
+
     ' Les parts du capital d'une filiale ne passent pas 100 % : une seconde mère à 60 % est refusée
     <Fact>
     Public Sub Filiale_Capital_Au_Plus_100()
