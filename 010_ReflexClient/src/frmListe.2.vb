@@ -130,7 +130,7 @@ Partial Public Class frmListe
       Next IndCombo
 
       ' --- Partie pour le 'PageBreak'
-      _dt_PageBreak = _dt_Sort(0).Copy()
+      _dt_PageBreak = _dt_Sort(1).Copy()
       _dt_PageBreak.Rows.RemoveAt(0)
       With cbo_PageBreak
          .DataSource = _dt_PageBreak
