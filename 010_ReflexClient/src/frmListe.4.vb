@@ -87,6 +87,7 @@ Partial Public Class frmListe
         Dim frmDialog As New frmDialogNomCubeListe
         Dim Response As DialogResult
         Dim AncienFichier As String
+        Dim AncienNom As String
         With frmDialog
             .Icon = Me.Icon
             ._Titre = g_Local.GetText("_#0940", "Renommer la liste")
@@ -119,6 +120,7 @@ Partial Public Class frmListe
             Loop While Response = DialogResult.Cancel
 
             If Response = DialogResult.OK Or Response = DialogResult.Yes Then
+                AncienNom = Me._Nom_Liste
                 Me._Nom_Liste = ._Nom
                 AncienFichier = Me._Path_Fichier_Liste
 
@@ -127,15 +129,20 @@ Partial Public Class frmListe
 
                 Me.Text = Me._Titre_Liste & " - " & Me._Nom_Liste
 
-                ' If the write throws, the old file is kept and the method leaves before the lists
-                ' are refreshed.
+                ' If the write throws, the old file, name and path are kept and the method leaves
+                ' before the lists are refreshed.
                 Try
                     Me.Fichier_Ecrire()
-                Catch
+                Catch ex As Exception
+                    Me._Nom_Liste = AncienNom
+                    Me._Path_Fichier_Liste = AncienFichier
+                    Me.Text = Me._Titre_Liste & " - " & Me._Nom_Liste
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                    .Dispose()
                     Exit Sub
                 End Try
 
-                If My.Computer.FileSystem.FileExists(AncienFichier) Then My.Computer.FileSystem.DeleteFile(AncienFichier)
+                If String.Compare(AncienFichier, Me._Path_Fichier_Liste, True) <> 0 AndAlso My.Computer.FileSystem.FileExists(AncienFichier) Then My.Computer.FileSystem.DeleteFile(AncienFichier)
 
                 Me.Fichier_Raffraichir_Listes()
 
