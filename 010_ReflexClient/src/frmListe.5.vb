@@ -480,13 +480,13 @@ Partial Public Class frmListe
         ' Memorised before the grid is detached, so the position of the moved column becomes its
         ' Order.
         Grille_Memoriser_Colonnes()
-        gri_Liste.DataSource = Nothing
 
         Me.Grille_Creer_Dataset()
         If Not Me.Liste_Remplir_Dataset(False, eDemandeRequeteSQL.Aucune) Then
             ss_Liste_Texte.Text = ""
             Exit Sub
         End If
+        gri_Liste.DataSource = Nothing
 
         Grille_Creer_TableStyle()
         Grille_Generer_Colonnes()
