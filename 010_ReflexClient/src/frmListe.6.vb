@@ -28,6 +28,7 @@ Partial Public Class frmListe
 
             End If
 
+            .Dispose()
         End With
     End Sub
 
@@ -47,6 +48,7 @@ Partial Public Class frmListe
                 End If
             End If
 
+            .Dispose()
         End With
     End Sub
 
@@ -770,7 +772,7 @@ Partial Public Class frmListe
 
                 If v_ChampReference IsNot Nothing Then
 
-                    v_Result = Filtres_Construire_SQL_TextBox(_tab_txt_Select(v_i), v_ChampReference)
+                    v_Result = Filtres_Construire_SQL_TextBox(_tab_txt_Select(v_i), v_ChampReference) AndAlso v_Result
 
                 End If
 
