@@ -266,10 +266,10 @@ Partial Public Class frmListe
         Dim v_frmPicker As frmPickerCodeLib
         Dim v_ListePosition As Rectangle
 
-        v_frmPicker = New frmPickerCodeLib
-
         ' No picker is shown before the form has finished loading.
         If _FormulaireCharge = False Then Exit Sub
+
+        v_frmPicker = New frmPickerCodeLib
 
         With v_frmPicker
             ._DataTableName = p_ChampRef.JoinTable
@@ -450,9 +450,8 @@ Partial Public Class frmListe
                     Dim v_db As dtListeChampRow
                     v_db = _dt_ChampRef.FindByFieldName(_tab_txt_Filtre(v_IndexFiltre).Tag.ToString())
                     If Not v_db Is Nothing Then
-                        ' Each built slot overwrites v_Result, so the return reflects the last
-                        ' slot processed.
-                        v_Result = Filtres_Construire_SQL_TextBox(_tab_txt_Filtre(v_IndexFiltre), v_db)
+                        ' Any slot that fails to build makes the function return False.
+                        v_Result = Filtres_Construire_SQL_TextBox(_tab_txt_Filtre(v_IndexFiltre), v_db) AndAlso v_Result
                     End If
                 End If
             End If
