@@ -471,6 +471,15 @@ Partial Public Class frmListe
                 oWordApp = Nothing
                 Cursor.Current = Cursors.Default
             End Try
+        Else
+            Try
+                oWordApp.visible = True
+            Catch
+            End Try
+
+            oMainDoc = Nothing
+            oWordApp = Nothing
+            Cursor.Current = Cursors.Default
         End If
     End Sub
 #End Region
