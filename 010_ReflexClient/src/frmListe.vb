@@ -126,7 +126,7 @@ InitializeComponent()
             ' N'enregistrer la taille du formulaire que si celui-ci n'est pas réduit à l'icône.
             If Me.WindowState <> FormWindowState.Minimized Then
                 g_AppLayer.UserBaseSettings.frmListe_State = CInt(Me.WindowState)
-                g_AppLayer.UserBaseSettings.frmListe_Location = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
+                If Me.WindowState = FormWindowState.Normal Then g_AppLayer.UserBaseSettings.frmListe_Location = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
             End If
         End If
     End Sub
