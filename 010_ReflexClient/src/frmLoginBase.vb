@@ -132,6 +132,15 @@ Public Class frmLoginBase
         End If
     End Sub
 
+    ''' <summary>
+    ''' The grid takes a current row only once its handle exists, so the preselected row, selected
+    ''' last, becomes the current one, which OK reads, when the form loads.
+    ''' </summary>
+    Private Sub frmLoginBase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim i As Integer = gri_Bases.GetSelection_LastRowIndex
+        If i > -1 Then gri_Bases.CurrentRowIndex = i
+    End Sub
+
     Private Sub Bases_FormatterCellules(ByVal sender As Object, ByVal e As CalreVo.Controls.VSFormatCellEventArgs)
         gri_Bases.SetRowBrushes(e)
     End Sub
