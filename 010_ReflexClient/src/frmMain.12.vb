@@ -27,15 +27,15 @@ Partial Public Class frmMain
 
         'METTRE EN GRIS CLAIR LES OPPORTUNITES PERDUES
         If gri_ListeOpport.Item(e.Row, 8) > 0 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), _
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), _
                                                                                 New SolidBrush(Color.Gray))
 
             'METTRE EN ROSE ET EN ROUGE LES OPPORTUNITES ACHEVEES POSITIVEMENT
         ElseIf gri_ListeOpport.Item(e.Row, 12) = 1 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
                                                                                 New SolidBrush(Color.Orange))
         ElseIf gri_ListeOpport.Item(e.Row, 12) = 2 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
                                                                                 New SolidBrush(Color.Red))
         End If
     End Sub
