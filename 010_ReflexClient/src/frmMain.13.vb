@@ -352,12 +352,12 @@ Partial Public Class frmMain
         ' overdue row is light pink at either level.
         If Me.gri_ListeAction_EnCours.Item(e.Row, 11) = 1 Then
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                              New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                              New System.Drawing.SolidBrush(System.Drawing.Color.Orange))
+                              System.Drawing.Brushes.LightPink, _
+                              System.Drawing.Brushes.Orange)
         ElseIf Me.gri_ListeAction_EnCours.Item(e.Row, 11) >= 2 Then
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.Red))
+                             System.Drawing.Brushes.LightPink, _
+                             System.Drawing.Brushes.Red)
         End If
 
 
@@ -391,12 +391,12 @@ Partial Public Class frmMain
         ' A retard of 1 gives orange, 2 or more gives red, and a selected row gives light pink.
         If Me.gri_ListeAction_AFaire.Item(e.Row, 11) = 1 Then
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                              New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                              New System.Drawing.SolidBrush(System.Drawing.Color.Orange))
+                              System.Drawing.Brushes.LightPink, _
+                              System.Drawing.Brushes.Orange)
         ElseIf Me.gri_ListeAction_AFaire.Item(e.Row, 11) >= 2 Then
             e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.LightPink), _
-                             New System.Drawing.SolidBrush(System.Drawing.Color.Red))
+                             System.Drawing.Brushes.LightPink, _
+                             System.Drawing.Brushes.Red)
         End If
 
 
