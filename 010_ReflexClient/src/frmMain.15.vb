@@ -474,6 +474,7 @@ Partial Public Class frmMain
                 End If
 
             End If
+            .Dispose()
 
         End With
 
@@ -687,6 +688,7 @@ Partial Public Class frmMain
                     End If
                 End If
             End If
+            .Dispose()
         End With
 
     End Sub
