@@ -441,7 +441,7 @@ Partial Public Class frmMain
             .TabPages.Add(ong_ListeSocietes)
             .TabPages.Add(ong_ListeParam)
             .SelectedTab = ong_ListeSocietes
-            .PerformLayout()
+            .ResumeLayout()
         End With
 
         ChangementAffichage_Init()
