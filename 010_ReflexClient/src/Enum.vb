@@ -71,6 +71,7 @@ Public Enum enuTYPEOBJ As Integer
 	SOCIETE = 2
 	CONTACT = 3
 	ETABLIS = 4
+	GROUPE = 5
 End Enum
 
 #End Region

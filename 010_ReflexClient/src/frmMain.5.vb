@@ -212,7 +212,7 @@ Partial Public Class frmMain
                 .Add(enuTYPEOBJ.SOCIETE, CType(resImages.crm_societe, System.Drawing.Image))
                 .Add(enuTYPEOBJ.CONTACT, CType(resImages.crm_contact, System.Drawing.Image))
                 .Add(enuTYPEOBJ.ETABLIS, CType(resImages.crm_etablis, System.Drawing.Image))
-                .Add(enuTYPEOBJ.ETABLIS, CType(resImages.crm_groupe, System.Drawing.Image))
+                .Add(enuTYPEOBJ.GROUPE, CType(resImages.crm_groupe, System.Drawing.Image))
                 .Add("99", CType(resImages.trombone, System.Drawing.Image))
             End With
         End With
