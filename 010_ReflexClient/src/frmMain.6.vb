@@ -413,7 +413,7 @@ Partial Public Class frmMain
             .DataSource = _dt_VoirAction
             .DisplayMember = "libelle"
             .ValueMember = "id"
-            .SelectedIndex = 0
+            If _dt_VoirAction.Rows.Count > 0 Then .SelectedIndex = 0
             .Item0ForeColor = Color.Black
         End With
 
