@@ -377,9 +377,10 @@ Partial Public Class frmMain
 
         If g_WinUser.RechargerUser_Interactif() = False Then
 
-            ' Me.Close does not leave this method, so the steps below still run after a failed
+            ' Me.Close does not leave this method, so it is left explicitly after a failed
             ' reload.
             Me.Close()
+            Exit Sub
         End If
 
         ' _FormulaireCharge is False only while Formulaire_Init_User runs. If that call throws,
