@@ -233,6 +233,10 @@ xSuite_Doc:
         If _oBag.Batch.Synchronisation_CRM_ERP = True Then
             If l_Etat.Flag_Synchro_Retour_ERP = True Then
                 Call Synchro_ERP_Serveur(l_ds_ListeBaseERP, l_Etat)
+                If g_AppLayer.ReConnexion_Base_Locale() = False Then
+                    _oBag.Batch.Journal.AjouterWarning(g_AppLayer.ErrorMsg)
+                End If
+                g_AppLayer.UserBaseSettings.Load_User(g_WinUser.ID_Env, g_WinUser.Option_CRM_Acceder)
             End If
         End If
         '-----------------------------------------------------------------------------
