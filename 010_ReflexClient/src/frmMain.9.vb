@@ -308,7 +308,7 @@ Partial Public Class frmMain
         ' Favourite rows are drawn in blue, except when selected, so the selection colours stay
         ' readable.
         If gri_ListeSociete(e.Row, 1) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub
