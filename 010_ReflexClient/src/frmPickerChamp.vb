@@ -65,6 +65,7 @@ Public Class frmPickerChamp
 
     Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.Escape Then
+            _Btn_OK_clic = False
             Me.Close()
         End If
     End Sub
