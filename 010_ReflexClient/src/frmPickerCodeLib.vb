@@ -87,12 +87,12 @@ Public Class frmPickerCodeLib
 
         ' Pulls the right and bottom edges back inside the working area of the screen that holds
         ' the form.
-        If Left + Width > rec.Width Then
-            Left = rec.Width - Width
+        If Left + Width > rec.Right Then
+            Left = rec.Right - Width
         End If
 
-        If Top + Height > rec.Height Then
-            Top = rec.Height - Height
+        If Top + Height > rec.Bottom Then
+            Top = rec.Bottom - Height
         End If
 
         ' 
@@ -426,6 +426,7 @@ Public Class frmPickerCodeLib
         ' Grid selection indices are positions in the view, so they are cleared before the row
         ' filter changes the view.
         gri_ListeCodes.UnSelectAllRows()
+        _CurrentRowSelected = -1
 
         ' A filter bar entry with a syntax error is ignored, and only the base and revision
         ' filters apply.
