@@ -213,7 +213,7 @@ Public Class frmPickerContact
 
     Private Sub Contact_FormatterCellules(ByVal sender As Object, ByVal e As CalreVo.Controls.VSFormatCellEventArgs)
         gri_ListeContact.SetRowBrushes(e)
-        If e.Column = 1 Then
+        If e.Column = 0 Then
             ' The value in column 0 is used directly as an index into ima_Rang, so rang must stay
             ' within 0 to 8, one per loaded image.
             e.ImageIndex = CType(gri_ListeContact.Item(e.Row, 0), Integer)
