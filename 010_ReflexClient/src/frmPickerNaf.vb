@@ -137,6 +137,15 @@ Public Class frmPickerNaf
 
     End Sub
 
+    ''' <summary>
+    ''' The grid takes a current row only once its handle exists, so the preselected row, selected
+    ''' last, becomes the current one, which OK reads, when the form loads.
+    ''' </summary>
+    Private Sub frmPickerNaf_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim idx As Integer = Me.gri_ListeNaf.GetSelection_LastRowIndex
+        If idx > -1 Then Me.gri_ListeNaf.CurrentRowIndex = idx
+    End Sub
+
     Private Sub frmPickerNaf_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
     End Sub
