@@ -817,6 +817,7 @@ Public Class frmPickerStandard
         dv_Liste.Table = ds_ListeProjet.crmd_projet
         gri_Liste.DataSource = dv_Liste
         gri_Liste.DataMember = ""
+        Projet_FiltrerListe()
 
     End Sub
 
