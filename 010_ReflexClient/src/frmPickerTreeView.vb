@@ -74,12 +74,12 @@ Public Class frmPickerTreeView
 
 
         'Check that form is on screen.
-        If MyBase.Left + MyBase.Width > ClientRect.Width Then
-            MyBase.Left = ClientRect.Width - MyBase.Width
+        If MyBase.Left + MyBase.Width > ClientRect.Right Then
+            MyBase.Left = ClientRect.Right - MyBase.Width
         End If
 
-        If MyBase.Top + MyBase.Height > ClientRect.Height Then
-            MyBase.Top = ClientRect.Height - MyBase.Height
+        If MyBase.Top + MyBase.Height > ClientRect.Bottom Then
+            MyBase.Top = ClientRect.Bottom - MyBase.Height
         End If
 
         ' Keeps the caller's code before _Code_Choisi is cleared below.
@@ -122,8 +122,19 @@ Public Class frmPickerTreeView
 
     Private Sub frmPickerTreeView_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Activated
         Me.tvw_ListeCodes.Focus()
-        ' Every activation selects the "None" entry again, dropping any earlier selection.
-        Me.tvw_ListeCodes.SelectedNode = Me.tvw_ListeCodes.Nodes(0)
+        ' The first activation selects the caller's code, or the "None" entry when it is not found.
+        If Not Me._FormulaireCharge Then
+            Me._FormulaireCharge = True
+            Dim l_Trouves() As TreeNode = New TreeNode() {}
+            If Me._Code_Origine.Length > 0 Then
+                l_Trouves = Me.tvw_ListeCodes.Nodes.Find(Me._Code_Origine, True)
+            End If
+            If l_Trouves.Length > 0 Then
+                Me.tvw_ListeCodes.SelectedNode = l_Trouves(0)
+            Else
+                Me.tvw_ListeCodes.SelectedNode = Me.tvw_ListeCodes.Nodes(0)
+            End If
+        End If
     End Sub
 
     ''' <summary>
