@@ -96,10 +96,10 @@ Public Class frmSynchro
         ' Cleared so a reused window does not report an earlier cancel.
         Me.ArretDemande = False
 
+        btn_Annuler.Enabled = True
         If AfficherBoutonAnnuler = False Then
             Me.Height = btn_Annuler.Bottom
             btn_Annuler.Visible = False
-            btn_Annuler.Enabled = True
         End If
 
     End Sub
