@@ -211,6 +211,15 @@ Public Class frmPickerContact
         End If
     End Sub
 
+    ''' <summary>
+    ''' The grid takes a current row only once its handle exists, so the preselected row, selected
+    ''' last, becomes the current one, which OK reads, when the form loads.
+    ''' </summary>
+    Private Sub frmPickerContact_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim ind As Integer = gri_ListeContact.GetSelection_LastRowIndex
+        If ind > -1 Then gri_ListeContact.CurrentRowIndex = ind
+    End Sub
+
     Private Sub Contact_FormatterCellules(ByVal sender As Object, ByVal e As CalreVo.Controls.VSFormatCellEventArgs)
         gri_ListeContact.SetRowBrushes(e)
         If e.Column = 0 Then
