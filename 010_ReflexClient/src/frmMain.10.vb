@@ -351,7 +351,7 @@ Partial Public Class frmMain
         ' Favourites are drawn in blue except on selected rows, which keep the brushes from
         ' SetRowBrushes.
         If gri_ListeContact.Item(e.Row, 1) = True AndAlso e.RowState <> CalreVo.Controls.eDataGridRowState.Selected Then
-            e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
+            e.ForeBrush = System.Drawing.Brushes.Blue
         End If
     End Sub
 

@@ -195,7 +195,7 @@ Partial Public Class frmMain
         If (gri_ListeGroupe.Item(e.Row, 1) = True) Then
             ' Selected rows keep the selection colours. Only unselected favourite rows are drawn
             ' in blue.
-            If (e.RowState <> eDataGridRowState.Selected) Then e.ForeBrush = New System.Drawing.SolidBrush(Color.Blue)
+            If (e.RowState <> eDataGridRowState.Selected) Then e.ForeBrush = System.Drawing.Brushes.Blue
         End If
 
     End Sub
