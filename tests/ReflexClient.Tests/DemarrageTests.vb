@@ -143,4 +143,29 @@ Public Class DemarrageTests
         End Try
     End Sub
 
+    ' Plusieurs bases : le choix montre la dernière base ouverte, que OK ouvre sans clic sur sa ligne.
+    <Fact>
+    Public Sub Choix_Base_Ouvre_La_Derniere_Base_Sans_Clic()
+        Dim dt As New DataTable
+        dt.Columns.Add("num_base_client", GetType(Integer))
+        For Each l_Colonne As String In {"organisation", "desc", "serveur"}
+            dt.Columns.Add(l_Colonne, GetType(String))
+        Next
+        For l_Num As Integer = 1 To 3
+            dt.Rows.Add(l_Num, "Base " & l_Num, "", "srv_reflexclient1")
+        Next
+        Using l_Frm As New ReflexClient.frmLoginBase, l_Minuterie As New Timer With {.Interval = 300}
+            l_Frm.dt_Base = dt
+            l_Frm._Nom_base = "reflexclient2"
+            l_Frm.Formulaire_Configurer()
+            AddHandler l_Minuterie.Tick, Sub()
+                                             l_Minuterie.Stop()
+                                             CType(l_Frm.Controls.Find("btn_Ok", True)(0), Button).PerformClick()
+                                         End Sub
+            l_Minuterie.Start()
+            Assert.Equal(DialogResult.OK, l_Frm.ShowDialog())
+            Assert.Equal("reflexclient2", l_Frm._Nom_base)
+        End Using
+    End Sub
+
 End Class
