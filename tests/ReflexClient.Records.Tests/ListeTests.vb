@@ -186,6 +186,37 @@ Public Class ListeTests
     End Sub
 
     ''' <summary>
+    ''' Une nouvelle liste enregistrée sous « Tournee », puis renommée sous le même nom : son fichier reste.
+    ''' </summary>
+    <Fact>
+    Public Sub Liste_Renommee_Sous_Son_Nom_Garde_Son_Fichier()
+        Dim l_Fichier As String = New ReflexClient.claWinListe(eSchemaTable.crmd_societe, eTypeCube.NULL, False).RepertoireSauvegardeListe & "\Tournee.listecrmd_societe"
+        Dim l_Attente As Boolean = False
+        Try
+            Avec_Nouvelle_Liste(Sub(l_Liste)
+                                    For Each l_Menu As String In {"mnu_EnregistrerSous", "mnu_Renommer"}
+                                        F.Sans_Message(Sub() Cliquer(l_Liste, l_Menu),
+                                            Function(l_Form)
+                                                If Not TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe Then Return False
+                                                If l_Attente OrElse Not l_Form.Visible Then Return True
+                                                l_Attente = True
+                                                l_Form.BeginInvoke(Sub()
+                                                                       l_Attente = False
+                                                                       CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Tournee"
+                                                                       CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
+                                                                   End Sub)
+                                                Return True
+                                            End Function)
+                                        Assert.Empty(F.Messages)
+                                        Assert.True(IO.File.Exists(l_Fichier), l_Menu)
+                                    Next
+                                End Sub)
+        Finally
+            IO.File.Delete(l_Fichier)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Trois sociétés dans la liste de la fenêtre principale ; la dernière, la ligne courante, supprimée, la flèche haute
     ''' (reçue comme le programme reçoit une touche : prétraitée, où le DataGrid de Mono traite les flèches, puis remise à
     ''' la grille) puis « Modifier » ouvre la première ; un clic sur la deuxième puis « Modifier » ouvre la deuxième.
