@@ -62,11 +62,11 @@ Public Class frmHatchPicker
     ''' the primary screen's working area, on the right and bottom edges only.
     ''' </summary>
     Private Sub frmColorPicker_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        If Me.Left + Me.Width > Screen.PrimaryScreen.WorkingArea.Width Then
-            Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
+        If Me.Left + Me.Width > Screen.PrimaryScreen.WorkingArea.Right Then
+            Me.Left = Screen.PrimaryScreen.WorkingArea.Right - Me.Width
         End If
-        If Me.Top + Me.Height > Screen.PrimaryScreen.WorkingArea.Height Then
-            Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
+        If Me.Top + Me.Height > Screen.PrimaryScreen.WorkingArea.Bottom Then
+            Me.Top = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height
         End If
     End Sub
 

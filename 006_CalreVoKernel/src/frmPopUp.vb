@@ -60,8 +60,8 @@ Public Class frmPopUp
 
         Me.lbl_Titre.Text = ""
         lbl_Titre.Text = ""
-        _Position_Start = My.Computer.Screen.WorkingArea.Height
-        _Position_Open = My.Computer.Screen.WorkingArea.Height - Me.Height
+        _Position_Start = My.Computer.Screen.WorkingArea.Bottom
+        _Position_Open = My.Computer.Screen.WorkingArea.Bottom - Me.Height
         _StepPixels = 3
         _OpenWait = 300
 
@@ -69,7 +69,7 @@ Public Class frmPopUp
         _Step = _StepPixels * -1
         _OpenCount = 0
 
-        Me.Left = My.Computer.Screen.WorkingArea.Width - Me.Width
+        Me.Left = My.Computer.Screen.WorkingArea.Right - Me.Width
         Me.Top = _Position
         ' Kept before the height drops to 1, so SetHeight can measure against the designer height.
         _OriginHeight = Me.Height
@@ -90,7 +90,7 @@ Public Class frmPopUp
 
     Public Sub SetHeight(ByVal p_Height As Integer)
         Me.grp_Texte.Height -= (_OriginHeight - p_Height)
-        _Position_Open = My.Computer.Screen.WorkingArea.Height - p_Height
+        _Position_Open = My.Computer.Screen.WorkingArea.Bottom - p_Height
     End Sub
 
     Public Sub SetIconWarning()

@@ -743,14 +743,14 @@ Partial Public Class frmDetailAction
         ControlBox = False
 
         '!!! Si on dépasse à gauche, on décale
-        If Me.Left + Me.Width > Screen.PrimaryScreen.WorkingArea.Width Then
+        If Me.Left + Me.Width > Screen.PrimaryScreen.WorkingArea.Right Then
             ' Keeps the form inside the primary screen's working area before the picker is placed
-            ' over it. Example: working width 1920, Left 1500, Width 600 gives Left 1320.
-            Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
+            ' over it. Example: working area right edge 1920, Left 1500, Width 600 gives Left 1320.
+            Me.Left = Screen.PrimaryScreen.WorkingArea.Right - Me.Width
         End If
         '!!! Si on dépasse en bas, on décale
-        If Me.Top + Me.Height > Screen.PrimaryScreen.WorkingArea.Height Then
-            Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
+        If Me.Top + Me.Height > Screen.PrimaryScreen.WorkingArea.Bottom Then
+            Me.Top = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height
         End If
 
         'Positionne le 'picker' au dessus du panel de choix de statut qui 'dépasse' largement
