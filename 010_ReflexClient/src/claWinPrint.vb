@@ -214,6 +214,7 @@ Public Class claWinPrint
             Try
                 _PrintDocument.Print()
             Catch E As Exception
+                MsgBox(E.Message, MsgBoxStyle.Information, "")
             Finally
             End Try
         End If
@@ -257,6 +258,7 @@ Public Class claWinPrint
                 Try
                     _PrintDocument.Print()
                 Catch E As Exception
+                    MsgBox(E.Message, MsgBoxStyle.Information, "")
                 Finally
                 End Try
             End If
@@ -468,6 +470,8 @@ Public Class claWinPrint
 			_Y += fontTexte.Height
 			_Paragraph += 1
 		End If
+		brsPoliceNoire.Dispose()
+		fontTexte.Dispose()
 
 	End Sub
 
