@@ -205,9 +205,9 @@ Partial Public Class frmListe
 
         ' Construire l'architecture de la liste
         Me._Path_Fichier_Liste = Me._Win_Liste.RepertoireSauvegardeListe & "\" & p_NomFichier
-        ' The list name is the file name up to its first dot: "Clients.lst" gives "Clients",
-        ' "A.B.lst" gives "A". A name without a dot makes Substring throw.
-        Me._Nom_Liste = p_NomFichier.Substring(0, p_NomFichier.IndexOf("."))
+        ' The list name is the file name without its extension: "Clients.lst" gives "Clients",
+        ' "A.B.lst" gives "A.B".
+        Me._Nom_Liste = IO.Path.GetFileNameWithoutExtension(p_NomFichier)
 
         ' Envoi le nom dans le titre (avant app) de la fiche
         If Me._Nom_Liste = Me._Win_Liste.FichierDefaut Then
