@@ -91,11 +91,11 @@ Partial Class frmCube
         ' Nothing is saved until loading has finished, so the initial placement of the window does
         ' not overwrite the user's stored settings.
         If _FormulaireCharge = True Then
-            ' Minimized bounds are skipped so that reopening restores the last normal or maximized
-            ' placement.
+            ' Minimized bounds are skipped, and maximized ones too, so that reopening restores the
+            ' last state over the last normal placement.
             If Me.WindowState <> FormWindowState.Minimized Then
                 g_AppLayer.UserBaseSettings.frmCube_State = Me.WindowState
-                g_AppLayer.UserBaseSettings.frmCube_Location = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
+                If Me.WindowState = FormWindowState.Normal Then g_AppLayer.UserBaseSettings.frmCube_Location = New Rectangle(Me.Left, Me.Top, Me.Width, Me.Height)
             End If
         End If
     End Sub
