@@ -337,13 +337,13 @@ Partial Public Class frmAdminServeur
             End If
         Else
             If e.RowState = eDataGridRowState.Selected Then
-                e.ForeBrush = New System.Drawing.SolidBrush(Color.NavajoWhite)
+                e.ForeBrush = Brushes.NavajoWhite
                 If e.Column = 0 Then
                     btn_Administrer.Visible = True
                 End If
             Else
-                e.BackBrush = New System.Drawing.SolidBrush(Color.BlanchedAlmond)
-                e.ForeBrush = New System.Drawing.SolidBrush(Color.Black)
+                e.BackBrush = Brushes.BlanchedAlmond
+                e.ForeBrush = Brushes.Black
             End If
         End If
 

@@ -177,19 +177,19 @@ Partial Public Class frmAdminServeur
         If e.Column = 5 Then
             ' Cellule message
             If Me.gri_ListeSession.Item(e.Row, e.Column).ToString.EndsWith(" PROGRESS") Then
-                e.BackBrush = New SolidBrush(Color.LightYellow)
-                e.ForeBrush = New SolidBrush(Color.Black)
+                e.BackBrush = Brushes.LightYellow
+                e.ForeBrush = Brushes.Black
             ElseIf Not (Me.gri_ListeSession.Item(e.Row, e.Column).ToString.EndsWith(" OK") OrElse _
             Me.gri_ListeSession.Item(e.Row, e.Column).ToString.Contains(" OK ")) Then
                 ' Si on n'a pas fini ok, on affiche en jaune
-                e.BackBrush = New SolidBrush(Color.Yellow)
-                e.ForeBrush = New SolidBrush(Color.Black)
+                e.BackBrush = Brushes.Yellow
+                e.ForeBrush = Brushes.Black
             End If
         ElseIf e.Column = 7 AndAlso Val(gri_ListeSession.Item(e.Row, e.Column)) > 0 Then
             ' Cellule Enreg modifiés cli->serv
             ' S'il y en a eu au moins un, mise en évidence
-            e.BackBrush = New SolidBrush(Color.LightBlue)
-            e.ForeBrush = New SolidBrush(Color.Black)
+            e.BackBrush = Brushes.LightBlue
+            e.ForeBrush = Brushes.Black
         End If
     End Sub
 

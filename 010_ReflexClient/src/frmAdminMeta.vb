@@ -403,7 +403,7 @@ PB:
         ' Column 0 is "actif". Inactive fields are drawn in grey, lighter when selected, and their
         ' label in column 2 is struck through.
         If Not gri_Param1.Item(e.Row, 0) Then
-            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray))
+            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, Brushes.LightGray, Brushes.Gray)
             If e.Column = 2 Then
                 e.TextFont = New Font(e.TextFont, FontStyle.Strikeout)
             End If
@@ -416,7 +416,7 @@ PB:
         gri_Param2.SetRowBrushes(e)
 
         If Not gri_Param2.Item(e.Row, 0) Then
-            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray))
+            e.ForeBrush = IIf(e.RowState = CalreVo.Controls.eDataGridRowState.Selected, Brushes.LightGray, Brushes.Gray)
             If e.Column = 2 Then
                 e.TextFont = New Font(e.TextFont, FontStyle.Strikeout)
             End If

@@ -1862,7 +1862,7 @@ Public Class frmAdminParam
 
         gri_Param.SetRowBrushes(e)
         If gri_Param.Item(e.Row, 0) = _App_Synchro.Id_Session Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
     End Sub
 

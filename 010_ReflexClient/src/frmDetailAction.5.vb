@@ -181,7 +181,7 @@ Partial Public Class frmDetailAction
         ' here. A favourite contact is drawn in blue unless its row is selected, so the selection
         ' colour set by SetRowBrushes is kept.
         If gri_ListeContact(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub

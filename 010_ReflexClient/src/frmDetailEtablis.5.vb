@@ -379,7 +379,7 @@ Partial Public Class frmDetailEtablis
         ' Column 0 is the hidden "favori" column, so it must stay first in the AddRange order;
         ' favourites turn blue except on the selected row, which keeps its selection colours.
         If gri_ListeContact(e.Row, 0) = True And Not e.RowState = eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(System.Drawing.Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub
@@ -603,7 +603,7 @@ Partial Public Class frmDetailEtablis
         ' Index 8 is the hidden id_etat_opport column; any non-zero state greys the whole row.
         ' Indices here are display positions, so reordering _Col changes what is read.
         If gri_ListeOpport(e.Row, 8) > 0 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(System.Drawing.Color.LightGray), New SolidBrush(System.Drawing.Color.Gray))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightGray, Brushes.Gray)
         End If
 
     End Sub

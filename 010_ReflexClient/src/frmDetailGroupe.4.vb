@@ -145,7 +145,7 @@ Partial Public Class frmDetailGroupe
         ' Display position 0 is the hidden favori column; favourites are drawn in blue except on
         ' the focused row, which keeps its highlight.
         If gri_ListeContact.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
     End Sub
 #End Region
@@ -342,7 +342,7 @@ Partial Public Class frmDetailGroupe
         ' Display position 0 is the hidden favori column; favourites are drawn in blue except on
         ' the focused row, which keeps its highlight.
         If gri_ListeSociete.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub

@@ -149,11 +149,11 @@ Partial Public Class frmDetailGroupe
         ' The closed state (hidden column 8 > 0) takes priority over lateness colours. Lateness
         ' comes from hidden column 11: 1 is orange and 2 is red. Selected rows use lighter tones.
         If gri_ListeOpport.Item(e.Row, 8) > 0 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightGray, Brushes.Gray)
         ElseIf gri_ListeOpport.Item(e.Row, 11) = 1 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Orange))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Orange)
         ElseIf gri_ListeOpport.Item(e.Row, 11) = 2 Then
-            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), New SolidBrush(Color.Red))
+            e.ForeBrush = IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, Brushes.Red)
         End If
 
     End Sub
@@ -543,7 +543,7 @@ Partial Public Class frmDetailGroupe
         ' selected.
         If gri_ListeConc.Item(e.Row, 0) = True And _
            e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 	End Sub
 

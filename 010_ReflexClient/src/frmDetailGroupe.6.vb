@@ -145,7 +145,7 @@ Partial Public Class frmDetailGroupe
         If (gri_ListePart.Item(e.Row, 0) = True) _
             And (Not e.RowState = CalreVo.Controls.eDataGridRowState.Selected) Then
             'Afficher les lignes des partenaires favoris en bleu
-            e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub

@@ -138,7 +138,7 @@ Partial Public Class frmDetailOpport
         ' Grid column 2 is date_deb_etape. A stage with no start date is inactive, the same test
         ' used before editing or deleting, so its row text is greyed.
         If IsDBNull(gri_ListeOpportEtape.Item(e.Row, 2)) Then
-            e.ForeBrush = CType(IIf(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), New SolidBrush(Color.Gray)), Brush)
+            e.ForeBrush = CType(IIf(e.RowState = eDataGridRowState.Selected, Brushes.LightGray, Brushes.Gray), Brush)
         End If
 
     End Sub

@@ -26,7 +26,7 @@ Partial Public Class frmDetailOpport
 		' column is True turn blue, but a selected row keeps the selection colours that
 		' SetRowBrushes set.
 		If gri_ListeContact.Item(e.Row, 0) = True And e.RowState <> eDataGridRowState.Selected Then
-			e.ForeBrush = New System.Drawing.SolidBrush(Color.Blue)
+			e.ForeBrush = Brushes.Blue
 		End If
 
 	End Sub

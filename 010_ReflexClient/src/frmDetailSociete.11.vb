@@ -114,7 +114,7 @@ Partial Public Class frmDetailSociete
         ' Favourite rows are drawn in blue, except the active row, which keeps the selection
         ' colours.
         If gri_ListeConc.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub
@@ -325,7 +325,7 @@ Partial Public Class frmDetailSociete
         End Select
 
         If gri_ListePart.Item(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub

@@ -512,7 +512,7 @@ Partial Public Class frmDetailSociete
         gri_ListeContact.SetRowBrushes(e)
 
         If gri_ListeContact(e.Row, 0) = True AndAlso e.RowState <> eDataGridRowState.Selected Then
-            e.ForeBrush = New SolidBrush(Color.Blue)
+            e.ForeBrush = Brushes.Blue
         End If
 
     End Sub

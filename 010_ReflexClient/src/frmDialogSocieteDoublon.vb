@@ -206,7 +206,7 @@ Public Class frmDialogSocieteDoublon
                     e.ImageIndex = .Item(e.Row, 0)
             End Select
             ' Favourite rows are drawn in blue, except when they are selected.
-            If gri_ListeSociete.Item(e.Row, 1) = True And e.RowState <> eDataGridRowState.Selected Then e.ForeBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Blue)
+            If gri_ListeSociete.Item(e.Row, 1) = True And e.RowState <> eDataGridRowState.Selected Then e.ForeBrush = Brushes.Blue
         End With
     End Sub
 

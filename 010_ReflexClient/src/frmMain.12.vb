@@ -27,16 +27,16 @@ Partial Public Class frmMain
 
         'METTRE EN GRIS CLAIR LES OPPORTUNITES PERDUES
         If gri_ListeOpport.Item(e.Row, 8) > 0 Then
-            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightGray), _
-                                                                                New SolidBrush(Color.Gray))
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, Brushes.LightGray, _
+                                                                                Brushes.Gray)
 
             'METTRE EN ROSE ET EN ROUGE LES OPPORTUNITES ACHEVEES POSITIVEMENT
         ElseIf gri_ListeOpport.Item(e.Row, 12) = 1 Then
-            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
-                                                                                New SolidBrush(Color.Orange))
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, _
+                                                                                Brushes.Orange)
         ElseIf gri_ListeOpport.Item(e.Row, 12) = 2 Then
-            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, New SolidBrush(Color.LightPink), _
-                                                                                New SolidBrush(Color.Red))
+            e.ForeBrush = If(e.RowState = eDataGridRowState.Selected, Brushes.LightPink, _
+                                                                                Brushes.Red)
         End If
     End Sub
 
