@@ -226,12 +226,8 @@ Public Class frmAdminProfil
                         .Dispose()
                         Return False
                     End If
-                    For lnumindex = 0 To _dvListeProfil.Count - 1
-                        If _dvListeProfil.Item(lnumindex)("id_profil").Equals(lidProfil) Then
-                            gri_ListeProfil.Select(lnumindex)
-                            Exit For
-                        End If
-                    Next
+                    lnumindex = DataviewTools.Find_Exactly(_dvListeProfil, "id_profil", CStr(lidProfil))
+                    If lnumindex > -1 Then gri_ListeProfil.Select(lnumindex)
                 End If
 
             End If

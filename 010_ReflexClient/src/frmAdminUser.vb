@@ -289,12 +289,8 @@ Public Class frmAdminUser
                         .Dispose()
                         Return False
                     Else
-                        For i_LineNo = 0 To dv_ListeUser.Count - 1
-                            If dv_ListeUser.Item(i_LineNo)("id_user").Equals(i_IdUser) Then
-                                gri_ListeUser.Select(i_LineNo)
-                                Exit For
-                            End If
-                        Next
+                        i_LineNo = DataviewTools.Find_Exactly(dv_ListeUser, "id_user", CStr(i_IdUser))
+                        If i_LineNo > -1 Then gri_ListeUser.Select(i_LineNo)
                     End If
                 End If
             End If
