@@ -25,15 +25,11 @@ Partial Public Class frmAdminProfilSaisie
         Dim lSize As SizeF
 
         Dim lFontDefaut As System.Drawing.Font = Nothing
-        Dim lBrushDefaut As System.Drawing.Brush = Nothing
         If p_Font Is Nothing Then
             lFontDefaut = New System.Drawing.Font("Arial", p_Taille)
             p_Font = lFontDefaut
         End If
-        If p_Brush Is Nothing Then
-            lBrushDefaut = New System.Drawing.SolidBrush(Color.Black)
-            p_Brush = lBrushDefaut
-        End If
+        If p_Brush Is Nothing Then p_Brush = Brushes.Black
 
         ' The size is measured with the Font at p_Taille, but the path below is built at p_Taille
         ' * 1.35. The positions computed from lSize are therefore close to the drawn size but not
@@ -145,7 +141,6 @@ Partial Public Class frmAdminProfilSaisie
         End Using
         lGraphicsPath.Dispose()
         If lFontDefaut IsNot Nothing Then lFontDefaut.Dispose()
-        If lBrushDefaut IsNot Nothing Then lBrushDefaut.Dispose()
     End Sub
 #End Region
 
