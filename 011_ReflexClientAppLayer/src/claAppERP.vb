@@ -169,7 +169,7 @@ Public Class claAppERP
         ' p_Nom_base is the assembly code and p_Type_client is the class code. For example, type
         ' "Abc" with base "X" looks for class claDataERPabc in ReflexClient_X.dll. The single
         ' constructor argument is the ERP environment code.
-        _DataERP = CType(Me.f_DataERP_NewObject(p_Nom_base, p_Type_client, New Object() {_Cod_ERP_Env}), claDataERPAbstract)
+        _DataERP = CType(Me.f_DataERP_NewObject(p_Nom_base, p_Type_client, _Cod_ERP_Env), claDataERPAbstract)
 
     End Select
     If _DataERP Is Nothing Then
@@ -217,9 +217,9 @@ Public Class claAppERP
     'Chargement de l'assembly
     Dim l_DataERPType As System.Type = Nothing
 
-    ' The assembly is loaded only once per object; later calls reuse _AssemblyERP whatever
-    ' p_AssemblyCode they pass.
-    If _AssemblyERP Is Nothing Then
+    ' The assembly is loaded again whenever p_AssemblyCode names a different file than the one
+    ' already loaded; otherwise _AssemblyERP is reused.
+    If _AssemblyERP Is Nothing OrElse _AssemblyERPName <> "ReflexClient_" & p_AssemblyCode & ".dll" Then
       If Not Me.f_DataERP_Charger_Assembly(p_AssemblyCode) Then
         Return (Nothing)
       End If
