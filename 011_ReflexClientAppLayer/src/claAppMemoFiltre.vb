@@ -119,7 +119,7 @@ Public Class claAppMemoFiltre
 			' The opportunity and action rows fetched in this part are kept for the team
 			' checks below. They are fetched there only if this part skipped them.
 			l_row_opport = p_Row_Memo.getOpportunite()
-			If l_row_opport IsNot Nothing AndAlso l_row_opport.id_commercial = oProfile.Id_Commercial Then
+			If l_row_opport IsNot Nothing AndAlso oProfile.Id_Commercial > 0 AndAlso l_row_opport.id_commercial = oProfile.Id_Commercial Then
 				p_Row_Memo.filtre_mes = True
 			End If
 		End If
