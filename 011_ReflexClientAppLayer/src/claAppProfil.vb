@@ -112,6 +112,8 @@ Public Class claAppProfil
         ' Ajouter cette row au DataTable
         Call p_ds.crmp_profil.Addcrmp_profilRow(l_Row)
 
+        Return True
+
     End Function
 
     ''' <summary>
@@ -138,6 +140,8 @@ Public Class claAppProfil
 
         ' Ajouter cette row au DataTable
         Call p_ds.crmp_profil_regis.Addcrmp_profil_regisRow(p_Row)
+
+        Return True
 
     End Function
 
