@@ -173,10 +173,13 @@ Public MustInherit Class claAppProfilChamp
 
         ' _claAppProfil is always Nothing here, because the constructor calls this before
         ' AppProfil can be set. If the fill fails, the method exits with _dtChamps left as
-        ' Nothing.
+        ' an empty table with the profile field columns.
         If _claAppProfil Is Nothing Then
             _claAppProfil = New ReflexClient.AppLayer.claAppProfil
-            If Not _claAppProfil.Fill_Detail_Profil(_dsProfils, _IdProfil) Then Exit Sub
+            If Not _claAppProfil.Fill_Detail_Profil(_dsProfils, _IdProfil) Then
+                _dtChamps = _dsProfils.crmp_profil_champ.Clone
+                Exit Sub
+            End If
         End If
         Dim dv As DataView = New DataView(_dsProfils.crmp_profil_champ)
         ' Only fields of this form's table remain: id_table 1 for the company form and 3 for
