@@ -375,9 +375,11 @@ Public Class claAppSociete
             ' Example: salesperson 12 with team ids 7 and 9 gives v_Id_com ",12,7,9".
             ' Substring(1) drops the leading comma, giving so.id_commercial IN (12,7,9) OR
             ' so.id_commercial_2 IN (12,7,9) OR so.id_commercial_3 IN (12,7,9).
-            str = p_alias_Societe & ".id_commercial IN (" & v_Id_com.Substring(1) & _
-            ") OR " & p_alias_Societe & ".id_commercial_2 IN (" & v_Id_com.Substring(1) & _
-            ") OR " & p_alias_Societe & ".id_commercial_3 IN (" & v_Id_com.Substring(1) & ")"
+            If v_Id_com.Length > 0 Then
+                str = p_alias_Societe & ".id_commercial IN (" & v_Id_com.Substring(1) & _
+                ") OR " & p_alias_Societe & ".id_commercial_2 IN (" & v_Id_com.Substring(1) & _
+                ") OR " & p_alias_Societe & ".id_commercial_3 IN (" & v_Id_com.Substring(1) & ")"
+            End If
         Else
             If Me._oBag.UserProfile.Id_Commercial > 0 Then
                 '-----pas de section colleguesif
