@@ -217,6 +217,8 @@ Partial Public Class claAppSynchro
                         _MessageErreur_Session = "Internal error : Unknown id_colonne :" & l_row.id_colonne
                         If Ignorer_Erreur_Synchro(_MessageErreur_Session, l_DejaAffLibelleIgnorerSynchro(3)) = True Then
                             Continue For
+                        Else
+                            Envoi_Une_table_Donnees_vers_Client = False : Exit Function
                         End If
 
                 End Select
@@ -369,7 +371,7 @@ Partial Public Class claAppSynchro
     End Function
 
     Public Function Effectue_Session_Synchro_Documents_Ponctuelle(ByVal p_Tab_Id_Doc As List(Of Integer)) As Boolean
-        Dim l_result As Boolean
+        Dim l_result As Boolean = True
         Dim l_cpt_doc As Integer
         Dim l_progression As Integer
         Dim l_pas_doc As Integer
@@ -401,7 +403,7 @@ Partial Public Class claAppSynchro
         ' Integer division splits 60 points between the documents. Example: 3 documents give 20
         ' per document and 5 per body step, so progress goes 20, 40, 60, 80; 7 documents give 8
         ' and 2, ending at 76.
-        l_pas_doc = 60 \ p_Tab_Id_Doc.Count
+        l_pas_doc = 60 \ Math.Max(p_Tab_Id_Doc.Count, 1)
         l_pas_body = l_pas_doc \ 4
         l_cpt_doc = 0
         For Each l_id_doc As Integer In p_Tab_Id_Doc
