@@ -364,13 +364,14 @@ Partial Public Class claAppSynchro
             End If
 
             ' Cette méthode est appelée à partir de SDOC sous forme de thread
+            Dim w_EtatPrecedent As String = _EtatProgression
             Call ActualiseLibelleFenetreProgression("*** " & g_Local.GetText("_#0331", "Epuration des pièces jointes sur la base client") & " ***")
 
             _AppMemo.AutoEpuration_PJ(_Taille_Base_Ko)
 
             ' Puts back the label shown before the purge; the percentage and the counter are
             ' not changed.
-            Call ActualiseLibelleFenetreProgression(_EtatProgression)
+            Call ActualiseLibelleFenetreProgression(w_EtatPrecedent)
 
         End If
 
@@ -416,7 +417,7 @@ Partial Public Class claAppSynchro
             w_table_label = StorageArea.claTables.Get_NomTable(CType(p_id_table, StorageArea.eSchemaTable))
             Call ActualiseLibelleFenetreProgression(g_Local.GetText("_#0161", "Auto-correction sur la table :") & w_table_label)
 
-            Call _DataServeur.Initialiser_Liste_Cle_Client(CType(p_id_table, StorageArea.eSchemaTable), CType(-1, Short))
+            Call _DataServeur.Initialiser_Liste_Cle_Client(CType(p_id_table, StorageArea.eSchemaTable), CType(g_DataLayer.Id_Base, Short))
 
             If Not _DataServeur.Construit_Liste_Cle_Client Then
                 _MessageErreur_Session = _DataServeur.ErrorMsg
