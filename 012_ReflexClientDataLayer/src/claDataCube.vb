@@ -635,11 +635,11 @@ Public Class claDataCube
                            "mesure_conf_4 = 0, " & _
                            "mesure_conf_5 = 0" & _
                            " WHERE id_env = " & _Id_env
-            If Not .ExecuteScalar() Then
+            If Not .ExecuteNonQuery() Then
                 f_Catch_Error(.ErrorMsg, "RAZ_Colonnes_Configurables")
                 Return False
             End If
-            _NbEnrResult = CInt(.Result)
+            _NbEnrResult = .RowCount
         End With
 
         Return True
@@ -679,11 +679,11 @@ Public Class claDataCube
                 .CommandText &= " AND 1=2"
             End If
 
-            If Not .ExecuteScalar() Then
+            If Not .ExecuteNonQuery() Then
                 f_Catch_Error(.ErrorMsg, "")
                 Return False
             End If
-            _NbEnrResult = CInt(.Result)
+            _NbEnrResult = .RowCount
         End With
 
         Return True
@@ -715,7 +715,6 @@ Public Class claDataCube
                     f_Catch_Error(.ErrorMsg, "Delete_Record_TableCube / table jumelle")
                     Return False
                 End If
-                _NbEnrResult = .RowCount
             End With
         End If
 
@@ -2548,7 +2547,7 @@ Public Class claDataCube
         Dim _MotCleSource As String
 
         _index = p_ChaineSQL.IndexOf("$")
-        While _index > 0
+        While _index > -1
             _index_fin = p_ChaineSQL.IndexOf(")", _index)
             If _index_fin > 0 Then
                 _MotCleSource = p_ChaineSQL.Substring(_index, _index_fin - _index + 1)
@@ -2581,6 +2580,7 @@ Public Class claDataCube
         _index_fin = p_MotCleSource.IndexOf(")")
         Dim _idx As Int32 = 0
 
+        Dim _MotCleOrigine As String = p_MotCleSource
         p_MotCleSource = p_MotCleSource.ToUpper
 
         If _index < 2 Then
@@ -2989,7 +2989,7 @@ Public Class claDataCube
         End If
 
         If _MotCleDestination.Length > 0 Then
-            f_Remplacer_UnMotCle_SQL(r_ChaineSQL, p_MotCleSource, _MotCleDestination)
+            f_Remplacer_UnMotCle_SQL(r_ChaineSQL, _MotCleOrigine, _MotCleDestination)
         End If
 
     End Sub
