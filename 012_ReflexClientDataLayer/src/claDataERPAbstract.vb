@@ -879,7 +879,9 @@ Public Class claDataERPAbstract
         With cmd
             .AddTableMappings("crms_registre")
             .SelectText = "SELECT * FROM crms_registre WHERE cle LIKE '" & Replace(p_KeyPrefix, "'", "''") & "%'"
-            .Fill(ds)
+            If Not .Fill(ds) Then
+                f_Catch_Error(.ErrorMsg, "FillDatasetRegistry")
+            End If
         End With
 
         Return ds
@@ -897,7 +899,9 @@ Public Class claDataERPAbstract
         With cmd
             .AddTableMappings("crms_registre_text")
             .SelectText = "SELECT * FROM crms_registre_text WHERE cle LIKE '" & Replace(p_KeyPrefix, "'", "''") & "%'"
-            .Fill(ds)
+            If Not .Fill(ds) Then
+                f_Catch_Error(.ErrorMsg, "FillDatasetRegistryText")
+            End If
         End With
 
         Return ds
