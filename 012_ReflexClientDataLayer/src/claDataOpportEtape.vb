@@ -379,20 +379,23 @@ Public Class claDataOpportEtape
             .CommandText &= " AND ev.id_env = " & Me._Id_env.ToString
             .CommandText &= " ORDER BY ev.num_ordre"
 
-            If Not .ExecuteReader Then
-                f_Catch_Error(.ErrorMsg, "Get_Next_Etape_vente")
-            Else
-                If .HasRows Then
-                    .Read()
-                    Me._Result_Id = .GetInt32(0)
-                    Me._Result_Libelle = .GetString(1)
-                    ' nb_jours_echeance is read as a 16-bit value, so the column is expected to be
-                    ' a small integer.
-                    Me._Result_Nb_jours_echeance = .GetInt16(2)
-                    _Result = True
+            Try
+                If Not .ExecuteReader Then
+                    f_Catch_Error(.ErrorMsg, "Get_Next_Etape_vente")
+                Else
+                    If .HasRows Then
+                        .Read()
+                        Me._Result_Id = .GetInt32(0)
+                        Me._Result_Libelle = .GetString(1)
+                        ' nb_jours_echeance is read as a 16-bit value, so the column is expected to be
+                        ' a small integer.
+                        Me._Result_Nb_jours_echeance = .GetInt16(2)
+                        _Result = True
+                    End If
                 End If
-            End If
-            .Close()
+            Finally
+                .Close()
+            End Try
         End With
         Return _Result
 
