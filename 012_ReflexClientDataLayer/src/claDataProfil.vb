@@ -217,7 +217,7 @@ Public Class claDataProfil
             End If
 
         Catch ex As Exception
-            Return False
+            Throw
         End Try
         Return True
     End Function
