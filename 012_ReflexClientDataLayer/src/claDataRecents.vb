@@ -101,6 +101,9 @@ Public Class claDataRecents
             Return (True)
 
         Catch ex As Exception
+            If ex.Message <> _ErrorMsg Then
+                _ErrorMsg = ex.Message & vbNewLine & "Phase   : ClaDataRecents / Update_Liste_Recents"
+            End If
             Return (False)
         End Try
 
