@@ -613,7 +613,7 @@ Public Class claDataSociete
 
                 'cas particulier du traitement pour les champs MEMO---------------------------------------------
                 If col.ColumnName.StartsWith("memo_") OrElse col.ColumnName.StartsWith("mem_") Then
-                    str_temp = "CAST(so." & col.ColumnName & " AS varchar)"
+                    str_temp = "CAST(so." & col.ColumnName & " AS varchar(max))"
                     ChampSelect = ChampSelect & str_temp & " AS " & col.ColumnName & ","
                     ChampsSelect = ChampsSelect & str_temp & ","
                 Else
