@@ -73,7 +73,7 @@ Public Class ClaDataFavoris
                     Return True
                 End If
             Catch
-                Return True
+                Return False
             End Try
         End With
     End Function
