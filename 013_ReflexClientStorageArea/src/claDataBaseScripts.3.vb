@@ -232,9 +232,8 @@ Partial Public Class claDataBaseScripts
         ' NOT NULL with a default, so existing crmd_filiale rows receive 0 instead of making the
         ' ALTER fail.
         lst = "ALTER TABLE crmd_filiale ADD " & _
-                "   [id_relation] [int] NOT NULL , " & _
-                "  CONSTRAINT [DF_crmd_filiale_id_relation] DEFAULT (0) FOR " & _
-                "[id_relation]"
+                "   [id_relation] [int] NOT NULL " & _
+                "  CONSTRAINT [DF_crmd_filiale_id_relation] DEFAULT (0) "
         Me._al_Script.Add(lst)
 
         lst = "ALTER TABLE [dbo].[crmd_filiale] ADD" & _
