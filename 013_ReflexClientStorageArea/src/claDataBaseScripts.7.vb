@@ -217,7 +217,7 @@ Partial Public Class claDataBaseScripts
 		'------------------------------------------------------------
 		'Elargissement des classifications de code NAF sur les devis
 		'------------------------------------------------------------
-		str = "ALTER TABLE crmk_devis ALTER COLUMN  [cod_naf] [nvarchar] (6) "
+		str = "ALTER TABLE crmk_devis ALTER COLUMN  [cod_naf] [nvarchar] (6) NOT NULL "
 		' Going from 5 to 6 characters only enlarges the column, so every stored value still
 		' fits. SQL Server rejects a new length shorter than data already stored. The column
 		' carries the DEFAULT from 2.2.0, and altering it is accepted because only the length
@@ -227,13 +227,13 @@ Partial Public Class claDataBaseScripts
 		'------------------------------------------------------------
 		'Elargissement des classifications de code NAF sur les commandes
 		'------------------------------------------------------------
-		str = "ALTER TABLE crmk_commande ALTER COLUMN  [cod_naf] [nvarchar] (6) "
+		str = "ALTER TABLE crmk_commande ALTER COLUMN  [cod_naf] [nvarchar] (6) NOT NULL "
 		Me._al_Script.Add(str)
 
 		'------------------------------------------------------------
 		'Elargissement des classifications de code NAF sur la facturation
 		'------------------------------------------------------------
-		str = "ALTER TABLE crmk_facture ALTER COLUMN  [cod_naf] [nvarchar] (6) "
+		str = "ALTER TABLE crmk_facture ALTER COLUMN  [cod_naf] [nvarchar] (6) NOT NULL "
 		Me._al_Script.Add(str)
 
 	End Sub
@@ -318,16 +318,16 @@ Partial Public Class claDataBaseScripts
 		' its type stays the same and its length does not shrink, so this step must remain a
 		' widening. The same holds for the other lookup codes here that were first created by
 		' 2.2.0.
-		str = "ALTER TABLE crmk_sect_geo ALTER COLUMN cod_sect_geo [nvarchar] (10)"
+		str = "ALTER TABLE crmk_sect_geo ALTER COLUMN cod_sect_geo [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_sect_activite ALTER COLUMN cod_sect_activite [nvarchar] (10)"
+		str = "ALTER TABLE crmk_sect_activite ALTER COLUMN cod_sect_activite [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_categorie ALTER COLUMN cod_categorie [nvarchar] (10)"
+		str = "ALTER TABLE crmk_categorie ALTER COLUMN cod_categorie [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_groupe_erp ALTER COLUMN cod_groupe_erp [nvarchar] (10)"
+		str = "ALTER TABLE crmk_groupe_erp ALTER COLUMN cod_groupe_erp [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
 		' crmk_devis : cod_societe
@@ -363,16 +363,16 @@ Partial Public Class claDataBaseScripts
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_remise_prix    [nvarchar] (10)"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_categorie      [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_categorie      [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 		' This quote column was added in 2.2.0 with a DEFAULT constraint. SQL Server accepts
 		' ALTER COLUMN on such a column only because the type stays nvarchar and only the
 		' length changes.
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_sect_geo       [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_sect_geo       [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_sect_activite  [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_sect_activite  [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_groupe_erp     [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_groupe_erp     [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
 		'crmk_commande : 
@@ -414,13 +414,13 @@ Partial Public Class claDataBaseScripts
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_echeance [nvarchar] (10)"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sect_geo [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sect_geo [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sect_activite [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sect_activite [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_categorie [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_categorie [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_groupe_erp [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_groupe_erp [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
 		'crmk_facture :
@@ -459,13 +459,13 @@ Partial Public Class claDataBaseScripts
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_suivi_affaire [nvarchar] (10)"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sect_geo [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sect_geo [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sect_activite [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sect_activite [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_categorie [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_categorie [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_groupe_erp [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_groupe_erp [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
 		'------------------------------------------------------------
@@ -812,7 +812,7 @@ Partial Public Class claDataBaseScripts
 		'Elargissement du code NAF à 6 cara sur la commande d'achat
 		'------------------------------------------------------------
 
-		str = "ALTER TABLE crmk_commande_ach ALTER COLUMN [cod_naf] [nvarchar] (6);"
+		str = "ALTER TABLE crmk_commande_ach ALTER COLUMN [cod_naf] [nvarchar] (6) NOT NULL;"
 		' crmk_commande_ach was created in 2.3.0 with cod_naf at 5 characters, after the
 		' quote, order and invoice columns had already gone to 6. This step gives it the same
 		' width, so a 6-character code fits in every table that carries it.
