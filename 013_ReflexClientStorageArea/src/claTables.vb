@@ -321,7 +321,8 @@ Public Class claTables
     '------------------------
     ' initialisation_des tables documents
     Public Sub InitTablesDoc()
-        ' The list is not cleared here, so each call appends one more entry.
+        ' The list is cleared first, so a repeated call rebuilds it with the same entries.
+        _TablesDoc.Clear()
         _TablesDoc.Add("crmd_doc_body")
     End Sub
 
