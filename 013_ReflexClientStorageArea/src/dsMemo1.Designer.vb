@@ -443,7 +443,7 @@ Public Class dsMemo1
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public Overloads Function Addcrmd_memoRow(ByVal id_memo As Integer, ByVal id_categorie_memo As Integer, ByVal lib_categorie_memo As String, ByVal code_couleur As Integer, ByVal premiere_ligne As String, ByVal memo As String, ByVal date_creation As Date, ByVal id_user_creation As Short, ByVal lib_user_creation As String, ByVal date_modif As Date, ByVal nb_doc As Integer, ByVal id_user_modif As Short) As crmd_memoRow
             Dim rowcrmd_memoRow As crmd_memoRow = CType(Me.NewRow,crmd_memoRow)
-            Dim columnValuesArray() As Object = New Object() {id_memo, id_categorie_memo, lib_categorie_memo, code_couleur, premiere_ligne, memo, date_creation, id_user_creation, lib_user_creation, date_modif, nb_doc, id_user_modif}
+            Dim columnValuesArray() As Object = New Object() {id_memo, id_categorie_memo, lib_categorie_memo, code_couleur, premiere_ligne, memo, date_creation, id_user_creation, lib_user_creation, date_modif, Nothing, id_user_modif}
             rowcrmd_memoRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowcrmd_memoRow)
             Return rowcrmd_memoRow
