@@ -1542,23 +1542,25 @@ Public Class dsProfil1
         ''' runs again or the row's own Initialise is called.
         ''' </summary>
         Public Sub Initialise()
-            ' _blnInitialiser is the only guard against adding the columns twice; the Columns
-            ' collection itself is not checked. A second Add of the same column name throws
-            ' DuplicateNameException.
+            ' _blnInitialiser and the Columns collection together guard against adding the
+            ' columns twice, since a clone or deserialized table can carry them without the flag. A
+            ' second Add of the same column name throws DuplicateNameException.
             If Not Me._blnInitialiser Then
                 ' InitClassVS already sets the three column fields. The initVarVs call that
                 ' follows fetches the same columns again by name.
-                Me.InitClassVS()
+                If Not MyBase.Columns.Contains("Modification") Then
+                    Me.InitClassVS()
+                End If
                 Me.initVarVs()
             End If
-            ' Any exception inside the loop ends it, and nothing is reported. Rows not yet reached
-            ' keep their current values, which for freshly added columns is the default false. A
-            ' row in Deleted state, for example, throws when read and stops the loop at that
-            ' point.
+            ' Any exception inside the loop ends it and is passed on to the caller, and
+            ' AcceptChanges is then not reached. Rows in Deleted state are skipped, because their
+            ' values cannot be read.
             Try
-                ' The loop covers every entry in Rows, including rows added since the last
-                ' AcceptChanges.
+                ' The loop covers every entry in Rows except deleted ones, including rows added
+                ' since the last AcceptChanges.
                 For Each row As crmp_profil_champRow In Me.Rows
+                    If row.RowState = Global.System.Data.DataRowState.Deleted Then Continue For
                     ' The values come from the row properties, which decode habilitation. Writing
                     ' the display columns never changes habilitation, and editing them later does
                     ' not write back to it.
@@ -1567,6 +1569,7 @@ Public Class dsProfil1
                     row(Me.columnInvisible) = row.Invisible
                 Next
             Catch ex As Global.System.Exception
+                Throw
             End Try
             ' AcceptChanges applies to the whole table, not just the three new columns. Every
             ' pending add, edit or delete in crmp_profil_champ is committed here, deleted rows are
