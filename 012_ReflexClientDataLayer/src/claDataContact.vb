@@ -459,7 +459,7 @@ Public Class claDataContact
                     If col_tempo.ColumnName.StartsWith("memo_") OrElse _
                        col_tempo.ColumnName.StartsWith("mem_") Then
                         ' La conversion des champs mémos en string devrait devenir caduque en principe
-                        ChampGroupBy = "CAST(" & p_alias & "." & col_tempo.ColumnName & " AS varchar)"
+                        ChampGroupBy = "CAST(" & p_alias & "." & col_tempo.ColumnName & " AS varchar(max))"
                         p_sql_select &= ChampGroupBy & " AS " & col_tempo.ColumnName & ","
                         p_sql_groupby &= ChampGroupBy & ","
                     Else
@@ -700,7 +700,7 @@ Public Class claDataContact
             sql_join &= "LEFT OUTER JOIN crmp_sect_geo sg  ON so.id_sect_geo = sg.id_sect_geo "
         End If
 
-        ' Exemple pour un texte venant d'un champ mémo : CAST(so.memo_adresse AS varchar)
+        ' Exemple pour un texte venant d'un champ mémo : CAST(so.memo_adresse AS varchar(max))
 
         If Me._dt_Champs.FieldChecked("fax_soc") Then
             sql_champ = "so.fax AS fax_soc,"

@@ -544,7 +544,7 @@ Public Class claDataOpport
             If Me._dt_Champs.FieldChecked(Col.ColumnName) Then
                 If Not p_lis_tabou.Contains(Col.ColumnName) Then
                     If Col.ColumnName.StartsWith("memo_") OrElse Col.ColumnName.StartsWith("mem_") Then
-                        vl_Champ = "CAST(" + p_alias + "." + Col.ColumnName + " AS varchar)"
+                        vl_Champ = "CAST(" + p_alias + "." + Col.ColumnName + " AS varchar(max))"
                         p_sql_select += vl_Champ + " AS " + Col.ColumnName + ","
                         p_sql_groupby += vl_Champ + ","
                     Else
