@@ -256,61 +256,61 @@ Partial Public Class claDataBaseScripts
 		'------------------------------------------------------------
 		'Elargissement des classifications sur divers champs via une dim
 		'------------------------------------------------------------
-		str = "ALTER TABLE crmk_societe ALTER COLUMN cod_societe [nvarchar] (10)"
+		str = "ALTER TABLE crmk_societe ALTER COLUMN cod_societe [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_famille ALTER COLUMN cod_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_famille ALTER COLUMN cod_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_sous_famille ALTER COLUMN cod_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_sous_famille ALTER COLUMN cod_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_sous_famille ALTER COLUMN cod_sous_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_sous_famille ALTER COLUMN cod_sous_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_commercial ALTER COLUMN cod_commercial [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commercial ALTER COLUMN cod_commercial [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_suivi_affaire ALTER COLUMN cod_suivi_affaire [nvarchar] (10)"
+		str = "ALTER TABLE crmk_suivi_affaire ALTER COLUMN cod_suivi_affaire [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_mode_reglem ALTER COLUMN cod_mode_reglem [nvarchar] (10)"
+		str = "ALTER TABLE crmk_mode_reglem ALTER COLUMN cod_mode_reglem [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_echeance ALTER COLUMN cod_echeance [nvarchar] (10)"
+		str = "ALTER TABLE crmk_echeance ALTER COLUMN cod_echeance [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_type_commande ALTER COLUMN cod_type_commande [nvarchar] (10)"
+		str = "ALTER TABLE crmk_type_commande ALTER COLUMN cod_type_commande [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_fabricant ALTER COLUMN cod_fabricant [nvarchar] (10)"
+		str = "ALTER TABLE crmk_fabricant ALTER COLUMN cod_fabricant [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_deviseur ALTER COLUMN cod_deviseur [nvarchar] (10)"
+		str = "ALTER TABLE crmk_deviseur ALTER COLUMN cod_deviseur [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_type_produit ALTER COLUMN cod_type_produit [nvarchar] (10)"
+		str = "ALTER TABLE crmk_type_produit ALTER COLUMN cod_type_produit [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_etat_dev ALTER COLUMN cod_etat_dev [nvarchar] (10)"
+		str = "ALTER TABLE crmk_etat_dev ALTER COLUMN cod_etat_dev [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_motif_eta_dev ALTER COLUMN cod_motif_eta_dev [nvarchar] (10)"
+		str = "ALTER TABLE crmk_motif_eta_dev ALTER COLUMN cod_motif_eta_dev [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_remise_prix ALTER COLUMN cod_remise_prix [nvarchar] (10)"
+		str = "ALTER TABLE crmk_remise_prix ALTER COLUMN cod_remise_prix [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_stat_1 ALTER COLUMN cod_stat_1 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_stat_1 ALTER COLUMN cod_stat_1 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_stat_2 ALTER COLUMN cod_stat_2 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_stat_2 ALTER COLUMN cod_stat_2 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_stat_3 ALTER COLUMN cod_stat_3 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_stat_3 ALTER COLUMN cod_stat_3 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
-		str = "ALTER TABLE crmk_stat_4 ALTER COLUMN cod_stat_4 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_stat_4 ALTER COLUMN cod_stat_4 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 
 		' This column was created with 3 characters in 2.2.0 and is part of the unique index
@@ -345,23 +345,23 @@ Partial Public Class claDataBaseScripts
 		'				cod_groupe_erp
 
 
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_societe        [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_societe        [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_deviseur       [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_deviseur       [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_commercial     [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_commercial     [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_fabricant      [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_fabricant      [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_suivi_affaire  [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_suivi_affaire  [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_etat_dev       [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_etat_dev       [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_motif_eta_dev  [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_motif_eta_dev  [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_type_produit   [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_type_produit   [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_remise_prix    [nvarchar] (10)"
+		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_remise_prix    [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_devis ALTER COLUMN cod_categorie      [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
@@ -390,29 +390,29 @@ Partial Public Class claDataBaseScripts
 		'cod_categorie
 		'cod_groupe_erp
 
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_societe [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_societe [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sous_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sous_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_commercial [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_commercial [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_suivi_affaire [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_suivi_affaire [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_1 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_1 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_2 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_2 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_3 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_3 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_4 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_stat_4 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_type_commande [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_type_commande [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_mode_reglem [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_mode_reglem [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_echeance [nvarchar] (10)"
+		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_echeance [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_commande ALTER COLUMN cod_sect_geo [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
@@ -437,27 +437,27 @@ Partial Public Class claDataBaseScripts
 		'cod_categorie
 		'cod_groupe_erp
 
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_societe [nvarchar] (10);"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_societe [nvarchar] (10) NOT NULL;"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sous_famille [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sous_famille [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_commercial [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_commercial [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_1 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_1 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_2 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_2 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_3 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_3 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_4 [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_stat_4 [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_mode_reglem [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_mode_reglem [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_echeance [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_echeance [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
-		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_suivi_affaire [nvarchar] (10)"
+		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_suivi_affaire [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
 		str = "ALTER TABLE crmk_facture ALTER COLUMN cod_sect_geo [nvarchar] (10) NOT NULL"
 		Me._al_Script.Add(str)
