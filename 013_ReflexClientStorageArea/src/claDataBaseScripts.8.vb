@@ -18,11 +18,11 @@ Partial Public Class claDataBaseScripts
                       " cod_societe_fac       [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_pays_fac          [nvarchar] (2)  NOT NULL DEFAULT(''), " & _
                       " cod_postal_fr_fac     [nvarchar] (6)  NOT NULL DEFAULT(''), " & _
-                      "cod_sect_geo_fac      [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
+                      "cod_sect_geo_fac      [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_societe_liv       [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_pays_liv          [nvarchar] (2)  NOT NULL DEFAULT(''), " & _
                       " cod_postal_fr_liv     [nvarchar] (6)  NOT NULL DEFAULT(''), " & _
-                      "cod_sect_geo_liv      [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
+                      "cod_sect_geo_liv      [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_commercial_cli    [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
                       "cod_qualite_mat       [nvarchar] (15) NOT NULL DEFAULT(''), " & _
                       "cod_fam_qual          [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
@@ -233,11 +233,11 @@ Partial Public Class claDataBaseScripts
                       " cod_societe_fac       [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_pays_fac          [nvarchar] (2)  NOT NULL DEFAULT(''), " & _
                       " cod_postal_fr_fac     [nvarchar] (6)  NOT NULL DEFAULT(''), " & _
-                      "cod_sect_geo_fac      [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
+                      "cod_sect_geo_fac      [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_societe_liv       [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_pays_liv          [nvarchar] (2)  NOT NULL DEFAULT(''), " & _
                       " cod_postal_fr_liv     [nvarchar] (6)  NOT NULL DEFAULT(''), " & _
-                      "cod_sect_geo_liv      [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
+                      "cod_sect_geo_liv      [nvarchar] (10) NOT NULL DEFAULT(''), " & _
                       "cod_commercial_cli    [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
                       "cod_qualite_mat       [nvarchar] (15) NOT NULL DEFAULT(''), " & _
                       "cod_fam_qual          [nvarchar] (3)  NOT NULL DEFAULT(''), " & _
