@@ -67,6 +67,27 @@ Public Class ListeTests
         If p_Table = "societe" Then Assert.Contains("Meunerie Petit", l_Liste.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("lib_societe"))))
     End Sub
 
+    ' Le droit « sociétés de mon équipe » seul, sans commercial ni équipe : la liste des sociétés se remplit.
+    <Fact>
+    Public Sub Liste_Des_Societes_Au_Droit_Equipe_Sans_Equipe()
+        Dim l_Profil As claUserProfile = F.Bag.UserProfile
+        Dim l_Roles As Long = l_Profil.Privilege.Roles, l_Com As Integer = l_Profil.Id_Commercial, l_Equipe As ArrayList = l_Profil.TabEquipeCom
+        l_Profil.Privilege.Roles = claUserPrivilege.SetToRole(0, ePrivilege.Visibilité_des_sociétés_de_mon_équipe, True)
+        l_Profil.Id_Commercial = 0 : l_Profil.TabEquipeCom = New ArrayList
+        Try
+            Dim ds As New dsListeConfig, l_Liste As New DataSet
+            ds.ReadXml(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xml", "listechampsociete_fr.xml"))
+            ds.dtListeChamp.TrimNames()
+            With New claAppSociete(F.Bag)
+                .ListeParam_Init_table_Champs(ds.dtListeChamp)
+                .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
+            End With
+            Assert.Equal(1, l_Liste.Tables.Count)
+        Finally
+            l_Profil.Privilege.Roles = l_Roles : l_Profil.Id_Commercial = l_Com : l_Profil.TabEquipeCom = l_Equipe
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Une liste enregistrée des sociétés, exportée vers un dossier d'échange par le menu de l'écran
     ''' des sociétés (frmDialogCopieCubeListe), effacée, puis importée de ce dossier : elle revient
