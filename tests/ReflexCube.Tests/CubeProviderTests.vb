@@ -37,11 +37,11 @@ Public Class CubeProviderTests
     ''' As frmCube builds a cube: the invoice cube, made by the provider on a client base of the
     ''' stand-in, takes its fields from its table, writes rows as the update does, then sums its
     ''' default measure by salesperson, with no filter, an advanced filter, then the salespeople
-    ''' that its settings restrict it to.
+    ''' that its settings restrict it to, and a filter that opens on a date keyword in lower case.
     ''' </summary>
     <Fact>
     Public Sub Cube_Facture_Somme_Les_Lignes_De_La_Base()
-        Assert.Equal({"date_facture prix_vente_dev", "C1=30 C2=5", "C2=5", "C1=30"}, _Programme.Construire_Cube_Facture())
+        Assert.Equal({"date_facture prix_vente_dev", "C1=30 C2=5", "C2=5", "C1=30", "C1=30 C2=5"}, _Programme.Construire_Cube_Facture())
     End Sub
 
     ''' <summary>
@@ -125,7 +125,7 @@ Public Class CubeProviderTests
                 l_Cube.FiltreCategorie_MoisDeb = "" : l_Cube.FiltreCategorie_MoisFin = "" : l_Cube.FiltreCategorie_JourAnDeb = "" : l_Cube.FiltreCategorie_JourAnFin = ""
                 l_Cube.FiltreCategorie_JourMoisDeb = "" : l_Cube.FiltreCategorie_JourMoisFin = "" : l_Cube.FiltreCategorie_DateFin = Date.MaxValue
                 Dim l_Resultat As New List(Of String) From {l_Cube.Info.Def_Time_FieldName & " " & l_Cube.Info.Def_Measure_FieldName}
-                For Each l_Filtre As String() In {({"", ""}), ({"cub.cod_commercial = 'C2'", ""}), ({"", "C1"})}
+                For Each l_Filtre As String() In {({"", ""}), ({"cub.cod_commercial = 'C2'", ""}), ({"", "C1"}), ({"$y(+0) > 2000", ""})}
                     l_Cube.Filtre_Avance = l_Filtre(0)
                     ' The salespeople that the cube's settings restrict it to, read again as after frmCubeConfig.
                     l_Cube.Registre_WriteKey(l_Cube.CleReg_RestrictionCodesERP, l_Filtre(1))
