@@ -73,6 +73,25 @@ Public Class FichesTests
         Assert.True(l_App.Update_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
     End Sub
 
+    ' Une note de plus de 30 caractères sort entière dans la liste paramétrable des sociétés.
+    <Fact>
+    Public Sub Note_Longue_Entiere_Dans_La_Liste_Des_Societes()
+        Dim l_Note As String = "Paiement par traite a soixante jours fin de mois"
+        Dim l_App As New claAppSociete(F.Bag)
+        Dim ds As New dsSociete0, dsMeta As New dsMetaData0, l_Liste As New DataSet
+        l_App.New_Detail_Societe(ds, dsMeta)
+        ds.crmd_societe(0).lib_societe = "Tuileries Blanc"
+        ds.crmd_societe(0).memo_financier = l_Note
+        Assert.True(l_App.Add_Detail_Societe(ds, dsMeta), l_App.ErrorMsg)
+        Dim l_Champs As New dsListeConfig.dtListeChampDataTable
+        Dim l_Champ As dsListeConfig.dtListeChampRow = l_Champs.NewdtListeChampRow
+        l_Champ.FieldName = "memo_financier"
+        l_Champ.Checked = True
+        l_Champs.AdddtListeChampRow(l_Champ)
+        l_App.ListeParam_Fill_Liste(l_Liste, l_Champs, eDemandeRequeteSQL.renvoyer_Enregistrements)
+        Assert.Contains(l_Note, l_Liste.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r("memo_financier"))))
+    End Sub
+
     <Fact>
     Public Sub Societe_Avec_Un_Contact_N_Est_Pas_Supprimee()
         Dim l_Id As Integer = f_Creer_Societe("Forges Martin")
