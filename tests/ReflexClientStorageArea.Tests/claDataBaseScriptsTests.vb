@@ -44,4 +44,16 @@ Public Class claDataBaseScriptsTests
         Assert.True(l_Scripts.al_Script.Count > l_Base)
     End Sub
 
+    ' Les codes élargis par les étapes cubes depuis 2.2.0 restent NOT NULL (SQL Server les rendrait sinon nullables).
+    <Fact>
+    Public Sub ChangementVersionCubes_ElargitLesCodesSansLesRendreNullables()
+        Dim l_Scripts As New claDataBaseScripts
+        l_Scripts.LoadScript_ChangementVersion("reflexclient_test", claDataBaseScripts.VersionBaseActuelle)
+        l_Scripts.LoadScript_Cubes_ChangementVersion("reflexclient_test", "2.2.0")
+
+        Dim l_Alter = l_Scripts.al_Script.Cast(Of String).Where(Function(s) s.Contains("ALTER COLUMN")).ToList
+        Assert.NotEmpty(l_Alter)
+        Assert.All(l_Alter, Sub(s) Assert.Contains("NOT NULL", s))
+    End Sub
+
 End Class
