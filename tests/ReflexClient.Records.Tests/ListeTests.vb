@@ -75,14 +75,7 @@ Public Class ListeTests
         l_Profil.Privilege.Roles = claUserPrivilege.SetToRole(0, ePrivilege.Visibilité_des_sociétés_de_mon_équipe, True)
         l_Profil.Id_Commercial = 0 : l_Profil.TabEquipeCom = New ArrayList
         Try
-            Dim ds As New dsListeConfig, l_Liste As New DataSet
-            ds.ReadXml(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xml", "listechampsociete_fr.xml"))
-            ds.dtListeChamp.TrimNames()
-            With New claAppSociete(F.Bag)
-                .ListeParam_Init_table_Champs(ds.dtListeChamp)
-                .ListeParam_Fill_Liste(l_Liste, ds.dtListeChamp, eDemandeRequeteSQL.renvoyer_Enregistrements)
-            End With
-            Assert.Equal(1, l_Liste.Tables.Count)
+            Fichier_De_Champs_Remplit_La_Liste("societe", "lib_societe")
         Finally
             l_Profil.Privilege.Roles = l_Roles : l_Profil.Id_Commercial = l_Com : l_Profil.TabEquipeCom = l_Equipe
         End Try
