@@ -37,13 +37,13 @@ Partial Public Class frmMain
                 ' Contact visibility uses the same Societes privileges as the company list. Ids 3
                 ' and 4 fall to Case Else and are always added, so this table is never empty.
                 Select Case i
-                    Case 0
+                    Case _iVoirContact_Tous
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesToutes
-                    Case 1
+                    Case _iVoirContact_Equipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesEquipeCom
-                    Case 2
+                    Case _iVoirContact_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesMes
-                    Case 5
+                    Case _iVoirContact_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         b_Afficher_Item = True
@@ -87,13 +87,13 @@ Partial Public Class frmMain
             ' Ajouter les items
             For i = 0 To _LibelleVoirSociete.GetUpperBound(0)
                 Select Case i
-                    Case 0
+                    Case _iVoirSociete_Tous
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesToutes
-                    Case 1
+                    Case _iVoirSociete_Equipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesEquipeCom
-                    Case 2
+                    Case _iVoirSociete_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesMes
-                    Case 5
+                    Case _iVoirSociete_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         b_Afficher_Item = True
@@ -127,13 +127,13 @@ Partial Public Class frmMain
             ' Ajouter les items
             For i = 0 To _LibelleVoirSociete.GetUpperBound(0)
                 Select Case i
-                    Case 0
+                    Case _iVoirSociete_Tous
                         b_Afficher_Item = True
-                    Case 1
+                    Case _iVoirSociete_Equipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesEquipeCom
-                    Case 2
+                    Case _iVoirSociete_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesMes
-                    Case 5
+                    Case _iVoirSociete_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         b_Afficher_Item = True
@@ -208,13 +208,13 @@ Partial Public Class frmMain
             ' Ajouter les items
             For i = 0 To _LibelleVoirGroupe.GetUpperBound(0)
                 Select Case i
-                    Case 0
+                    Case _iVoirGroupe_Tous
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesToutes
-                    Case 1
+                    Case _iVoirGroupe_Equipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesEquipeCom
-                    Case 2
+                    Case _iVoirGroupe_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboSocietesMes
-                    Case 5
+                    Case _iVoirGroupe_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         b_Afficher_Item = True
@@ -266,24 +266,24 @@ Partial Public Class frmMain
             ' Ajouter les items
             For i = 0 To _LibelleVoirOpport.GetUpperBound(0)
                 Select Case i
-                    Case 0
+                    Case _iVoirOpport_Tous
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboOpportunitesToutes
                         If b_Afficher_Item Then _IndexDepart_VoirOpport += 1
-                    Case 1
+                    Case _iVoirOpport_SocieteEquipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom
                         If b_Afficher_Item Then _IndexDepart_VoirOpport += 1
-                    Case 2
+                    Case _iVoirOpport_Equipe
                         ' Ids 1 and 2 are both driven by the team right, so they are always shown
                         ' or hidden together.
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom
                         If b_Afficher_Item Then _IndexDepart_VoirOpport += 1
-                    Case 3
+                    Case _iVoirOpport_MesSocietes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboOpportunitesMesSocietes
                         If b_Afficher_Item Then _IndexDepart_VoirOpport += 1
-                    Case 4
+                    Case _iVoirOpport_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboOpportunitesMes
                         If b_Afficher_Item Then _IndexDepart_VoirOpport += 1
-                    Case 6
+                    Case _iVoirOpport_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         ' Reached only for id 5 (recently consulted), which is always shown and
@@ -379,22 +379,22 @@ Partial Public Class frmMain
             ' Ajouter les items
             For i = 0 To _LibelleVoirAction.GetUpperBound(0)
                 Select Case i
-                    Case 0
+                    Case _iVoirAction_Toutes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboActionsToutes
                         If b_Afficher_Item Then _IndexDepart_VoirAction += 1
-                    Case 1
+                    Case _iVoirAction_SocieteEquipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboActionsEquipeCom
                         If b_Afficher_Item Then _IndexDepart_VoirAction += 1
-                    Case 2
+                    Case _iVoirAction_Equipe
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboActionsEquipeCom
                         If b_Afficher_Item Then _IndexDepart_VoirAction += 1
-                    Case 3
+                    Case _iVoirAction_MesSocietes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboActionsMesSocietes
                         If b_Afficher_Item Then _IndexDepart_VoirAction += 1
-                    Case 4
+                    Case _iVoirAction_Mes
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboActionsMes
                         If b_Afficher_Item Then _IndexDepart_VoirAction += 1
-                    Case 5
+                    Case _iVoirAction_Annules
                         b_Afficher_Item = _oBag.UserProfile.Privilege.VoirComboEnrAnnules
                     Case Else
                         b_Afficher_Item = True

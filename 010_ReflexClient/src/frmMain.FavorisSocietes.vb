@@ -463,29 +463,29 @@ Partial Public Class frmMain
             ' Any other value adds no annule clause, so cancelled and active companies are both
             ' listed.
             Select Case CShort(_filtre)
-                Case 0 'Toutes
+                Case _iVoirSociete_Tous 'Toutes
                     addAnd(_where1, " annule = 0 ")
                     cbo_Societe_Commercial.Visible = True
-                Case 1 'Toutes mon équipe
+                Case _iVoirSociete_Equipe 'Toutes mon équipe
                     addAnd(_where1, " filtre_equipe = true")
                     addAnd(_where1, " annule = 0 ")
                     cbo_Societe_Commercial.Visible = True
-                Case 2 'Les miennes
+                Case _iVoirSociete_Mes 'Les miennes
                     addAnd(_where1, " filtre_mes = true")
                     addAnd(_where1, " annule = 0 ")
                     cbo_Societe_Commercial.Visible = False
-                Case 3 'Favoris
+                Case _iVoirSociete_Favoris 'Favoris
                     addAnd(_where1, " filtre_visible = true ")
                     addAnd(_where1, " favori = true")
                     addAnd(_where1, " annule = 0 ")
                     cbo_Societe_Commercial.Visible = False
-                Case 4 'Consultés récemment
+                Case _iVoirSociete_Recents 'Consultés récemment
                     addAnd(_where1, " filtre_visible = true ")
                     addAnd(_where1, " recent = true")
                     addAnd(_where1, " annule = 0 ")
                     cbo_Societe_Commercial.Visible = False
                     _consult_recent = True
-                Case 5 'Supprimés
+                Case _iVoirSociete_Annules 'Supprimés
                     addAnd(_where1, " filtre_visible = true ")
                     addAnd(_where1, " annule = 1 ")
                     cbo_Societe_Commercial.Visible = False

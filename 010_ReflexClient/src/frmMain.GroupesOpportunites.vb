@@ -292,12 +292,12 @@ Partial Public Class frmMain
             ' cancelled groups, and views 3 and 4 depend on the favori and recent columns set
             ' while loading.
             Select Case CType(Me.cbo_VoirGroupe.SelectedValueMember, Short)
-                Case 0 : SqlTools.addAnd(v_Filtre, " annule = 0 ") 'Tous les groupes
-                Case 1 : SqlTools.addAnd(v_Filtre, " filtre_equipe = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
-                Case 2 : SqlTools.addAnd(v_Filtre, " filtre_mes = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
-                Case 3 : SqlTools.addAnd(v_Filtre, " favori = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
-                Case 4 : SqlTools.addAnd(v_Filtre, " recent = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
-                Case 5 : SqlTools.addAnd(v_Filtre, " annule = 1 ")
+                Case _iVoirGroupe_Tous : SqlTools.addAnd(v_Filtre, " annule = 0 ") 'Tous les groupes
+                Case _iVoirGroupe_Equipe : SqlTools.addAnd(v_Filtre, " filtre_equipe = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
+                Case _iVoirGroupe_Mes : SqlTools.addAnd(v_Filtre, " filtre_mes = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
+                Case _iVoirGroupe_Favoris : SqlTools.addAnd(v_Filtre, " favori = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
+                Case _iVoirGroupe_Recents : SqlTools.addAnd(v_Filtre, " recent = true") : SqlTools.addAnd(v_Filtre, " annule = 0 ")
+                Case _iVoirGroupe_Annules : SqlTools.addAnd(v_Filtre, " annule = 1 ")
             End Select
         Else
             ' With no view chosen, only non-cancelled groups show, the same as view 0.
@@ -352,7 +352,7 @@ Partial Public Class frmMain
         Else
             ' The recent view is sorted by consultation date, newest first, only when there is no
             ' ranked search. A ranked search always sorts by rang instead.
-            If Me.cbo_VoirGroupe.SelectedValueMember = 4S Then
+            If Me.cbo_VoirGroupe.SelectedValueMember = _iVoirGroupe_Recents Then
                 '------------------------------------------------------------------------------
                 'Tris spécifiques au complément d'information
                 '------------------------------------------------------------------------------

@@ -427,26 +427,26 @@ Partial Public Class frmMain
 		' is hidden.
 		If Me.cbo_VoirAction.SelectedIndex > -1 Then
 			Select Case CType(Me.cbo_VoirAction.SelectedValueMember, Short)
-				Case 0 'Voir toutes mes actions non annulées
+				Case _iVoirAction_Toutes 'Voir toutes mes actions non annulées
 					addAnd(sFiltre, " annule = 0 ")
 					Me.cbo_Action_User.Visible = True
-				Case 1 'Voir les actions de ma société
+				Case _iVoirAction_SocieteEquipe 'Voir les actions de ma société
 					addAnd(sFiltre, " filtre_societeequipe = true")
 					addAnd(sFiltre, " annule = 0 ")
 					Me.cbo_Action_User.Visible = True
-				Case 2 'Voir les actions de mon équipe
+				Case _iVoirAction_Equipe 'Voir les actions de mon équipe
 					addAnd(sFiltre, " filtre_equipe = true")
 					addAnd(sFiltre, " annule = 0 ")
 					Me.cbo_Action_User.Visible = True
-				Case 3 'Voir les actions de mes société
+				Case _iVoirAction_MesSocietes 'Voir les actions de mes société
 					addAnd(sFiltre, " filtre_messocietes = true")
 					addAnd(sFiltre, " annule = 0 ")
 					Me.cbo_Action_User.Visible = True
-				Case 4 'Voir les actions à moi 
+				Case _iVoirAction_Mes 'Voir les actions à moi 
 					addAnd(sFiltre, " filtre_mes = true")
 					addAnd(sFiltre, " annule = 0 ")
 					Me.cbo_Action_User.Visible = False
-				Case 5 'Voir les actions annulées
+				Case _iVoirAction_Annules 'Voir les actions annulées
 					' This scope is the only one that shows cancelled actions.
 					addAnd(sFiltre, " filtre_visible = true ")
 					addAnd(sFiltre, " annule = 1 ")

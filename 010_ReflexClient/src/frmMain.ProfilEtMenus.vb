@@ -62,10 +62,10 @@ Partial Public Class frmMain
                     ' The company screen reads cbo_VoirSociete. Partner, competitor and supplier
                     ' share cbo_VoirSociete_CFP. Filter value 5 disables the commands below and
                     ' any other value enables them.
-                    bDoitAfficher = CBool(cbo_VoirSociete.SelectedValueMember <> CShort(5))
+                    bDoitAfficher = CBool(cbo_VoirSociete.SelectedValueMember <> _iVoirSociete_Annules)
 
                 Else
-                    bDoitAfficher = CBool(cbo_VoirSociete_CFP.SelectedValueMember <> CShort(5))
+                    bDoitAfficher = CBool(cbo_VoirSociete_CFP.SelectedValueMember <> _iVoirSociete_Annules)
                 End If
                 ' 18/02/2014 - Gestion des droits sur les fiches sociétés et partenaires
                 If bSaisieAutorisee Then
@@ -98,7 +98,7 @@ Partial Public Class frmMain
 
             Case ECRAN_CONTACTS
 
-                bDoitAfficher = CBool(cbo_VoirContact.SelectedValueMember <> CShort(5))
+                bDoitAfficher = CBool(cbo_VoirContact.SelectedValueMember <> _iVoirContact_Annules)
                 ' 18/02/2014 - Gestion des droits sur les fiches contacts
                 If bSaisieAutorisee Then
                     ' Without the general right, contact create and delete are not touched and
@@ -121,7 +121,7 @@ Partial Public Class frmMain
 
             Case ECRAN_GROUPES
 
-                bDoitAfficher = CBool(cbo_VoirGroupe.SelectedValueMember <> CShort(5))
+                bDoitAfficher = CBool(cbo_VoirGroupe.SelectedValueMember <> _iVoirGroupe_Annules)
                 If bSaisieAutorisee Then
                     btn_ts_Groupes_Nouveau.Enabled = bDoitAfficher
                     mnu_NouveauGroupe.Enabled = bDoitAfficher
@@ -145,7 +145,7 @@ Partial Public Class frmMain
                     ' Opportunities use filter value 6, not 5. The value is read only when
                     ' modification is allowed. Otherwise these commands keep their previous state,
                     ' and opportunities and actions have no favourite commands to set.
-                    bDoitAfficher = CBool(cbo_VoirOpport.SelectedValueMember <> CShort(6))
+                    bDoitAfficher = CBool(cbo_VoirOpport.SelectedValueMember <> _iVoirOpport_Annules)
                     btn_ts_Opport_Nouveau.Enabled = bDoitAfficher
                     mnu_NouveauOpport.Enabled = bDoitAfficher
                     pop_ts_NouveauOpport.Enabled = bDoitAfficher
@@ -158,7 +158,7 @@ Partial Public Class frmMain
             Case ECRAN_ACTIONS
                 ' 18/02/2014 - Gestion des droits sur les fiches actions
                 If bSaisieAutorisee Then
-                    bDoitAfficher = CBool(cbo_VoirAction.SelectedValueMember <> CShort(5))
+                    bDoitAfficher = CBool(cbo_VoirAction.SelectedValueMember <> _iVoirAction_Annules)
                     btn_ts_Actions_Nouveau.Enabled = bDoitAfficher
                     mnu_NouveauAction.Enabled = bDoitAfficher
                     pop_ts_NouveauAction.Enabled = bDoitAfficher

@@ -445,25 +445,25 @@ Partial Public Class frmMain
         '-------------------------------------------
         If Me.cbo_VoirContact.SelectedIndex > -1 Then
             Select Case CType(Me.cbo_VoirContact.SelectedValueMember, Int16)
-                Case 0 ' Tous
+                Case _iVoirContact_Tous ' Tous
                     SqlTools.addAnd(sSqlFilter, " annule = 0 ")
-                Case 1 'Tous de mon équipe
+                Case _iVoirContact_Equipe 'Tous de mon équipe
                     SqlTools.addAnd(sSqlFilter, " filtre_equipe = true")
                     SqlTools.addAnd(sSqlFilter, " annule = 0 ")
-                Case 2 'Tous de moi
+                Case _iVoirContact_Mes 'Tous de moi
                     SqlTools.addAnd(sSqlFilter, " filtre_mes = true")
                     SqlTools.addAnd(sSqlFilter, " annule = 0 ")
-                Case 3 'Favoris
+                Case _iVoirContact_Favoris 'Favoris
                     ' Favourites, recents and cancelled also require filtre_visible.
                     SqlTools.addAnd(sSqlFilter, " filtre_visible = true ")
                     SqlTools.addAnd(sSqlFilter, " favori = true")
                     SqlTools.addAnd(sSqlFilter, " annule = 0 ")
-                Case 4 'Récents
+                Case _iVoirContact_Recents 'Récents
                     SqlTools.addAnd(sSqlFilter, " filtre_visible = true ")
                     SqlTools.addAnd(sSqlFilter, " recent = true")
                     SqlTools.addAnd(sSqlFilter, " annule = 0 ")
                 ' This is the only choice that shows cancelled contacts (annule = 1).
-                Case 5 'Annulé
+                Case _iVoirContact_Annules 'Annulé
                     SqlTools.addAnd(sSqlFilter, " filtre_visible = true ")
                     SqlTools.addAnd(sSqlFilter, " annule = 1 ")
             End Select
@@ -505,7 +505,7 @@ Partial Public Class frmMain
 
             'trier le dataview par ordre de rang decroissant
             dv_ListeContact.Sort = "rang DESC, nom_prenom_contact"
-        ElseIf Me.cbo_VoirContact.SelectedValueMember = CShort(4) Then
+        ElseIf Me.cbo_VoirContact.SelectedValueMember = _iVoirContact_Recents Then
             gri_ListeContact.TableStyles(0).GridColumnStyles(0).Width = 0
             dv_ListeContact.Sort = "date_consultation DESC"
         Else
