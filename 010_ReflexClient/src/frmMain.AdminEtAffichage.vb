@@ -259,12 +259,12 @@ Partial Public Class frmMain
         ' here while another switch runs, sets 0 for its own work, and writes its screen number
         ' only at the end. If a step in between throws, 0 stays in place and every later switch
         ' exits at this guard.
-        If _EcranCourant = 15 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ADMIN Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         ' From here to the final assignment, re-entrant calls from control events raised during
         ' the rebuild are ignored.
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
@@ -278,16 +278,16 @@ Partial Public Class frmMain
         ChangementAffichage_Init()
 
         '=================================================
-        _EcranCourant = 15
+        _EcranCourant = ECRAN_ADMIN
 
         Formulaire_Rafraichir_Bar_Statut()
 
     End Sub
     Private Sub ChangementAffichage_Accueil()
-        If _EcranCourant = 1 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACCUEIL Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
@@ -319,7 +319,7 @@ Partial Public Class frmMain
         Impression_Activer_Boutons(True)
 
         '=================================================
-        _EcranCourant = 1
+        _EcranCourant = ECRAN_ACCUEIL
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -332,9 +332,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ChangementAffichage_Accueil_News()
 
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
@@ -358,18 +358,18 @@ Partial Public Class frmMain
         Impression_Activer_Boutons(True)
 
         '=================================================
-        _EcranCourant = 1
+        _EcranCourant = ECRAN_ACCUEIL
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_Accueil.Checked = True
     End Sub
     Private Sub ChangementAffichage_Contacts()
-        If _EcranCourant = 3 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         ' The list is filtered before its tab is added and before the context is set.
         Contact_Filtrer_Liste()
@@ -403,18 +403,18 @@ Partial Public Class frmMain
         gri_ListeContact.Select(0)
 
         '=================================================
-        _EcranCourant = 3
+        _EcranCourant = ECRAN_CONTACTS
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeContact.Checked = True
     End Sub
     Private Sub ChangementAffichage_Societes()
-        If _EcranCourant = 4 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_SOCIETES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         ' The companies, partners, competitors and suppliers screens share ong_ListeSocietes and
         ' gri_ListeSociete. Each one rewrites the tab title and caption, and the eTab value picks
@@ -469,7 +469,7 @@ Partial Public Class frmMain
         gri_ListeSociete.Select(0)
 
         '=================================================
-        _EcranCourant = 4
+        _EcranCourant = ECRAN_SOCIETES
 
         Formulaire_Rafraichir_Bar_Statut()
 
@@ -478,11 +478,11 @@ Partial Public Class frmMain
     End Sub
     Private Sub ChangementAffichage_Groupes()
 
-        If _EcranCourant = 5 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_GROUPES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         Groupe_Filtrer_Liste()
 
@@ -511,18 +511,18 @@ Partial Public Class frmMain
         gri_ListeGroupe.Select(0)
 
         '=================================================
-        _EcranCourant = 5
+        _EcranCourant = ECRAN_GROUPES
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeGroupes.Checked = True
     End Sub
     Private Sub ChangementAffichage_Opportunités()
-        If _EcranCourant = 12 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         Opport_Filtrer_Liste()
 
@@ -554,18 +554,18 @@ Partial Public Class frmMain
         gri_ListeOpport.Select(0)
 
         '=================================================
-        _EcranCourant = 12
+        _EcranCourant = ECRAN_OPPORTUNITES
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeOpportunites.Checked = True
     End Sub
     Private Sub ChangementAffichage_Actions()
-        If _EcranCourant = 13 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         Action_Filtrer_Liste()
 
@@ -598,18 +598,18 @@ Partial Public Class frmMain
         gri_ListeAction.Select(0)
 
         '=================================================
-        _EcranCourant = 13
+        _EcranCourant = ECRAN_ACTIONS
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeActions.Checked = True
     End Sub
     Private Sub ChangementAffichage_Partenaires()
-        If _EcranCourant = 8 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_PARTENAIRES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         ' Partners, competitors and suppliers keep a NULL list context and show no ListeParam tab.
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
@@ -655,18 +655,18 @@ Partial Public Class frmMain
         gri_ListeSociete.Select(0)
 
         '=================================================
-        _EcranCourant = 8
+        _EcranCourant = ECRAN_PARTENAIRES
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListePartenaires.Checked = True
     End Sub
     Private Sub ChangementAffichage_Concurrents()
-        If _EcranCourant = 9 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONCURRENTS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
@@ -709,18 +709,18 @@ Partial Public Class frmMain
         gri_ListeSociete.Select(0)
 
         '=================================================
-        _EcranCourant = 9
+        _EcranCourant = ECRAN_CONCURRENTS
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeConcurrents.Checked = True
     End Sub
     Private Sub ChangementAffichage_fournisseurs()
-        If _EcranCourant = 10 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_FOURNISSEURS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         _Contexte_TableListe = eSchemaTable.general
         _Contexte_TypeCube = eTypeCube.NULL
 
@@ -763,18 +763,18 @@ Partial Public Class frmMain
         gri_ListeSociete.Select(0)
 
         '=================================================
-        _EcranCourant = 10
+        _EcranCourant = ECRAN_FOURNISSEURS
 
         Formulaire_Rafraichir_Bar_Statut()
 
         ts_btn_ListeFournisseurs.Checked = True
     End Sub
     Private Sub ChangementAffichage_Notes()
-        If _EcranCourant = 17 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_NOTES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         '=================================================
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         _Contexte_TypeCube = eTypeCube.NULL 'pas de cube associ¨ ¨  une note
         _Contexte_TableListe = eSchemaTable.crmd_memo
@@ -803,7 +803,7 @@ Partial Public Class frmMain
         gri_ListeNotes.Select(0)
 
         '=================================================
-        _EcranCourant = 17
+        _EcranCourant = ECRAN_NOTES
 
         ts_btn_ListeNotes.Checked = True
 
@@ -822,7 +822,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ChangementAffichage_Cubes(ByVal p_TypeCube As eTypeCube)
 
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         Dim l_dtCubeInfoRow As dsCubeSchema.dtCubeInfoRow
         ' A cube type missing from the licensed cube table exits before _EcranCourant is touched,
@@ -830,7 +830,7 @@ Partial Public Class frmMain
         l_dtCubeInfoRow = claAppCubeProvider.dt_CubeInfoLicence.FindByTypeCube(CShort(p_TypeCube))
         If l_dtCubeInfoRow Is Nothing Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         _Contexte_TypeCube = CType(p_TypeCube, eTypeCube)
         ' The list context comes from the cube's own table id, not from a fixed table.
@@ -868,7 +868,7 @@ Partial Public Class frmMain
         Formulaire_Localiser_Cubes_Listes()
 
         '=================================================
-        _EcranCourant = 16
+        _EcranCourant = ECRAN_CUBES
 
         Formulaire_Rafraichir_Bar_Statut()
 

@@ -316,7 +316,7 @@ Partial Public Class frmMain
     Private Sub Societe_AgencerGrille(ByVal p_Ecran As Short)
 
         ' The relation column is 50 wide on screen 4 only and hidden on every other screen.
-        gri_ListeSociete.TableStyles(0).GridColumnStyles(4).Width = CType(IIf(p_Ecran = 4, 50, 0), Integer)
+        gri_ListeSociete.TableStyles(0).GridColumnStyles(4).Width = CType(IIf(p_Ecran = ECRAN_SOCIETES, 50, 0), Integer)
 
     End Sub
 
@@ -345,7 +345,7 @@ Partial Public Class frmMain
         gri_ListeSociete.DataMember = ""
 
         ' Screen 4 is the default layout used on load.
-        Societe_Filtrer_Liste(4)
+        Societe_Filtrer_Liste(ECRAN_SOCIETES)
 
     End Sub
 
@@ -453,8 +453,8 @@ Partial Public Class frmMain
 
         ' IIf evaluates both branches, so both combos are read whichever screen is active. Screen
         ' 4 uses cbo_VoirSociete and any other screen uses cbo_VoirSociete_CFP.
-        _orderby = CType(IIf(p_Ecran = 4, cbo_VoirSociete.SelectedIndex, cbo_VoirSociete_CFP.SelectedIndex), Integer)
-        _filtre = IIf(p_Ecran = 4, cbo_VoirSociete.SelectedValueMember, cbo_VoirSociete_CFP.SelectedValueMember)
+        _orderby = CType(IIf(p_Ecran = ECRAN_SOCIETES, cbo_VoirSociete.SelectedIndex, cbo_VoirSociete_CFP.SelectedIndex), Integer)
+        _filtre = IIf(p_Ecran = ECRAN_SOCIETES, cbo_VoirSociete.SelectedValueMember, cbo_VoirSociete_CFP.SelectedValueMember)
         _consult_recent = False
         ' A SelectedIndex of -1 means no view is chosen, and only non-cancelled companies are
         ' shown.

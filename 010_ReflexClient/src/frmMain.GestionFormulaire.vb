@@ -241,7 +241,7 @@ Partial Public Class frmMain
         mnu_APropos.Text = "&" & g_Local.GetText("_#0219", "A Propos de %1...", New String() {"ReflexClient"})
 
         ' Init de l'écran courant
-        _EcranCourant = -1
+        _EcranCourant = ECRAN_AUCUN
 
         ' Par défaut barre outlook, barre outils et barre statut affichées
         _AfficherBarreOutlook = True
