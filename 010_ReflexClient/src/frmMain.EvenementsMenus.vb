@@ -468,12 +468,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub pop_ts_Action_Priorite2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_PrioriteAction_2.Click
-        ' CType(2, Integer) is the same value as the literal 2 used by the sibling handlers.
-        Action_ModifRapide(Me._GrilleAction_AppelPopup, "id_priorite", CType(2, Integer))
+        Action_ModifRapide(Me._GrilleAction_AppelPopup, "id_priorite", 2)
     End Sub
 
     Private Sub pop_ts_Action_Etat0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_0.Click
-        Action_ModifRapide(Me._GrilleAction_AppelPopup, "id_etat_action", CType(0, Integer))
+        Action_ModifRapide(Me._GrilleAction_AppelPopup, "id_etat_action", 0)
     End Sub
 
     Private Sub pop_ts_Action_Etat1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_EtatAction_1.Click

@@ -370,7 +370,7 @@ Partial Public Class frmMain
         End If
 
         If Not txt_ListeNotes_CreerAu.IsNullDate Then
-            Dim _dtmTmp As Date = CType(txt_ListeNotes_CreerAu.BoxDate, Date)
+            Dim _dtmTmp As Date = txt_ListeNotes_CreerAu.BoxDate
             ' The end date is made exclusive of the next day so the whole chosen day is included.
             ' For a given day D, rows dated before D+1 pass. Both creation and modification must
             ' fall before it, unlike the OR used for the start date.

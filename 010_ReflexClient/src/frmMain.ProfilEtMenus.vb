@@ -181,7 +181,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub Formulaire_Agencer_Filtres(ByVal p_Ecran As Short)
 
-        Dim bVisibilite As Boolean = CBool(p_Ecran = ECRAN_SOCIETES)
+        Dim bVisibilite As Boolean = (p_Ecran = ECRAN_SOCIETES)
 
         '-- Visibilité des cases à cocher de filtre / état "supprimé" :
         chk_FiltreSociete_Suspects.Visible = bVisibilite

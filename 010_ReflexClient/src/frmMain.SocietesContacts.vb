@@ -485,7 +485,7 @@ Partial Public Class frmMain
         If bActif Then
             ' The hidden rank column is widened to one image so the rank icons appear while a
             ' ranked search is active.
-            gri_ListeContact.TableStyles(0).GridColumnStyles(0).Width = CType(ima_Rang.ImageSize, System.Drawing.Size).Width
+            gri_ListeContact.TableStyles(0).GridColumnStyles(0).Width = ima_Rang.ImageSize.Width
             'remplis le hash contact/rang
             For Each oDataRowView In dv_ListeContact
                 oRowContact = CType(oDataRowView.Row, dsContact1.crmd_contactRow)
