@@ -106,7 +106,7 @@ Partial Public Class frmListe
             ' Criteria slots without a field name are skipped. The field name is the key.
             If Not String.IsNullOrEmpty(_tab_FieldName_Select(m_NoCri)) Then
 
-                m_ValueS = DirectCast(_tab_txt_Select(m_NoCri), VSTextBox).BoxText
+                m_ValueS = _tab_txt_Select(m_NoCri).BoxText
 
                 ' "=" is the INI separator between key and value, so it is written as "&equal;".
                 ' Whatever reads the value back must turn it into "=" again.
@@ -219,7 +219,7 @@ Partial Public Class frmListe
         For m_NoFil = 0 To 9
             If Not String.IsNullOrEmpty(CStr(_tab_txt_Filtre(m_NoFil).Tag)) Then
 
-                m_ValueS = DirectCast(_tab_txt_Filtre(m_NoFil), VSTextBox).BoxText
+                m_ValueS = _tab_txt_Filtre(m_NoFil).BoxText
 
                 m_ValueS = m_ValueS.Replace("=", "&equal;")
 

@@ -195,7 +195,7 @@ InitializeComponent()
 
         For i = 0 To 9
             ' The left button of each filter box takes the image of its right button.
-            CType(_tab_txt_Filtre(i), VSTextBox).LbtnImage = CType(_tab_txt_Filtre(i), VSTextBox).RbtnImage
+            _tab_txt_Filtre(i).LbtnImage = _tab_txt_Filtre(i).RbtnImage
         Next
     End Sub
 
