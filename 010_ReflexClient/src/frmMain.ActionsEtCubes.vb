@@ -499,8 +499,7 @@ Partial Public Class frmMain
     Private Sub btn_ts_Cubes_Voir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lst_Cubes.DoubleClick, btn_ts_Cubes_Voir.Click, mnu_VoirCube.Click
         ' With nothing selected, view opens an empty form, while edit and delete do nothing.
         If lst_Cubes.SelectedValue IsNot Nothing Then
-            Dim p_FichierCube As String = CStr(lst_Cubes.SelectedValue)
-            Cube_Show_Formulaire(True, p_FichierCube, False, "")
+            Cube_Show_Formulaire(True, CStr(lst_Cubes.SelectedValue), False, "")
         Else
             Cube_Show_Formulaire(False, "", False, "")
         End If
@@ -512,15 +511,13 @@ Partial Public Class frmMain
 
     Private Sub btn_ts_Cubes_Modifier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_Cubes_Modifier.Click, mnu_ModifierCube.Click
         If lst_Cubes.SelectedValue IsNot Nothing Then
-            Dim p_FichierCube As String = CStr(lst_Cubes.SelectedValue)
-            Cube_Show_Formulaire(False, p_FichierCube, False, "")
+            Cube_Show_Formulaire(False, CStr(lst_Cubes.SelectedValue), False, "")
         End If
     End Sub
 
     Private Sub btn_ts_Cubes_Supprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_Cubes_Supprimer.Click, mnu_SupprimerCube.Click
         If lst_Cubes.SelectedValue IsNot Nothing Then
-            Dim p_FichierCube As String = CStr(lst_Cubes.SelectedValue)
-            Cube_Supprimer_Fichier(p_FichierCube)
+            Cube_Supprimer_Fichier(CStr(lst_Cubes.SelectedValue))
         End If
     End Sub
 
@@ -634,8 +631,7 @@ Partial Public Class frmMain
 
     Private Sub btn_ts_Listesparam_Voir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lst_ListesParam.DoubleClick, btn_ts_ListesParam_Voir.Click
         If lst_ListesParam.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesParam.SelectedValue)
-            ListeParam_Show_Formulaire(True, p_FichierListe, False, "")
+            ListeParam_Show_Formulaire(True, CStr(lst_ListesParam.SelectedValue), False, "")
         Else
             ListeParam_Show_Formulaire(False, "", False, "")
         End If
@@ -647,15 +643,13 @@ Partial Public Class frmMain
 
     Private Sub btn_ts_Listesparam_Modifier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_ListesParam_Modifier.Click
         If lst_ListesParam.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesParam.SelectedValue)
-            ListeParam_Show_Formulaire(False, p_FichierListe, False, "")
+            ListeParam_Show_Formulaire(False, CStr(lst_ListesParam.SelectedValue), False, "")
         End If
     End Sub
 
     Private Sub btn_ts_Listesparam_Supprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_ListesParam_Supprimer.Click
         If lst_ListesParam.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesParam.SelectedValue)
-            ListeParam_Supprimer_Fichier(p_FichierListe)
+            ListeParam_Supprimer_Fichier(CStr(lst_ListesParam.SelectedValue))
         End If
     End Sub
 
@@ -734,8 +728,7 @@ Partial Public Class frmMain
 
     Private Sub btn_ts_Liste_Voir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_ListesCube_Voir.Click, mnu_VoirListesCube.Click, lst_ListesCube.DoubleClick
         If lst_ListesCube.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesCube.SelectedValue)
-            ListeParam_Show_Formulaire(True, p_FichierListe, False, "")
+            ListeParam_Show_Formulaire(True, CStr(lst_ListesCube.SelectedValue), False, "")
         Else
             ListeParam_Show_Formulaire(False, "", False, "")
         End If
@@ -747,15 +740,13 @@ Partial Public Class frmMain
 
     Private Sub btn_ts_Liste_Modifier_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_ListesCube_Modifier.Click, mnu_ModifierListesCube.Click
         If lst_ListesCube.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesCube.SelectedValue)
-            ListeParam_Show_Formulaire(False, p_FichierListe, False, "")
+            ListeParam_Show_Formulaire(False, CStr(lst_ListesCube.SelectedValue), False, "")
         End If
     End Sub
 
     Private Sub btn_ts_Liste_Supprimer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_ts_ListesCube_Supprimer.Click, mnu_SupprimerListesCube.Click
         If lst_ListesCube.SelectedValue IsNot Nothing Then
-            Dim p_FichierListe As String = CStr(lst_ListesCube.SelectedValue)
-            ListeCube_Supprimer_Fichier(p_FichierListe)
+            ListeCube_Supprimer_Fichier(CStr(lst_ListesCube.SelectedValue))
         End If
     End Sub
 
