@@ -558,33 +558,33 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Each contact filter value keeps its own set of check states in _EtatCheckBoxesContact,
-    ''' indexed by _iVoirContact. The index must be within that array's bounds. This set includes
+    ''' indexed by p_iVoirContact. The index must be within that array's bounds. This set includes
     ''' the "without company" box, which the company set lacks.
     ''' </summary>
-    Private Sub EtatCheckBoxesContact_Memoriser(ByVal _iVoirContact As Short)
+    Private Sub EtatCheckBoxesContact_Memoriser(ByVal p_iVoirContact As Short)
 
-        _EtatCheckBoxesContact(_iVoirContact).Suspects_Checked = chk_FiltreContact_Suspects.Checked
-        _EtatCheckBoxesContact(_iVoirContact).Clients_Checked = chk_FiltreContact_Clients.Checked
-        _EtatCheckBoxesContact(_iVoirContact).Prospects_Checked = chk_FiltreContact_Prospects.Checked
-        _EtatCheckBoxesContact(_iVoirContact).Fournisseurs_Checked = chk_FiltreContact_Fournisseurs.Checked
-        _EtatCheckBoxesContact(_iVoirContact).Partenaires_Checked = chk_FiltreContact_Partenaires.Checked
-        _EtatCheckBoxesContact(_iVoirContact).Concurrents_Checked = chk_FiltreContact_Concurrents.Checked
-        _EtatCheckBoxesContact(_iVoirContact).SansSociete_Checked = chk_FiltreContact_Sans_Societe.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Suspects_Checked = chk_FiltreContact_Suspects.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Clients_Checked = chk_FiltreContact_Clients.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Prospects_Checked = chk_FiltreContact_Prospects.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Fournisseurs_Checked = chk_FiltreContact_Fournisseurs.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Partenaires_Checked = chk_FiltreContact_Partenaires.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).Concurrents_Checked = chk_FiltreContact_Concurrents.Checked
+        _EtatCheckBoxesContact(p_iVoirContact).SansSociete_Checked = chk_FiltreContact_Sans_Societe.Checked
 
     End Sub
 
     ''' <summary>
     ''' Writes Checked on each box in turn, so any change handlers on these boxes run once per box.
     ''' </summary>
-    Private Sub EtatCheckBoxesContact_Restaurer(ByVal _iVoirContact As Short)
+    Private Sub EtatCheckBoxesContact_Restaurer(ByVal p_iVoirContact As Short)
 
-        chk_FiltreContact_Suspects.Checked = _EtatCheckBoxesContact(_iVoirContact).Suspects_Checked
-        chk_FiltreContact_Clients.Checked = _EtatCheckBoxesContact(_iVoirContact).Clients_Checked
-        chk_FiltreContact_Prospects.Checked = _EtatCheckBoxesContact(_iVoirContact).Prospects_Checked
-        chk_FiltreContact_Fournisseurs.Checked = _EtatCheckBoxesContact(_iVoirContact).Fournisseurs_Checked
-        chk_FiltreContact_Partenaires.Checked = _EtatCheckBoxesContact(_iVoirContact).Partenaires_Checked
-        chk_FiltreContact_Concurrents.Checked = _EtatCheckBoxesContact(_iVoirContact).Concurrents_Checked
-        chk_FiltreContact_Sans_Societe.Checked = _EtatCheckBoxesContact(_iVoirContact).SansSociete_Checked
+        chk_FiltreContact_Suspects.Checked = _EtatCheckBoxesContact(p_iVoirContact).Suspects_Checked
+        chk_FiltreContact_Clients.Checked = _EtatCheckBoxesContact(p_iVoirContact).Clients_Checked
+        chk_FiltreContact_Prospects.Checked = _EtatCheckBoxesContact(p_iVoirContact).Prospects_Checked
+        chk_FiltreContact_Fournisseurs.Checked = _EtatCheckBoxesContact(p_iVoirContact).Fournisseurs_Checked
+        chk_FiltreContact_Partenaires.Checked = _EtatCheckBoxesContact(p_iVoirContact).Partenaires_Checked
+        chk_FiltreContact_Concurrents.Checked = _EtatCheckBoxesContact(p_iVoirContact).Concurrents_Checked
+        chk_FiltreContact_Sans_Societe.Checked = _EtatCheckBoxesContact(p_iVoirContact).SansSociete_Checked
 
     End Sub
 
@@ -617,24 +617,24 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Stores the closed, low, normal and high opportunity boxes for the filter value _iVoirOpport.
+    ''' Stores the closed, low, normal and high opportunity boxes for the filter value p_iVoirOpport.
     ''' That value must be a valid index into _EtatCheckBoxesOpport.
     ''' </summary>
-    Private Sub EtatCheckBoxesOpport_Memoriser(ByVal _iVoirOpport As Short)
+    Private Sub EtatCheckBoxesOpport_Memoriser(ByVal p_iVoirOpport As Short)
 
-        _EtatCheckBoxesOpport(_iVoirOpport).Cloture_Checked = chk_FiltreOpport_Cloture.Checked
-        _EtatCheckBoxesOpport(_iVoirOpport).Bas_Checked = chk_FiltreOpport_Bas.Checked
-        _EtatCheckBoxesOpport(_iVoirOpport).Normal_Checked = chk_FiltreOpport_Normal.Checked
-        _EtatCheckBoxesOpport(_iVoirOpport).Haut_Checked = chk_FiltreOpport_Haut.Checked
+        _EtatCheckBoxesOpport(p_iVoirOpport).Cloture_Checked = chk_FiltreOpport_Cloture.Checked
+        _EtatCheckBoxesOpport(p_iVoirOpport).Bas_Checked = chk_FiltreOpport_Bas.Checked
+        _EtatCheckBoxesOpport(p_iVoirOpport).Normal_Checked = chk_FiltreOpport_Normal.Checked
+        _EtatCheckBoxesOpport(p_iVoirOpport).Haut_Checked = chk_FiltreOpport_Haut.Checked
 
     End Sub
 
-    Private Sub EtatCheckBoxesOpport_Restaurer(ByVal _iVoirOpport As Short)
+    Private Sub EtatCheckBoxesOpport_Restaurer(ByVal p_iVoirOpport As Short)
 
-        chk_FiltreOpport_Cloture.Checked = _EtatCheckBoxesOpport(_iVoirOpport).Cloture_Checked
-        chk_FiltreOpport_Bas.Checked = _EtatCheckBoxesOpport(_iVoirOpport).Bas_Checked
-        chk_FiltreOpport_Normal.Checked = _EtatCheckBoxesOpport(_iVoirOpport).Normal_Checked
-        chk_FiltreOpport_Haut.Checked = _EtatCheckBoxesOpport(_iVoirOpport).Haut_Checked
+        chk_FiltreOpport_Cloture.Checked = _EtatCheckBoxesOpport(p_iVoirOpport).Cloture_Checked
+        chk_FiltreOpport_Bas.Checked = _EtatCheckBoxesOpport(p_iVoirOpport).Bas_Checked
+        chk_FiltreOpport_Normal.Checked = _EtatCheckBoxesOpport(p_iVoirOpport).Normal_Checked
+        chk_FiltreOpport_Haut.Checked = _EtatCheckBoxesOpport(p_iVoirOpport).Haut_Checked
 
     End Sub
 
