@@ -53,29 +53,29 @@ Partial Public Class frmMain
             ' _EcranCourant is -1 until a screen is chosen, so F5 then matches no case and does
             ' nothing.
             Select Case _EcranCourant
-                Case 3
+                Case ECRAN_CONTACTS
                     btn_RechercherContact.Focus()
                     Contact_Filtrer_Liste()
 
                 ' These screens all share the company list; the screen number is passed on to
                 ' select the right filter.
-                Case 4, 6, 8, 9, 10
+                Case ECRAN_SOCIETES, ECRAN_ETABLISSEMENTS, ECRAN_PARTENAIRES, ECRAN_CONCURRENTS, ECRAN_FOURNISSEURS
                     btn_RechercherSociete.Focus()
                     Societe_Filtrer_Liste(_EcranCourant)
 
-                Case 5
+                Case ECRAN_GROUPES
                     btn_RechercherGroupe.Focus()
                     Groupe_Filtrer_Liste()
 
-                Case 12
+                Case ECRAN_OPPORTUNITES
                     btn_RechercherOpport.Focus()
                     Opport_Charger_Liste()
 
-                Case 13
+                Case ECRAN_ACTIONS
                     btn_RechercherAction.Focus()
                     Action_Filtrer_Liste()
 
-                Case 17
+                Case ECRAN_NOTES
                     btn_RechercheListeNotes.Focus()
                     ListeNotes_ChargerGrille()
 
