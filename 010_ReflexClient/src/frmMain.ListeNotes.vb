@@ -113,13 +113,13 @@ Partial Public Class frmMain
         For i As Int32 = 0 To 10
             Select Case i
 
-                Case 1 ' Créé par
+                Case eModLstNote.id_user_creation ' Créé par
                     ' Join columns show the user's name from the related table instead of the raw
                     ' id stored in the note row.
                     t_Cols(i) = New VSDataGridJoinTextBoxColumn(i, "crmp_user_crea_crmd_memo", ds_ListeNotes.crmp_user_crea.nom_prenom_userColumn)
-                Case 3 ' Modifié par
+                Case eModLstNote.id_user_modif ' Modifié par
                     t_Cols(i) = New VSDataGridJoinTextBoxColumn(i, "crmp_user_modif_crmd_memo", ds_ListeNotes.crmp_user_modif.nom_prenom_userColumn)
-                Case 8 ' Catégorie
+                Case eModLstNote.id_categorie ' Catégorie
                     t_Cols(i) = New VSDataGridJoinTextBoxColumn(i, "crmp_categorie_mem_crmd_memo", ds_ListeNotes.crmp_categorie_mem.lib_categorie_memoColumn)
                 Case Else
                     t_Cols(i) = New VSDataGridTextBoxColumn(i)
