@@ -394,11 +394,11 @@ Partial Public Class frmMain
         ' six handlers in this region rely on these positions, so reordering the grid's columns
         ' breaks all of them. A row index of -1 means no row is selected. CInt throws if one of
         ' these cells is DBNull or not numeric.
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)))
     End Sub
 
     Private Sub mnu_VoirNote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_VoirNote.Click
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 9)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_memo)))
     End Sub
 
     ''' <summary>
@@ -409,19 +409,19 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ts_btn_ListeNotes_VoirObjet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ts_btn_ListeNotes_VoirObjet.Click
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)))
     End Sub
 
     Private Sub ts_btn_ListeNotes_VoirNote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ts_btn_ListeNotes_VoirNote.Click
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 9)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_memo)))
     End Sub
 
     Private Sub pop_ts_VoirObjet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_VoirObjet.Click
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirObjet(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)))
     End Sub
 
     Private Sub pop_ts_VoirNote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pop_ts_VoirNote.Click
-        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 4)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 10)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, 9)))
+        If gri_ListeNotes.CurrentRowIndex > -1 Then ListeNotes_VoirNote(CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_cle_table)), CInt(gri_ListeNotes.Item(gri_ListeNotes.CurrentRowIndex, eModLstNote.id_memo)))
     End Sub
 #End Region
 
