@@ -399,7 +399,7 @@ Partial Public Class frmListe
         Me._FiltreAvance = Me._FiltreAvance.Replace("&crlf", ControlChars.CrLf)
 
         ' Lire les informations de filtres
-        For Rows = 0 To 9
+        For Rows = 0 To _ctMaxFiltre
             ' All ten slots are emptied first, so slots of a previously loaded list do not carry
             ' over into this one.
             CType(Me._tab_txt_Filtre(Rows), Control).Tag = ""
@@ -497,7 +497,7 @@ Partial Public Class frmListe
                 End If
             End If
 
-            For Ind_Colonne = 0 To 9
+            For Ind_Colonne = 0 To _ctMaxFiltre
                 NomFichier = Me._Serial.ReadKey("FILTRES", "cbo_Filtre" & CStr(Ind_Colonne))
 
                 ' In the old format "0" marks an unused slot.

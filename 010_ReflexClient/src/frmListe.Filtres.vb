@@ -44,7 +44,7 @@ Partial Public Class frmListe
         If String.IsNullOrEmpty(p_FieldName) Then Return True
 
         ' On remplace le filtre existant 'ex: commercial de la section (admin)'
-        For v_IndexFiltre As Integer = 0 To 9
+        For v_IndexFiltre As Integer = 0 To _ctMaxFiltre
             If Not String.IsNullOrEmpty(_tab_txt_Filtre(v_IndexFiltre).Tag) Then
                 If _tab_txt_Filtre(v_IndexFiltre).Tag = p_FieldName Then
                     ' The replaced value goes back through p_Old_Filter; it stays "" when no slot
@@ -59,7 +59,7 @@ Partial Public Class frmListe
 
         ' Recherche d'un poste sans filtre
         If _tbDone = False Then
-            For v_IndexFiltre As Integer = 0 To 9
+            For v_IndexFiltre As Integer = 0 To _ctMaxFiltre
                 If String.IsNullOrEmpty(_tab_txt_Filtre(v_IndexFiltre).Tag) Then
                     Filtres_Remplir_TextBox(v_IndexFiltre, p_FieldName, p_New_Filter)
                     _tbDone = True
@@ -216,7 +216,7 @@ Partial Public Class frmListe
                             v_FieldName = v_ChampRef.CodParent
                         End If
 
-                        For i As Integer = 0 To 9
+                        For i As Integer = 0 To _ctMaxFiltre
 
                             If Not String.IsNullOrEmpty(_tab_txt_Filtre(i).Tag) _
                             AndAlso _tab_txt_Filtre(i).Tag.ToString = v_ChampRef.CodParent Then
@@ -442,7 +442,7 @@ Partial Public Class frmListe
         Dim v_Result As Boolean = True
 
         ' Slots without a field or without a value, and fields not described, are skipped.
-        For v_IndexFiltre As Integer = 0 To 9
+        For v_IndexFiltre As Integer = 0 To _ctMaxFiltre
             If Not String.IsNullOrEmpty(_tab_txt_Filtre(v_IndexFiltre).Tag) Then
                 ' On saute un slot libre
                 If Not String.IsNullOrEmpty(_tab_txt_Filtre(v_IndexFiltre).BoxText) Then

@@ -38,7 +38,7 @@ Partial Public Class frmListe
       mnu_Renommer.Visible = (_ModeSaisie <> eModeSaisie.Creation)
 
       ' Expects exactly ten filter boxes, indices 0 to 9.
-      For IndFiltre = 0 To 9
+      For IndFiltre = 0 To _ctMaxFiltre
          ' CStr(Nothing) and "" both make the filter read-only; its two buttons follow the
          ' read-only state.
          _tab_txt_Filtre(IndFiltre).ReadOnly = String.IsNullOrEmpty(CStr(_tab_txt_Filtre(IndFiltre).Tag))

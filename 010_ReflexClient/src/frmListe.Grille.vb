@@ -216,7 +216,7 @@ Partial Public Class frmListe
         _Serial.WriteKey(_ctSection_Selection, _ctKeyFiltreAvance, _FiltreAvance.Replace(vbCrLf, "&crlf"))
 
         'Section Filtre
-        For m_NoFil = 0 To 9
+        For m_NoFil = 0 To _ctMaxFiltre
             If Not String.IsNullOrEmpty(CStr(_tab_txt_Filtre(m_NoFil).Tag)) Then
 
                 m_ValueS = _tab_txt_Filtre(m_NoFil).BoxText

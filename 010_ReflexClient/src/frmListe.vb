@@ -193,7 +193,7 @@ InitializeComponent()
     Private Sub Formulaire_Charger_Images()
         Dim i As Integer
 
-        For i = 0 To 9
+        For i = 0 To _ctMaxFiltre
             ' The left button of each filter box takes the image of its right button.
             _tab_txt_Filtre(i).LbtnImage = _tab_txt_Filtre(i).RbtnImage
         Next
@@ -319,15 +319,15 @@ InitializeComponent()
     Private _Aff_Detail_Societe As Boolean = True
 
     ''' <summary>
-    ''' VB array sizes give the upper bound: (9) holds 10 elements, indexes 0 to 9, and (2)
+    ''' VB array sizes give the upper bound: (_ctMaxFiltre) holds 10 elements, indexes 0 to 9, and (2)
     ''' holds 3.
     ''' </summary>
-    Private _tab_txt_Select(9) As VSFilterTextBox
-    Private _tab_txt_Filtre(9) As VSFilterTextBox
+    Private _tab_txt_Select(_ctMaxFiltre) As VSFilterTextBox
+    Private _tab_txt_Filtre(_ctMaxFiltre) As VSFilterTextBox
     Private _tab_cbo_Sort(2) As VSComboBox
 
     Private _tab_rad_SortAsc(2) As RadioButton
     Private _tab_rad_SortDesc(2) As RadioButton
-    Private _tab_FieldName_Select(9) As String
+    Private _tab_FieldName_Select(_ctMaxFiltre) As String
 
 End Class
