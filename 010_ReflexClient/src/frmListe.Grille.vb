@@ -38,7 +38,7 @@ Partial Public Class frmListe
         _Serial.SetFilePath(_Path_Fichier_Liste)
 
         'Section General
-        _Serial.WriteKey(_ctSection_Document, "Version", CStr(2))
+        _Serial.WriteKey(_ctSection_Document, "Version", CStr(_ctVersionFichier))
         _Serial.WriteKey(_ctSection_Document, "aff_general", _Aff_General.ToString)
         _Serial.WriteKey(_ctSection_Document, "aff_detail_societe", _Aff_Detail_Societe.ToString)
 
