@@ -402,7 +402,7 @@ Partial Public Class frmListe
         For Rows = 0 To _ctMaxFiltre
             ' All ten slots are emptied first, so slots of a previously loaded list do not carry
             ' over into this one.
-            CType(Me._tab_txt_Filtre(Rows), Control).Tag = ""
+            Me._tab_txt_Filtre(Rows).Tag = ""
             CType(Me._tab_txt_Filtre(Rows), CalreVo.Controls.VSTextBox).LabelText = ""
             CType(Me._tab_txt_Filtre(Rows), CalreVo.Controls.VSTextBox).BoxText = ""
         Next Rows
