@@ -344,13 +344,13 @@ Partial Public Class frmCube
   ''' </summary>
   Private Function Selection_Chercher_Slot_Filtre(ByVal p_FieldName As String) As Boolean
     Selection_Chercher_Slot_Filtre = False
-    For cpt As Integer = 0 To 9 Step 1
+    For cpt As Integer = 0 To _ctMaxFiltre Step 1
       If String.IsNullOrEmpty(CStr(_tab_txt_Filtre(cpt).Tag)) = False AndAlso _tab_txt_Filtre(cpt).Tag.ToString = p_FieldName Then Return True
     Next
-    For cpt As Integer = 0 To 9 Step 1
+    For cpt As Integer = 0 To _ctMaxFiltre Step 1
       If String.IsNullOrEmpty(CStr(_tab_txt_Filtre(cpt).Tag)) Then Return True
     Next
-    For cpt As Integer = 9 To 0 Step -1
+    For cpt As Integer = _ctMaxFiltre To 0 Step -1
       If String.IsNullOrEmpty(_tab_txt_Filtre(cpt).BoxText) Then Return True
     Next
   End Function
@@ -386,7 +386,7 @@ Partial Public Class frmCube
     indexDepart = CInt(IIf(_Contexte_AppelDepuisFicheSociete, 1, 0))
 
     If p_Recycler Then
-      For cpt As Integer = indexDepart To 9 Step 1
+      For cpt As Integer = indexDepart To _ctMaxFiltre Step 1
         '+ on vérifie si cet axe est déjà filtré, et donc qu'on ne peut pas l'utiliser
         If String.IsNullOrEmpty(CStr(_tab_txt_Filtre(cpt).Tag)) = False AndAlso _tab_txt_Filtre(cpt).Tag.ToString = p_FieldName Then
           p_Old_Filter = _tab_txt_Filtre(cpt).BoxText
@@ -399,7 +399,7 @@ Partial Public Class frmCube
       Next
     End If
     If Selection_Remplir_Slot_Filtre = False Then
-      For cpt As Integer = indexDepart To 9 Step 1
+      For cpt As Integer = indexDepart To _ctMaxFiltre Step 1
         If String.IsNullOrEmpty(CStr(_tab_txt_Filtre(cpt).Tag)) Then
           Selection_Remplir_FilterTextBox(cpt, p_FieldName, p_New_Filter)
           Selection_Remplir_Slot_Filtre = True
@@ -408,7 +408,7 @@ Partial Public Class frmCube
       Next
     End If
     If Selection_Remplir_Slot_Filtre = False Then
-      For cpt As Integer = 9 To indexDepart Step -1
+      For cpt As Integer = _ctMaxFiltre To indexDepart Step -1
         If String.IsNullOrEmpty(_tab_txt_Filtre(cpt).BoxText) Then
           Selection_Remplir_FilterTextBox(cpt, p_FieldName, p_New_Filter)
           Selection_Remplir_Slot_Filtre = True

@@ -522,7 +522,7 @@ Partial Public Class frmCube
 
         ' Exactly ten filter slots are processed, so _tab_txt_Filtre must hold at least ten boxes
         ' (indexes 0 to 9).
-        For i As Integer = 0 To 9
+        For i As Integer = 0 To _ctMaxFiltre
 
             ' A slot with no Tag has no field bound, so it is made read-only.
             If Not String.IsNullOrEmpty(CStr(_tab_txt_Filtre(i).Tag)) Then

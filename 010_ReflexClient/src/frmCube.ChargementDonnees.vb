@@ -122,7 +122,7 @@ Partial Public Class frmCube
             ' The ten filter boxes are read in order. A box is used only when it has both a Tag
             ' and text. The first box that fails to build returns False, leaving the settings
             ' already assigned in place.
-            For I = 0 To 9 Step 1
+            For I = 0 To _ctMaxFiltre Step 1
                 If Not String.IsNullOrEmpty(Me._tab_txt_Filtre(I).Tag) Then
                     '-- Conditions VSTextBox
                     If Not String.IsNullOrEmpty(CType(Me._tab_txt_Filtre(I), VSTextBox).BoxText) Then

@@ -214,7 +214,7 @@ Partial Public Class frmCube
 
         Dim i As Integer
 
-        For i = 0 To 9
+        For i = 0 To _ctMaxFiltre
             ' The filter boxes reuse their right-button image on the left.
             _tab_txt_Filtre(i).LbtnImage = _tab_txt_Filtre(i).RbtnImage
         Next

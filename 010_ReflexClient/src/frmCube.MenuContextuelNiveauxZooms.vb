@@ -425,7 +425,7 @@ Continuer:
 
         ' Ten filter boxes are scanned. A box counts as active only when both its Tag (the
         ' category) and its text are non-empty.
-        For i As Int32 = 0 To 9
+        For i As Int32 = 0 To _ctMaxFiltre
             If String.IsNullOrEmpty(_tab_txt_Filtre(i).Tag) = False Then
                 If String.IsNullOrEmpty(_tab_txt_Filtre(i).BoxText) = False Then
                     MenuContextuel_Items_Annulation_1_Filtre_Actif(_tab_txt_Filtre(i).Tag, lListeFiltreActif, lCptFiltreActif)
@@ -486,7 +486,7 @@ Continuer:
         Dim lDebut As Int32
         Dim lFin As Int32
 
-        For i As Int32 = 0 To 9
+        For i As Int32 = 0 To _ctMaxFiltre
             If String.IsNullOrEmpty(_tab_txt_Filtre(i).Tag) = False Then
                 If String.IsNullOrEmpty(_tab_txt_Filtre(i).BoxText) = False Then
                     ' Each tag is prefixed with ";". Tags "A" and "Date-Y" give ";A;Date-Y", and

@@ -122,7 +122,7 @@ Partial Public Class frmCube
                     End If
 
                     'Vertifier si le filtre parent est renseigné
-                    For li_Ctrl_Index = 0 To 9
+                    For li_Ctrl_Index = 0 To _ctMaxFiltre
                         If Not String.IsNullOrEmpty(_tab_txt_Filtre(li_Ctrl_Index).Tag) Then
                             If _tab_txt_Filtre(li_Ctrl_Index).Tag.ToString = p_row_cat.ParentFieldName Then
                                 If String.IsNullOrEmpty(_tab_txt_Filtre(li_Ctrl_Index).BoxText) Then
@@ -308,7 +308,7 @@ Partial Public Class frmCube
         Dim li_index As Integer
 
         '-- Clear des filtres
-        For li_index = 0 To 9
+        For li_index = 0 To _ctMaxFiltre
             _tab_txt_Filtre(li_index).BoxText = ""
         Next li_index
         'Axe temporel
@@ -697,7 +697,7 @@ Partial Public Class frmCube
             Case Else
                 ' If no slot carries this field name, the current filter stays "" and matches an
                 ' empty new filter.
-                For li = 0 To 9
+                For li = 0 To _ctMaxFiltre
                     If Not String.IsNullOrEmpty(_tab_txt_Filtre(li).Tag) Then
                         If _tab_txt_Filtre(li).Tag.ToString = p_FieldName Then
                             ls_filtre_courant = _tab_txt_Filtre(li).BoxText
