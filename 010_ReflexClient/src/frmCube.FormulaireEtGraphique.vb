@@ -497,38 +497,38 @@ Partial Public Class frmCube
         ' Graphic_Calculer dispatches on these Tag codes, and Graphic_Autoriser tells the two
         ' chart families apart by ImageIndex: 2 for histogram leaves, 3 for pie leaves.
         node_cat.Tag = "Histo"
-        node_cat.ImageIndex = 0
-        node_cat.SelectedImageIndex = 0
+        node_cat.ImageIndex = _cIndex_Tvw_Reduit
+        node_cat.SelectedImageIndex = _cIndex_Tvw_Reduit
         Me._tvw_Graphic_DefaultNode = node_cat.Nodes.Add(g_Local.GetText("_#0577", "Simple"))
         Me._tvw_Graphic_DefaultNode.Tag = "HistoSimple"
-        Me._tvw_Graphic_DefaultNode.ImageIndex = 2
-        Me._tvw_Graphic_DefaultNode.SelectedImageIndex = 2
+        Me._tvw_Graphic_DefaultNode.ImageIndex = _cIndex_Tvw_Histo
+        Me._tvw_Graphic_DefaultNode.SelectedImageIndex = _cIndex_Tvw_Histo
 
         node_feuille = node_cat.Nodes.Add(g_Local.GetText("_#0579", "Détaillé"))
         node_feuille.Tag = "HistoDetail"
-        node_feuille.ImageIndex = 2
-        node_feuille.SelectedImageIndex = 2
+        node_feuille.ImageIndex = _cIndex_Tvw_Histo
+        node_feuille.SelectedImageIndex = _cIndex_Tvw_Histo
         node_feuille = node_cat.Nodes.Add(g_Local.GetText("_#0580", "Détaillé cumulé"))
         node_feuille.Tag = "HistoDetailCumul"
-        node_feuille.ImageIndex = 2
-        node_feuille.SelectedImageIndex = 2
+        node_feuille.ImageIndex = _cIndex_Tvw_Histo
+        node_feuille.SelectedImageIndex = _cIndex_Tvw_Histo
         node_feuille = node_cat.Nodes.Add(g_Local.GetText("_#0584", "Détaillé cumulé en pourcentage"))
         node_feuille.Tag = "HistoDetailPourcent"
-        node_feuille.ImageIndex = 2
-        node_feuille.SelectedImageIndex = 2
+        node_feuille.ImageIndex = _cIndex_Tvw_Histo
+        node_feuille.SelectedImageIndex = _cIndex_Tvw_Histo
 
         node_cat = Me.tvw_Graphic.Nodes.Add(g_Local.GetText("_#0585", "Camembert"))
         node_cat.Tag = "Cam"
-        node_cat.ImageIndex = 0
-        node_cat.SelectedImageIndex = 0
+        node_cat.ImageIndex = _cIndex_Tvw_Reduit
+        node_cat.SelectedImageIndex = _cIndex_Tvw_Reduit
         node_feuille = node_cat.Nodes.Add(g_Local.GetText("_#0593", "En valeurs"))
         node_feuille.Tag = "CamSimple"
-        node_feuille.ImageIndex = 3
-        node_feuille.SelectedImageIndex = 3
+        node_feuille.ImageIndex = _cIndex_Tvw_Cam
+        node_feuille.SelectedImageIndex = _cIndex_Tvw_Cam
         node_feuille = node_cat.Nodes.Add(g_Local.GetText("_#0594", "En pourcentages"))
         node_feuille.Tag = "CamPourcent"
-        node_feuille.ImageIndex = 3
-        node_feuille.SelectedImageIndex = 3
+        node_feuille.ImageIndex = _cIndex_Tvw_Cam
+        node_feuille.SelectedImageIndex = _cIndex_Tvw_Cam
 
         Me.tvw_Graphic.ExpandAll()
         Me.tvw_Graphic.EndUpdate()
@@ -558,7 +558,7 @@ Partial Public Class frmCube
             If tvw_Graphic.SelectedNode Is Nothing Then
                 tvw_Graphic.SelectedNode = _tvw_Graphic_DefaultNode
                 Me.grp_GraphicOptionshisto.Visible = True
-            ElseIf tvw_Graphic.SelectedNode.ImageIndex = 2 Then
+            ElseIf tvw_Graphic.SelectedNode.ImageIndex = _cIndex_Tvw_Histo Then
                 Me.grp_GraphicOptionshisto.Visible = True
                 Me.grp_GraphicOptionsCam.Visible = False
             Else

@@ -148,11 +148,11 @@ Partial Public Class frmCube
             tvw_Graphic.SelectedNode = Nothing
             grp_GraphicOptionshisto.Visible = False
             grp_GraphicOptionsCam.Visible = False
-        ElseIf sender_node.ImageIndex = 2 Then
+        ElseIf sender_node.ImageIndex = _cIndex_Tvw_Histo Then
             grp_GraphicOptionshisto.Visible = True
             grp_GraphicOptionsCam.Visible = False
             Graphic_Calculer(CStr(sender_node.Tag))
-        ElseIf sender_node.ImageIndex = 3 Then
+        ElseIf sender_node.ImageIndex = _cIndex_Tvw_Cam Then
             grp_GraphicOptionshisto.Visible = False
             grp_GraphicOptionsCam.Visible = True
             Graphic_Calculer(CStr(sender_node.Tag))
@@ -167,16 +167,16 @@ Partial Public Class frmCube
     ''' 3 keep theirs.
     ''' </summary>
     Private Sub tvw_EquipeCom_AfterCollapse(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tvw_Graphic.AfterCollapse
-        If e.Node.ImageIndex = 1 Then
-            e.Node.ImageIndex = 0
-            e.Node.SelectedImageIndex = 0
+        If e.Node.ImageIndex = _cIndex_Tvw_Deploye Then
+            e.Node.ImageIndex = _cIndex_Tvw_Reduit
+            e.Node.SelectedImageIndex = _cIndex_Tvw_Reduit
         End If
     End Sub
 
     Private Sub tvw_Graphic_AfterExpand(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tvw_Graphic.AfterExpand
-        If e.Node.ImageIndex = 0 Then
-            e.Node.ImageIndex = 1
-            e.Node.SelectedImageIndex = 1
+        If e.Node.ImageIndex = _cIndex_Tvw_Reduit Then
+            e.Node.ImageIndex = _cIndex_Tvw_Deploye
+            e.Node.SelectedImageIndex = _cIndex_Tvw_Deploye
         End If
     End Sub
 
