@@ -438,7 +438,7 @@ Partial Public Class frmCube
         .RbtnVisible = False
         ' Column type 1 is a bit column. Otherwise a field name starting with "id" is treated as a
         ' lookup.
-        If drc.ColumnType = 1 Then
+        If drc.ColumnType = eCubeCatStyle.Category_Boolean Then
           .ColumnType = eFilterTextBoxColumnType.RefUsualBit
         Else
           If drc.FieldName.StartsWith("id") Then
@@ -447,7 +447,7 @@ Partial Public Class frmCube
             .ColumnType = eFilterTextBoxColumnType.RefUsualField
           End If
         End If
-        .RbtnVisible = Not (String.IsNullOrEmpty(drc.DisplayTable) AndAlso drc.ColumnType <> 1)
+        .RbtnVisible = Not (String.IsNullOrEmpty(drc.DisplayTable) AndAlso drc.ColumnType <> eCubeCatStyle.Category_Boolean)
         ' On the company sheet, the company field in slot 0 has its left button hidden.
         If (_Contexte_AppelDepuisFicheSociete AndAlso ([p_FieldName] = "cod_societe" Or [p_FieldName] = "id_societe")) And (p_Index = 0) Then
           .LbtnVisible = False
