@@ -125,7 +125,7 @@ Partial Public Class frmCube
             For I = 0 To _ctMaxFiltre Step 1
                 If Not String.IsNullOrEmpty(Me._tab_txt_Filtre(I).Tag) Then
                     '-- Conditions VSTextBox
-                    If Not String.IsNullOrEmpty(CType(Me._tab_txt_Filtre(I), VSTextBox).BoxText) Then
+                    If Not String.IsNullOrEmpty(Me._tab_txt_Filtre(I).BoxText) Then
                         If Not Me.Selection_Construire_SQL_TextBox(Me._tab_txt_Filtre(I)) Then Return False
                     End If
                 End If
