@@ -426,14 +426,14 @@ Partial Public Class frmCubeMaj
     End Sub
 
     Private Sub Action_Ouvrir_Fenetre_Avance()
-        Dim useless As New frmCubeMajAvance
+        Dim l_frm_Avance As New frmCubeMajAvance
 
         ' The advanced window gets this form and the current cube. It is shown modally and
         ' disposed when it closes.
-        useless.Formulaire_Configurer(_oBag, Me, _App_cube)
+        l_frm_Avance.Formulaire_Configurer(_oBag, Me, _App_cube)
 
-        useless.ShowDialog()
-        useless.Dispose()
+        l_frm_Avance.ShowDialog()
+        l_frm_Avance.Dispose()
     End Sub
 #End Region
 
