@@ -77,7 +77,7 @@ Partial Public Class frmCube
     ''' category is not in _dt_CatRef.
     ''' </summary>
     Private Sub MenuContextuel_Open_Ajout_Zoom_RowAxis(ByVal p_Level As Int32)
-        Dim ltmp As String
+        Dim lElement As String
         Dim lParam As sMenuCubeParam
         lParam = New sMenuCubeParam
         lParam.Level = p_Level
@@ -86,9 +86,9 @@ Partial Public Class frmCube
         If dtRef IsNot Nothing Then
             ' Falls back to the code when the header has no text, so the menu title never shows an
             ' empty element.
-            ltmp = _RowHeaderClic.Key(p_Level).Text
-            If String.IsNullOrEmpty(ltmp) = True Then
-                ltmp = _RowHeaderClic.Key(p_Level).Code
+            lElement = _RowHeaderClic.Key(p_Level).Text
+            If String.IsNullOrEmpty(lElement) = True Then
+                lElement = _RowHeaderClic.Key(p_Level).Code
             End If
             ' RowLevel(1) and RowLevel(2) are read here whatever NbLevels is, so those indexes
             ' must be readable. Levels of 2 or more only add entries when the axis has one or two
@@ -100,7 +100,7 @@ Partial Public Class frmCube
                     lParam.Categorie1 = vs_Cube.RowLevel(1).FieldName
                     lParam.PanelName2 = "pan_R2"
                     lParam.Categorie2 = vs_Cube.RowLevel(2).FieldName
-                    MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                    MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                 Case 1
                     If vs_Cube.RowAxis.NbLevels = 2 Then
                         lParam.PanelName0 = "pan_R0"
@@ -111,16 +111,16 @@ Partial Public Class frmCube
                         lParam.PanelName1 = "pan_R2"
                         lParam.Categorie1 = vs_Cube.RowLevel(2).FieldName
                     End If
-                    MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                    MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                 Case Else
                     If vs_Cube.RowAxis.NbLevels = 1 Then
                         lParam.PanelName0 = "pan_R0"
                         lParam.PanelName1 = "pan_R1"
-                        MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                        MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                     ElseIf vs_Cube.RowAxis.NbLevels = 2 Then
                         lParam.PanelName0 = "pan_R1"
                         lParam.PanelName1 = "pan_R2"
-                        MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                        MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                     End If
             End Select
         End If
@@ -130,16 +130,16 @@ Partial Public Class frmCube
     ''' Column-axis counterpart of the row version, using the pan_C panels and ColumnLevel.
     ''' </summary>
     Private Sub MenuContextuel_Open_Ajout_Zoom_ColumnAxis(ByVal p_Level As Int32)
-        Dim ltmp As String
+        Dim lElement As String
         Dim lParam As sMenuCubeParam
         lParam = New sMenuCubeParam
         lParam.Level = p_Level
         lParam.Categorie0 = vs_Cube.ColumnLevel(p_Level).FieldName
         Dim dtRef As dsCubeConfig.dtCubeCategorieRow = _dt_CatRef.Rows.Find(lParam.Categorie0)
         If dtRef IsNot Nothing Then
-            ltmp = _ColumnHeaderClic.Key(p_Level).Text
-            If String.IsNullOrEmpty(ltmp) = True Then
-                ltmp = _ColumnHeaderClic.Key(p_Level).Code
+            lElement = _ColumnHeaderClic.Key(p_Level).Text
+            If String.IsNullOrEmpty(lElement) = True Then
+                lElement = _ColumnHeaderClic.Key(p_Level).Code
             End If
             Select Case p_Level
                 Case 0
@@ -148,7 +148,7 @@ Partial Public Class frmCube
                     lParam.Categorie1 = vs_Cube.ColumnLevel(1).FieldName
                     lParam.PanelName2 = "pan_C2"
                     lParam.Categorie2 = vs_Cube.ColumnLevel(2).FieldName
-                    MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                    MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                 Case 1
                     If vs_Cube.ColumnAxis.NbLevels = 2 Then
                         lParam.PanelName0 = "pan_C0"
@@ -159,16 +159,16 @@ Partial Public Class frmCube
                         lParam.PanelName1 = "pan_C2"
                         lParam.Categorie1 = vs_Cube.ColumnLevel(2).FieldName
                     End If
-                    MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                    MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                 Case Else
                     If vs_Cube.ColumnAxis.NbLevels = 1 Then
                         lParam.PanelName0 = "pan_C0"
                         lParam.PanelName1 = "pan_C1"
-                        MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                        MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                     ElseIf vs_Cube.ColumnAxis.NbLevels = 2 Then
                         lParam.PanelName0 = "pan_C1"
                         lParam.PanelName1 = "pan_C2"
-                        MenuContextuel_Open_Ajout_Zooms(lParam, ltmp)
+                        MenuContextuel_Open_Ajout_Zooms(lParam, lElement)
                     End If
             End Select
         End If
