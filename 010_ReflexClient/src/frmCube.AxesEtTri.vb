@@ -486,7 +486,7 @@ Partial Public Class frmCube
         _RowSortValue.Add(New String() {"", "", ""})
 
         'tri Lignes R0------------------------------------------------------------
-        If pan_R0.Tag.ToString.Length > 0 AndAlso pan_R0.Tag.ToString.ToString <> _ctCategorie_Mesures AndAlso (pan_R1.Tag.ToString.Length = 0 Or Chk_Sum_R0.Checked) Then
+        If pan_R0.Tag.ToString.Length > 0 AndAlso pan_R0.Tag.ToString <> _ctCategorie_Mesures AndAlso (pan_R1.Tag.ToString.Length = 0 Or Chk_Sum_R0.Checked) Then
 
             ' The list is built at most once and shared by R0 to R2, because each build appends
             ' its keys to _RowSortValue. A second build would add a second set of keys and break
