@@ -401,20 +401,20 @@ Partial Public Class frmCubeMajAvance
 
         Dim Index As Integer
         Dim RacineCle As String
-        Dim Ok As Object
+        Dim MaxIndex As Object
 
         If p_Generic Then
             ' Only non-standard rows of the same kind, generic or typed, count towards the
             ' maximum.
-            Ok = Me.dt_MesuCalc.Compute("MAX(index)", "Standard=False AND Generic=True")
+            MaxIndex = Me.dt_MesuCalc.Compute("MAX(index)", "Standard=False AND Generic=True")
         Else
-            Ok = Me.dt_MesuCalc.Compute("MAX(index)", "Standard=False AND Generic=False")
+            MaxIndex = Me.dt_MesuCalc.Compute("MAX(index)", "Standard=False AND Generic=False")
         End If
 
-        If IsDBNull(Ok) Then
+        If IsDBNull(MaxIndex) Then
             Return 1
         Else
-            Index = CInt(Ok)
+            Index = CInt(MaxIndex)
             Do
                 Index += 1
                 If p_Generic Then
