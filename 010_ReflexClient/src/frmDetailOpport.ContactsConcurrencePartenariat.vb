@@ -201,26 +201,26 @@ Partial Public Class frmDetailOpport
 			End With
 
 			With tboCol(1)
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0172", "Concurrent")
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).MappingName = "lib_societe"
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).Width = 120
+				.HeaderText = g_Local.GetText("_#0172", "Concurrent")
+				.MappingName = "lib_societe"
+				.Width = 120
 			End With
 
 			With tboCol(2)
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0129", "Objet")
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).MappingName = "objet_conc"
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).Width = 120
+				.HeaderText = g_Local.GetText("_#0129", "Objet")
+				.MappingName = "objet_conc"
+				.Width = 120
 			End With
 
 			With tboCol(3)
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0173", "Niveau")
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).MappingName = "lib_niv_concur"
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).Width = 80
+				.HeaderText = g_Local.GetText("_#0173", "Niveau")
+				.MappingName = "lib_niv_concur"
+				.Width = 80
 			End With
 
 			With tboCol(4)
-				CType(tboCol(4), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0174", "Montant estimé")
-				CType(tboCol(4), System.Windows.Forms.DataGridColumnStyle).MappingName = "montant_eval"
+				.HeaderText = g_Local.GetText("_#0174", "Montant estimé")
+				.MappingName = "montant_eval"
 				.ColumnType = eTextBoxColumnType.Numeric
 				.ThousandsVisible = True
 				.ZeroValue = eTextBoxZero.Afficher_0_comme_une_valeur
@@ -228,13 +228,13 @@ Partial Public Class frmDetailOpport
 				' The currency symbol is shown to the right of the amount, and the text is
 				' right-aligned so the amounts line up.
 				.RightUnit = g_AppLayer.Symb_Devise
-				CType(tboCol(4), System.Windows.Forms.DataGridColumnStyle).Width = 90
+				.Width = 90
 			End With
 
 			With tboCol(5)
-				CType(tboCol(5), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0158", "Commentaire")
-				CType(tboCol(5), System.Windows.Forms.DataGridColumnStyle).MappingName = "memo_conc"
-				CType(tboCol(5), System.Windows.Forms.DataGridColumnStyle).Width = 220
+				.HeaderText = g_Local.GetText("_#0158", "Commentaire")
+				.MappingName = "memo_conc"
+				.Width = 220
 			End With
 		End With
 
@@ -520,19 +520,19 @@ Partial Public Class frmDetailOpport
 			End With
 
 			With tboCol(1)
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0178", "Partenaire")
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).MappingName = "lib_societe"
-				CType(tboCol(1), System.Windows.Forms.DataGridColumnStyle).Width = 120
+				.HeaderText = g_Local.GetText("_#0178", "Partenaire")
+				.MappingName = "lib_societe"
+				.Width = 120
 			End With
 			With tboCol(2)
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0129", "Objet")
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).MappingName = "objet_part"
-				CType(tboCol(2), System.Windows.Forms.DataGridColumnStyle).Width = 120
+				.HeaderText = g_Local.GetText("_#0129", "Objet")
+				.MappingName = "objet_part"
+				.Width = 120
 			End With
 			With tboCol(3)
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).HeaderText = g_Local.GetText("_#0158", "Commentaire")
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).MappingName = "memo_part"
-				CType(tboCol(3), System.Windows.Forms.DataGridColumnStyle).Width = 350
+				.HeaderText = g_Local.GetText("_#0158", "Commentaire")
+				.MappingName = "memo_part"
+				.Width = 350
 			End With
 		End With
 
