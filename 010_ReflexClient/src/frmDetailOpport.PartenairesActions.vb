@@ -592,7 +592,7 @@ Partial Public Class frmDetailOpport
             'en reutilisant le serveur de navigation dans Detail societe
             ._oNavigation.Add(row_DetailOpport.id_societe)
             'détail sur la société
-            If Not .Formulaire_Configurer(eModeSaisie.Modification, CType(0, eSchemaTypeRelation), False) Then Exit Sub
+            If Not .Formulaire_Configurer(eModeSaisie.Modification, eSchemaTypeRelation.Aucun, False) Then Exit Sub
         End With
         ' Reached only when Formulaire_Configurer returned True. The Exit Sub inside the With
         ' leaves the whole method, so on failure the company window is not shown.

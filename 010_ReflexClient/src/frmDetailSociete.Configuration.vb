@@ -156,7 +156,7 @@ Partial Public Class frmDetailSociete
         _ModeSaisie = p_Mode
 
         '-- Load table
-        If p_Type_Relation <> 0 Then Formulaire_Charger_Table_Type_Relation(p_Type_Relation)
+        If p_Type_Relation <> eSchemaTypeRelation.Aucun Then Formulaire_Charger_Table_Type_Relation(p_Type_Relation)
 
         '-- Load table
         Contact_Plug_Liste()
@@ -174,7 +174,7 @@ Partial Public Class frmDetailSociete
 
         ' With no type given, the type is read from the row just loaded, so this step must stay
         ' after the load above.
-        If p_Type_Relation = 0 Then
+        If p_Type_Relation = eSchemaTypeRelation.Aucun Then
             _Formulaire_Type_Relation = CType(Row_DetailSociete.id_type_relation, eSchemaTypeRelation)
             'Charger la table de reference de l'objet .....
             Formulaire_Charger_Table_Type_Relation(_Formulaire_Type_Relation)
