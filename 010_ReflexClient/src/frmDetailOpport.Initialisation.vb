@@ -23,12 +23,12 @@ Partial Public Class frmDetailOpport
     ''' <summary>
     ''' Upper bound 2 gives three entries, indexes 0 to 2.
     ''' </summary>
-    Private _LibelleVoirAction(2) As String
+    Private _LibelleVoirAction(_NbVoirAction) As String
     Private _Nb_Actions_Retard As Integer = 0
     ''' <summary>
     ''' Upper bound 2 gives three entries, indexes 0 to 2, one per action type.
     ''' </summary>
-    Private _EtatCheckBoxesAction(2) As sEtatCheckBoxesAction
+    Private _EtatCheckBoxesAction(_NbVoirAction) As sEtatCheckBoxesAction
     Private _ToolTip As New System.Windows.Forms.ToolTip
 
 #Region " Officer generated code "
@@ -191,7 +191,7 @@ Partial Public Class frmDetailOpport
         dat_DateEcheanceAction.SetNullDate()
 
         ' The same default filter is saved for each of the three action types, indexes 0 to 2.
-        For iTypeAction As Integer = 0 To 2
+        For iTypeAction As Integer = 0 To _NbVoirAction
             EtatCheckBoxesAction_Memoriser(iTypeAction)
         Next
     End Sub

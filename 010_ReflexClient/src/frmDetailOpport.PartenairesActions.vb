@@ -439,11 +439,11 @@ Partial Public Class frmDetailOpport
         'filtre VOIR++
         Select Case CType(cbo_VoirAction.SelectedValueMember, Short)
             ' Any other value adds no visibility condition, so all loaded actions stay eligible.
-            Case 0              'COLLABORATEURS
+            Case _iVoirAction_Tous 'COLLABORATEURS
                 addAnd(FiltreAction, " filtre_visible = true")
-            Case 1              'EQUIPE
+            Case _iVoirAction_Equipe 'EQUIPE
                 addAnd(FiltreAction, " filtre_equipe = true")
-            Case 2              'MES ACTIONS
+            Case _iVoirAction_Mes 'MES ACTIONS
                 addAnd(FiltreAction, " filtre_mes = true")
         End Select
 

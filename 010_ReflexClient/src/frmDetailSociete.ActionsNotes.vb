@@ -334,11 +334,11 @@ Partial Public Class frmDetailSociete
         ' Values 0, 1 and 2 choose the visible, team or own-client flag. Any other value adds no
         ' scope condition.
         Select Case CShort(cbo_VoirAction.SelectedValueMember)
-            Case 0 'tout
+            Case _iVoirAction_Tous 'tout
                 Call addAnd(Filtre, " filtre_visible = true")
-            Case 1 'equipe
+            Case _iVoirAction_Equipe 'equipe
                 Call addAnd(Filtre, " filtre_equipe = true")
-            Case 2 'Mes clients
+            Case _iVoirAction_Mes 'Mes clients
                 Call addAnd(Filtre, " filtre_mes = true")
         End Select
 

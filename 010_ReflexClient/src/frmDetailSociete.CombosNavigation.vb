@@ -378,7 +378,7 @@ Partial Public Class frmDetailSociete
             .IntegralHeight = True
             ' With IntegralHeight, only whole rows are shown. The height is 9 rows of ItemHeight
             ' plus 2 pixels; for example, 13-pixel items give 119 pixels.
-            .Height = (.ItemHeight * 9) + 2
+            .Height = (.ItemHeight * _cListeCommune_NbLignes) + 2
         End With
 
 #End Region
@@ -386,19 +386,19 @@ Partial Public Class frmDetailSociete
 #Region "Formulaire_Societe_Charger_ComboBox"
 
         If _oBag.UserProfile.Privilege.VoirComboActionsToutes Then
-            _LibelleVoirAction(0) = g_Local.GetText("_#0329", "Toutes les actions") ''Toutes les actions
+            _LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#0329", "Toutes les actions") ''Toutes les actions
         Else
-            _LibelleVoirAction(0) = g_Local.GetText("_#1132", "Les actions accessibles") ''Les actions accessibles
+            _LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#1132", "Les actions accessibles") ''Les actions accessibles
         End If
-        _LibelleVoirAction(1) = g_Local.GetText("_#0464", "Les actions de l'équipe") ''Les actions de <Nom de l'équipe>
-        _LibelleVoirAction(2) = g_Local.GetText("_#0330", "Mes actions") ''Mes action(s)
+        _LibelleVoirAction(_iVoirAction_Equipe) = g_Local.GetText("_#0464", "Les actions de l'équipe") ''Les actions de <Nom de l'équipe>
+        _LibelleVoirAction(_iVoirAction_Mes) = g_Local.GetText("_#0330", "Mes actions") ''Mes action(s)
         _dt_VoirAction = New DataTable
         With _dt_VoirAction
             .Columns.Add("id", Type.GetType("System.Byte"))
             .Columns.Add("libelle", Type.GetType("System.String"))
             For I = 0 To _LibelleVoirAction.GetUpperBound(0)
                 Select Case I
-                    Case 1 'action d'equipe
+                    Case _iVoirAction_Equipe 'action d'equipe
                         ' The team entry needs its privilege; entries 0 and 2 are always added.
                         bAjoute = _oBag.UserProfile.Privilege.VoirComboActionsEquipeCom
                     Case Else
@@ -428,21 +428,21 @@ Partial Public Class frmDetailSociete
         ' 2, and it ends up disabled because it has a single row.
         If _oBag.UserProfile.Privilege.VoirListeOpportunites Then
             If _oBag.UserProfile.Privilege.VoirComboOpportunitesToutes Then
-                _LibelleVoirOpport(0) = g_Local.GetText("_#0139", "Toutes les opportunités") ''Toutes les opportunités
+                _LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#0139", "Toutes les opportunités") ''Toutes les opportunités
             Else
-                _LibelleVoirOpport(0) = g_Local.GetText("_#1131", "Les opportunités accessibles") ''Les opportunités Accessibles
+                _LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#1131", "Les opportunités accessibles") ''Les opportunités Accessibles
             End If
-            _LibelleVoirOpport(1) = g_Local.GetText("_#0463", "Les opportunités de l'équipe") ''Les opportunités de <Nom de l'équipe>
-            _LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités") ''Mes Opportunités
+            _LibelleVoirOpport(_iVoirOpport_Equipe) = g_Local.GetText("_#0463", "Les opportunités de l'équipe") ''Les opportunités de <Nom de l'équipe>
+            _LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités") ''Mes Opportunités
             _dt_VoirOpport = New DataTable
             With _dt_VoirOpport
                 .Columns.Add("id", Type.GetType("System.Byte"))
                 .Columns.Add("libelle", Type.GetType("System.String"))
                 For J = 0 To _LibelleVoirOpport.GetUpperBound(0)
                     Select Case J
-                        Case 1 'opport d'equipe
+                        Case _iVoirOpport_Equipe 'opport d'equipe
                             bAjoute = _oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom
-                        Case 2 'opport du commercial
+                        Case _iVoirOpport_Mes 'opport du commercial
                             ' "Mes opportunités" requires either a commercial or a business
                             ' follow-up to be defined on the user profile.
                             bAjoute = _oBag.UserProfile.CommercialDefini Or _oBag.UserProfile.SuiviAffaireDefini
@@ -458,15 +458,15 @@ Partial Public Class frmDetailSociete
                 Next
             End With
         Else
-            _LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités")
+            _LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités")
             _dt_VoirOpport = New DataTable
             With _dt_VoirOpport
                 .Columns.Add("id", Type.GetType("System.Byte"))
                 .Columns.Add("libelle", Type.GetType("System.String"))
                 oRow = .NewRow
                 ' 2S is a Short literal that is stored in the Byte id column.
-                oRow("id") = 2S
-                oRow("libelle") = _LibelleVoirOpport(2)
+                oRow("id") = _iVoirOpport_Mes
+                oRow("libelle") = _LibelleVoirOpport(_iVoirOpport_Mes)
                 .Rows.Add(oRow)
             End With
         End If

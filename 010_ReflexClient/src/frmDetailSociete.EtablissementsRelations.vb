@@ -540,7 +540,7 @@ Partial Public Class frmDetailSociete
 
                 ' Every group link gets the same fixed id -9, and none of them comes from a
                 ' crmd_filiale row.
-                Link_Filiale = .AddBottomStackLink(-9, p_row.id_societe, _Id_relation_groupe)
+                Link_Filiale = .AddBottomStackLink(_cId_link_groupe, p_row.id_societe, _Id_relation_groupe)
 
                 If Not Link_Filiale Is Nothing Then
                     Link_Filiale.Selectable = False
@@ -548,7 +548,7 @@ Partial Public Class frmDetailSociete
                     ' Index 9 is the tenth image added in Relation_Charger_Images, crm_groupe.
                     ' num_icone values index into the same list, so the order of the Add calls
                     ' must not change.
-                    Link_Filiale.LabelImageIndex = 9
+                    Link_Filiale.LabelImageIndex = _cIdx_image_groupe
                 End If
 
             End If

@@ -248,7 +248,7 @@ Partial Public Class frmDetailSociete
     pan_google_maps_recherches.Visible = False
 
     Dim i_nivo As Integer
-    For i_nivo = 0 To 2
+    For i_nivo = 0 To _NbVoirAction
       ' Levels 0 to 2 are stored only after the action filter boxes above are set, so the stored
       ' state is these defaults. Moving this loop above the filter setup would store the designer
       ' values instead.

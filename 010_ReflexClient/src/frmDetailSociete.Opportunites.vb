@@ -284,9 +284,9 @@ Partial Public Class frmDetailSociete
 
         ' ChoixTous/Mes/Mon equipe
         Select Case CType(cbo_VoirOpport.SelectedValueMember, Short)
-            Case 0 : addAnd(Str_Filter_Prefixe, " filtre_visible = true")
-            Case 1 : addAnd(Str_Filter_Prefixe, " filtre_equipe = true")
-            Case 2 : addAnd(Str_Filter_Prefixe, " filtre_mes = true")
+            Case _iVoirOpport_Tous : addAnd(Str_Filter_Prefixe, " filtre_visible = true")
+            Case _iVoirOpport_Equipe : addAnd(Str_Filter_Prefixe, " filtre_equipe = true")
+            Case _iVoirOpport_Mes : addAnd(Str_Filter_Prefixe, " filtre_mes = true")
         End Select
 
         Try
