@@ -131,7 +131,7 @@ Partial Public Class frmDetailSociete
     Private Sub Formulaire_Agencer()
 
         Dim bAnnule As Boolean
-        Dim bModeNouveau As Boolean
+        Dim bModeModification As Boolean
         Dim bEtatModification As Boolean
         Dim bGererContact As Boolean
         Dim bGererNote As Boolean
@@ -148,7 +148,7 @@ Partial Public Class frmDetailSociete
         ' commands below stay off and their edit items read as "Consult". It does not look at
         ' bAnnule; a cancelled record is held back by disabling its list tabs and menus further
         ' down instead.
-        bModeNouveau = Me._ModeSaisie = eModeSaisie.Modification
+        bModeModification = Me._ModeSaisie = eModeSaisie.Modification
 
 
         If Me._ModeSaisie = eModeSaisie.Creation Then
@@ -239,7 +239,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Etablissements
-        bGererEtabl = bModeNouveau
+        bGererEtabl = bModeModification
         mnu_NouveauEtablis.Enabled = bGererEtabl
         pop_ts_NouveauEtablis.Enabled = bGererEtabl
         btn_ts_Etablis_Nouveau.Enabled = bGererEtabl
@@ -257,7 +257,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Contacts    
-        bGererContact = bModeNouveau
+        bGererContact = bModeModification
         mnu_NouveauContact.Enabled = bGererContact
         pop_ts_NouveauContact.Enabled = bGererContact
         btn_ts_Contact_Nouveau.Enabled = bGererContact
@@ -271,7 +271,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Action    
-        bGererAction = bModeNouveau
+        bGererAction = bModeModification
         mnu_NouveauAction.Enabled = bGererAction
         pop_ts_NouveauAction.Enabled = bGererAction
         btn_ts_Action_Nouveau.Enabled = bGererAction
@@ -290,7 +290,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Opportunites    
-        bGererOppor = bModeNouveau
+        bGererOppor = bModeModification
         mnu_NouveauOpportunite.Enabled = bGererOppor
         pop_ts_NouveauOpport.Enabled = bGererOppor
         btn_ts_Opport_Nouveau.Enabled = bGererOppor
@@ -303,7 +303,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Concurrent
-        bGererConcur = bModeNouveau
+        bGererConcur = bModeModification
         ' Competitors have no create or delete commands here, only the modify or consult label.
         mnu_ModifierConcurrent.Text = CStr(IIf(bGererConcur, g_Local.GetText("_#0356", "Modifier un concurrent"), g_Local.GetText("_#0357", "Consulter un concurrent")))
         pop_ts_ModifierConcurrent.Text = mnu_ModifierConcurrent.Text
@@ -315,7 +315,7 @@ Partial Public Class frmDetailSociete
 
         ''''''''''''''''''''''''
         'Droits Memo
-        bGererNote = bModeNouveau
+        bGererNote = bModeModification
         mnu_NouveauMemo.Enabled = bGererNote
         pop_ts_nouveauMemo.Enabled = bGererNote
         btn_ts_Memo_Nouveau.Enabled = bGererNote
