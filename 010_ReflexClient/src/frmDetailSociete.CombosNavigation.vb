@@ -129,15 +129,12 @@ Partial Public Class frmDetailSociete
 #Region "Reflex Form"
 
     Private Sub Formulaire_Positionne_Habilitation(Optional ByVal p_Force As Boolean = False)
-        Dim oHab As AppLayer.claAppProfilChampSociete
         ' Restrictions change only when forced or when the relation type differs from the one last
         ' applied. The call for the previous relation (True) comes before the call for the current
         ' one (False), so the current relation's call is the last to touch the form.
         If p_Force OrElse _Formulaire_Type_Relation_Precedent <> Row_DetailSociete.id_type_relation Then
-            oHab = _claHab
-            oHab.AppliqueRestrictionFormulaire(Me, _Formulaire_Type_Relation_Precedent, True)
-            oHab = _claHab
-            oHab.AppliqueRestrictionFormulaire(Me, Row_DetailSociete.id_type_relation, False)
+            _claHab.AppliqueRestrictionFormulaire(Me, _Formulaire_Type_Relation_Precedent, True)
+            _claHab.AppliqueRestrictionFormulaire(Me, Row_DetailSociete.id_type_relation, False)
             ' The relation is remembered so that the next change can first be applied with True
             ' for it.
             _Formulaire_Type_Relation_Precedent = Row_DetailSociete.id_type_relation
