@@ -807,9 +807,9 @@ Partial Public Class frmDetailOpport
 	'------------------------------------------------------------------------------------------
 	Public Sub Opport_Prod_Nouveau()
 
-		Dim l_IGSDFP As New frmDialogOpportProd
+		Dim l_DialogProduit As New frmDialogOpportProd
 
-		With l_IGSDFP
+		With l_DialogProduit
 			._Id_Opport = row_DetailOpport.id_opport
 			' 0 marks a line not yet stored.
 			._Id_Opport_prod = 0
@@ -843,14 +843,14 @@ Partial Public Class frmDetailOpport
 
 		Dim l_Row As DataRowView
 		Dim l_RowData As dsOpportProd1.crmd_opport_prodRow
-		Dim l_IGSDFP As New frmDialogOpportProd
+		Dim l_DialogProduit As New frmDialogOpportProd
 
 		' -1 means no row is current, and there is nothing to edit.
 		If gri_ListeOpportProd.CurrentRowIndex = -1 Then Exit Sub
 		l_Row = dv_ListeOpportProd.Item(gri_ListeOpportProd.CurrentRowIndex)
 		l_RowData = CType(l_Row.Row, dsOpportProd1.crmd_opport_prodRow)
 
-		With l_IGSDFP
+		With l_DialogProduit
 			._Id_Opport = row_DetailOpport.id_opport
 			._Id_Opport_prod = l_RowData.id_opport_prod
 			._Ordre = 0
