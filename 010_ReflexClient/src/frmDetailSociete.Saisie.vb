@@ -272,8 +272,7 @@ Partial Public Class frmDetailSociete
         Dim bOKforTest As Boolean
 
         If g_WinUser.Id_Profil > 0 Then
-            Dim iTmp As Integer = _Formulaire_Type_Relation
-            bOKforTest = g_AppProfil.TestRegistreCode_Erp(iTmp)
+            bOKforTest = g_AppProfil.TestRegistreCode_Erp(_Formulaire_Type_Relation)
         Else
             bOKforTest = False
         End If
