@@ -72,7 +72,7 @@ Partial Public Class frmDetailSociete
         With frmDetailContact.DefInstance
             With ._oNavigation
                 .Reset(0)
-                .Add(CInt(Row_ComplementSociete.id_contact))
+                .Add(Row_ComplementSociete.id_contact)
             End With
             If .Formulaire_Configurer(eModeSaisie.Modification, False) = False Then Exit Sub
         End With
@@ -93,7 +93,7 @@ Partial Public Class frmDetailSociete
         With frmDetailGroupe.DefInstance
             With ._oNavigation
                 .Reset(0)
-                .Add(CInt(Row_DetailSociete.id_groupe))
+                .Add(Row_DetailSociete.id_groupe)
             End With
             If .Formulaire_Configurer(eModeSaisie.Modification) = False Then Exit Sub
         End With
