@@ -287,7 +287,7 @@ Partial Public Class frmDetailOpport
         ' _EcranCourant is set to 0 while the tabs are being rebuilt, so a switch requested during
         ' another switch returns here at once. It also means no screen switch happens until some
         ' nonzero screen value has been set.
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         ' Already on the general layout: only bring its first tab forward, since the user may be
         ' looking at Detail or Notes. The other layouts simply return when already shown.
@@ -298,7 +298,7 @@ Partial Public Class frmDetailOpport
 
         ' Zero marks the rebuild in progress. The final screen value is stored only after tabs,
         ' menus and toolbar buttons all agree, as the last step before the status bar refresh.
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()
@@ -331,9 +331,9 @@ Partial Public Class frmDetailOpport
     Private Sub ChangementAffichage_Creation()
         ' The creation layout has no Notes tab and no product, stage or memo menus. It is left
         ' alone when already shown or while another switch is running.
-        If _EcranCourant = 0 Or _EcranCourant = ECRAN_CREATION Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()
@@ -361,9 +361,9 @@ Partial Public Class frmDetailOpport
     Private Sub ChangementAffichage_Contacts()
         ' Same guard as the other list screens: nothing to do when this list is already shown or
         ' while a switch is running.
-        If _EcranCourant = ECRAN_CONTACTS Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()
@@ -391,9 +391,9 @@ Partial Public Class frmDetailOpport
     '* Affichage de la liste des actions liées à l'opport
     '****************************************************************
     Private Sub ChangementAffichage_Actions()
-        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()
@@ -420,9 +420,9 @@ Partial Public Class frmDetailOpport
     '* Affichage de la liste des Partenaires de l'opportunité
     '****************************************************************
     Private Sub ChangementAffichage_Partenaires()
-        If _EcranCourant = ECRAN_PARTENAIRES Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_PARTENAIRES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()
@@ -451,9 +451,9 @@ Partial Public Class frmDetailOpport
     '****************************************************************
     Private Sub ChangementAffichage_Concurrents()
 
-        If _EcranCourant = ECRAN_CONCURRENTS Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONCURRENTS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Opport
             .SuspendLayout()

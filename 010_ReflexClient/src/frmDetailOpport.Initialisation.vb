@@ -6,7 +6,7 @@ Partial Public Class frmDetailOpport
     Public _Id_Societe_Forcee As Integer = 0
     Public _Id_Etablis_Force As Integer = 0
     Public _Id_Contact_Force As Integer = 0
-    Private _EcranCourant As Integer = -1
+    Private _EcranCourant As Integer = ECRAN_AUCUN
     Private _FormulaireCharge As Boolean = False
     Private _FormulaireSocieteForcee As Boolean = False
     Private _FormulaireContactForce As Boolean = False

@@ -651,12 +651,12 @@ Partial Public Class frmDetailSociete
     ''' Otherwise the four general tabs are rebuilt.
     ''' </summary>
     Private Sub ChangementAffichage_general()
-        If _EcranCourant = 0 Then Exit Sub
-        If _EcranCourant = 2 Then
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
+        If _EcranCourant = ECRAN_GENERAL Then
             ongr_Societe.SelectedTab = ong_General
             Exit Sub
         End If
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -673,7 +673,7 @@ Partial Public Class frmDetailSociete
         ChangementAffichage_Init()
         mnut_Memo.Visible = True
         mnu_AllerGeneral.Checked = True
-        _EcranCourant = 2
+        _EcranCourant = ECRAN_GENERAL
         Formulaire_Rafraichir_Bar_Statut()
         ts_btn_General.Checked = True
     End Sub
@@ -682,9 +682,9 @@ Partial Public Class frmDetailSociete
     ''' Creation view (14): only the general and detail tabs, and no memo toolbar.
     ''' </summary>
     Private Sub ChangementAffichage_Creation()
-        If _EcranCourant = 0 Or _EcranCourant = 14 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -699,7 +699,7 @@ Partial Public Class frmDetailSociete
         ChangementAffichage_Init()
         mnu_AllerGeneral.Checked = True
         ts_btn_General.Checked = True
-        _EcranCourant = 14
+        _EcranCourant = ECRAN_CREATION
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
@@ -707,9 +707,9 @@ Partial Public Class frmDetailSociete
     ''' Establishments view (6). The same 0 guard applies to each list view below.
     ''' </summary>
     Private Sub ChangementAffichage_etablissements()
-        If _EcranCourant = 6 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
-        _EcranCourant = 0
+        If _EcranCourant = ECRAN_ETABLISSEMENTS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -733,7 +733,7 @@ Partial Public Class frmDetailSociete
         End If
         gri_ListeEtablis.Select(0)
 
-        _EcranCourant = 6
+        _EcranCourant = ECRAN_ETABLISSEMENTS
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
@@ -741,9 +741,9 @@ Partial Public Class frmDetailSociete
     ''' Subsidiaries view (7).
     ''' </summary>
     Private Sub ChangementAffichage_filiales()
-        If _EcranCourant = 7 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
-        _EcranCourant = 0
+        If _EcranCourant = ECRAN_FILIALES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -757,7 +757,7 @@ Partial Public Class frmDetailSociete
         ChangementAffichage_Init()
         mnu_AllerFiliales.Checked = True
         mnut_Filiales.Visible = True
-        _EcranCourant = 7
+        _EcranCourant = ECRAN_FILIALES
         Formulaire_Rafraichir_Bar_Statut()
         ts_btn_ListeFiliales.Checked = True
     End Sub
@@ -766,10 +766,10 @@ Partial Public Class frmDetailSociete
     ''' Contacts view (3).
     ''' </summary>
     Private Sub ChangementAffichage_Contacts()
-        If _EcranCourant = 3 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -785,7 +785,7 @@ Partial Public Class frmDetailSociete
         mnut_Contacts.Visible = True
         ts_btn_ListeContact.Checked = True
         gri_ListeContact.Select(0)
-        _EcranCourant = 3
+        _EcranCourant = ECRAN_CONTACTS
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
@@ -793,10 +793,10 @@ Partial Public Class frmDetailSociete
     ''' Opportunities view (12).
     ''' </summary>
     Private Sub ChangementAffichage_Opportunités()
-        If _EcranCourant = 12 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -812,7 +812,7 @@ Partial Public Class frmDetailSociete
         mnut_Opportunites.Visible = True
         ts_btn_ListeOpportunites.Checked = True
         gri_ListeOpport.Select(0)
-        _EcranCourant = 12
+        _EcranCourant = ECRAN_OPPORTUNITES
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
@@ -820,10 +820,10 @@ Partial Public Class frmDetailSociete
     ''' Actions view (13).
     ''' </summary>
     Private Sub ChangementAffichage_Actions()
-        If _EcranCourant = 13 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -839,7 +839,7 @@ Partial Public Class frmDetailSociete
         mnut_Actions.Visible = True
         ts_btn_ListeActions.Checked = True
         gri_ListeAction.Select(0)
-        _EcranCourant = 13
+        _EcranCourant = ECRAN_ACTIONS
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 
@@ -847,9 +847,9 @@ Partial Public Class frmDetailSociete
     ''' Partners view (8).
     ''' </summary>
     Private Sub ChangementAffichage_Partenaires()
-        If _EcranCourant = 8 Then Exit Sub
-        If _EcranCourant = 0 Then Exit Sub
-        _EcranCourant = 0
+        If _EcranCourant = ECRAN_PARTENAIRES Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Societe
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -864,7 +864,7 @@ Partial Public Class frmDetailSociete
         mnut_Partenaires.Visible = True
         ts_btn_ListePartenaires.Checked = True
         gri_ListePart.Select(0)
-        _EcranCourant = 8
+        _EcranCourant = ECRAN_PARTENAIRES
         Formulaire_Rafraichir_Bar_Statut()
     End Sub
 

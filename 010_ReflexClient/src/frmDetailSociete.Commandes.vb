@@ -63,7 +63,7 @@ Partial Public Class frmDetailSociete
 
         ' No switch starts while _EcranCourant is 0, which is the value it holds during the switch
         ' below.
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         ' CALCUL DU REFERENTIEL CUBES
         oCubeInfo = claAppCubeProvider.dt_CubeInfoLicence.FindByTypeCube(p_TypeCube)
@@ -71,7 +71,7 @@ Partial Public Class frmDetailSociete
         If oCubeInfo Is Nothing Then Exit Sub
 
         ' RECONFIGURATION DE LA HFGRID POUR AFFICHAGE CUBE
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         ' The cube context is set before the file lists are reloaded below.
         _Contexte_TypeCube = p_TypeCube
         _Contexte_TableListe = oCubeInfo.IdTableCube

@@ -31,7 +31,7 @@ Partial Public Class frmDetailSociete
 #Region " Gestion des modes "
 
   ' Mémorisation du type d'écran courant lors de l'affichage de la fiche Société
-  Private _EcranCourant As Integer = -1
+  Private _EcranCourant As Integer = ECRAN_AUCUN
   Private _FormulaireCharge As Boolean = False
 
 #End Region
