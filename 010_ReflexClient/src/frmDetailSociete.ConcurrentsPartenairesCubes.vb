@@ -673,7 +673,7 @@ Partial Public Class frmDetailSociete
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Doublons.Click
+    Private Sub btn_Doublons_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Doublons.Click
 
         Dim l_Resultat As DialogResult
         Dim l_IdSociete As Integer
