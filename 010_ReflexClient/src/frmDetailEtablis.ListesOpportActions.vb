@@ -279,7 +279,7 @@ Partial Public Class frmDetailEtablis
         '
         Dim tvn_IndexSelectionnes() As Integer
         Dim tvn_IdOpportSelectionnees() As Integer
-        Dim STOPPPPPPPPPPPPPPPPPPPPPPPPPPP As String()
+        Dim tvs_ObjetOpportSelectionnees As String()
         '
         Call frmMain.DefInstance.Opport_plug_formulaire_detail()
 
@@ -293,7 +293,7 @@ Partial Public Class frmDetailEtablis
             '
             ReDim tvn_IndexSelectionnes(vn_NbOpportSelectionnees - 1)
             ReDim tvn_IdOpportSelectionnees(vn_NbOpportSelectionnees - 1)
-            ReDim STOPPPPPPPPPPPPPPPPPPPPPPPPPPP(vn_NbOpportSelectionnees - 1)
+            ReDim tvs_ObjetOpportSelectionnees(vn_NbOpportSelectionnees - 1)
             '
             vn_CptSelection = -1
             vn_Index = gri_ListeOpport.GetSelection_FirstRowIndex()
@@ -303,12 +303,12 @@ Partial Public Class frmDetailEtablis
                 vn_CptSelection = vn_CptSelection + 1
                 tvn_IndexSelectionnes(vn_CptSelection) = vn_Index
                 tvn_IdOpportSelectionnees(vn_CptSelection) = rowOpport.id_opport
-                STOPPPPPPPPPPPPPPPPPPPPPPPPPPP(vn_CptSelection) = rowOpport.objet
+                tvs_ObjetOpportSelectionnees(vn_CptSelection) = rowOpport.objet
                 vn_Index = gri_ListeOpport.GetSelection_NextRowIndex(vn_Index)
             End While
             '
             For vn_CptSelection = 0 To vn_NbOpportSelectionnees - 1
-                If .Opport_Externe_Supprimer(tvn_IdOpportSelectionnees(vn_CptSelection), STOPPPPPPPPPPPPPPPPPPPPPPPPPPP(vn_CptSelection)) Then
+                If .Opport_Externe_Supprimer(tvn_IdOpportSelectionnees(vn_CptSelection), tvs_ObjetOpportSelectionnees(vn_CptSelection)) Then
                     ' Subtract the number already deleted because each successful deletion drops a
                     ' row from the view and shifts later positions down by one. Positions are
                     ' collected in ascending order, so selections 2, 5 and 7 become 2, 4 and 5. A
