@@ -706,8 +706,8 @@ Partial Public Class frmDetailContact
         With row_DetailContact
             ' Link buttons are enabled only when the contact has a company or establishment id
             ' greater than 0.
-            txt_Lib_Societe.LbtnEnabled = CBool(.id_societe > 0)
-            txt_Lib_Etablis.LbtnEnabled = CBool(.id_etablissement > 0)
+            txt_Lib_Societe.LbtnEnabled = .id_societe > 0
+            txt_Lib_Etablis.LbtnEnabled = .id_etablissement > 0
 
             ' AndAlso matters here. Reading email_perso on a null typed-row field throws, so
             ' Length is read only after the null check.
@@ -715,7 +715,7 @@ Partial Public Class frmDetailContact
             txt_email_pro.LbtnEnabled = (Not .Isemail_proNull) AndAlso (.email_pro.Length > 0)
 
             ' A new opportunity needs a company. The menu and popup entries copy the button state.
-            btn_ts_Opport_Nouveau.Enabled = CBool(.id_societe > 0)
+            btn_ts_Opport_Nouveau.Enabled = .id_societe > 0
             mnu_NouveauOpport.Enabled = btn_ts_Opport_Nouveau.Enabled
             pop_ts_NouveauOpport.Enabled = btn_ts_Opport_Nouveau.Enabled
         End With
