@@ -135,7 +135,7 @@ Partial Public Class frmDetailGroupe
 
 	Private Sub Opport_Formatter_Cellules(ByVal sender As Object, ByVal e As CalreVo.Controls.VSFormatCellEventArgs)
 
-		gri_ListeOpport.SetRowBrushes(CType(e, VSFormatCellEventArgs))
+		gri_ListeOpport.SetRowBrushes(e)
 
         Select Case e.Column
             Case 0
