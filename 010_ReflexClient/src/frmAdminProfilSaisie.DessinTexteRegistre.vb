@@ -35,7 +35,7 @@ Partial Public Class frmAdminProfilSaisie
         ' * 1.35. The positions computed from lSize are therefore close to the drawn size but not
         ' exact.
         Using lGraphics As System.Drawing.Graphics = p_objet.CreateGraphics
-            lSize = CType(lGraphics.MeasureString(p_strTexte.Trim, p_Font), SizeF)
+            lSize = lGraphics.MeasureString(p_strTexte.Trim, p_Font)
         End Using
         ' lGauche and lBas are the insertion point of the path and also the pivot of the rotation.
         ' Any case that sets only the angle places and turns the text around the control's origin
