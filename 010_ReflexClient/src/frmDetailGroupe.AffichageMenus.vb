@@ -339,8 +339,7 @@ Partial Public Class frmDetailGroupe
         mnut_Memo.Visible = False
     End Sub
     Private Sub ChangementAffichage_general()
-        ' While _EcranCourant is Pas_Défini this method does nothing, so the first screen has to
-        ' be set some other way.
+        ' While _EcranCourant is ECRAN_CHANGEMENT (tabs being rebuilt) this method does nothing.
         If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         'je suis deajà la

@@ -19,7 +19,7 @@ Partial Public Class frmDetailGroupe
     ''' Starts at -1 before any screen has been shown; keep it outside the range of valid screen
     ''' values.
     ''' </summary>
-    Dim _EcranCourant As Int16 = -1
+    Dim _EcranCourant As Int16 = ECRAN_AUCUN
     Dim _oVSCtlManager As New VSCtlManager
     Dim _oSoundex As New claSoundex
     Dim _FormulaireCharge As Boolean = False

@@ -11,11 +11,11 @@ Partial Public Class frmDetailGroupe
         Dim i As Integer = -1
         Dim S As String = ""
         Select Case _EcranCourant
-            Case 4
+            Case ECRAN_SOCIETES
                 i = dv_ListeSociete.Count
-            Case 3
+            Case ECRAN_CONTACTS
                 i = dv_ListeContact.Count
-            Case 12
+            Case ECRAN_OPPORTUNITES
                 i = dv_ListeOpport.Count
                 S = g_Local.GetText("_#0331", "Total montants: %1 %3 (pondéré: %2 %3)", _
                     Format(_MtOpport_Total, "#,0"), Format(_MtOpport_Pondere_Total, "#,0"), _
@@ -24,7 +24,7 @@ Partial Public Class frmDetailGroupe
                     g_Local.GetText("_#0332", "Sélection: %1 %3 (pondéré: %2 %3)", _
                     Format(_MtOpport_Selection, "#,0"), Format(_MtOpport_Pondere_Selection, "#,0"), _
                     g_AppLayer.Symb_Devise)
-            Case 13
+            Case ECRAN_ACTIONS
                 i = dv_ListeAction.Count
                 ' With no overdue actions the message stays empty.
                 If _Nb_Actions_Retard = 1 Then
@@ -32,9 +32,9 @@ Partial Public Class frmDetailGroupe
                 ElseIf _Nb_Actions_Retard > 1 Then
                     S = g_Local.GetText("_#0334", "%1 actions en retard", CStr(_Nb_Actions_Retard))
                 End If
-            Case 8
+            Case ECRAN_PARTENAIRES
                 i = dv_ListePart.Count
-            Case 9
+            Case ECRAN_CONCURRENTS
                 i = dv_ListeConc.Count
         End Select
         Select Case i
@@ -266,8 +266,8 @@ Partial Public Class frmDetailGroupe
         Navigation_Agencer()
         Formulaire_Agencer()
         Formulaire_Titrer()
-        ' On screen 2 the focus goes to the group name.
-        If _EcranCourant = 2 Then
+        ' On the general screen the focus goes to the group name.
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ActiveControl = Me.txt_Lib_Groupe
             Me.txt_Lib_Groupe.Focus()
         End If
