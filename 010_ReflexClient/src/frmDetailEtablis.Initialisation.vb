@@ -23,7 +23,7 @@ Partial Public Class frmDetailEtablis
     'l'APPLICATION : se bind avec le Bag
     Private _App_profil_champ As AppLayer.claAppProfilChampEtablissement
     'LA NAVIGATION
-    Private _EcranCourant As Int16 = -1
+    Private _EcranCourant As Int16 = ECRAN_AUCUN
     'Le formulaire
     Dim _FormulaireCharge As Boolean = False
     'List of Communes

@@ -49,23 +49,24 @@ Partial Public Class frmDetailEtablis
 
 #Region "Affichage Tabs"
     ''' <summary>
-    ''' _EcranCourant holds the current view: 2 is General with Notes, 14 is General alone, 3 is
-    ''' contacts, 12 is opportunities and 13 is actions. It is set to 0 while the tabs are rebuilt,
-    ''' so any view change requested during a rebuild returns at once. PrintPage and Impression_Init
-    ''' choose what to print from the same codes, so a new view needs a code in all three places.
+    ''' _EcranCourant holds the current view: ECRAN_GENERAL is General with Notes, ECRAN_CREATION is
+    ''' General alone, then ECRAN_CONTACTS, ECRAN_OPPORTUNITES and ECRAN_ACTIONS. It is set to
+    ''' ECRAN_CHANGEMENT while the tabs are rebuilt, so any view change requested during a rebuild
+    ''' returns at once. PrintPage and Impression_Init choose what to print from the same codes, so a
+    ''' new view needs a code in all three places.
     ''' </summary>
     Private Sub ChangementAffichage_general()
         'Vérification pour ne pas traiter plusieurs fois l'affichage
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
         'Vérification spécifique : Pas d'affichage ici de la tab General (Toujours affiché)
-        If _EcranCourant = 2 Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ' Already in state 2, so the tabs are not rebuilt. General is only brought back to the
             ' front, because the Notes tab may be the one selected.
             Me.ongr_Etablis.SelectedTab = ong_General
             Exit Sub
         End If
         'Modification de l'état d'affichage
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         'Mise à jour de l'affichage
         'Pas de modification pour l'onglet général
@@ -96,7 +97,7 @@ Partial Public Class frmDetailEtablis
         mnut_Memo.Visible = True
 
         'Validation de l'état
-        _EcranCourant = 2
+        _EcranCourant = ECRAN_GENERAL
 
         'Mise à jour de la barre de statut
         Formulaire_Rafraichir_Bar_Statut()
@@ -111,9 +112,9 @@ Partial Public Class frmDetailEtablis
     ''' </summary>
     Private Sub ChangementAffichage_Creation()
         'Vérification pour ne pas traiter plusieurs fois l'affichage
-        If _EcranCourant = 0 Or _EcranCourant = 14 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Or _EcranCourant = ECRAN_CREATION Then Exit Sub
         'Modification de l'état d'affichage
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         'Mise à jour de l'affichage
         'Pas de modification pour l'onglet général
@@ -141,7 +142,7 @@ Partial Public Class frmDetailEtablis
         'Validation de l'état
         Me.ts_btn_General.Checked = True
         ' Printing treats 14 like 2 and prints the detail sheet.
-        _EcranCourant = 14
+        _EcranCourant = ECRAN_CREATION
 
         'Mise à jour de la barre de statut
         Formulaire_Rafraichir_Bar_Statut()
@@ -149,9 +150,9 @@ Partial Public Class frmDetailEtablis
 
     Private Sub ChangementAffichage_Contacts()
         'Vérification pour ne pas traiter plusieurs fois l'affichage
-        If _EcranCourant = 3 Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CONTACTS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
         'Modification de l'état d'affichage
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         'Mise à jour de l'affichage
         'Pas de modification pour l'onglet général
@@ -181,7 +182,7 @@ Partial Public Class frmDetailEtablis
         'Validation de l'état
         gri_ListeContact.Select(0)
         ' The first grid row is selected while the state is still 0, before the view is validated.
-        _EcranCourant = 3
+        _EcranCourant = ECRAN_CONTACTS
 
         'Mise à jour de la barre de statut
         Formulaire_Rafraichir_Bar_Statut()
@@ -190,9 +191,9 @@ Partial Public Class frmDetailEtablis
 
     Private Sub ChangementAffichage_Opportunités()
         'Vérification pour ne pas traiter plusieurs fois l'affichage
-        If _EcranCourant = 12 Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
         'Modification de l'état d'affichage
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         'Mise à jour de l'affichage
         'Pas de modification pour l'onglet général
@@ -221,7 +222,7 @@ Partial Public Class frmDetailEtablis
 
         'Validation de l'état
         gri_ListeOpport.Select(0)
-        _EcranCourant = 12
+        _EcranCourant = ECRAN_OPPORTUNITES
 
         'Mise à jour de la barre de statut
         Formulaire_Rafraichir_Bar_Statut()
@@ -230,9 +231,9 @@ Partial Public Class frmDetailEtablis
 
     Private Sub ChangementAffichage_Actions()
         'Vérification pour ne pas traiter plusieurs fois l'affichage
-        If _EcranCourant = 13 Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
         'Modification de l'état d'affichage
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         'Mise à jour de l'affichage
         'Pas de modification pour l'onglet général
@@ -261,7 +262,7 @@ Partial Public Class frmDetailEtablis
 
         'Validation de l'état
         gri_ListeAction.Select(0)
-        _EcranCourant = 13
+        _EcranCourant = ECRAN_ACTIONS
 
         'Mise à jour de la barre de statut
         Formulaire_Rafraichir_Bar_Statut()
@@ -1010,19 +1011,19 @@ Partial Public Class frmDetailEtablis
 
         ' Impression de la page
         Select Case _EcranCourant
-            Case 2, 14
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 'Impression fiche détaillée
                 Impression_Detail(e)
 
-            Case 3
+            Case ECRAN_CONTACTS
                 'Impression liste des contacts
                 Me.gri_ListeContact.PrintPage(e)
 
-            Case 12
+            Case ECRAN_OPPORTUNITES
                 ' Impression de la liste des opport
                 Impression_ListeOpport(e)
 
-            Case 13
+            Case ECRAN_ACTIONS
                 ' Impression de la liste des actions
                 Impression_ListeAction(e)
 
@@ -1035,21 +1036,21 @@ Partial Public Class frmDetailEtablis
     End Sub
 
     ''' <summary>
-    ''' Only the list views need their grid prepared before printing, so nothing is done for 2 and
-    ''' 14. Preview and direct print both call this first.
+    ''' Only the list views need their grid prepared before printing, so nothing is done for
+    ''' ECRAN_GENERAL and ECRAN_CREATION. Preview and direct print both call this first.
     ''' </summary>
     Private Sub Impression_Init()
         Select Case _EcranCourant
 
-            Case 3
+            Case ECRAN_CONTACTS
                 'Impression liste des contacts
                 Me.gri_ListeContact.InitPrint()
 
-            Case 12
+            Case ECRAN_OPPORTUNITES
                 ' Impression de la liste des opport
                 Me.gri_ListeOpport.InitPrint()
 
-            Case 13
+            Case ECRAN_ACTIONS
                 ' Impression de la liste des actions
                 Me.gri_ListeAction.InitPrint()
 
