@@ -448,11 +448,11 @@ Partial Public Class frmDetailContact
 
     Private Sub Formulaire_Rafraichir_Bar_Statut()
         ' -1 marks a screen with no list, which leaves the count panel blank. Any _EcranCourant
-        ' other than 12 or 13 also leaves the message panel empty.
+        ' other than ECRAN_OPPORTUNITES or ECRAN_ACTIONS also leaves the message panel empty.
         Dim v_NbLignes As Integer = -1
         Dim v_SecondAffichage As String = ""
         Select Case Me._EcranCourant
-            Case 12 ' Opportunité
+            Case ECRAN_OPPORTUNITES ' Opportunité
                 v_NbLignes = dv_ListeOpport.Count
                 ' %1 and %2 are the total and weighted amounts and %3 is the currency symbol.
                 ' "#,0" drops decimals and groups thousands using the current culture, so 1234567
@@ -461,7 +461,7 @@ Partial Public Class frmDetailContact
                                     Format(Me._MtOpport_Total, "#,0"), Format(Me._MtOpport_Pondere_Total, "#,0"), g_AppLayer.Symb_Devise())
                 v_SecondAffichage += " - " & g_Local.GetText("_#0332", "Sélection: %1 %3 (pondéré: %2 %3)", _
                                     Format(Me._MtOpport_Selection, "#,0"), Format(Me._MtOpport_Pondere_Selection, "#,0"), g_AppLayer.Symb_Devise())
-            Case 13 ' Actions 
+            Case ECRAN_ACTIONS ' Actions 
                 v_NbLignes = dv_ListeAction.Count
                 ' No late actions leaves the message empty, one uses the singular text, and more
                 ' than one puts the count into the plural text.

@@ -11,7 +11,7 @@ Partial Public Class frmDetailContact
     Public _Id_Societe_Forcee As Int32 = 0
     Public _Id_Etablis_Force As Int32 = 0
     Private _Cod_Pays_Defaut As String = ""
-    Private _EcranCourant As Int16 = -1
+    Private _EcranCourant As Int16 = ECRAN_AUCUN
     Private _FormulaireCharge As Boolean = False
     Private _FormulaireSocieteForcee As Boolean = False
     Private _oVSCtlManager As New CalreVo.Controls.VSCtlManager

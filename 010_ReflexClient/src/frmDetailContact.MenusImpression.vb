@@ -80,7 +80,7 @@ Partial Public Class frmDetailContact
         ' A value of 0 means no screen is set yet or a switch is under way, and in both cases
         ' nothing happens. Unlike the other switches, this one also runs from the creation screen
         ' and adds the Meta and Notes tabs back.
-        If _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
         ' Already on the detail screen, the General tab is only brought back to the front, without
         ' rebuilding the pages.
@@ -90,10 +90,10 @@ Partial Public Class frmDetailContact
 
         End If
 
-        ' While _EcranCourant is 0, every ChangementAffichage method exits at its first test, so a
+        ' While _EcranCourant is ECRAN_CHANGEMENT, every ChangementAffichage method exits at its first test, so a
         ' call made while the tab pages are being rebuilt does nothing. The real value is stored
         ' again only once the menus and buttons match the new screen.
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Contact
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -127,9 +127,9 @@ Partial Public Class frmDetailContact
 
         ' A new contact shows only the General tab. The Meta and Notes tabs and the Memo menu stay
         ' hidden.
-        If _EcranCourant = 0 Or _EcranCourant = ECRAN_CREATION Then Exit Sub
+        If _EcranCourant = ECRAN_CHANGEMENT Or _EcranCourant = ECRAN_CREATION Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
         With ongr_Contact
             .SuspendLayout()
             ' Focus leaves the pages first: Mono's tab control fails when it takes the focus of a page being removed
@@ -158,9 +158,9 @@ Partial Public Class frmDetailContact
     ''' </summary>
     Private Sub ChangementAffichage_Opportunités()
 
-        If _EcranCourant = ECRAN_OPPORTUNITES Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_OPPORTUNITES Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Contact
             .SuspendLayout()
@@ -190,9 +190,9 @@ Partial Public Class frmDetailContact
 
     Private Sub ChangementAffichage_Actions()
 
-        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = 0 Then Exit Sub
+        If _EcranCourant = ECRAN_ACTIONS Or _EcranCourant = ECRAN_CHANGEMENT Then Exit Sub
 
-        _EcranCourant = 0
+        _EcranCourant = ECRAN_CHANGEMENT
 
         With ongr_Contact
             .SuspendLayout()

@@ -501,7 +501,7 @@ Partial Public Class frmDetailContact
 
         Champs_Formater_Telephone()
 
-        If _EcranCourant = 2 Then
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ActiveControl = txt_Nom
             txt_Nom.Focus()
         End If
