@@ -518,8 +518,8 @@ Partial Public Class frmDetailAction
         Dim msgText As String = ""
 
         Select Case _EcranCourant
-            ' Only screen 3 has a count. Any other screen keeps -1 and empties the list panel.
-            Case 3
+            ' Only the contacts screen has a count. Any other screen keeps -1 and empties the list panel.
+            Case ECRAN_CONTACTS
                 nb_Element = dv_ListeContact.Count
         End Select
 

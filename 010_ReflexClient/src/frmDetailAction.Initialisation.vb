@@ -24,7 +24,7 @@ Partial Public Class frmDetailAction
 
     Private _Retard As Int32 = 0
 
-    Private _EcranCourant As Int32 = -1
+    Private _EcranCourant As Int32 = ECRAN_AUCUN
     Private _FormulaireCharge As Boolean = False
     Private _FormulaireSocieteForcee As Boolean = False
     Private _FormulaireContactForce As Boolean = False

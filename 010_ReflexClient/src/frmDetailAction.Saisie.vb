@@ -159,7 +159,7 @@ Partial Public Class frmDetailAction
 
 
         'Activation du champ objet
-        If _EcranCourant = 2 Then
+        If _EcranCourant = ECRAN_GENERAL Then
             ' Focus goes to the subject field only when the Detail tab is current.
             Me.ActiveControl = txt_Objet
             txt_Objet.Focus()
@@ -228,7 +228,7 @@ Partial Public Class frmDetailAction
         Formulaire_Agencer()
 
         'Activation du champ objet
-        If _EcranCourant = 2 Then
+        If _EcranCourant = ECRAN_GENERAL Then
             Me.ActiveControl = txt_Objet
             txt_Objet.Focus()
         End If

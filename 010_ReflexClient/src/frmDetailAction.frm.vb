@@ -216,9 +216,9 @@ Partial Public Class frmDetailAction
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         _Win_Print.NewPage()
         Select Case _EcranCourant
-            Case 2, 14
+            Case ECRAN_GENERAL, ECRAN_CREATION
                 Impression_Detail(e)
-            Case 3
+            Case ECRAN_CONTACTS
                 gri_ListeContact.PrintPage(e)
         End Select
         _Win_Print.Imprimer_bas_page(e, False)
