@@ -427,7 +427,7 @@ Partial Public Class frmDetailAction
             ' configured. If configuration fails the window is not shown.
             ._oNavigation.Reset(0)
             ._oNavigation.Add(row_DetailAction.id_societe)
-            If Not .Formulaire_Configurer(eModeSaisie.Modification, CType(0, eSchemaTypeRelation), False) Then Exit Sub
+            If Not .Formulaire_Configurer(eModeSaisie.Modification, eSchemaTypeRelation.Aucun, False) Then Exit Sub
         End With
 
         frmMain.DefInstance.Societe_show_formulaire_detail()
