@@ -926,7 +926,7 @@ Partial Public Class frmDetailContact
             ._oNavigation.Reset(0)
             ._oNavigation.Add(Me.row_DetailContact.id_societe)
 
-            If .Formulaire_Configurer(eModeSaisie.Modification, CType(0, VS.eSchemaTypeRelation), False) = False Then
+            If .Formulaire_Configurer(eModeSaisie.Modification, VS.eSchemaTypeRelation.Aucun, False) = False Then
                 Exit Sub
             End If
 
