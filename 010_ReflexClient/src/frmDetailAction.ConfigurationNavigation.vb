@@ -334,7 +334,7 @@ Partial Public Class frmDetailAction
                 ' shows one record after another and control properties left by a previous record
                 ' stay in place. States 0 and 1 reset only the recap closing labels to "Terminé".
                 ' The editable closing fields keep their label but are hidden.
-                Case 0 'A faire
+                Case eEtatAction.à_effectuer_ou_en_cours 'A faire
                     dat_date_action.Visible = True
                     dat_Date_debut.Visible = False
                     dat_Date_echeance.Visible = True
@@ -343,7 +343,7 @@ Partial Public Class frmDetailAction
                     txt_recap_User_cloture.LabelText = g_Local.GetText("_#0100", "Terminé par")
                     dat_Date_cloture.Visible = False
                     txt_User_cloture.Visible = False
-                Case 1 'En cours
+                Case eEtatAction.Commencé 'En cours
                     dat_date_action.Visible = False
                     dat_Date_debut.Visible = True
                     dat_Date_echeance.Visible = True
@@ -354,7 +354,7 @@ Partial Public Class frmDetailAction
                     txt_User_cloture.Visible = False
                 ' Abandoned relabels both the editable and recap closing fields. The finished case
                 ' below puts the "Terminé" wording back on both.
-                Case 2 'Abandonne
+                Case eEtatAction.Annulé 'Abandonne
                     dat_date_action.Visible = False
                     dat_Date_debut.Visible = False
                     dat_Date_echeance.Visible = False
@@ -455,7 +455,7 @@ Partial Public Class frmDetailAction
             dat_recap_Date_echeance.LeftTextForeColor = dat_Date_echeance.LeftTextForeColor
 
             'La date d'ech es tvisible si l'action est a faire où en retard
-            dat_Date_echeance.Visible = (.id_etat_action < 2 Or _Retard >= 2)
+            dat_Date_echeance.Visible = (.id_etat_action < eEtatAction.Annulé Or _Retard >= 2)
 
         End With
 

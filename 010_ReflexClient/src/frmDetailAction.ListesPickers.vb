@@ -742,7 +742,7 @@ Partial Public Class frmDetailAction
             Select Case .id_etat_action
 
                 ' State 0 shows neither a start date nor a closing date, nor a closing user.
-                Case 0
+                Case eEtatAction.à_effectuer_ou_en_cours
                     '-- Action vierge, donc on purge les dates qui ne sont plus
                     '-- utilisées
                     Me.dat_Date_debut.SetNullDate()
@@ -752,7 +752,7 @@ Partial Public Class frmDetailAction
                     Me.txt_recap_User_cloture.BoxText = ""
 
                 ' State 1 shows the start date but no closing date or closing user.
-                Case 1
+                Case eEtatAction.Commencé
                     Me.dat_Date_debut.BoxDate = .date_debut_encours
                     Me.dat_Date_cloture.SetNullDate()
 
