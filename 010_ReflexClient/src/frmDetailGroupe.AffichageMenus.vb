@@ -64,13 +64,13 @@ Partial Public Class frmDetailGroupe
         Select Case CShort(cbo_VoirAction.SelectedValueMember)
             ' Only view values 0, 1 and 2 add a flag condition; any other value adds none. CShort
             ' requires the selected value to convert to a number.
-            Case 0      'Voir: mes actions
+            Case _iVoirAction_Tous      'Voir: toutes les actions
                 SqlTools.addAnd(sFiltre, " filtre_visible = true")
 
-            Case 1      'Voir: Groupe  
+            Case _iVoirAction_Equipe      'Voir: Groupe  
                 SqlTools.addAnd(sFiltre, " filtre_equipe = true")
 
-            Case 2      'Voir: mes actions delegués
+            Case _iVoirAction_Mes      'Voir: mes actions delegués
                 SqlTools.addAnd(sFiltre, " filtre_mes = true")
         End Select
 

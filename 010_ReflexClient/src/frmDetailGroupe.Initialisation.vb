@@ -54,7 +54,7 @@ Partial Public Class frmDetailGroupe
     ''' <summary>
     ''' Declared with upper bound 2, so it holds three labels, indices 0 to 2.
     ''' </summary>
-    Dim _LibelleVoirOpport(2) As String
+    Dim _LibelleVoirOpport(_NbVoirOpport) As String
     ''' <summary>
     ''' Totals for all opportunities and for the selection, raw and weighted. All four start at 0.
     ''' </summary>
@@ -65,14 +65,14 @@ Partial Public Class frmDetailGroupe
     ''' <summary>
     ''' Three labels, indices 0 to 2, like _LibelleVoirOpport.
     ''' </summary>
-    Dim _LibelleVoirAction(2) As String
+    Dim _LibelleVoirAction(_NbVoirAction) As String
     Dim _Nb_Actions_Retard As Integer = 0
 
     ''' <summary>
     ''' Three slots, indices 0 to 2, each filled by EtatCheckBoxesAction_Memoriser during
     ''' initialisation.
     ''' </summary>
-    Dim _EtatCheckBoxesAction(2) As sEtatCheckBoxesAction
+    Dim _EtatCheckBoxesAction(_NbVoirAction) As sEtatCheckBoxesAction
     Dim _ToolTip As New ToolTip
 
     Public Sub New()
@@ -197,7 +197,7 @@ Partial Public Class frmDetailGroupe
         dat_DateAction.SetNullDate() ' dates du filtre vides, comme dans frmMain
         dat_DateEcheanceAction.SetNullDate()
         'Initialisation de la mémorisation de l'état des filtres sur actions
-        For n As Integer = 0 To 2
+        For n As Integer = 0 To _NbVoirAction
             EtatCheckBoxesAction_Memoriser(CShort(n))
         Next
 
