@@ -81,9 +81,9 @@ Partial Public Class frmDetailEtablis
         ' Values 0, 1 and 2 each restrict to one visibility flag. Any other value adds no
         ' visibility restriction.
         Select Case CShort(cbo_VoirAction.SelectedValueMember)
-            Case 0 : SqlTools.addAnd(sRowFilter, " filtre_visible = true")
-            Case 1 : SqlTools.addAnd(sRowFilter, " filtre_equipe = true")
-            Case 2 : SqlTools.addAnd(sRowFilter, " filtre_mes = true")
+            Case _iVoirAction_Tous : SqlTools.addAnd(sRowFilter, " filtre_visible = true")
+            Case _iVoirAction_Equipe : SqlTools.addAnd(sRowFilter, " filtre_equipe = true")
+            Case _iVoirAction_Mes : SqlTools.addAnd(sRowFilter, " filtre_mes = true")
         End Select
 
         SqlTools.addAnd(sRowFilter, sQuickSearchFilter)

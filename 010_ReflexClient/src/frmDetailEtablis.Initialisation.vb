@@ -236,7 +236,7 @@ Partial Public Class frmDetailEtablis
         pan_google_maps_recherches.Visible = False 'Non
 
         'state des checkBoxes Actions
-        For i As Integer = 0 To 2
+        For i As Integer = 0 To _NbVoirAction
             EtatCheckBoxesAction_Memoriser(CShort(i))
         Next
 

@@ -74,11 +74,11 @@ Partial Public Class frmDetailEtablis
         End If
         '
         Select Case CShort(cbo_VoirOpport.SelectedValueMember)
-            Case 0
+            Case _iVoirOpport_Tous
                 addAnd(filtre, " filtre_visible = true")
-            Case 1
+            Case _iVoirOpport_Equipe
                 addAnd(filtre, " filtre_equipe = true")
-            Case 2
+            Case _iVoirOpport_Mes
                 addAnd(filtre, " filtre_mes = true")
         End Select
 

@@ -70,12 +70,12 @@ Partial Public Class frmDetailEtablis
         End With
 
         If _oBag.UserProfile.Privilege.VoirComboActionsToutes Then
-            _LibelleVoirAction(0) = g_Local.GetText("_#0329", "Toutes les actions")
+            _LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#0329", "Toutes les actions")
         Else
-            _LibelleVoirAction(0) = g_Local.GetText("_#1132", "Les actions accessibles")
+            _LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#1132", "Les actions accessibles")
         End If
-        _LibelleVoirAction(1) = g_Local.GetText("_#0464", "Les actions de l'équipe")
-        _LibelleVoirAction(2) = g_Local.GetText("_#0330", "Mes actions")
+        _LibelleVoirAction(_iVoirAction_Equipe) = g_Local.GetText("_#0464", "Les actions de l'équipe")
+        _LibelleVoirAction(_iVoirAction_Mes) = g_Local.GetText("_#0330", "Mes actions")
 
         _dt_VoirAction = New DataTable
         With _dt_VoirAction
@@ -86,7 +86,7 @@ Partial Public Class frmDetailEtablis
             ' privilege, the rows are ids 0 and 2, so the combo value still identifies the filter.
             For iVoirAction = 0 To _LibelleVoirAction.GetUpperBound(0)
                 Select Case iVoirAction
-                    Case 1 : bln_VoirItem = _oBag.UserProfile.Privilege.VoirComboActionsEquipeCom
+                    Case _iVoirAction_Equipe : bln_VoirItem = _oBag.UserProfile.Privilege.VoirComboActionsEquipeCom
                     Case Else : bln_VoirItem = True
                 End Select
                 If bln_VoirItem Then
@@ -110,12 +110,12 @@ Partial Public Class frmDetailEtablis
 
         If _oBag.UserProfile.Privilege.VoirListeOpportunites Then
             If _oBag.UserProfile.Privilege.VoirComboOpportunitesToutes Then
-                _LibelleVoirOpport(0) = g_Local.GetText("_#0139", "Toutes les opportunités")
+                _LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#0139", "Toutes les opportunités")
             Else
-                _LibelleVoirOpport(0) = g_Local.GetText("_#1131", "Les opportunités accessibles")
+                _LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#1131", "Les opportunités accessibles")
             End If
-            _LibelleVoirOpport(1) = g_Local.GetText("_#0463", "Les opportunités de l'équipe")
-            _LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités")
+            _LibelleVoirOpport(_iVoirOpport_Equipe) = g_Local.GetText("_#0463", "Les opportunités de l'équipe")
+            _LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités")
             _dt_VoirOpport = New DataTable
             With _dt_VoirOpport
                 .Columns.Add("id", Type.GetType("System.Byte"))
@@ -123,10 +123,10 @@ Partial Public Class frmDetailEtablis
 
                 For iVoirAction = 0 To _LibelleVoirOpport.GetUpperBound(0)
                     Select Case iVoirAction
-                        Case 1 : bln_VoirItem = _oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom
+                        Case _iVoirOpport_Equipe : bln_VoirItem = _oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom
                         ' Mes opportunités is offered only when a sales rep or a business
                         ' follow-up is defined for the user.
-                        Case 2 : bln_VoirItem = _oBag.UserProfile.CommercialDefini Or g_WinUser.SuiviAffaireDefini
+                        Case _iVoirOpport_Mes : bln_VoirItem = _oBag.UserProfile.CommercialDefini Or g_WinUser.SuiviAffaireDefini
                         Case Else : bln_VoirItem = True
                     End Select
                     If bln_VoirItem Then
@@ -141,14 +141,14 @@ Partial Public Class frmDetailEtablis
         Else
             ' Without the opportunity-list privilege, the only row is id 2, Mes opportunités, so
             ' the combo below ends up disabled.
-            _LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités")
+            _LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités")
             _dt_VoirOpport = New DataTable
             With _dt_VoirOpport
                 .Columns.Add("id", Type.GetType("System.Byte"))
                 .Columns.Add("libelle", Type.GetType("System.String"))
                 l_LigneCombo = .NewRow
-                l_LigneCombo.Item("id") = CType(2, Int16)
-                l_LigneCombo.Item("libelle") = _LibelleVoirOpport(2)
+                l_LigneCombo.Item("id") = _iVoirOpport_Mes
+                l_LigneCombo.Item("libelle") = _LibelleVoirOpport(_iVoirOpport_Mes)
                 .Rows.Add(l_LigneCombo)
             End With
         End If
