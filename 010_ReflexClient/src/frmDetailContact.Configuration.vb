@@ -311,12 +311,12 @@ Partial Public Class frmDetailContact
         '----------------------
         '---- Initialisation des libellés ----
         If Me._oBag.UserProfile.Privilege.VoirComboActionsToutes Then
-            Me._LibelleVoirAction(0) = g_Local.GetText("_#0329", "Toutes les actions")
+            Me._LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#0329", "Toutes les actions")
         Else
-            Me._LibelleVoirAction(0) = g_Local.GetText("_#1130", "Toutes les actions accessibles")
+            Me._LibelleVoirAction(_iVoirAction_Tous) = g_Local.GetText("_#1130", "Toutes les actions accessibles")
         End If
-        Me._LibelleVoirAction(1) = g_Local.GetText("_#0464", "Les actions de l'équipe")
-        Me._LibelleVoirAction(2) = g_Local.GetText("_#0330", "Mes actions")
+        Me._LibelleVoirAction(_iVoirAction_Equipe) = g_Local.GetText("_#0464", "Les actions de l'équipe")
+        Me._LibelleVoirAction(_iVoirAction_Mes) = g_Local.GetText("_#0330", "Mes actions")
 
         '---- Initialisation de la DataTable ----
         Me._dt_VoirAction = New DataTable()
@@ -330,7 +330,7 @@ Partial Public Class frmDetailContact
             '---- Ajout des lignes dans le DataTable ----
             For v_NumLib = 0 To Me._LibelleVoirAction.GetUpperBound(0)
                 Select Case v_NumLib
-                    Case 1 ' Les actions de l'équipe
+                    Case _iVoirAction_Equipe ' Les actions de l'équipe
                         ' The team entry appears only with its own privilege. Entries 0 and 2 are
                         ' always added.
                         If Not Me._oBag.UserProfile.Privilege.VoirComboActionsEquipeCom Then
@@ -363,12 +363,12 @@ Partial Public Class frmDetailContact
         If Me._oBag.UserProfile.Privilege.VoirListeOpportunites Then
             '---- Initialisation des libellés ----
             If Me._oBag.UserProfile.Privilege.VoirComboOpportunitesToutes Then
-                Me._LibelleVoirOpport(0) = g_Local.GetText("_#0139", "Toutes les opportunités")
+                Me._LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#0139", "Toutes les opportunités")
             Else
-                Me._LibelleVoirOpport(0) = g_Local.GetText("_#1131", "Les opportunités accessibles")
+                Me._LibelleVoirOpport(_iVoirOpport_Tous) = g_Local.GetText("_#1131", "Les opportunités accessibles")
             End If
-            Me._LibelleVoirOpport(1) = g_Local.GetText("_#0463", "Les opportunités de l'équipe")
-            Me._LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités")
+            Me._LibelleVoirOpport(_iVoirOpport_Equipe) = g_Local.GetText("_#0463", "Les opportunités de l'équipe")
+            Me._LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités")
 
             '---- Initialisation de la DataTable ----
             Me._dt_VoirOpport = New DataTable
@@ -379,12 +379,12 @@ Partial Public Class frmDetailContact
                 '---- Ajout des lignes dans la DataTable ----
                 For v_NumLib = 0 To Me._LibelleVoirOpport.GetUpperBound(0)
                     Select Case v_NumLib
-                        Case 1 ' Les opportunités de l'équipe
+                        Case _iVoirOpport_Equipe ' Les opportunités de l'équipe
                             If Me._oBag.UserProfile.Privilege.VoirComboOpportunitesEquipeCom Then
                             Else
                                 Continue For
                             End If
-                        Case 2 ' Mes opportunités
+                        Case _iVoirOpport_Mes ' Mes opportunités
                             ' "Mes opportunités" needs either a defined salesperson or a defined
                             ' business follow-up. Otherwise the row is skipped.
                             If Me._oBag.UserProfile.CommercialDefini Or g_WinUser.SuiviAffaireDefini Then
@@ -402,7 +402,7 @@ Partial Public Class frmDetailContact
             End With
         Else
             '---- Initialisation des libellés ----
-            Me._LibelleVoirOpport(2) = g_Local.GetText("_#0140", "Mes opportunités")
+            Me._LibelleVoirOpport(_iVoirOpport_Mes) = g_Local.GetText("_#0140", "Mes opportunités")
 
             '---- Initialisation de la DataTable ----
             Me._dt_VoirOpport = New DataTable
@@ -413,8 +413,8 @@ Partial Public Class frmDetailContact
                 ' The id stays 2, the same code "Mes opportunités" carries in the privileged
                 ' branch, so the selected value means the same filter whichever branch built the
                 ' table.
-                v_DataRow.Item("id") = CShort(2)
-                v_DataRow.Item("libelle") = Me._LibelleVoirOpport(2)
+                v_DataRow.Item("id") = _iVoirOpport_Mes
+                v_DataRow.Item("libelle") = Me._LibelleVoirOpport(_iVoirOpport_Mes)
                 .Rows.Add(v_DataRow)
             End With
         End If

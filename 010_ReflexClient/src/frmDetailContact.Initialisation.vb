@@ -31,14 +31,14 @@ Partial Public Class frmDetailContact
     Private _AfficherBarreStatut As Boolean = True
 
     '* Variables grille des opportunités
-    Private _LibelleVoirOpport(2) As String
+    Private _LibelleVoirOpport(_NbVoirOpport) As String
     Private _MtOpport_Total As Double = 0
     Private _MtOpport_Selection As Double = 0
     Private _MtOpport_Pondere_Total As Double = 0
     Private _MtOpport_Pondere_Selection As Double = 0
 
     '* Variables grille des actions
-    Private _LibelleVoirAction(2) As String
+    Private _LibelleVoirAction(_NbVoirAction) As String
     Private _Nb_Actions_Retard As Int32 = 0
 
     Partial Structure sEtatCheckBoxesAction
@@ -57,7 +57,7 @@ Partial Public Class frmDetailContact
     ''' <summary>
     ''' Declared with upper bound 2, so it holds three saved filter states, indexed 0 to 2.
     ''' </summary>
-    Dim _EtatCheckBoxesAction(2) As sEtatCheckBoxesAction
+    Dim _EtatCheckBoxesAction(_NbVoirAction) As sEtatCheckBoxesAction
 
     Dim _ToolTip As New ToolTip
 
@@ -228,9 +228,9 @@ Partial Public Class frmDetailContact
         'Etat des checkboxes (Actions)
         Dim intCompteur As Int16
         ' This runs after the default checkbox values above, so each of the three slots 0 to 2 is
-        ' recorded from those defaults. The bound 2 must match the upper bound of
+        ' recorded from those defaults. _NbVoirAction is also the upper bound of
         ' _EtatCheckBoxesAction.
-        For intCompteur = 0 To 2
+        For intCompteur = 0 To _NbVoirAction
             Call EtatCheckBoxesAction_Memoriser(intCompteur)
         Next
 

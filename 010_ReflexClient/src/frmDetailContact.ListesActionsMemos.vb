@@ -399,17 +399,17 @@ Partial Public Class frmDetailContact
         ' Only values 0, 1 and 2 add a scope criterion. Any other value leaves the list unscoped.
         Select Case CShort(cbo_VoirAction.SelectedValueMember)
 
-            Case 0
+            Case _iVoirAction_Tous
                 ' Consultation de la liste visible
                 ' ---------------------------------
                 addAnd(sCriteres, " filtre_visible = true")
 
-            Case 1
+            Case _iVoirAction_Equipe
                 ' Consultation de la liste de l'equipe
                 ' ------------------------------------
                 addAnd(sCriteres, " filtre_equipe = true")
 
-            Case 2
+            Case _iVoirAction_Mes
                 ' Consultation de la liste des actions qui me concernent
                 ' -------------------------------------------------------
                 addAnd(sCriteres, " filtre_mes = true")
