@@ -214,10 +214,7 @@ Partial Public Class frmDetailEtablis
 
 #Region "Recents"
     Private Sub Recents_New()
-        ' The timestamp is read once and passed in.
-        Dim _Now As DateTime = Now
-
-        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_etablissement, row_DetailEtablis.id_etablissement, _Now)
+        _App_Recents.Add_Recent(ds_ListeRecents, eSchemaTable.crmd_etablissement, row_DetailEtablis.id_etablissement, Now)
 
 
     End Sub
