@@ -148,7 +148,7 @@ Partial Public Class claAppSynchro
     Private Function ControleID(ByVal p_nom_zone_id As String, ByVal row_id As Integer, ByVal p_nom_zone_cle As String, ByVal p_cle As Integer) As Boolean
         If row_id <= 0 Then
             ' For example: "id_env  must be greater than zero (id_contact = 42)".
-            f_AffMsg("Internal error : " & p_nom_zone_id & "  must be greater than zero " & "(" & p_nom_zone_cle & " = " & CInt(p_cle) & ")", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Internal error")
+            f_AffMsg("Internal error : " & p_nom_zone_id & "  must be greater than zero " & "(" & p_nom_zone_cle & " = " & p_cle & ")", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Internal error")
             Return False
         End If
         Return True
@@ -306,7 +306,7 @@ Partial Public Class claAppSynchro
         For i = _NbTables To 1 Step -1
             ' Progress runs from 9 upward, after the two fixed tables at 7. With _NbTables =
             ' 30, i = 30 gives 9 and i = 1 gives 38.
-            ActualiseFenetreProgression(CInt(9 + _NbTables - i), l_prefixe & _Tables(i))
+            ActualiseFenetreProgression(9 + _NbTables - i, l_prefixe & _Tables(i))
             ' When the flag is set, crmp_commune_fr is skipped both here and in the rebuild
             ' loop, so its existing rows are kept on both sides. Both loops must skip it
             ' together.
@@ -352,7 +352,7 @@ Partial Public Class claAppSynchro
         For i = _NbTables To 1 Step -1
             ' The offset is 10 rather than 9 because the three fixed tables above use steps 7
             ' to 9.
-            ActualiseFenetreProgression(CInt(10 + _NbTables - i), l_prefixe & _Tables(i))
+            ActualiseFenetreProgression(10 + _NbTables - i, l_prefixe & _Tables(i))
             If _Flag_Ignorer_commune_fr AndAlso _Tables(i) = "crmp_commune_fr" Then
                 Continue For
             End If
@@ -370,7 +370,7 @@ Partial Public Class claAppSynchro
         For i = 1 To _NbTables
             ' Copy progress starts at 51 for the first table, which comes after the purge
             ' steps.
-            ActualiseFenetreProgression(CInt(40 + 10 + i), l_prefixe & _Tables(i))
+            ActualiseFenetreProgression(40 + 10 + i, l_prefixe & _Tables(i))
             If _Flag_Ignorer_commune_fr AndAlso _Tables(i) = "crmp_commune_fr" Then
                 Continue For
             End If

@@ -111,13 +111,13 @@ Partial Public Class claAppSynchro
                             _MessageErreur_Session = "Internal Warning : Update flag found before create flag." _
                             & Chr(13) & "[id_table = " & l_row.id_table _
                             & " id_cle_table = " & l_row.id_cle_table & "]"
-                            Me.f_AffMsg(_MessageErreur_Session, CType(MsgBoxStyle.Critical, MsgBoxStyle), "Warning")
+                            Me.f_AffMsg(_MessageErreur_Session, MsgBoxStyle.Critical, "Warning")
                         End If
                         If _Flag_Modification_Detectee = True Then
                             _MessageErreur_Session = "Internal Warning : Delete flag found before create flag." _
                             & Chr(13) & "[id_table = " & l_row.id_table _
                             & " id_cle_table = " & l_row.id_cle_table & "]"
-                            Me.f_AffMsg(_MessageErreur_Session, CType(MsgBoxStyle.Critical, MsgBoxStyle), "Warning")
+                            Me.f_AffMsg(_MessageErreur_Session, MsgBoxStyle.Critical, "Warning")
                         End If
 
                         ' Create flag 250 on a record already present on the client is an error.
