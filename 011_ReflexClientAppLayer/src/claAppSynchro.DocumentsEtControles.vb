@@ -272,7 +272,7 @@ Partial Public Class claAppSynchro
         _ErrorMsg = ""
 
         ' Récupération taille modifiable de la base de données (3500 Mo)
-        Dim w_Taille_Modif_PJ As Long = 3500
+        Dim w_Taille_Modif_PJ As Long = ctTailleEpurationBaseDocClientEnMo
         ' Mo to Ko, the unit returned by GetDataBaseSizeKo.
         w_Taille_Modif_PJ = w_Taille_Modif_PJ * 1024
 

@@ -574,7 +574,7 @@ Partial Public Class claAppSynchro
         ' Both limits are in Ko to compare with _Taille_Base_Ko: 3500 * 1024 = 3,584,000 Ko for
         ' the warning and 3900 * 1024 = 3,993,600 Ko for the stop.
         l_fre_base_Size_warning_stop_Trans = 3500 : l_fre_base_Size_warning_stop_Trans = l_fre_base_Size_warning_stop_Trans * 1024
-        l_fre_base_Size_stop_Trans = 3900 : l_fre_base_Size_stop_Trans = l_fre_base_Size_stop_Trans * 1024
+        l_fre_base_Size_stop_Trans = ctTailleMaxBaseDocServerEnMo : l_fre_base_Size_stop_Trans = l_fre_base_Size_stop_Trans * 1024
 
         l_nb_enr_body = 0
         l_trace_each_multiple_of_x = 5
@@ -646,7 +646,7 @@ Partial Public Class claAppSynchro
                             ' base proche de la taille maximale : warning
                             If l_trace_every_14_minutes = False Then
                                 Me.f_Add_MessageWarning_Session(g_Local.GetText("_#0326", "La taille maximale de la base serveur va bientôt être atteinte (%1/%2 Mo)", _
-                                    CStr(_Taille_Base_Ko \ 1024), CStr(3900)))
+                                    CStr(_Taille_Base_Ko \ 1024), CStr(ctTailleMaxBaseDocServerEnMo)))
                                 l_trace_every_14_minutes = True
                             End If
 
