@@ -152,7 +152,7 @@ Partial Public MustInherit Class claAppCubeAbstract
 
             ' Axis 0 removes the column from the cube axes, and List_Field False removes it
             ' from the lists.
-            l_rowConf.Cube_Axis = 0
+            l_rowConf.Cube_Axis = eCubeAxe.eUndefined
             l_rowConf.List_Field = False
 
             'Si la rubrique a une autre colonne associée on désactive aussi la colonne associée

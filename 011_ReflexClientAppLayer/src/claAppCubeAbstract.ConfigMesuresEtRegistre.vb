@@ -111,7 +111,7 @@ Partial Public MustInherit Class claAppCubeAbstract
 
         ' Only fields with Cube_Axis 2 whose short or long name holds a "$" are rewritten, and
         ' only those already present in p_dt.
-        l_filter = _dsCubeSchema.dtCubeChamp.Cube_AxisColumn.ColumnName & " = " & CStr(2) & " AND " _
+        l_filter = _dsCubeSchema.dtCubeChamp.Cube_AxisColumn.ColumnName & " = " & CStr(eCubeAxe.eMesure) & " AND " _
                     & "(" & _dsCubeSchema.dtCubeChamp.ShortNameColumn.ColumnName & " like '%$%'" & " OR " _
                     & _dsCubeSchema.dtCubeChamp.Cube_LongNameColumn.ColumnName & " like '%$%')"
 

@@ -315,7 +315,7 @@ Public Class ClaAppCubeOpport
         Dim indic As String = g_DataLayer.ReadRegistry("autosync_pref_opport_indic_lib", "")
         ' The unit defaults to 2. Val reads non-numeric text as 0, and CShort throws
         ' OverflowException above 32767, for example for 70000.
-        Dim indic_unite As Short = CShort(Val(g_DataLayer.ReadRegistry("autosync_pref_opport_indic_unite", CStr(2))))
+        Dim indic_unite As Short = CShort(Val(g_DataLayer.ReadRegistry("autosync_pref_opport_indic_unite", CStr(eCubeStyleMesure.mesure_poids_tonnes))))
         Dim indic_calcule As String = g_DataLayer.ReadRegistry("autosync_pref_opport_indic_calcule_lib", "")
 
         ' compléter / personnaliser le dictionnaire /
