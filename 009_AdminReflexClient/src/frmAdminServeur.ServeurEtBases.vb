@@ -64,7 +64,7 @@ Partial Public Class frmAdminServeur
         txt_pref_opport_indic_lib.BoxText = _App_Serveur.LireRegistre("autosync_pref_opport_indic_lib", "")
         ' The stored unit comes back from the registry and is converted with Val to the Int32 the
         ' combo's Id column holds (a Double matches no item). It defaults to 2 when unset.
-        cbo_pref_opport_indic_unite.SelectedValue = CInt(Val(_App_Serveur.LireRegistre("autosync_pref_opport_indic_unite", 2)))
+        cbo_pref_opport_indic_unite.SelectedValue = CInt(Val(_App_Serveur.LireRegistre("autosync_pref_opport_indic_unite", eCubeStyleMesure.mesure_poids_tonnes)))
         txt_pref_opport_indic_calcule_lib.BoxText = _App_Serveur.LireRegistre("autosync_pref_opport_indic_calcule_lib", "")
 
         txt_SmtpServer.BoxText = _App_Serveur.LireRegistre("autosync_pref_smtpserver", "")
