@@ -90,7 +90,7 @@ Partial Public Class claAppSynchro
             '
             '--------------   SOCIETE  --------------
             '
-            Case 1
+            Case eSchemaTable.crmd_societe
                 Remove_dataset_client = _DataSociete_Cli.Remove_Societe(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataSociete_Cli.ErrorMsg
@@ -99,7 +99,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------   CONTACT  --------------
                 '
-            Case 2
+            Case eSchemaTable.crmd_contact
                 Remove_dataset_client = _DataContact_Cli.Remove_Contact(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataContact_Cli.ErrorMsg
@@ -108,7 +108,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------   ETABLIS  --------------
                 '
-            Case 3
+            Case eSchemaTable.crmd_etablissement
                 Remove_dataset_client = _DataEtablis_Cli.Remove_Etablis(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataEtablis_Cli.ErrorMsg
@@ -117,7 +117,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------   GROUPE  --------------
                 '
-            Case 4
+            Case eSchemaTable.crmd_groupe
                 Remove_dataset_client = _DataGroupe_Cli.Remove_groupe(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataGroupe_Cli.ErrorMsg
@@ -126,7 +126,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  Filiale --------------
                 '
-            Case 5
+            Case eSchemaTable.crmd_filiale
                 Remove_dataset_client = _DataFiliale_Cli.Remove_Filiale(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataFiliale_Cli.ErrorMsg
@@ -135,7 +135,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  Projet  --------------
                 '
-            Case 125
+            Case eSchemaTable.crmd_projet
                 Remove_dataset_client = _DataProjet_Cli.Remove_Projet(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataProjet_Cli.ErrorMsg
@@ -144,31 +144,31 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  Opportunite --------------
                 '
-            Case 7
+            Case eSchemaTable.crmd_opport_info
                 Remove_dataset_client = _DataOpport_Cli.Remove_opport(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataOpport_Cli.ErrorMsg
                 End If
 
-            Case 8
+            Case eSchemaTable.crmd_opport_etape
                 Remove_dataset_client = _DataOpportEtape_Cli.Remove_opport_etape(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataOpportEtape_Cli.ErrorMsg
                 End If
 
-            Case 9
+            Case eSchemaTable.crmd_opport_prod
                 Remove_dataset_client = _DataOpportProd_Cli.Remove_opport_prod(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataOpportProd_Cli.ErrorMsg
                 End If
 
-            Case 10
+            Case eSchemaTable.crmd_opport_part
                 Remove_dataset_client = _DataOpportPart_Cli.Remove_Opport_Part(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataOpportPart_Cli.ErrorMsg
                 End If
 
-            Case 11
+            Case eSchemaTable.crmd_opport_conc
                 Remove_dataset_client = _DataOpportConc_Cli.Remove_Opport_Conc(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataOpportConc_Cli.ErrorMsg
@@ -177,7 +177,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  Action --------------
                 '
-            Case 43
+            Case eSchemaTable.crmd_action
                 Remove_dataset_client = _DataAction_Cli.Remove_Action(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataAction_Cli.ErrorMsg
@@ -186,7 +186,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  Memo --------------
                 '
-            Case 45
+            Case eSchemaTable.crmd_memo
                 Remove_dataset_client = _DataMemo_Cli.Remove_Memo(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataMemo_Cli.ErrorMsg
@@ -195,7 +195,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  META DATAS --------------
                 '
-            Case 50
+            Case eSchemaTable.crmd_meta_data
                 Remove_dataset_client = _DataMetaData_Cli.Remove_Meta_Data_ById(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataMetaData_Cli.ErrorMsg
@@ -204,7 +204,7 @@ Partial Public Class claAppSynchro
                 '
                 '--------------  doc  --------------
                 '
-            Case 100
+            Case eSchemaTable.crmd_doc_header
                 Remove_dataset_client = _DataDoc_Cli.Remove_Doc_Header(p_id_cle)
                 If Remove_dataset_client = False Then
                     _MessageErreur_Session = _DataDoc_Cli.ErrorMsg
@@ -225,13 +225,13 @@ Partial Public Class claAppSynchro
     Private Function Delete_dataset_client(ByVal p_id_table As Byte, ByVal p_id_cle As Integer) As Boolean
         Select Case p_id_table
 
-            Case 8
+            Case eSchemaTable.crmd_opport_etape
                 Delete_dataset_client = _DataOpportEtape_Cli.Delete_Opport_Etape_ById(p_id_cle)
                 If Delete_dataset_client = False Then
                     _MessageErreur_Session = _DataOpportEtape_Cli.ErrorMsg
                 End If
 
-            Case 50
+            Case eSchemaTable.crmd_meta_data
                 Delete_dataset_client = _DataMetaData_Cli.Delete_Meta_Data_ById(p_id_cle)
                 If Delete_dataset_client = False Then
                     _MessageErreur_Session = _DataMetaData_Cli.ErrorMsg
@@ -259,73 +259,73 @@ Partial Public Class claAppSynchro
             '
             '--------------   SOCIETE  --------------
             '
-            Case 1
+            Case eSchemaTable.crmd_societe
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsSociete_Cli, _dsSociete_Srv, p_id_colonne, p_modifie_srv)
 
 
                 '
                 '--------------   CONTACT  --------------
                 '
-            Case 2
+            Case eSchemaTable.crmd_contact
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsContact_Cli, _dsContact_Srv, p_id_colonne, p_modifie_srv)
 
 
                 '
                 '--------------   ETABLIS  --------------
                 '
-            Case 3
+            Case eSchemaTable.crmd_etablissement
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsEtablis_Cli, _dsEtablis_Srv, p_id_colonne, p_modifie_srv)
                 '
                 '--------------   GROUPE  --------------
                 '
-            Case 4
+            Case eSchemaTable.crmd_groupe
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsGroupe_Cli, _dsGroupe_Srv, p_id_colonne, p_modifie_srv)
                 '
                 '--------------   FILIALE  --------------
                 '
-            Case 5
+            Case eSchemaTable.crmd_filiale
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsFiliale_Cli, _dsFiliale_Srv, p_id_colonne, p_modifie_srv)
 
                 '
                 '--------------   PROJET  --------------
                 '
-            Case 125
+            Case eSchemaTable.crmd_projet
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsProjet_Cli, _dsProjet_Srv, p_id_colonne, p_modifie_srv)
 
                 '
                 '--------------   OPPORTUNITE  --------------
                 '
-            Case 7
+            Case eSchemaTable.crmd_opport_info
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsOpport_Cli, _dsOpport_Srv, p_id_colonne, p_modifie_srv)
 
-            Case 8
+            Case eSchemaTable.crmd_opport_etape
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsOpportEtape_Cli, _dsOpportEtape_Srv, p_id_colonne, p_modifie_srv)
-            Case 9
+            Case eSchemaTable.crmd_opport_prod
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsOpportProd_Cli, _dsOpportProd_Srv, p_id_colonne, p_modifie_srv)
-            Case 10
+            Case eSchemaTable.crmd_opport_part
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsOpportPart_Cli, _dsOpportPart_Srv, p_id_colonne, p_modifie_srv)
-            Case 11
+            Case eSchemaTable.crmd_opport_conc
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsOpportConc_Cli, _dsOpportConc_Srv, p_id_colonne, p_modifie_srv)
                 '
                 '--------------   ACTION  --------------
                 '
-            Case 43
+            Case eSchemaTable.crmd_action
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsAction_Cli, _dsAction_Srv, p_id_colonne, p_modifie_srv)
                 '
                 '--------------   MEMO  --------------
                 '
-            Case 45
+            Case eSchemaTable.crmd_memo
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsMemo_Cli, _dsMemo_Srv, p_id_colonne, p_modifie_srv)
 
                 '
                 '--------------  META DATAS
                 '
-            Case 50
+            Case eSchemaTable.crmd_meta_data
                 Actualise_dataset_client_ou_serveur = Difference_entre_deux_colonnes(_dsMetaData_Cli, _dsMetaData_Srv, p_id_colonne, p_modifie_srv)
                 '
                 '--------------  STOCKAGE DOC
                 '
-            Case 100
+            Case eSchemaTable.crmd_doc_header
                 ' For document headers, column 200 also records which side is to be updated. The
                 ' flag is set before the comparison, so it becomes True even when both values turn
                 ' out equal.

@@ -267,7 +267,7 @@ Partial Public Class claAppSynchro
         '  - SYNCHRO Réparation : id_cle de la ligne Modif_Histo traitée
         '-----------------------------------------------------------
         Select Case p_id_table
-            Case 1  'Societe
+            Case eSchemaTable.crmd_societe  'Societe
                 ' The datasets are rebuilt on every call so no rows from a previous key remain.
                 ' The data-access objects are created once and reused.
                 _dsSociete_Cli = New dsSociete0
@@ -310,7 +310,7 @@ Partial Public Class claAppSynchro
                         End If
                     End If
                 End If
-            Case 2  'Contact
+            Case eSchemaTable.crmd_contact  'Contact
                 _dsContact_Cli = New dsContact0
                 If _DataContact_Cli Is Nothing Then _DataContact_Cli = New ReflexClient.DataLayer.claDataContact(0, 1)
                 If Not (_DataContact_Cli.Fill_Detail_Contact(_dsContact_Cli, p_id_cle)) Then
@@ -341,7 +341,7 @@ Partial Public Class claAppSynchro
                         End If
                     End If
                 End If
-            Case 3  'Etablissement
+            Case eSchemaTable.crmd_etablissement  'Etablissement
                 _dsEtablis_Cli = New dsEtablissement0
                 If _DataEtablis_Cli Is Nothing Then _DataEtablis_Cli = New ReflexClient.DataLayer.claDataEtablis(0, 1)
                 If Not (_DataEtablis_Cli.Fill_Detail_Etablis(_dsEtablis_Cli, p_id_cle)) Then
@@ -372,7 +372,7 @@ Partial Public Class claAppSynchro
                         End If
                     End If
                 End If
-            Case 4  'Groupe
+            Case eSchemaTable.crmd_groupe  'Groupe
                 _dsGroupe_Cli = New dsGroupe0
                 If _DataGroupe_Cli Is Nothing Then _DataGroupe_Cli = New ReflexClient.DataLayer.claDataGroupe(0, 1)
                 If Not (_DataGroupe_Cli.Fill_Detail_groupe(_dsGroupe_Cli, p_id_cle)) Then
@@ -392,7 +392,7 @@ Partial Public Class claAppSynchro
 
                 _dsGroupe_Cli.crmd_groupe.IdentifyColumns()
 
-            Case 5  'Filiale
+            Case eSchemaTable.crmd_filiale  'Filiale
                 _dsFiliale_Cli = New dsFiliale0
                 If _DataFiliale_Cli Is Nothing Then _DataFiliale_Cli = New ReflexClient.DataLayer.claDataFiliale(0, 1)
                 If Not (_DataFiliale_Cli.Fill_Detail_Filiale(_dsFiliale_Cli, p_id_cle)) Then
@@ -412,7 +412,7 @@ Partial Public Class claAppSynchro
 
                 _dsFiliale_Cli.crmd_filiale.IdentifyColumns()
 
-            Case 125 'Projet
+            Case eSchemaTable.crmd_projet 'Projet
                 _dsProjet_Cli = New dsProjet0
                 If _DataProjet_Cli Is Nothing Then _DataProjet_Cli = New ReflexClient.DataLayer.claDataProjet(0, 1)
                 If Not (_DataProjet_Cli.Fill_Detail_projet(_dsProjet_Cli, p_id_cle)) Then
@@ -432,7 +432,7 @@ Partial Public Class claAppSynchro
 
                 _dsProjet_Cli.crmd_projet.IdentifyColumns()
 
-            Case 7  'Opportunité
+            Case eSchemaTable.crmd_opport_info  'Opportunité
                 _dsOpport_Cli = New dsOpport0
                 If _DataOpport_Cli Is Nothing Then _DataOpport_Cli = New ReflexClient.DataLayer.claDataOpport(0, 1)
                 If Not (_DataOpport_Cli.Fill_Detail_opport(_dsOpport_Cli, p_id_cle)) Then
@@ -452,7 +452,7 @@ Partial Public Class claAppSynchro
 
                 _dsOpport_Cli.crmd_opport_info.IdentifyColumns()
 
-            Case 8  'OpportEtape
+            Case eSchemaTable.crmd_opport_etape  'OpportEtape
                 _dsOpportEtape_Cli = New dsOpportEtape0
                 If _DataOpportEtape_Cli Is Nothing Then _DataOpportEtape_Cli = New ReflexClient.DataLayer.claDataOpportEtape(0, 1)
                 If Not (_DataOpportEtape_Cli.Fill_Detail_opport_etape(_dsOpportEtape_Cli, p_id_cle)) Then
@@ -472,7 +472,7 @@ Partial Public Class claAppSynchro
 
                 _dsOpportEtape_Cli.crmd_opport_etape.IdentifyColumns()
 
-            Case 9  'OpportProd
+            Case eSchemaTable.crmd_opport_prod  'OpportProd
                 _dsOpportProd_Cli = New dsOpportProd0
                 If _DataOpportProd_Cli Is Nothing Then _DataOpportProd_Cli = New ReflexClient.DataLayer.claDataOpportProd(0, 1)
                 If Not (_DataOpportProd_Cli.Fill_Detail_opport_prod(_dsOpportProd_Cli, p_id_cle)) Then
@@ -492,7 +492,7 @@ Partial Public Class claAppSynchro
 
                 _dsOpportProd_Cli.crmd_opport_prod.IdentifyColumns()
 
-            Case 10  'OpportPart
+            Case eSchemaTable.crmd_opport_part  'OpportPart
                 _dsOpportPart_Cli = New dsOpportPart0
                 If _DataOpportPart_Cli Is Nothing Then _DataOpportPart_Cli = New ReflexClient.DataLayer.claDataOpportPart(0, 1)
                 If Not (_DataOpportPart_Cli.Fill_Detail_Opport_Part(_dsOpportPart_Cli, p_id_cle)) Then
@@ -512,7 +512,7 @@ Partial Public Class claAppSynchro
 
                 _dsOpportPart_Cli.crmd_opport_part.IdentifyColumns()
 
-            Case 11 'OpportConc
+            Case eSchemaTable.crmd_opport_conc 'OpportConc
                 _dsOpportConc_Cli = New dsOpportConc0
                 If _DataOpportConc_Cli Is Nothing Then _DataOpportConc_Cli = New ReflexClient.DataLayer.claDataOpportConc(0, 1)
                 If Not (_DataOpportConc_Cli.Fill_Detail_Opport_Conc(_dsOpportConc_Cli, p_id_cle)) Then
@@ -532,7 +532,7 @@ Partial Public Class claAppSynchro
 
                 _dsOpportConc_Cli.crmd_opport_conc.IdentifyColumns()
 
-            Case 43  'Action
+            Case eSchemaTable.crmd_action  'Action
                 _dsAction_Cli = New dsAction0
                 ' The Action data objects also take a context argument, fixed here to
                 ' Standard_Action for both sides.
@@ -554,7 +554,7 @@ Partial Public Class claAppSynchro
 
                 _dsAction_Cli.crmd_action.IdentifyColumns()
 
-            Case 45  'Memo
+            Case eSchemaTable.crmd_memo  'Memo
                 _dsMemo_Cli = New dsMemo0
                 If _DataMemo_Cli Is Nothing Then _DataMemo_Cli = New ReflexClient.DataLayer.claDataMemo(0, 0, 1)
                 If Not (_DataMemo_Cli.Fill_Detail_Memo(_dsMemo_Cli, p_id_cle)) Then
@@ -574,7 +574,7 @@ Partial Public Class claAppSynchro
 
                 _dsMemo_Cli.crmd_memo.IdentifyColumns()
 
-            Case 50  'MetaData
+            Case eSchemaTable.crmd_meta_data  'MetaData
                 _dsMetaData_Cli = New dsMetaData0
                 If _DataMetaData_Cli Is Nothing Then _DataMetaData_Cli = New ReflexClient.DataLayer.claDataMeta(0, 0, 1)
                 If Not (_DataMetaData_Cli.Fill_Detail_Meta_Data_ById(_dsMetaData_Cli, p_id_cle)) Then
@@ -593,7 +593,7 @@ Partial Public Class claAppSynchro
                 End If
 
                 _dsMetaData_Cli.crmd_meta_data.IdentifyColumns()
-            Case 100 'Doc
+            Case eSchemaTable.crmd_doc_header 'Doc
 
                 'les tables crmd_docXXX sont ajoutees dans _dstmpReparation
                 'avant la lecture de la vue v_repar_modif dans claAppSynchroReparation2.VSOD_GetTachesAtraiter.

@@ -18,7 +18,7 @@ Partial Public Class claAppSynchro
         ' record.
         _Flag_Enr_Srv_Trouve = False
         Select Case p_id_table
-            Case 50 'Table des méta données
+            Case eSchemaTable.crmd_meta_data 'Table des méta données
                 ' Metadata is looked up by the id_table and id_cle_table of client row 0, not by
                 ' id_meta_data.
                 _Index_Cli = _dsMetaData_Cli.crmd_meta_data.Rows(0).Item("id_table")
@@ -37,7 +37,7 @@ Partial Public Class claAppSynchro
                 If _dsMetaData_Srv.crmd_meta_data.Rows.Count <> 0 Then
                     _Flag_Enr_Srv_Trouve = True
                 End If
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 ' Sales stages are matched on the pair id_opport and id_etape_vente.
                 _Index_Cli = _dsOpportEtape_Cli.crmd_opport_etape.Rows(0).Item("id_opport")
                 _Id_Cle_Table_Srv = _dsOpportEtape_Cli.crmd_opport_etape.Rows(0).Item("id_etape_vente")
@@ -131,11 +131,11 @@ Partial Public Class claAppSynchro
         _Histo_dsModif = New dsModif0
 
         Select Case p_id_table
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 ' Sales stages are not merged: the client copy is only deleted and the server
                 ' keeps its record.
                 Delete_dataset_client(p_id_table, p_id_cle_table_client)
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 ' _dsMetaData_Srv must already hold the server record, as
                 ' Detecte_Conflit_Index_sur_Serveur leaves it after finding one. With no row,
                 ' Rows(0) raises an IndexOutOfRangeException.
@@ -311,35 +311,35 @@ Partial Public Class claAppSynchro
     Private Function Create_dataset_Serveur(ByVal p_id_table As Byte) As Boolean
 
         Select Case p_id_table
-            Case 1 'Table des sociétés
+            Case eSchemaTable.crmd_societe 'Table des sociétés
                 If Copy_Dataset(_dsSociete_Cli, _dsSociete_Srv) = False Then Return False
-            Case 2 'Table des contacts
+            Case eSchemaTable.crmd_contact 'Table des contacts
                 If Copy_Dataset(_dsContact_Cli, _dsContact_Srv) = False Then Return False
-            Case 3 'Table des établissements
+            Case eSchemaTable.crmd_etablissement 'Table des établissements
                 If Copy_Dataset(_dsEtablis_Cli, _dsEtablis_Srv) = False Then Return False
-            Case 4 'Table des groupes
+            Case eSchemaTable.crmd_groupe 'Table des groupes
                 If Copy_Dataset(_dsGroupe_Cli, _dsGroupe_Srv) = False Then Return False
-            Case 5 'Table des filiales
+            Case eSchemaTable.crmd_filiale 'Table des filiales
                 If Copy_Dataset(_dsFiliale_Cli, _dsFiliale_Srv) = False Then Return False
-            Case 125 'Table des projets
+            Case eSchemaTable.crmd_projet 'Table des projets
                 If Copy_Dataset(_dsProjet_Cli, _dsProjet_Srv) = False Then Return False
-            Case 7 'Table des opportunités
+            Case eSchemaTable.crmd_opport_info 'Table des opportunités
                 If Copy_Dataset(_dsOpport_Cli, _dsOpport_Srv) = False Then Return False
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 If Copy_Dataset(_dsOpportEtape_Cli, _dsOpportEtape_Srv) = False Then Return False
-            Case 9 'La table des produit d'une opport
+            Case eSchemaTable.crmd_opport_prod 'La table des produit d'une opport
                 If Copy_Dataset(_dsOpportProd_Cli, _dsOpportProd_Srv) = False Then Return False
-            Case 10 'La table des Participants
+            Case eSchemaTable.crmd_opport_part 'La table des Participants
                 If Copy_Dataset(_dsOpportPart_Cli, _dsOpportPart_Srv) = False Then Return False
-            Case 11 'La table des concurrents d'une opport
+            Case eSchemaTable.crmd_opport_conc 'La table des concurrents d'une opport
                 If Copy_Dataset(_dsOpportConc_Cli, _dsOpportConc_Srv) = False Then Return False
-            Case 43 'La table des actions
+            Case eSchemaTable.crmd_action 'La table des actions
                 If Copy_Dataset(_dsAction_Cli, _dsAction_Srv) = False Then Return False
-            Case 45 'La table des memos
+            Case eSchemaTable.crmd_memo 'La table des memos
                 If Copy_Dataset(_dsMemo_Cli, _dsMemo_Srv) = False Then Return False
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 If Copy_Dataset(_dsMetaData_Cli, _dsMetaData_Srv) = False Then Return False
-            Case 100 'La table des docs Header
+            Case eSchemaTable.crmd_doc_header 'La table des docs Header
                 If Copy_Dataset(_dsDocHeader_Cli, _dsDocHeader_Srv) = False Then Return False
                 ' Set after the copy and before the save, so it stays True even if the save then
                 ' fails.
@@ -364,35 +364,35 @@ Partial Public Class claAppSynchro
     Private Function Create_dataset_Client(ByVal p_id_table As Byte) As Boolean
 
         Select Case p_id_table
-            Case 1 'Table des sociétés
+            Case eSchemaTable.crmd_societe 'Table des sociétés
                 If Copy_Dataset(_dsSociete_Srv, _dsSociete_Cli) = False Then Return False
-            Case 2 'Table des contacts
+            Case eSchemaTable.crmd_contact 'Table des contacts
                 If Copy_Dataset(_dsContact_Srv, _dsContact_Cli) = False Then Return False
-            Case 3 'Table des établissements
+            Case eSchemaTable.crmd_etablissement 'Table des établissements
                 If Copy_Dataset(_dsEtablis_Srv, _dsEtablis_Cli) = False Then Return False
-            Case 4 'Table des groupes
+            Case eSchemaTable.crmd_groupe 'Table des groupes
                 If Copy_Dataset(_dsGroupe_Srv, _dsGroupe_Cli) = False Then Return False
-            Case 5 'Table des filiales
+            Case eSchemaTable.crmd_filiale 'Table des filiales
                 If Copy_Dataset(_dsFiliale_Srv, _dsFiliale_Cli) = False Then Return False
-            Case 125 'Table des projets
+            Case eSchemaTable.crmd_projet 'Table des projets
                 If Copy_Dataset(_dsProjet_Srv, _dsProjet_Cli) = False Then Return False
-            Case 7 'Table des opportunités
+            Case eSchemaTable.crmd_opport_info 'Table des opportunités
                 If Copy_Dataset(_dsOpport_Srv, _dsOpport_Cli) = False Then Return False
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 If Copy_Dataset(_dsOpportEtape_Srv, _dsOpportEtape_Cli) = False Then Return False
-            Case 9 'La table des produit d'une opport
+            Case eSchemaTable.crmd_opport_prod 'La table des produit d'une opport
                 If Copy_Dataset(_dsOpportProd_Srv, _dsOpportProd_Cli) = False Then Return False
-            Case 10 'La table des Participants
+            Case eSchemaTable.crmd_opport_part 'La table des Participants
                 If Copy_Dataset(_dsOpportPart_Srv, _dsOpportPart_Cli) = False Then Return False
-            Case 11 'La table des concurrents d'une opport
+            Case eSchemaTable.crmd_opport_conc 'La table des concurrents d'une opport
                 If Copy_Dataset(_dsOpportConc_Srv, _dsOpportConc_Cli) = False Then Return False
-            Case 43 'La table des actions
+            Case eSchemaTable.crmd_action 'La table des actions
                 If Copy_Dataset(_dsAction_Srv, _dsAction_Cli) = False Then Return False
-            Case 45 'La table des memos
+            Case eSchemaTable.crmd_memo 'La table des memos
                 If Copy_Dataset(_dsMemo_Srv, _dsMemo_Cli) = False Then Return False
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 If Copy_Dataset(_dsMetaData_Srv, _dsMetaData_Cli) = False Then Return False
-            Case 100 'La table des docs Header
+            Case eSchemaTable.crmd_doc_header 'La table des docs Header
                 If Copy_Dataset(_dsDocHeader_Srv, _dsDocHeader_Cli) = False Then Return False
                 ' Set after the copy and before the save, so it stays True even if the save then
                 ' fails.
@@ -418,49 +418,49 @@ Partial Public Class claAppSynchro
     ''' </summary>
     Private Function Update_dataset_serveur(ByVal p_id_table As Byte) As Boolean
         Select Case p_id_table
-            Case 1 'Table des sociétés
+            Case eSchemaTable.crmd_societe 'Table des sociétés
                 Update_dataset_serveur = _DataSociete_Srv.Update_Detail_Societe(_dsSociete_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataSociete_Srv.ErrorMsg
-            Case 2 'Table des contacts
+            Case eSchemaTable.crmd_contact 'Table des contacts
                 Update_dataset_serveur = _DataContact_Srv.Update_Detail_Contact(_dsContact_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataContact_Srv.ErrorMsg
-            Case 3 'Table des établissements
+            Case eSchemaTable.crmd_etablissement 'Table des établissements
                 Update_dataset_serveur = _DataEtablis_Srv.Update_Detail_Etablis(_dsEtablis_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataEtablis_Srv.ErrorMsg
-            Case 4 'Table des groupes
+            Case eSchemaTable.crmd_groupe 'Table des groupes
                 Update_dataset_serveur = _DataGroupe_Srv.Update_Detail_groupe(_dsGroupe_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataGroupe_Srv.ErrorMsg
-            Case 5 'Table des filiales
+            Case eSchemaTable.crmd_filiale 'Table des filiales
                 Update_dataset_serveur = _DataFiliale_Srv.Update_Detail_Filiale(_dsFiliale_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataFiliale_Srv.ErrorMsg
-            Case 125 'Table des projets
+            Case eSchemaTable.crmd_projet 'Table des projets
                 Update_dataset_serveur = _DataProjet_Srv.Update_Detail_projet(_dsProjet_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataProjet_Srv.ErrorMsg
-            Case 7 'Table des opportunités
+            Case eSchemaTable.crmd_opport_info 'Table des opportunités
                 Update_dataset_serveur = _DataOpport_Srv.Update_Detail_opport(_dsOpport_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataOpport_Srv.ErrorMsg
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 Update_dataset_serveur = _DataOpportEtape_Srv.Update_Detail_opport_etape(_dsOpportEtape_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataOpportEtape_Srv.ErrorMsg
-            Case 9 'La table des produit d'une opport
+            Case eSchemaTable.crmd_opport_prod 'La table des produit d'une opport
                 Update_dataset_serveur = _DataOpportProd_Srv.Update_Detail_opport_prod(_dsOpportProd_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataOpportProd_Srv.ErrorMsg
-            Case 10 'La table des Participants
+            Case eSchemaTable.crmd_opport_part 'La table des Participants
                 Update_dataset_serveur = _DataOpportPart_Srv.Update_Detail_Opport_Part(_dsOpportPart_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataOpportPart_Srv.ErrorMsg
-            Case 11 'La table des concurrents d'une opport
+            Case eSchemaTable.crmd_opport_conc 'La table des concurrents d'une opport
                 Update_dataset_serveur = _DataOpportConc_Srv.Update_Detail_Opport_Conc(_dsOpportConc_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataOpportConc_Srv.ErrorMsg
-            Case 43 'La table des actions
+            Case eSchemaTable.crmd_action 'La table des actions
                 Update_dataset_serveur = _DataAction_Srv.Update_Detail_Action(_dsAction_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataAction_Srv.ErrorMsg
-            Case 45 'La table des memos
+            Case eSchemaTable.crmd_memo 'La table des memos
                 Update_dataset_serveur = _DataMemo_Srv.Update_Detail_Memo(_dsMemo_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataMemo_Srv.ErrorMsg
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 Update_dataset_serveur = _DataMetaData_Srv.Update_Detail_Meta_Data(_dsMetaData_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataMetaData_Srv.ErrorMsg
-            Case 100 'La table des docs Header
+            Case eSchemaTable.crmd_doc_header 'La table des docs Header
                 Update_dataset_serveur = _DataDoc_Srv.Update_Detail_Doc_Header(_dsDocHeader_Srv)
                 If Update_dataset_serveur = False Then _MessageErreur_Session = _DataDoc_Srv.ErrorMsg
             Case Else
@@ -477,42 +477,42 @@ Partial Public Class claAppSynchro
     ''' </summary>
     Private Function Update_dataset_Client(ByVal p_id_table As Byte) As Boolean
         Select Case p_id_table
-            Case 1 'Table des sociétés
+            Case eSchemaTable.crmd_societe 'Table des sociétés
                 Update_dataset_Client = _DataSociete_Cli.Update_Detail_Societe(_dsSociete_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataSociete_Cli.ErrorMsg
-            Case 2 'Table des contacts
+            Case eSchemaTable.crmd_contact 'Table des contacts
                 Update_dataset_Client = _DataContact_Cli.Update_Detail_Contact(_dsContact_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataContact_Cli.ErrorMsg
-            Case 3 'Table des établissements
+            Case eSchemaTable.crmd_etablissement 'Table des établissements
                 Update_dataset_Client = _DataEtablis_Cli.Update_Detail_Etablis(_dsEtablis_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataEtablis_Cli.ErrorMsg
-            Case 4 'Table des groupes
+            Case eSchemaTable.crmd_groupe 'Table des groupes
                 Update_dataset_Client = _DataGroupe_Cli.Update_Detail_groupe(_dsGroupe_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataGroupe_Cli.ErrorMsg
-            Case 5 'Table des filiales
+            Case eSchemaTable.crmd_filiale 'Table des filiales
                 Update_dataset_Client = _DataFiliale_Cli.Update_Detail_Filiale(_dsFiliale_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataFiliale_Cli.ErrorMsg
-            Case 125 'Table des projets
+            Case eSchemaTable.crmd_projet 'Table des projets
                 Update_dataset_Client = _DataProjet_Cli.Update_Detail_projet(_dsProjet_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataProjet_Cli.ErrorMsg
-            Case 7 'Table des opportunités
+            Case eSchemaTable.crmd_opport_info 'Table des opportunités
                 Update_dataset_Client = _DataOpport_Cli.Update_Detail_opport(_dsOpport_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataOpport_Cli.ErrorMsg
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 Update_dataset_Client = _DataOpportEtape_Cli.Update_Detail_opport_etape(_dsOpportEtape_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataOpportEtape_Cli.ErrorMsg
-            Case 9 'La table des produit d'une opport
+            Case eSchemaTable.crmd_opport_prod 'La table des produit d'une opport
                 Update_dataset_Client = _DataOpportProd_Cli.Update_Detail_opport_prod(_dsOpportProd_Cli) : If Update_dataset_Client = False Then _MessageErreur_Session = _DataOpportProd_Cli.ErrorMsg
-            Case 10 'La table des Participants
+            Case eSchemaTable.crmd_opport_part 'La table des Participants
                 Update_dataset_Client = _DataOpportPart_Cli.Update_Detail_Opport_Part(_dsOpportPart_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataOpportPart_Cli.ErrorMsg
-            Case 11 'La table des concurrents d'une opport
+            Case eSchemaTable.crmd_opport_conc 'La table des concurrents d'une opport
                 Update_dataset_Client = _DataOpportConc_Cli.Update_Detail_Opport_Conc(_dsOpportConc_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataOpportConc_Cli.ErrorMsg
-            Case 43 'La table des actions
+            Case eSchemaTable.crmd_action 'La table des actions
                 Update_dataset_Client = _DataAction_Cli.Update_Detail_Action(_dsAction_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataAction_Cli.ErrorMsg
-            Case 45 'La table des memos
+            Case eSchemaTable.crmd_memo 'La table des memos
                 ' A memo whose id_table is eSchemaTable.general raises _Flag_NouvelleNewsDetectee.
                 ' The check runs before the save, so the flag is set even if the save fails. Row 0
                 ' must exist.
@@ -521,10 +521,10 @@ Partial Public Class claAppSynchro
                 End If
                 Update_dataset_Client = _DataMemo_Cli.Update_Detail_Memo(_dsMemo_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataMemo_Cli.ErrorMsg
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 Update_dataset_Client = _DataMetaData_Cli.Update_Detail_Meta_Data(_dsMetaData_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataMetaData_Cli.ErrorMsg
-            Case 100 'La table des docs Header
+            Case eSchemaTable.crmd_doc_header 'La table des docs Header
                 Update_dataset_Client = _DataDoc_Cli.Update_Detail_Doc_Header(_DsDocHeader_Cli)
                 If Update_dataset_Client = False Then _MessageErreur_Session = _DataDoc_Cli.ErrorMsg
             Case Else
@@ -542,49 +542,49 @@ Partial Public Class claAppSynchro
     ''' </summary>
     Private Function Remove_dataset_serveur(ByVal p_id_table As Byte, ByVal p_id_cle As Integer) As Boolean
         Select Case p_id_table
-            Case 1 'Table des sociétés
+            Case eSchemaTable.crmd_societe 'Table des sociétés
                 Remove_dataset_serveur = _DataSociete_Srv.Remove_Societe(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataSociete_Srv.ErrorMsg
-            Case 2 'Table des contacts
+            Case eSchemaTable.crmd_contact 'Table des contacts
                 Remove_dataset_serveur = _DataContact_Srv.Remove_Contact(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataContact_Srv.ErrorMsg
-            Case 3 'Table des établissements
+            Case eSchemaTable.crmd_etablissement 'Table des établissements
                 Remove_dataset_serveur = _DataEtablis_Srv.Remove_Etablis(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataEtablis_Srv.ErrorMsg
-            Case 4 'Table des groupes
+            Case eSchemaTable.crmd_groupe 'Table des groupes
                 Remove_dataset_serveur = _DataGroupe_Srv.Remove_groupe(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataGroupe_Srv.ErrorMsg
-            Case 5 'Table des filiales
+            Case eSchemaTable.crmd_filiale 'Table des filiales
                 Remove_dataset_serveur = _DataFiliale_Srv.Remove_Filiale(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataFiliale_Srv.ErrorMsg
-            Case 125 'Table des projets
+            Case eSchemaTable.crmd_projet 'Table des projets
                 Remove_dataset_serveur = _DataProjet_Srv.Remove_Projet(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataProjet_Srv.ErrorMsg
-            Case 7 'Table des opportunités
+            Case eSchemaTable.crmd_opport_info 'Table des opportunités
                 Remove_dataset_serveur = _DataOpport_Srv.Remove_opport(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataOpport_Srv.ErrorMsg
-            Case 8 'La table des étapes de vente
+            Case eSchemaTable.crmd_opport_etape 'La table des étapes de vente
                 Remove_dataset_serveur = _DataOpportEtape_Srv.Remove_opport_etape(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataOpportEtape_Srv.ErrorMsg
-            Case 9 'La table des produit d'une opport
+            Case eSchemaTable.crmd_opport_prod 'La table des produit d'une opport
                 Remove_dataset_serveur = _DataOpportProd_Srv.Remove_opport_prod(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataOpportProd_Srv.ErrorMsg
-            Case 10 'La table des Participants
+            Case eSchemaTable.crmd_opport_part 'La table des Participants
                 Remove_dataset_serveur = _DataOpportPart_Srv.Remove_Opport_Part(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataOpportPart_Srv.ErrorMsg
-            Case 11 'La table des concurrents d'une opport
+            Case eSchemaTable.crmd_opport_conc 'La table des concurrents d'une opport
                 Remove_dataset_serveur = _DataOpportConc_Srv.Remove_Opport_Conc(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataOpportConc_Srv.ErrorMsg
-            Case 43 'La table des actions
+            Case eSchemaTable.crmd_action 'La table des actions
                 Remove_dataset_serveur = _DataAction_Srv.Remove_Action(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataAction_Srv.ErrorMsg
-            Case 45 'La table des memos
+            Case eSchemaTable.crmd_memo 'La table des memos
                 Remove_dataset_serveur = _DataMemo_Srv.Remove_Memo(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataMemo_Srv.ErrorMsg
-            Case 50 'La table des méta données
+            Case eSchemaTable.crmd_meta_data 'La table des méta données
                 Remove_dataset_serveur = _DataMetaData_Srv.Remove_Meta_Data_ById(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataMetaData_Srv.ErrorMsg
-            Case 100 'La table des docs Header
+            Case eSchemaTable.crmd_doc_header 'La table des docs Header
                 Remove_dataset_serveur = _DataDoc_Srv.Remove_Doc_Header(p_id_cle)
                 If Remove_dataset_serveur = False Then _MessageErreur_Session = _DataDoc_Srv.ErrorMsg
             Case Else
