@@ -541,7 +541,7 @@ Partial Public Class claAppSynchro
                 End If
 
                 ' Cette méthode utilise la base CRM
-                If p_id_table = 1 AndAlso Not Detecte_Conflit_Code_ERP_sur_Serveur("") Then
+                If p_id_table = eSchemaTable.crmd_societe AndAlso Not Detecte_Conflit_Code_ERP_sur_Serveur("") Then
                     Return False
                 End If
 

@@ -660,7 +660,7 @@ traitement_suivant:
             ' *** Creation d'un enr client non synchro sur le serveur 
             ' ****************************************************
 
-            If p_row_modif.id_table = 1 Then
+            If p_row_modif.id_table = eSchemaTable.crmd_societe Then
                 ' Controle validité code ERP
                 If Detecte_Conflit_Code_ERP_sur_Serveur("") = False Then Return False
             End If
@@ -788,7 +788,7 @@ traitement_suivant:
 
                 ' From here id_colonne is 253, which is neither 250 nor 1 to 200, and that
                 ' value is what Mise_a_jour_Reference receives below.
-                If p_row_modif.id_table = 1 Then
+                If p_row_modif.id_table = eSchemaTable.crmd_societe Then
                     ' Controle validité code ERP
                     If Detecte_Conflit_Code_ERP_sur_Serveur("") = False Then Return False
                 End If
@@ -840,7 +840,7 @@ traitement_suivant:
 
             ' The ERP code is checked only for column 1 of table 1, against the new text
             ' value.
-            If p_row_modif.id_table = 1 _
+            If p_row_modif.id_table = eSchemaTable.crmd_societe _
                         And p_row_modif.id_colonne = 1 Then
                 If Detecte_Conflit_Code_ERP_sur_Serveur(p_row_modif.val_text) = False Then
                     Return False
