@@ -67,36 +67,30 @@ Public Class DateTimeTools
         'Retourne maintenant en format local , sans les secondes ni les millisecondes
 
         Dim ld_Now As DateTime
-        Dim ls_date As String
 
         ld_Now = Now()
         ' ToShortDateString follows the current culture, while the time part is always
         ' 24-hour.
-        ls_date = ld_Now.ToShortDateString + " " + ld_Now.ToString("HH:mm")
-        Return ls_date
+        Return ld_Now.ToShortDateString + " " + ld_Now.ToString("HH:mm")
     End Function
 
     Public Shared Function NowInSecondsToLocalString() As String
         'Retourne maintenant en format local , sans les millisecondes
 
         Dim ld_Now As DateTime
-        Dim ls_date As String
 
         ld_Now = Now()
-        ls_date = ld_Now.ToShortDateString + " " + ld_Now.ToString("HH:mm:ss")
-        Return ls_date
+        Return ld_Now.ToShortDateString + " " + ld_Now.ToString("HH:mm:ss")
     End Function
 
     Public Shared Function NowToFileNameString() As String
         'Retourne maintenant pour etre insere dans un nom de fichier
         Dim ld_Now As DateTime
-        Dim ls_date As String
 
         ld_Now = Now()
         ' Hyphens replace colons, which Windows does not allow in file names. The year-first
         ' order makes the names sort by time.
-        ls_date = ld_Now.ToString("yyyy-MM-dd HH-mm-ss")
-        Return ls_date
+        Return ld_Now.ToString("yyyy-MM-dd HH-mm-ss")
     End Function
 
     ''' <summary>
@@ -190,7 +184,6 @@ Public Class DateTimeTools
 
 
         Dim l_gc As New Globalization.GregorianCalendar
-        Dim l_WeekOfYear As Integer
 
 
         ' FirstFourDayWeek with Monday as the first day matches the ISO rule that week 1 holds
@@ -199,8 +192,7 @@ Public Class DateTimeTools
         If l_day >= DayOfWeek.Monday AndAlso l_day <= DayOfWeek.Wednesday Then
             p_date = p_date.AddDays(3)
         End If
-        l_WeekOfYear = l_gc.GetWeekOfYear(p_date, Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
-        Return l_WeekOfYear
+        Return l_gc.GetWeekOfYear(p_date, Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Monday)
 
     End Function
 
@@ -228,10 +220,8 @@ Public Class DateTimeTools
 
     Public Shared Function GetFirstDayOfMonth(ByVal p_Date As DateTime) As DateTime
         'retourne le 1er jour du mois de p_Date
-        Dim ld_Ret As DateTime
 
-        ld_Ret = New DateTime(p_Date.Year, p_Date.Month, 1)
-        Return ld_Ret
+        Return New DateTime(p_Date.Year, p_Date.Month, 1)
 
     End Function
 
@@ -249,62 +239,48 @@ Public Class DateTimeTools
 
     Public Shared Function GetFirstDayOfQuarter(ByVal p_Date As DateTime) As DateTime
         'retourne le 1er jour du trimestre de p_Date
-        Dim ld_Ret As DateTime
 
         ' Months 10 to 12 fall to Case Else. The time part of p_Date is dropped.
         Select Case p_Date.Month
             Case 1, 2, 3
-                ld_Ret = New DateTime(p_Date.Year, 1, 1)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 1, 1)
             Case 4, 5, 6
-                ld_Ret = New DateTime(p_Date.Year, 4, 1)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 4, 1)
             Case 7, 8, 9
-                ld_Ret = New DateTime(p_Date.Year, 7, 1)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 7, 1)
             Case Else
-                ld_Ret = New DateTime(p_Date.Year, 10, 1)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 10, 1)
         End Select
 
     End Function
 
     Public Shared Function GetLastDayOfQuarter(ByVal p_Date As DateTime) As DateTime
         'retourne le dernier jour du trimestre de p_Date
-        Dim ld_Ret As DateTime
 
         Select Case p_Date.Month
             Case 1, 2, 3
-                ld_Ret = New DateTime(p_Date.Year, 3, 31)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 3, 31)
             Case 4, 5, 6
-                ld_Ret = New DateTime(p_Date.Year, 6, 30)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 6, 30)
             Case 7, 8, 9
-                ld_Ret = New DateTime(p_Date.Year, 9, 30)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 9, 30)
             Case Else
-                ld_Ret = New DateTime(p_Date.Year, 12, 31)
-                Return ld_Ret
+                Return New DateTime(p_Date.Year, 12, 31)
         End Select
 
     End Function
 
     Public Shared Function GetFirstDayOfYear(ByVal p_Date As DateTime) As DateTime
         'retourne le 1er jour de l'annee de p_Date
-        Dim ld_Ret As DateTime
 
-        ld_Ret = New DateTime(p_Date.Year, 1, 1)
-        Return ld_Ret
+        Return New DateTime(p_Date.Year, 1, 1)
 
     End Function
 
     Public Shared Function GetLastDayOfYear(ByVal p_Date As DateTime) As DateTime
         'retourne le dernier jour de l'annee de p_Date
-        Dim ld_Ret As DateTime
 
-        ld_Ret = New DateTime(p_Date.Year, 12, 31)
-        Return ld_Ret
+        Return New DateTime(p_Date.Year, 12, 31)
 
     End Function
 
