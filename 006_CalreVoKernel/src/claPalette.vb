@@ -199,13 +199,11 @@ Public Class claPalette
         ' Euclidean distance in RGB space, alpha ignored. It ranges from 0 to about 441.67 (black
         ' to white: sqrt(3 x 255²)).
         Dim v_DistanceR, v_DistanceV, v_DistanceB As Long
-        Dim v_Result As Double
 
         v_DistanceR = Math.Pow(CInt(p_Color1.R) - CInt(p_Color2.R), 2)
         v_DistanceV = Math.Pow(CInt(p_Color1.G) - CInt(p_Color2.G), 2)
         v_DistanceB = Math.Pow(CInt(p_Color1.B) - CInt(p_Color2.B), 2)
 
-        v_Result = Math.Sqrt(v_DistanceR + v_DistanceV + v_DistanceB)
-        Return v_Result
+        Return Math.Sqrt(v_DistanceR + v_DistanceV + v_DistanceB)
     End Function
 End Class
