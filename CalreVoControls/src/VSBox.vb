@@ -121,8 +121,7 @@ Public Class VSBox
     Protected Overridable Sub DoLayout()
         If _Box Is Nothing Then Return
         Dim h As Integer = Me.ClientSize.Height
-        Dim w As Integer = Me.ClientSize.Width
-        Dim right As Integer = w
+        Dim right As Integer = Me.ClientSize.Width
         For Each b As Button In New Button() {_Rbtn2, _Rbtn}
             If b.Visible OrElse (_KeepRbtnSpace AndAlso b Is _Rbtn) Then
                 If b Is _Rbtn AndAlso _Rbtn2.Visible Then right -= SizeBetweenRightButtons
