@@ -248,7 +248,7 @@ Public Class claTdsEcrivain
         Dim l_Nul As Boolean = (v Is Nothing OrElse TypeOf v Is DBNull)
         Select Case c.TypeSql
             Case "bit", "tinyint", "smallint", "int", "bigint"
-                Dim l_Taille As Byte = CByte(Select1(c.TypeSql, "bit", 1, "tinyint", 1, "smallint", 2, "int", 4, 8))
+                Dim l_Taille As Byte = CByte(ValeurSelonCle(c.TypeSql, "bit", 1, "tinyint", 1, "smallint", 2, "int", 4, 8))
                 If l_Nul Then _W.Write(CByte(0)) : Return
                 Dim l_Entier As Long = claConversion.VersEntier(v)
                 _W.Write(l_Taille)
@@ -302,7 +302,7 @@ Public Class claTdsEcrivain
         End Select
     End Sub
 
-    Private Shared Function Select1(ByVal p_Cle As String, ParamArray p_Paires As Object()) As Object
+    Private Shared Function ValeurSelonCle(ByVal p_Cle As String, ParamArray p_Paires As Object()) As Object
         For i As Integer = 0 To p_Paires.Length - 2 Step 2
             If CStr(p_Paires(i)) = p_Cle Then Return p_Paires(i + 1)
         Next
