@@ -237,7 +237,7 @@ Public Class claODBCAdapter
             _oODBCUpdate.Parameters.Add(_odbcparam)
         End While
 
-        Dim set2 As StringBuilder
+        Dim whereset As StringBuilder
 
         ' Parameters are positional "?" markers, so the column list, the markers and the
         ' Parameters collection must stay in the same order. They are all built from one pass
@@ -265,7 +265,7 @@ Public Class claODBCAdapter
 
         If _oODBCUpdate.Parameters.Count > 0 Then
             keyset = New StringBuilder
-            set2 = New StringBuilder
+            whereset = New StringBuilder
             For i = 0 To _oODBCUpdate.Parameters.Count - 1
                 If keyset.Length = 0 Then
                     keyset.Append(" SET ")
@@ -286,14 +286,14 @@ Public Class claODBCAdapter
                 While enume.MoveNext
                     _param = CType(enume.Current, claBagParameter)
 
-                    If set2.Length = 0 Then
-                        set2.Append(" WHERE ")
-                        set2.Append(_param.Column)
-                        set2.Append("=?")
+                    If whereset.Length = 0 Then
+                        whereset.Append(" WHERE ")
+                        whereset.Append(_param.Column)
+                        whereset.Append("=?")
                     Else
-                        set2.Append(" AND ")
-                        set2.Append(_param.Column)
-                        set2.Append("=?")
+                        whereset.Append(" AND ")
+                        whereset.Append(_param.Column)
+                        whereset.Append("=?")
                     End If
 
                     _odbcparam = New OdbcParameter
@@ -308,7 +308,7 @@ Public Class claODBCAdapter
             _UpdateText = "UPDATE " _
               & _oODBCAdapter.TableMappings(0).DataSetTable _
               & keyset.ToString _
-              & set2.ToString
+              & whereset.ToString
         End If
 
         ' Both texts are assigned even when nothing was built here, so a text set earlier is
