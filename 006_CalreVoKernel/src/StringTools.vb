@@ -122,34 +122,34 @@ Public Class StringTools
     ''' Removes text from each comment symbol (# by default) to the end of its line. Line breaks must be CRLF to end a comment.
     ''' </summary>
     Public Shared Function Retirer_Lignes_Commentaire(ByVal p_Chaine As String, Optional ByVal p_Symbole As String = "#") As String
-        Dim l_FireWall_index As Integer
+        Dim l_Symbole_index As Integer
         Dim l_Return_Carriage_index As Integer
-        l_FireWall_index = p_Chaine.IndexOf(p_Symbole)
-        While l_FireWall_index > -1
-            l_Return_Carriage_index = p_Chaine.IndexOf(vbNewLine, l_FireWall_index)
+        l_Symbole_index = p_Chaine.IndexOf(p_Symbole)
+        While l_Symbole_index > -1
+            l_Return_Carriage_index = p_Chaine.IndexOf(vbNewLine, l_Symbole_index)
             Select Case l_Return_Carriage_index
                 Case -1
-                    p_Chaine = p_Chaine.Substring(0, l_FireWall_index)
+                    p_Chaine = p_Chaine.Substring(0, l_Symbole_index)
                 ' A comment on the last line also drops the final line break.
                 Case p_Chaine.Length - 2
-                    p_Chaine = p_Chaine.Substring(0, l_FireWall_index)
+                    p_Chaine = p_Chaine.Substring(0, l_Symbole_index)
                 Case Else
                     ' A comment filling a whole line takes its line break with it, so no blank
                     ' line remains. An inline comment keeps its break. Position 1 is handled apart
                     ' because there is no room to look two characters back.
-                    If l_FireWall_index = 0 Then
-                        p_Chaine = p_Chaine.Substring(0, l_FireWall_index) + p_Chaine.Substring(l_Return_Carriage_index + 2)
-                    ElseIf l_FireWall_index = 1 Then
-                        p_Chaine = p_Chaine.Substring(0, l_FireWall_index) + p_Chaine.Substring(l_Return_Carriage_index)
-                    ElseIf p_Chaine.Substring(l_FireWall_index - 2, 2) = ControlChars.CrLf Then
+                    If l_Symbole_index = 0 Then
+                        p_Chaine = p_Chaine.Substring(0, l_Symbole_index) + p_Chaine.Substring(l_Return_Carriage_index + 2)
+                    ElseIf l_Symbole_index = 1 Then
+                        p_Chaine = p_Chaine.Substring(0, l_Symbole_index) + p_Chaine.Substring(l_Return_Carriage_index)
+                    ElseIf p_Chaine.Substring(l_Symbole_index - 2, 2) = ControlChars.CrLf Then
                         'retour a la ligne juste avant
-                        p_Chaine = p_Chaine.Substring(0, l_FireWall_index) + p_Chaine.Substring(l_Return_Carriage_index + 2)
+                        p_Chaine = p_Chaine.Substring(0, l_Symbole_index) + p_Chaine.Substring(l_Return_Carriage_index + 2)
                     Else
-                        p_Chaine = p_Chaine.Substring(0, l_FireWall_index) + p_Chaine.Substring(l_Return_Carriage_index)
+                        p_Chaine = p_Chaine.Substring(0, l_Symbole_index) + p_Chaine.Substring(l_Return_Carriage_index)
                     End If
             End Select
             ' Searching again from the start ends because each pass removes the symbol it found.
-            l_FireWall_index = p_Chaine.IndexOf(p_Symbole)
+            l_Symbole_index = p_Chaine.IndexOf(p_Symbole)
         End While
         Return p_Chaine
     End Function
