@@ -226,7 +226,7 @@ Public Class claDataMeta
       .AddWriteParameter("@lib_champ", "lib_champ", eDataType.String, False)
       .AddWriteParameter("@actif", "actif", eDataType.Boolean, False)
       .AddWriteParameter("@type_champ", "type_champ", eDataType.Bigint, False)
-      .AddWriteParameter("@id_meta_list", "id_meta_list", CType(4, eDataType), False)
+      .AddWriteParameter("@id_meta_list", "id_meta_list", eDataType.Smallint, False)
       .AddWriteParameter("@nb_decimale", "nb_decimale", eDataType.Bigint, False)
       .AddWriteParameter("@ecran_num_colonne", "ecran_num_colonne", eDataType.Bigint, False)
       .AddWriteParameter("@ecran_num_ligne", "ecran_num_ligne", eDataType.Bigint, False)
