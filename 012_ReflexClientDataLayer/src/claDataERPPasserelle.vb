@@ -107,13 +107,13 @@ Public Class claDataERPPasserelle
             l_key = .RacineCle & "color"
             .Colorization = CInt(Val(p_ds.ReadKey(l_key, "1")))
             l_key = .RacineCle & "opea"
-            .OperandA = p_ds.ReadKey(l_key, CStr(String.Empty))
+            .OperandA = p_ds.ReadKey(l_key, String.Empty)
             l_key = .RacineCle & "opeb"
-            .OperandB = p_ds.ReadKey(l_key, CStr(String.Empty))
+            .OperandB = p_ds.ReadKey(l_key, String.Empty)
             l_key = .RacineCle & "ope"
             .Operat = p_ds.ReadKey(l_key, "+")
             l_key = .RacineCle & "expr"
-            .Expression = p_ds.ReadKey(l_key, CStr(String.Empty))
+            .Expression = p_ds.ReadKey(l_key, String.Empty)
         End With
     End Sub
 
