@@ -244,7 +244,7 @@ Public Class claDataOpportProd
 
         With _DataAdapter_Detail
 
-            If Not .Update(CType(ds, DataSet)) Then
+            If Not .Update(ds) Then
                 ' y'a une erreur 
                 Call f_Catch_Error(.ErrorMsg, "Update_Detail_opport_prod")
                 Return False

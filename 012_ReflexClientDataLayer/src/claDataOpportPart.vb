@@ -238,7 +238,7 @@ Public Class claDataOpportPart
 
         With _DataAdapter_Detail
 
-            If Not .Update(CType(ds, DataSet)) Then
+            If Not .Update(ds) Then
                 ' y'a une erreur 
                 Call f_Catch_Error(.ErrorMsg, "Update_Detail_Opport_Part")
                 Return False
