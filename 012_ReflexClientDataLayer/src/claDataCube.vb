@@ -2092,7 +2092,7 @@ Public Class claDataCube
                 End If
 
 
-                Select Case CShort(_rowCubeChamp.List_Id_Style)
+                Select Case _rowCubeChamp.List_Id_Style
 
                     Case eSchemaStyleChampListe.seChampListe_Texte
                         If CBool(_rowCubeChamp.BoolFieldName.Trim.Length) Then

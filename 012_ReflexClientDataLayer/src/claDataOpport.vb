@@ -952,7 +952,7 @@ Public Class claDataOpport
             End If
 
             '--- Requete select
-            vo_Adp = DirectCast(Me._DataObjectProvider.NewDataAdapter, claDataAdapter)
+            vo_Adp = Me._DataObjectProvider.NewDataAdapter
             With vo_Adp
                 .SelectText = "SELECT " + vl_Champs_Select + " FROM crmd_opport_info op "
                 .SelectText += vl_Champs_Join
