@@ -790,7 +790,6 @@ Public Class claAppOpport
         Dim oDs As New dsListeConfig
         Dim path_file As String
         Dim name_file As String = "listechampopport_"
-        Dim oTable As dsListeConfig.dtListeChampDataTable
 
         path_file = Application.StartupPath & "\xml\" _
                   & name_file _
@@ -811,9 +810,8 @@ Public Class claAppOpport
 
         ' Suppression de l'espace final des noms, car ils servent de clé primaire.
         oDs.dtListeChamp.TrimNames()
-        oTable = oDs.dtListeChamp
 
-        Return oTable
+        Return oDs.dtListeChamp
     End Function
 
     ''' <summary>
