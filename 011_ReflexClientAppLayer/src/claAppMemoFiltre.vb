@@ -60,7 +60,7 @@ Public Class claAppMemoFiltre
 				End If
 			End If
 			'[KCRM-3422] On affiche également les mémos dont le SVU est créateur, action ou cloturant de la tache associé au mémo
-			If p_id_table = 43 Then 'TACHE
+			If p_id_table = eSchemaTable.crmd_action Then 'TACHE
 				' The action and closing users are read only when not null, since reading a
 				' null column of a typed row throws.
 				If p_row.id_user_creation_table = _Id_user OrElse (Not p_row.Isid_user_action_tableNull AndAlso p_row.id_user_action_table = _Id_user) OrElse (Not p_row.Isid_user_cloture_tableNull AndAlso p_row.id_user_cloture_table = _Id_user) Then
@@ -82,7 +82,7 @@ Public Class claAppMemoFiltre
 					If oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_creation)) Then
 						Return True
 					End If
-					If p_id_table = 43 AndAlso (oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_creation_table)) OrElse (Not p_row.Isid_user_action_tableNull AndAlso oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_action_table))) OrElse (Not p_row.Isid_user_cloture_tableNull AndAlso oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_cloture_table)))) Then
+					If p_id_table = eSchemaTable.crmd_action AndAlso (oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_creation_table)) OrElse (Not p_row.Isid_user_action_tableNull AndAlso oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_action_table))) OrElse (Not p_row.Isid_user_cloture_tableNull AndAlso oProfile.TabEquipeUser.Contains(CObj(p_row.id_user_cloture_table)))) Then
 						Return True
 					End If
 				End If
