@@ -1582,7 +1582,7 @@ Public Class claDataCube
         Dim _ExtractFromTableCube As Boolean = False
         Dim _TestMesureERP As Boolean = False
 
-        If _rowCubeInfo.TypeCube = 7 Then
+        If _rowCubeInfo.TypeCube = eTypeCube.CRMOpport Then
             f_Cube_Preparer_SQL_Hors_Standard_Opport()
         Else
             f_Cube_Preparer_SQL_Hors_Standard_CRMK()
@@ -2023,7 +2023,7 @@ Public Class claDataCube
         Dim _ExtractFromTableCube As Boolean = False
         Dim _TestMesureERP As Boolean = False
 
-        If _rowCubeInfo.TypeCube = 7 Then
+        If _rowCubeInfo.TypeCube = eTypeCube.CRMOpport Then
             f_ListeParam_Preparer_SQL_Hors_Standard_Opport()
         Else
             f_ListeParam_Preparer_SQL_Hors_Standard_CRMK()
