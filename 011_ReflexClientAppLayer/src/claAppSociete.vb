@@ -316,7 +316,7 @@ Public Class claAppSociete
         'donc si Toutes (vert foncé) OU collègues (bleu clair) OU  Moi (uniquement bleu) => affichage société
         If Me._Option_Toutes Then
             v_filtre_visible = True '   affichage  tt
-        ElseIf p_row.id_type_relation = 6 OrElse p_row.id_type_relation = 4 OrElse p_row.id_type_relation = 5 Then
+        ElseIf p_row.id_type_relation = eSchemaTypeRelation.Concurrent OrElse p_row.id_type_relation = eSchemaTypeRelation.Fournisseur OrElse p_row.id_type_relation = eSchemaTypeRelation.Partenaire Then
             v_filtre_visible = True '   affichage normal
         Else
             ' Any other relation type is visible only when the team or personal test above
