@@ -696,7 +696,7 @@ Public Class claAppMemo
         _ErrorMsg = ""
 
         OctetsATrouver = p_Taille_Base_Ko
-        Seuil = 3500
+        Seuil = StorageArea.ctTailleEpurationBaseDocClientEnMo
         Seuil *= 1024
 
         g_DataLayer.UseBaseCRM()
