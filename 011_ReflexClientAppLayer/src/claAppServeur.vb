@@ -356,11 +356,11 @@ Public Class claAppServeur
                         ' Tables 1, 2 and 43 reuse the datasets prepared above, whose
                         ' IdentifyColumns was called once. Every other table asks _AppModif for
                         ' its dataset each time the table changes.
-                        Case 1
+                        Case ReflexClient.StorageArea.eSchemaTable.crmd_societe
                             ds_Connu = ds_Societe
-                        Case 2
+                        Case ReflexClient.StorageArea.eSchemaTable.crmd_contact
                             ds_Connu = ds_Contact
-                        Case 43
+                        Case ReflexClient.StorageArea.eSchemaTable.crmd_action
                             ds_Connu = ds_Action
                         Case Else
                             ds_Connu = _AppModif.Get_Dataset_ByIdTable(row_d.id_table)
