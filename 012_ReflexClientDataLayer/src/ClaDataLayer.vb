@@ -1234,10 +1234,10 @@ Public Class ClaDataLayer
 
         Dim l_nom_table As String
         Dim l_synonym_table As String
-        Dim l_testVariable As eTypeCle
+        Dim l_TypeCle As eTypeCle
 
         '- Certaines tables supportent plusieurs types de cles
-        l_testVariable = claTables.Get_eTypeCle(p_id_Table)
+        l_TypeCle = claTables.Get_eTypeCle(p_id_Table)
 
         myCommand = _DataObjectProvider.NewDataCommand()
 
@@ -1249,7 +1249,7 @@ Public Class ClaDataLayer
             ' For BaseObjectId keys, the maximum is taken only over keys whose remainder
             ' modulo 1000 equals Id_Base, so each base counts its own keys. The bases stay
             ' apart only while Id_Base is between 0 and 999.
-            If l_testVariable = eTypeCle.CleIDBase Then
+            If l_TypeCle = eTypeCle.CleIDBase Then
                 With myCommand
                     Select Case g_Cnx1.DataEngine
                         ' Informix takes the ODBC escape {fn MOD(...)} and Oracle takes
@@ -1277,7 +1277,7 @@ Public Class ClaDataLayer
             If IsDBNull(.Result) Then
                 l_Max_Valeur = 0
             Else
-                If l_testVariable = eTypeCle.CleIDBase Then
+                If l_TypeCle = eTypeCle.CleIDBase Then
                     ' Integer division drops the base number and keeps only the counter part
                     ' of the key.
                     l_Max_Valeur = CLng(.Result \ 1000)
@@ -1287,7 +1287,7 @@ Public Class ClaDataLayer
             End If
         End With
 
-        If l_testVariable = eTypeCle.CleIDBase Then
+        If l_TypeCle = eTypeCle.CleIDBase Then
             ' Keys of type BaseObjectId carry the base number in their last three digits: key
             ' = (counter * 1000) + Id_Base. With Id_Base 7 and a current maximum of 42007, the
             ' counter is 42007 \ 1000 = 42, so the next key is 43 * 1000 + 7 = 43007.
