@@ -196,7 +196,7 @@ Public Class claAppAction
 
     Public Function Get_Filter_Privilege_String(p_alias_Action As String, p_alias_Societe As String) As String
         Dim l_where, l_Id_User_Equipe As String
-        Dim nbitit As Integer
+        Dim l_Index As Integer
         l_Id_User_Equipe = ""
         l_where = ""
 
@@ -206,8 +206,8 @@ Public Class claAppAction
         ElseIf _Option_Equipe Then
             'équipe commerciale seulement
             l_Id_User_Equipe = _Id_user
-            For nbitit = 0 To _oBag.UserProfile.TabEquipeUser.Count - 1
-                l_Id_User_Equipe = l_Id_User_Equipe & ("," & _oBag.UserProfile.TabEquipeUser(nbitit))
+            For l_Index = 0 To _oBag.UserProfile.TabEquipeUser.Count - 1
+                l_Id_User_Equipe = l_Id_User_Equipe & ("," & _oBag.UserProfile.TabEquipeUser(l_Index))
             Next
             l_where = p_alias_Action & ".id_user_action IN (" & l_Id_User_Equipe & ") OR " & _
                       p_alias_Action & ".id_user_cloture IN (" & l_Id_User_Equipe & ") OR " & _

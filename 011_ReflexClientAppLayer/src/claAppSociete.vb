@@ -344,7 +344,7 @@ Public Class claAppSociete
         '-------------------------------------------------------------------------
         '
         Dim v_Id_com As String = ""
-        Dim Var As Integer
+        Dim v_Index As Integer
         Dim str As String = ""
 
         '********************************************
@@ -368,8 +368,8 @@ Public Class claAppSociete
                 v_Id_com = ""
             End If
 
-            For Var = 0 To Me._oBag.UserProfile.TabEquipeCom.Count - 1
-                v_Id_com &= "," & Me._oBag.UserProfile.TabEquipeCom.Item(Var)
+            For v_Index = 0 To Me._oBag.UserProfile.TabEquipeCom.Count - 1
+                v_Id_com &= "," & Me._oBag.UserProfile.TabEquipeCom.Item(v_Index)
             Next
 
             ' Example: salesperson 12 with team ids 7 and 9 gives v_Id_com ",12,7,9".
