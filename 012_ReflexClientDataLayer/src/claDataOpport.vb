@@ -515,17 +515,17 @@ Public Class claDataOpport
     ' Retourne la liste des noms de colonne de la table "crmd_opport".
     Public Function Get_ColumnList() As ArrayList
 
-        Dim La_List1 As New ArrayList
-        Dim La_List2 As New ArrayList
+        Dim l_Colonnes As New ArrayList
+        Dim l_ColonnesMinuscules As New ArrayList
         Dim Column As String
 
-        g_Cnx1.FillColumnList("crmd_opport", La_List1)
+        g_Cnx1.FillColumnList("crmd_opport", l_Colonnes)
 
-        For Each Column In La_List1
-            La_List2.Add(Column.ToLower)
+        For Each Column In l_Colonnes
+            l_ColonnesMinuscules.Add(Column.ToLower)
         Next
 
-        Return La_List2
+        Return l_ColonnesMinuscules
 
     End Function
 

@@ -562,14 +562,14 @@ Public Class claDataSociete
     End Function
 
     Public Function Get_ColumnList() As ArrayList
-        Dim list0 As New ArrayList
-        Dim list1 As New ArrayList
-        g_Cnx1.FillColumnList("crmd_societe", list0)
-        Dim vo As String
-        For Each vo In list0
-            list1.Add(vo.ToLower)
+        Dim l_Colonnes As New ArrayList
+        Dim l_ColonnesMinuscules As New ArrayList
+        g_Cnx1.FillColumnList("crmd_societe", l_Colonnes)
+        Dim l_Colonne As String
+        For Each l_Colonne In l_Colonnes
+            l_ColonnesMinuscules.Add(l_Colonne.ToLower)
         Next
-        Return list1
+        Return l_ColonnesMinuscules
     End Function
 
     ''' <summary>
