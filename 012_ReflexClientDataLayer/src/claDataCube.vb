@@ -134,7 +134,7 @@ Public Class claDataCube
         f_Initialiser_Adapter_Liste_Generique_Insert(ds, p_nom_table, _DataAdapter_Bloc)
     End Sub
     Private Sub f_Initialiser_Adapter_Liste_Generique(ByVal ds As DataSet, ByVal p_nom_table As String, ByVal p_adapter As claDataAdapter)
-        Dim _c1 As DataColumn
+        Dim _Colonne As DataColumn
         Dim _Colonnes(1) As DataColumn
         Dim _First As Boolean = True
         Dim _DataTable As DataTable
@@ -149,17 +149,17 @@ Public Class claDataCube
             If ds.Tables.Count = 0 Then Exit Sub
             _DataTable = ds.Tables(0)
 
-            For Each _c1 In _DataTable.Columns
+            For Each _Colonne In _DataTable.Columns
                 If _First Then
                     _First = False
-                    .AddInsertParameter("@" & _c1.ColumnName, _c1.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_c1), False)
-                    .AddWhereParameter("@" & _c1.ColumnName, _c1.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_c1), False)
+                    .AddInsertParameter("@" & _Colonne.ColumnName, _Colonne.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_Colonne), False)
+                    .AddWhereParameter("@" & _Colonne.ColumnName, _Colonne.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_Colonne), False)
                     .DeleteText = "DELETE FROM " & _
                                     p_nom_table & _
-                                    " WHERE " & _c1.ColumnName & " = @" & _c1.ColumnName
-                    .AddDeleteParameter("@" & _c1.ColumnName, _c1.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_c1), False)
+                                    " WHERE " & _Colonne.ColumnName & " = @" & _Colonne.ColumnName
+                    .AddDeleteParameter("@" & _Colonne.ColumnName, _Colonne.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_Colonne), False)
                 Else
-                    .AddWriteParameter("@" & _c1.ColumnName, _c1.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_c1), False)
+                    .AddWriteParameter("@" & _Colonne.ColumnName, _Colonne.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_Colonne), False)
                 End If
             Next
 
@@ -168,7 +168,7 @@ Public Class claDataCube
         End With
     End Sub
     Private Sub f_Initialiser_Adapter_Liste_Generique_Insert(ByVal ds As DataSet, ByVal p_nom_table As String, ByVal p_adapter As claDataAdapter)
-        Dim _c1 As DataColumn
+        Dim _Colonne As DataColumn
         Dim _Colonnes(1) As DataColumn
         Dim _First As Boolean = True
         Dim _DataTable As DataTable
@@ -189,9 +189,9 @@ Public Class claDataCube
             If ds.Tables.Count = 0 Then Exit Sub
             _DataTable = ds.Tables(0)
 
-            For Each _c1 In _DataTable.Columns
-                If _al_ListeColonnes.Contains(_c1.ColumnName.ToUpper) Then
-                    .AddInsertParameter("@" & _c1.ColumnName, _c1.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_c1), False)
+            For Each _Colonne In _DataTable.Columns
+                If _al_ListeColonnes.Contains(_Colonne.ColumnName.ToUpper) Then
+                    .AddInsertParameter("@" & _Colonne.ColumnName, _Colonne.ColumnName, claDataObjectProvider.Get_eDataType_DataColumn(_Colonne), False)
                 End If
             Next
 
