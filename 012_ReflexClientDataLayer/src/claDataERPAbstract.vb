@@ -439,7 +439,7 @@ Public Class claDataERPAbstract
         Next
 
         If p_Version_Minimale.Length > 0 Then
-            StrTab_Version_Minimale_ERP = Split(p_Version_Minimale.ToString, ".")
+            StrTab_Version_Minimale_ERP = Split(p_Version_Minimale, ".")
             ReDim Tab_Version_Minimale_ERP(StrTab_Version_Minimale_ERP.Length - 1)
 
             For index2 = 0 To StrTab_Version_Minimale_ERP.Length - 1
@@ -466,7 +466,7 @@ Public Class claDataERPAbstract
         End If
 
         If p_Version_Maximale.Length > 0 Then
-            StrTab_Version_Maximale_ERP = Split(p_Version_Maximale.ToString, ".")
+            StrTab_Version_Maximale_ERP = Split(p_Version_Maximale, ".")
             ReDim Tab_Version_Maximale_ERP(StrTab_Version_Maximale_ERP.Length - 1)
 
             For index2 = 0 To StrTab_Version_Maximale_ERP.Length - 1
