@@ -556,8 +556,8 @@ Public Class claDataServeur
 
     ''' <summary>
     ''' The registry command arrays are indexed with the eConnexion value itself. TestRegistry,
-    ''' ReadRegistry and WriteRegistry pick 0 for the server and 1 for the client. The two agree
-    ''' only while cnxServeur is 0 and cnxCliente is 1.
+    ''' ReadRegistry and WriteRegistry pick cnxServeur for the server and cnxCliente for the
+    ''' client.
     ''' </summary>
     Private Sub f_Initialiser_Command_Registre(ByVal p_connexion As eConnexion)
 
@@ -600,9 +600,9 @@ Public Class claDataServeur
 
         Dim p As Int16
         If p_serveur Then
-            p = 0
+            p = eConnexion.cnxServeur
         Else
-            p = 1
+            p = eConnexion.cnxCliente
         End If
         With _DataCommand_Registre_Select(p)
             .Parameters("@cle") = "?"
@@ -619,9 +619,9 @@ Public Class claDataServeur
 
         Dim p As Int16
         If p_serveur Then
-            p = 0
+            p = eConnexion.cnxServeur
         Else
-            p = 1
+            p = eConnexion.cnxCliente
         End If
         With _DataCommand_Registre_Select(p)
             .Parameters("@cle") = Key.ToLower()
@@ -647,9 +647,9 @@ Public Class claDataServeur
 
         Dim p As Int16
         If p_serveur Then
-            p = 0
+            p = eConnexion.cnxServeur
         Else
-            p = 1
+            p = eConnexion.cnxCliente
         End If
         With _DataCommand_Registre_Select(p)
             .Parameters("@cle") = Key.ToLower()
