@@ -124,13 +124,13 @@ Public Class claWinMeta
                 ' Type codes: 0 text, 1 integer, 2 real, 3 date and time, 4 date, 5 check box, 6
                 ' list.
                 Select Case l_row.type_champ
-                    Case 0, 1, 2
+                    Case eMetaTypeChamp.TEXTE, eMetaTypeChamp.ENTIER, eMetaTypeChamp.DECIMAL
                         f_Generer_TextBox(l_row, l_Num_Ligne_ecran(l_row.ecran_num_colonne))
-                    Case 3, 4
+                    Case eMetaTypeChamp.JOUR_HEURE, eMetaTypeChamp.JOUR
                         f_Generer_DateTimeBox(l_row, l_Num_Ligne_ecran(l_row.ecran_num_colonne))
-                    Case 5
+                    Case eMetaTypeChamp.BOOLEEN
                         f_Generer_CheckBox(l_row, l_Num_Ligne_ecran(l_row.ecran_num_colonne))
-                    Case 6
+                    Case eMetaTypeChamp.LISTE
                         f_Generer_ComboBox(l_row, l_Num_Ligne_ecran(l_row.ecran_num_colonne))
 
                     Case Else
@@ -174,10 +174,10 @@ Public Class claWinMeta
 
             .LabelText = p_row.lib_champ
             Select Case p_row.type_champ
-                Case 1
+                Case eMetaTypeChamp.ENTIER
                     .BoxDataType = CalreVo.Controls.eTextBoxDataType.Integer
                     .TextAlign = HorizontalAlignment.Right
-                Case 2
+                Case eMetaTypeChamp.DECIMAL
                     .BoxDataType = CalreVo.Controls.eTextBoxDataType.Numeric
                     .TextAlign = HorizontalAlignment.Right
                     .DecimalDigits = p_row.nb_decimale
@@ -223,7 +223,7 @@ Public Class claWinMeta
 
             .LabelText = p_row.lib_champ
             Select Case p_row.type_champ
-                Case 4 ' date
+                Case eMetaTypeChamp.JOUR ' date
                     .BoxDataType = CalreVo.Controls.eDateTimeBoxDataType.DateOnly
                     .BoxWidth = 82
                 ' Type 3 reaches here and shows date and time.
