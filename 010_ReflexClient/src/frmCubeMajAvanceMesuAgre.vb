@@ -500,7 +500,7 @@ Public Class frmCubeMajAvanceMesuAgre
 
         Dim l_Titre As String = "", l_Msg As String = ""
         Dim l_Nom_Existant As String = ""
-        Dim l_NameNot0 As String = "", l_Titre_Supprimer As String = ""
+        Dim l_MesureCalculee As String = "", l_Titre_Supprimer As String = ""
         Dim l_Suppression As Boolean = False
 
         With _RowMesure
@@ -544,10 +544,10 @@ Public Class frmCubeMajAvanceMesuAgre
                     ' calculated measure is refused without asking. On either refusal the long
                     ' name is put back: the last cleared text if there is one, else the name
                     ' loaded at start.
-                    l_NameNot0 = _App_cube.Mesure_Chercher_Operande(_RowMesure.FieldName)
-                    If Not l_NameNot0 Is Nothing Then
+                    l_MesureCalculee = _App_cube.Mesure_Chercher_Operande(_RowMesure.FieldName)
+                    If Not l_MesureCalculee Is Nothing Then
 
-                        l_Msg = [Global].g_Local.GetText("_#1255", "Cette mesure est utilisée comme opérande de la mesure calculée '%1'.", l_NameNot0) & _
+                        l_Msg = [Global].g_Local.GetText("_#1255", "Cette mesure est utilisée comme opérande de la mesure calculée '%1'.", l_MesureCalculee) & _
                                 vbCrLf & [Global].g_Local.GetText("_#1254", "Elle ne peut pas être supprimée.")
                         MsgBox(l_Msg, MsgBoxStyle.Critical, l_Titre)
                         If String.IsNullOrEmpty(_NomColonne_Efface) Then
