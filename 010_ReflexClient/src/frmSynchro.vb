@@ -79,7 +79,7 @@ Public Class frmSynchro
 #Region "Gestion de la progression"
 
     Public Delegate Sub Delegate_Attente()
-    Public Delegate Sub Delegate_Attente_2args(ByVal arg1 As String, ByVal arg2 As Integer)
+    Public Delegate Sub Delegate_Attente_2args(ByVal p_Etat As String, ByVal p_Pourcentage As Integer)
     Public Delegate_Attente_Progression As Delegate_Attente_2args
     Public Delegate_Attente_Fermer As Delegate_Attente
 
