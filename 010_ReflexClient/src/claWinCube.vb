@@ -1269,7 +1269,7 @@ Partial Public Class claWinCube
                         critere = CType(._tab_txt_Filtre(i), Controls.VSTextBox).BoxText
                         ' Escaped because "=" separates key and value on the line.
                         critere = critere.Replace("=", "&equal;")
-                        _Serial.WriteKey(_ctSection_Selection, CStr(i.ToString & "#") & CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag, critere)
+                        _Serial.WriteKey(_ctSection_Selection, i.ToString & "#" & CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag, critere)
                     End If
                 End If
             Next i

@@ -112,7 +112,7 @@ Public Class frmCubeMajAvanceSaisie
         ' them in.
         lis_Colonnes.Items.AddRange(list.ToArray)
 
-        lbl_Colonnes.Text = g_Local.GetText("_#0866", "Table %1", CStr(_App_cube.NomTableCube))
+        lbl_Colonnes.Text = g_Local.GetText("_#0866", "Table %1", _App_cube.NomTableCube)
 
         Return True
     End Function

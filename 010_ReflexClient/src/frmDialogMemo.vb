@@ -507,7 +507,7 @@ Public Class frmDialogMemo
         For i As Integer = 0 To 7
             glo_Col(i) = New VSDataGridTextBoxColumn(i)
             'Event formattage des cellules : il faut impérativement l'afffecter avant l'ajout des colonnes au tablestyle
-            AddHandler CType(glo_Col(i), VSDataGridTextBoxColumn).CellFormat, AddressOf PJ_FormatterCellules
+            AddHandler glo_Col(i).CellFormat, AddressOf PJ_FormatterCellules
         Next i
         'Création du tablestyle utilisé pour  l'affichage de données spécifiques
         Me.gri_ListePJ.TableStyles.Add(TableStyle)
