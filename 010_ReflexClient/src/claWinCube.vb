@@ -1530,11 +1530,7 @@ Partial Public Class claWinCube
 #Region "Section de DeSerialisation"
     Private Function Fichier_Deserialiser_Controle(ByVal p_Section As String, ByVal p_panel As Panel) As String
 
-        Dim Value As String
-
-        Value = _Serial.ReadKey(p_Section, p_panel.Name)
-
-        Return Value
+        Return _Serial.ReadKey(p_Section, p_panel.Name)
     End Function
 
     Private Sub Fichier_Deserialiser_Controle(ByVal p_Section As String, ByVal p_TextBox As Controls.VSTextBox)
