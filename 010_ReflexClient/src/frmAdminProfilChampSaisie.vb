@@ -129,12 +129,12 @@ Public Class frmAdminProfilChampSaisie
 
         ' Index 0 is unused; 1 to 6 receive the relation type labels and 7 to 9 stay empty.
         ReDim _tabTextesLoc(9)
-        _tabTextesLoc(1) = g_AppCache.LibFix_TypeRelation(1)
-        _tabTextesLoc(2) = g_AppCache.LibFix_TypeRelation(2)
-        _tabTextesLoc(3) = g_AppCache.LibFix_TypeRelation(3)
-        _tabTextesLoc(4) = g_AppCache.LibFix_TypeRelation(4)
-        _tabTextesLoc(5) = g_AppCache.LibFix_TypeRelation(5)
-        _tabTextesLoc(6) = g_AppCache.LibFix_TypeRelation(6)
+        _tabTextesLoc(1) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Suspect)
+        _tabTextesLoc(2) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Prospect)
+        _tabTextesLoc(3) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Client)
+        _tabTextesLoc(4) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Fournisseur)
+        _tabTextesLoc(5) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Partenaire)
+        _tabTextesLoc(6) = g_AppCache.LibFix_TypeRelation(eSchemaTypeRelation.Concurrent)
 
         Me.Text = g_Local.GetText("_#1104", "Détail du profil de gestion des modifications")
         btn_Annuler.Text = g_Local.GetText("_#0426", "Annuler")

@@ -766,7 +766,7 @@ Public Class frmCubeMajAvanceMesucalc
             '
             oRowMesure.Generic = 1
             oRowMesure.Confidentiel = 0
-            oRowMesure.id_Style = 1
+            oRowMesure.id_Style = StorageArea.eCubeStyleMesure.mesure_montant
             ' For generic A, + and - the decimal control is hidden by Formulaire_Agencer, and 0 is
             ' stored whatever it holds. Example: generic "A + B" with the control showing 5 saves
             ' 0 decimals.

@@ -158,11 +158,11 @@ Public Class frmDialogTypeRelation
             _blnMAJCodeERP = True
         Else
             ' A synchronised code is shown again unchanged; otherwise the box is cleared only when
-            ' the final type is 1.
+            ' the final type is Suspect.
             If Code_Erp_Synchoniser() Then
                 Me.txt_Code_ERP.BoxText = _strCodeErp
             Else
-                If _intTypeRelationFinal = 1 Then
+                If _intTypeRelationFinal = eSchemaTypeRelation.Suspect Then
                     Me.txt_Code_ERP.BoxText = String.Empty
                 End If
             End If
