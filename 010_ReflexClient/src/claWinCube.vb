@@ -213,9 +213,9 @@ Partial Public Class claWinCube
             ' Ten filter slots; Tag holds the field name, LabelText the caption and BoxText the
             ' value. A slot with an empty Tag is treated as free by Selection_Serialiser.
             For i As Integer = 0 To 9
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag = ""
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).LabelText = ""
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).BoxText = ""
+                ._tab_txt_Filtre(i).Tag = ""
+                ._tab_txt_Filtre(i).LabelText = ""
+                ._tab_txt_Filtre(i).BoxText = ""
             Next i
 
             ' Selection par défaut de la société si le tableau est lancé depuis une fiche société.
@@ -1177,9 +1177,9 @@ Partial Public Class claWinCube
             ' Cleared here as well because a load does not go through
             ' Fichier_Initialiser_Cube_Vide.
             For i As Integer = 0 To 9
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag = ""
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).LabelText = ""
-                CType(._tab_txt_Filtre(i), Controls.VSTextBox).BoxText = ""
+                ._tab_txt_Filtre(i).Tag = ""
+                ._tab_txt_Filtre(i).LabelText = ""
+                ._tab_txt_Filtre(i).BoxText = ""
             Next i
 
             If ._Contexte_AppelDepuisFicheSociete Then
@@ -1262,14 +1262,14 @@ Partial Public Class claWinCube
 
         With _frmCube
             For i As Integer = 0 To 9
-                If Not String.IsNullOrEmpty(CStr(CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag)) Then
+                If Not String.IsNullOrEmpty(CStr(._tab_txt_Filtre(i).Tag)) Then
                     ' In a company card context slot 0 is not written, since it is always refilled
                     ' from the context on load.
                     If i > 0 OrElse Not ._Contexte_AppelDepuisFicheSociete Then
-                        critere = CType(._tab_txt_Filtre(i), Controls.VSTextBox).BoxText
+                        critere = ._tab_txt_Filtre(i).BoxText
                         ' Escaped because "=" separates key and value on the line.
                         critere = critere.Replace("=", "&equal;")
-                        _Serial.WriteKey(_ctSection_Selection, i.ToString & "#" & CType(._tab_txt_Filtre(i), Controls.VSTextBox).Tag, critere)
+                        _Serial.WriteKey(_ctSection_Selection, i.ToString & "#" & ._tab_txt_Filtre(i).Tag, critere)
                     End If
                 End If
             Next i
