@@ -251,7 +251,7 @@ Public Class frmDialogTypeRelation
         Dim claAppModif As AppLayer.claAppModif = New AppLayer.claAppModif
 
         Try
-            Return claAppModif.Enregistrement_Est_Synchroniser(1, 1, _rowSociete.id_societe)
+            Return claAppModif.Enregistrement_Est_Synchroniser(eSchemaTable.crmd_societe, eModeEnregistrement.Physique, _rowSociete.id_societe)
         Catch ex As Exception
             Return True
 
