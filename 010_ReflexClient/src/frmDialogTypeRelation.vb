@@ -248,15 +248,15 @@ Public Class frmDialogTypeRelation
     ''' Any exception is read as "synchronised", which keeps a non-empty code locked.
     ''' </summary>
     Private Function Code_Erp_Synchoniser() As Boolean
-        Dim claAppModif As AppLayer.claAppModif = New AppLayer.claAppModif
+        Dim l_AppModif As AppLayer.claAppModif = New AppLayer.claAppModif
 
         Try
-            Return claAppModif.Enregistrement_Est_Synchroniser(eSchemaTable.crmd_societe, eModeEnregistrement.Physique, _rowSociete.id_societe)
+            Return l_AppModif.Enregistrement_Est_Synchroniser(eSchemaTable.crmd_societe, eModeEnregistrement.Physique, _rowSociete.id_societe)
         Catch ex As Exception
             Return True
 
         Finally
-            claAppModif = Nothing
+            l_AppModif = Nothing
         End Try
 
         Return False
