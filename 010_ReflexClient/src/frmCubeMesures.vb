@@ -669,11 +669,11 @@ Public Class frmCubeMesures
     ''' </summary>
     Private Sub Mesure_Placer_Extremite(ByVal p_Descendre As Boolean)
         Dim l_MesureSelect_Sort_Visual_Moved As New SortedList(Of Integer, TreeNode)
-        Dim l_MesureSelect_Sort_Required2 As New SortedList(Of Integer, TreeNode)
+        Dim l_MesureSelect_Sort_Autres As New SortedList(Of Integer, TreeNode)
         Dim l_node As TreeNode
         Dim ret As Integer
-        Dim ind_node2 As Integer
-        Dim ind_node3 As Integer
+        Dim ind_node_Autre As Integer
+        Dim ind_node_Moved As Integer
 
         ret = -1
 
@@ -688,27 +688,27 @@ Public Class frmCubeMesures
 
         For Each l_node In Me.tvw_MesureSelect.Nodes
             If Not l_MesureSelect_Sort_Visual_Moved.ContainsKey(Val(l_node.Tag)) Then
-                l_MesureSelect_Sort_Required2.Add(Val(l_node.Tag), l_node)
+                l_MesureSelect_Sort_Autres.Add(Val(l_node.Tag), l_node)
             End If
         Next
 
         If Not p_Descendre Then
-            For ind_node3 = 0 To l_MesureSelect_Sort_Visual_Moved.Count - 1
-                l_node = l_MesureSelect_Sort_Visual_Moved.Values.Item(ind_node3)
+            For ind_node_Moved = 0 To l_MesureSelect_Sort_Visual_Moved.Count - 1
+                l_node = l_MesureSelect_Sort_Visual_Moved.Values.Item(ind_node_Moved)
                 ret = ret + 1
                 Me.Mesure_Changer_Index(l_node, ret)
             Next
         End If
 
-        For ind_node2 = 0 To l_MesureSelect_Sort_Required2.Count - 1
-            l_node = l_MesureSelect_Sort_Required2.Values.Item(ind_node2)
+        For ind_node_Autre = 0 To l_MesureSelect_Sort_Autres.Count - 1
+            l_node = l_MesureSelect_Sort_Autres.Values.Item(ind_node_Autre)
             ret = ret + 1
             Me.Mesure_Changer_Index(l_node, ret)
         Next
 
         If p_Descendre Then
-            For ind_node3 = 0 To l_MesureSelect_Sort_Visual_Moved.Count - 1
-                l_node = l_MesureSelect_Sort_Visual_Moved.Values.Item(ind_node3)
+            For ind_node_Moved = 0 To l_MesureSelect_Sort_Visual_Moved.Count - 1
+                l_node = l_MesureSelect_Sort_Visual_Moved.Values.Item(ind_node_Moved)
                 ret = ret + 1
                 Me.Mesure_Changer_Index(l_node, ret)
             Next
