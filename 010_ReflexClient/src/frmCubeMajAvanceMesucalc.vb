@@ -584,7 +584,7 @@ Public Class frmCubeMajAvanceMesucalc
         Dim message_erreur As String = ""
         Dim zone_error As String = ""
         Dim oRowMesure As StorageArea.dsMesureConfig.dtMesureRow
-        Dim opok As Boolean = False
+        Dim suppression As Boolean = False
         Dim operateur As String
 
         operateur = _
@@ -596,7 +596,7 @@ Public Class frmCubeMajAvanceMesucalc
             titre = g_Local.GetText("_#1274", "Création d'une mesure")
         Else
             If String.IsNullOrEmpty(txt_LongName.BoxText) Then
-                opok = True
+                suppression = True
 
                 titre = g_Local.GetText("_#0913", "Suppression d'une colonne")
                 message_erreur = _
@@ -621,7 +621,7 @@ Public Class frmCubeMajAvanceMesucalc
 
         ' SAUVEGARDE : CONTRÔLES
         '
-        If Not opok Then
+        If Not suppression Then
             ' Nom usuel
             '
             If String.IsNullOrEmpty(txt_LongName.BoxText) Then
