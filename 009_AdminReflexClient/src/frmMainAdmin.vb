@@ -2041,7 +2041,7 @@ Public Class frmMainAdmin
                 End If
             End If
         End With
-        If Not claUserPrivilege.GetFromRole(_oBag.UserProfile.Privilege.Roles, 1) Then
+        If Not claUserPrivilege.GetFromRole(_oBag.UserProfile.Privilege.Roles, ePrivilege.SuperUser) Then
             l_title = g_Local.GetText("_#0147", "Accès refusé")
             l_msg = g_Local.GetText("_#0148", "Vous devez avoir le privilège 'super-utilisateur' pour effectuer cette opération.")
             MsgBox(l_msg, MsgBoxStyle.Critical, l_title)
