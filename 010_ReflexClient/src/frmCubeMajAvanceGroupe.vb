@@ -254,15 +254,15 @@ Public Class frmCubeMajAvanceGroupe
         _Node_mes.Expand()
         ' Roots use the standard group image, so they cannot be moved, dragged, renamed or
         ' deleted, but new groups can be created under them.
-        _Node_mes.ImageIndex = 2
-        _Node_mes.SelectedImageIndex = 2
+        _Node_mes.ImageIndex = _cIndex_Groupe_Std_Deploye
+        _Node_mes.SelectedImageIndex = _cIndex_Groupe_Std_Deploye
         Groupe_Charger_Treeview_Groupe(_Node_mes.Nodes, "mes")
 
         _Node_mesgen = tvw_Groupe.Nodes.Add("mesgen", g_Local.GetText("_#1262", "Mesures agrégées génériques"))
         _Node_mesgen.Tag = "2"
         _Node_mesgen.Expand()
-        _Node_mesgen.ImageIndex = 2
-        _Node_mesgen.SelectedImageIndex = 2
+        _Node_mesgen.ImageIndex = _cIndex_Groupe_Std_Deploye
+        _Node_mesgen.SelectedImageIndex = _cIndex_Groupe_Std_Deploye
         Groupe_Charger_Treeview_Groupe(_Node_mesgen.Nodes, "mesgen")
 
         tvw_Groupe.Sort()
