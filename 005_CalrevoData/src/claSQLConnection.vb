@@ -417,9 +417,9 @@ Public Class claSQLConnection
 
             If .HasRows Then
                 If .Read() Then
-                    ' Column 3 is the total extent count and an extent is 64 KB, so 100 extents
+                    ' Column 2 is the total extent count and an extent is 64 KB, so 100 extents
                     ' give 6400. Only the first returned row is read.
-                    p_Size = .GetInt64(3) * 64
+                    p_Size = .GetInt64(2) * 64
                 End If
             End If
             .Close()

@@ -121,6 +121,28 @@ Public Class claSQLConnectionTests
     End Sub
 
     <Fact>
+    Public Sub Taille_De_La_Base_Gardee_Apres_Suppression_Des_Lignes()
+        Dim l_Provider As New claDataObjectProvider
+        Dim l_Cnx As claDataConnection = Connecter(l_Provider)
+        Executer(l_Provider, "CREATE DATABASE crm_taille")
+        Executer(l_Provider, "USE crm_taille")
+        Executer(l_Provider, "CREATE TABLE crmd_doc (texte nvarchar(4000) NULL)")
+        For i As Integer = 1 To 200
+            Executer(l_Provider, "INSERT INTO crmd_doc VALUES ('" & New String("x"c, 4000) & "')")
+        Next
+        Dim l_Avant As Long
+        Assert.True(l_Cnx.GetDataBaseSizeKo(l_Avant), l_Cnx.ErrorMsg)
+        Assert.True(l_Avant >= 800, CStr(l_Avant))
+
+        ' The deleted rows free pages inside the file, which keeps its size.
+        Executer(l_Provider, "DELETE FROM crmd_doc")
+        Dim l_Apres As Long
+        Assert.True(l_Cnx.GetDataBaseSizeKo(l_Apres), l_Cnx.ErrorMsg)
+        Assert.Equal(l_Avant, l_Apres)
+        l_Cnx.Close()
+    End Sub
+
+    <Fact>
     Public Sub Ouvre_Avec_Un_Mot_De_Passe_Contenant_Un_Guillemet()
         Dim l_Provider As New claDataObjectProvider
         Dim l_Sa As claDataConnection = Connecter(l_Provider)
