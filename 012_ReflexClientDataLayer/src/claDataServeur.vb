@@ -2903,7 +2903,8 @@ Public Class claDataServeur
                                 .Setlast_run_dateNull()
                             End If
                             w_strDate = w_DataReader.GetInt32(20).ToString
-                            If w_strDate.Length = 6 Then
+                            If w_strDate.Length > 1 Then
+                                w_strDate = w_strDate.PadLeft(6, "0"c)
                                 .last_run_date = .last_run_date.AddHours(Val(w_strDate.Substring(0, 2)))
                                 .last_run_date = .last_run_date.AddMinutes(Val(w_strDate.Substring(2, 2)))
                             End If
