@@ -475,7 +475,7 @@ Public Class claAppMemo
             ' "pdf". With no extension, nothing is removed and extension_doc stays empty.
             .extension_doc = My.Computer.FileSystem.GetFileInfo(p_Chemin).Extension
             .nom_fichier = My.Computer.FileSystem.GetName(p_Chemin)
-            .nom_fichier = .nom_fichier.Remove(.nom_fichier.Length - .extension_doc.Length)
+            .nom_fichier = .nom_fichier.Substring(0, .nom_fichier.Length - .extension_doc.Length)
             If .extension_doc.Length > 0 Then
                 .extension_doc = .extension_doc.Substring(1)
             End If

@@ -134,6 +134,24 @@ Public Class MemoTests
         IO.File.Delete(l_Copie)
     End Sub
 
+    ' Un fichier sans extension joint à une note : il est enregistré sous son nom entier, sans extension.
+    <Fact>
+    Public Sub Piece_Jointe_Sans_Extension()
+        Dim l_Nom As String = "LISEZMOI-" & Guid.NewGuid.ToString("N")
+        Dim l_Fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), l_Nom)
+        IO.File.WriteAllText(l_Fichier, "Livraison lundi")
+        Dim l_App As New claAppMemo(F.Bag, eSchemaTable.crmd_societe), ds As New dsMemo0, dsPJ As New dsDocHeader1
+        l_App.New_Detail_Memo(ds, CInt(F.Main.ds_ListeSociete.crmd_societe.Select("lib_societe = 'Meunerie Petit'")(0)("id_societe")))
+        ds.crmd_memo(0).id_categorie_memo = 1
+        ds.crmd_memo(0).memo = "Consignes"
+        Assert.True(l_App.Add_Detail_Memo(ds), l_App.ErrorMsg)
+        Assert.True(l_App.Add_PJ_Fichier(ds, l_Fichier), l_App.ErrorMsg)
+        l_App.Fill_Liste_PJ(dsPJ, ds.crmd_memo(0).id_memo)
+        Assert.Equal(l_Nom, dsPJ.crmd_doc_header(0).nom_fichier)
+        Assert.Equal("", dsPJ.crmd_doc_header(0).extension_doc)
+        IO.File.Delete(l_Fichier)
+    End Sub
+
     ' Une société dont la note tient 120 lignes et quelques lignes vides, ouverte depuis sa liste et imprimée avec ses
     ' notes : le PDF tient chaque ligne de la note, dans l'ordre.
     <Fact>
