@@ -331,19 +331,6 @@ Partial Public Class frmCubeMaj
             Return
         End If
 
-        Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Me.Enabled = False
-        ' The cube is cleared before the file dialog opens, so cancelling the dialog below
-        ' does not restore it. The form is disabled during the deletion and re-enabled on both
-        ' outcomes.
-        If Not Delete_Cube_Interactif_Demarrage(True, True) Then
-            Me.Enabled = True
-            Windows.Forms.Cursor.Current = Cursors.Default
-            Return
-        End If
-        Me.Enabled = True
-        Windows.Forms.Cursor.Current = Cursors.Default
-
         ' Vérifie que le répertoire existe avant d'y afficher le dialogue
         If Not My.Computer.FileSystem.DirectoryExists(_App_cube.RepertoireSauvegardeCube) Then
             My.Computer.FileSystem.CreateDirectory(_App_cube.RepertoireSauvegardeCube)
@@ -363,6 +350,19 @@ Partial Public Class frmCubeMaj
             .FilterIndex = 1
             If .ShowDialog <> DialogResult.OK Then Exit Sub
         End With
+
+        Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        Me.Enabled = False
+        ' The cube is cleared only once a file is chosen, so cancelling the dialog above
+        ' leaves it as it was. The form is disabled during the deletion and re-enabled on both
+        ' outcomes.
+        If Not Delete_Cube_Interactif_Demarrage(True, True) Then
+            Me.Enabled = True
+            Windows.Forms.Cursor.Current = Cursors.Default
+            Return
+        End If
+        Me.Enabled = True
+        Windows.Forms.Cursor.Current = Cursors.Default
 
         lbl_AttenteImport.Visible = True
         Windows.Forms.Cursor.Current = Cursors.WaitCursor

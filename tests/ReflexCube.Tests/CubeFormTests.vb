@@ -149,6 +149,7 @@ Public Class CubeFormTests
         Private ReadOnly _Repondus As New HashSet(Of Form)
         Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
+        Private _Importer_Cube As Boolean
         Private _Exercice_Mois As Integer
         Private _Limite_Vide As Boolean
         Private ReadOnly _Base As New BaseFixture
@@ -219,7 +220,13 @@ Public Class CubeFormTests
                                                      If l_Form.GetType.Name.Contains("MessageBox") Then
                                                          Dim l_Texte As String = CStr(l_Form.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Form))
                                                          If Not l_Texte.Contains("Longueur clé") Then _Messages.Add(l_Form.Text & ": " & l_Texte)
-                                                         l_Form.Close()
+                                                         If _Importer_Cube AndAlso l_Texte.Contains("Confirmez-vous le lancement") Then
+                                                             l_Form.GetType.GetMethod("OkClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Form, {Nothing, EventArgs.Empty})
+                                                         Else
+                                                             l_Form.Close()
+                                                         End If
+                                                     ElseIf _Importer_Cube AndAlso l_Form.GetType.Name = "DialogForm" AndAlso l_Form.Visible Then
+                                                         l_Form.Close() ' the file dialog cancelled
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
                                                          CType(Champ(l_Form, "_txt_Nom"), CalreVo.Controls.VSTextBox).BoxText = "Ventes"
                                                          CType(Champ(l_Form, "_btn_OK"), Button).PerformClick()
@@ -705,6 +712,40 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
+        ''' <summary>
+        ''' A salesperson in the cube's tables; then frmCubeMaj's data import (Importer (XML)) confirmed
+        ''' and its file dialog cancelled: the salespeople left in the cube.
+        ''' </summary>
+        Public Function Importer_Cube_Annule() As String
+            Return f_Sans_Message(Function()
+                                      Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False)
+                                      Dim l_ds As New DataSet
+                                      l_ds.Tables.Add("crmk_commercial")
+                                      Dim l_App As New claAppGenerique(1, 1)
+                                      l_App.Fill_Liste_Generique_Triee(l_ds, "cod_commercial")
+                                      Dim l_Row As DataRow = l_App.Add_Row_Liste_Generique(l_ds, 1)
+                                      l_Row("cod_commercial") = "C9"
+                                      l_Row("lib_commercial") = "Commercial 9"
+                                      Assert.True(l_Cube.Ecriture_Dataset(l_ds, "crmk_commercial"), l_Cube.ErrorMsg)
+                                      Dim l_User As Object = GetType(ReflexClient.frmCube).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing)
+                                      l_User.GetType.GetMethod("f_Autoriser_Toutes_Options_Cube", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_User, Nothing)
+                                      _Importer_Cube = True
+                                      Try
+                                          Using frm As New ReflexClient.frmCubeMaj
+                                              Assert.True(frm.Formulaire_Configurer(_Base.Bag, False))
+                                              frm.Show()
+                                              CType(Champ(frm, "_ongr_PrilezaMajCube"), TabControl).SelectedTab = CType(Champ(frm, "_ong_ConfigCube"), TabPage)
+                                              CType(Champ(frm, "_ongr_SourcesEtCubes"), TabControl).SelectedTab = CType(Champ(frm, "_ong_ImportExport"), TabPage)
+                                              CType(Champ(frm, "_btn_ImporterCubeXML"), Button).PerformClick()
+                                              frm.Close()
+                                          End Using
+                                      Finally
+                                          _Importer_Cube = False
+                                      End Try
+                                      Return "crmk_commercial=" & l_Cube.Count_NbEnr_Table("crmk_commercial")
+                                  End Function)
+        End Function
+
         Public Function Configurer() As String()
             Return f_Sans_Message(Function()
                                       Dim frm As ReflexClient.frmCube = f_Calculer()
@@ -771,6 +812,12 @@ Public Class CubeMajTests
     Public Sub Synchroniser_Garde_La_Coche_De_Chaque_Cube_Et_Les_Met_A_Jour()
         Assert.Equal({"Prixrevient=False", "Devis=True", "Devis Commande Facture Achat", "crmk_devis=1 crmk_commande=1 crmk_facture=1 crmk_commande_ach=1"},
                      _Fenetre.Synchroniser())
+    End Sub
+
+    ''' <summary>The data import confirmed, then its file dialog cancelled: the cube keeps its data.</summary>
+    <Fact>
+    Public Sub Importer_Annule_Garde_Le_Cube()
+        Assert.Equal("crmk_commercial=1", _Fenetre.Importer_Cube_Annule())
     End Sub
 
 End Class
