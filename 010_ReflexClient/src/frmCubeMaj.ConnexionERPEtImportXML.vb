@@ -351,6 +351,14 @@ Partial Public Class frmCubeMaj
             If .ShowDialog <> DialogResult.OK Then Exit Sub
         End With
 
+        ' The import loads every cube table, so the user's cubes are listed for the deletion below,
+        ' as Delete_Cube_Interactif_Global lists them.
+        _Liste_Cube_Delete = New List(Of eTypeCube)
+        For Each _TypeCube As eTypeCube In g_WinUser.Liste_Cube_User
+            Dim _Cube As dtCubeInfoRow = claAppCubeProvider.dt_CubeInfoLicence.FindByTypeCube(_TypeCube)
+            If _Cube.TypeCubeParent = 0 AndAlso _Cube.DepuisTablesCRM = False Then _Liste_Cube_Delete.Add(_TypeCube)
+        Next
+
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Me.Enabled = False
         ' The cube is cleared only once a file is chosen, so cancelling the dialog above

@@ -150,6 +150,7 @@ Public Class CubeFormTests
         Private ReadOnly _Echange As String = IO.Path.Combine(IO.Path.GetTempPath(), "Echange_" & Guid.NewGuid.ToString("N"))
         Private _Import As Boolean
         Private _Importer_Cube As Boolean
+        Private _Fichier_Import As String
         Private _Exercice_Mois As Integer
         Private _Limite_Vide As Boolean
         Private ReadOnly _Base As New BaseFixture
@@ -225,6 +226,11 @@ Public Class CubeFormTests
                                                          Else
                                                              l_Form.Close()
                                                          End If
+                                                     ElseIf _Importer_Cube AndAlso l_Form.GetType.Name = "DialogForm" AndAlso l_Form.Visible AndAlso _Fichier_Import IsNot Nothing Then
+                                                         ' the file dialog: the export's file typed, then Open
+                                                         Dim l_Dialogue As Object = l_Form.GetType.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Form)
+                                                         CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(l_Dialogue), ComboBox).Text = _Fichier_Import
+                                                         GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_Dialogue, {Nothing, EventArgs.Empty})
                                                      ElseIf _Importer_Cube AndAlso l_Form.GetType.Name = "DialogForm" AndAlso l_Form.Visible Then
                                                          l_Form.Close() ' the file dialog cancelled
                                                      ElseIf TypeOf l_Form Is ReflexClient.frmDialogNomCubeListe AndAlso l_Form.Visible Then
@@ -746,6 +752,39 @@ Public Class CubeFormTests
                                   End Function)
         End Function
 
+        ''' <summary>
+        ''' frmCubeMaj's data export (Exporter (XML)), then its data import (Importer (XML)) from that
+        ''' export: the invoices counted before and after, and its last message.
+        ''' </summary>
+        Public Function Importer_Cube_Exporte() As String()
+            Return f_Sans_Message(Function()
+                                      Dim l_Cube As claAppCubeAbstract = claAppCubeProvider.NewCube(_Base.Bag, eTypeCube.Facture, False, False)
+                                      Dim l_Resultat As New List(Of String) From {"crmk_facture=" & l_Cube.Count_NbEnr_Table("crmk_facture")}
+                                      Dim l_User As Object = GetType(ReflexClient.frmCube).Assembly.GetType("ReflexClient.Global").GetField("g_WinUser").GetValue(Nothing)
+                                      l_User.GetType.GetMethod("f_Autoriser_Toutes_Options_Cube", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l_User, Nothing)
+                                      _Importer_Cube = True
+                                      Try
+                                          Using frm As New ReflexClient.frmCubeMaj
+                                              Assert.True(frm.Formulaire_Configurer(_Base.Bag, False))
+                                              frm.Show()
+                                              CType(Champ(frm, "_ongr_PrilezaMajCube"), TabControl).SelectedTab = CType(Champ(frm, "_ong_ConfigCube"), TabPage)
+                                              CType(Champ(frm, "_ongr_SourcesEtCubes"), TabControl).SelectedTab = CType(Champ(frm, "_ong_ImportExport"), TabPage)
+                                              CType(Champ(frm, "_btn_ExporterCubeXML"), Button).PerformClick()
+                                              _Fichier_Import = IO.Path.Combine(IO.Directory.GetDirectories(l_Cube.RepertoireSauvegardeCube & "\Export-XML").Max, "init_crmk_facture.xml")
+                                              CType(Champ(frm, "_btn_ImporterCubeXML"), Button).PerformClick()
+                                              frm.Close()
+                                          End Using
+                                      Finally
+                                          _Importer_Cube = False
+                                          If _Fichier_Import IsNot Nothing Then IO.Directory.Delete(IO.Path.GetDirectoryName(_Fichier_Import), True)
+                                          _Fichier_Import = Nothing
+                                      End Try
+                                      l_Resultat.Add("crmk_facture=" & l_Cube.Count_NbEnr_Table("crmk_facture"))
+                                      l_Resultat.Add(_Messages.Last)
+                                      Return l_Resultat.ToArray
+                                  End Function)
+        End Function
+
         Public Function Configurer() As String()
             Return f_Sans_Message(Function()
                                       Dim frm As ReflexClient.frmCube = f_Calculer()
@@ -818,6 +857,13 @@ Public Class CubeMajTests
     <Fact>
     Public Sub Importer_Annule_Garde_Le_Cube()
         Assert.Equal("crmk_commercial=1", _Fenetre.Importer_Cube_Annule())
+    End Sub
+
+    ''' <summary>The cube exported, then imported back from that export: it holds each invoice once, as before.</summary>
+    <Fact>
+    Public Sub Importer_Remplace_Les_Factures_Du_Cube()
+        Dim l_Compte As String() = _Fenetre.Importer_Cube_Exporte()
+        Assert.Equal({l_Compte(0), ": Import du cube réalisé avec succès."}, l_Compte.Skip(1))
     End Sub
 
 End Class
