@@ -421,9 +421,8 @@ Partial Public Class frmAdminProfilSaisie
 #Region "Enregistrement de l'interface"
 
     ''' <summary>
-    ''' Returns False only when copying the screen into the dataset fails; in VB, Exit Function in a
-    ''' Boolean function returns False. A failed consistency check just shows ErrorMsg, and the
-    ''' function still returns True.
+    ''' Returns False when copying the screen into the dataset fails or when the consistency check
+    ''' fails (after showing ErrorMsg); in VB, Exit Function in a Boolean function returns False.
     ''' </summary>
     Private Function Profil_Saisie_Valider() As Boolean
 
@@ -439,9 +438,9 @@ Partial Public Class frmAdminProfilSaisie
 
         ' Contrôle de la cohérence des informations saisies
         If Not _AppProfil.Controle_Valeur_Enregistrements(_dsDetailProfil) Then
-            ' The consistency check reports its problem but does not stop the function; it still
-            ' falls through to Return True.
+            ' The consistency check reports its problem and stops the function, so nothing is saved.
             MsgBox(_AppProfil.ErrorMsg, MsgBoxStyle.Information, g_Local.GetText("_#1119", "Contrôle des informations"))
+            Exit Function
         End If
 
         Return True

@@ -322,4 +322,35 @@ Public Class UsersTests
         f_Verrou_Libre()
     End Sub
 
+    ''' <summary>Le profil p_Nom créé depuis frmAdminProfil ouverte, puis rouvert.</summary>
+    Private Shared Function f_Profil_Cree_Rouvert(ByVal p_Nom As String) As Func(Of Form, Boolean)()
+        Return {Sur(Of ReflexClient.frmAdminProfil)(Sub(p)
+                                                         p.ActiveControl = CType(Champ(p, "_gri_ListeProfil"), Control)
+                                                         Cliquer(p, "btn_ts_AdminProfil_Nouveau")
+                                                     End Sub),
+                f_Saisie_Profil(p_Nom),
+                Sur(Of ReflexClient.frmAdminProfil)(Sub(p)
+                                                         Choisir(p, "gri_ListeProfil", "_dvListeProfil", "lib_profil", p_Nom)
+                                                         Cliquer(p, "btn_ts_AdminProfil_Modifier")
+                                                     End Sub)}
+    End Function
+
+    ' Un profil sans nom est refusé par le seul message du contrôle, sans tentative d'enregistrement ; nommé, il est créé.
+    <Fact>
+    Public Sub Profil_Sans_Nom_Refuse_Avant_L_Enregistrement()
+        Dim l_Cache As New claAppCache(1, 1, True)
+        l_Cache.Fill_Listes_frontales()
+        GetType(ReflexClient.frmAdminProfil).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        Dim l_Fenetre As New ReflexClient.frmAdminProfil
+        Dim l_Messages As List(Of String) = f_Administrer(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            f_Profil_Cree_Rouvert("")(0),
+            f_Saisie_Profil(""),
+            Message("Impossible de valider l'enregistrement pour " & vbCrLf & "Le libélle du profil doit être renseigné "),
+            f_Saisie_Profil("Techniciens"),
+            Sur(Of ReflexClient.frmAdminProfil)(Sub(p) Cliquer(p, "btn_Terminer")))
+        Assert.Empty(l_Messages)
+        Assert.Equal(1, CInt(f_Serveur("SELECT COUNT(*) FROM crmp_profil WHERE lib_profil = @val", "Techniciens")))
+        f_Verrou_Libre()
+    End Sub
+
 End Class
