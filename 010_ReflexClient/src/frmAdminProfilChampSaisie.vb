@@ -283,10 +283,9 @@ Public Class frmAdminProfilChampSaisie
 
         Try
 
-            ' Rolls back the row made for this entry, found by its stored identifier. Any error
-            ' returns False.
-            _dsProfilChamp.crmp_profil_champ.FindByid_profil_champ(_IdProfilChampAjout).RejectChanges()
-            _dsProfilChamp.crmp_profil_champ.Initialise()
+            ' Rolls back the row of this entry, the new one or the loaded one; the other rules keep
+            ' their pending changes. Any error returns False.
+            _rowChamp.RejectChanges()
         Catch ex As Exception
             Return False
         End Try

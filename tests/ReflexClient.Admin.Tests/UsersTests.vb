@@ -322,6 +322,26 @@ Public Class UsersTests
         f_Verrou_Libre()
     End Sub
 
+    ''' <summary>Une étape : la boîte de message au texte p_Texte reçoit Non.</summary>
+    Private Shared Function Non(ByVal p_Texte As String) As Func(Of Form, Boolean)
+        Return Function(p_Boite)
+                   If p_Boite.GetType.Name <> "MessageBoxForm" OrElse f_Texte(p_Boite) <> p_Texte Then Return False
+                   p_Boite.BeginInvoke(New MethodInvoker(Sub() p_Boite.Controls.OfType(Of Button).Single(Function(b) b.Text.Replace("&", "") = "No").PerformClick()))
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Dans frmAdminProfilChampSaisie, un champ de la fiche société pour tous les types, en consultation seulement, validé.</summary>
+    Private Shared Function f_Saisie_Droit() As Func(Of Form, Boolean)
+        Return Sur(Of ReflexClient.frmAdminProfilChampSaisie)(Sub(p)
+                                                                   For Each l_Liste As String In {"cbo_Table", "cbo_Type", "cbo_Champ"}
+                                                                       CType(Champ(p, "_" & l_Liste), CalreVo.Controls.VSComboBox).SelectedIndex = 0
+                                                                   Next
+                                                                   CType(Champ(p, "_rdo_Visualisation"), RadioButton).Checked = True
+                                                                   Cliquer(p, "btn_Valider")
+                                                               End Sub)
+    End Function
+
     ''' <summary>Le profil p_Nom créé depuis frmAdminProfil ouverte, puis rouvert.</summary>
     Private Shared Function f_Profil_Cree_Rouvert(ByVal p_Nom As String) As Func(Of Form, Boolean)()
         Return {Sur(Of ReflexClient.frmAdminProfil)(Sub(p)
@@ -334,6 +354,42 @@ Public Class UsersTests
                                                          Cliquer(p, "btn_ts_AdminProfil_Modifier")
                                                      End Sub)}
     End Function
+
+    ''' <summary>Le nombre de droits sur un champ du profil p_Profil au serveur, et leur plus grande habilitation.</summary>
+    Private Function f_Droits(ByVal p_Profil As String) As String
+        Return String.Join(":", From l_Agregat In {"COUNT(*)", "MAX(c.habilitation)"} Select CStr(f_Serveur("SELECT " & l_Agregat & " FROM crmp_profil_champ c JOIN crmp_profil p ON p.id_profil = c.id_profil WHERE p.lib_profil = @val", p_Profil)))
+    End Function
+
+    ' Un droit enregistré, rouvert, changé, puis la fenêtre fermée sans OK et l'enregistrement refusé : le
+    ' droit reste celui du serveur.
+    <Fact>
+    Public Sub Droit_Modifie_Puis_Refuse_Reste_Tel_Quel()
+        Dim l_Cache As New claAppCache(1, 1, True)
+        l_Cache.Fill_Listes_frontales()
+        GetType(ReflexClient.frmAdminProfil).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        Dim l_Fenetre As New ReflexClient.frmAdminProfil
+        Dim l_Ouvrir() As Func(Of Form, Boolean) = f_Profil_Cree_Rouvert("Ventes")
+        Dim l_Messages As List(Of String) = f_Administrer(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            l_Ouvrir(0), l_Ouvrir(1), l_Ouvrir(2),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_ts_AdminChamp_Nouveau")),
+            f_Saisie_Droit(),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_Valider")),
+            l_Ouvrir(2),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p)
+                                                           Choisir(p, "gri_ListeChampProfil", "_dvListeChamp", "habilitation", "1")
+                                                           Cliquer(p, "btn_ts_AdminChamp_Modifier")
+                                                       End Sub),
+            Sur(Of ReflexClient.frmAdminProfilChampSaisie)(Sub(p)
+                                                                CType(Champ(p, "_rdo_Modification"), RadioButton).Checked = True
+                                                                p.Close()
+                                                            End Sub),
+            Non("Voulez-vous enregistrer les modifications apportées au profil Ventes ?"),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_Valider")),
+            Sur(Of ReflexClient.frmAdminProfil)(Sub(p) Cliquer(p, "btn_Terminer")))
+        Assert.Empty(l_Messages)
+        Assert.Equal("1:1", f_Droits("Ventes"))
+        f_Verrou_Libre()
+    End Sub
 
     ' Un profil sans nom est refusé par le seul message du contrôle, sans tentative d'enregistrement ; nommé, il est créé.
     <Fact>
