@@ -63,8 +63,9 @@ Public Class frmAdminProfilChampSaisie
 
     ''' <summary>
     ''' Closing does the work of both buttons, and the checks run in this order. Cancel rolls back
-    ''' first; closing a new rule any other way than with OK leaves with Cancel; in every other case
-    ''' the entry is validated and saved, asking for confirmation unless OK was clicked.
+    ''' first; closing a new rule any other way than with OK rolls it back too and leaves with Cancel;
+    ''' in every other case the entry is validated and saved, asking for confirmation unless OK was
+    ''' clicked.
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
 
@@ -74,6 +75,7 @@ Public Class frmAdminProfilChampSaisie
             Exit Sub
         End If
         If _Btn_OK_clic = False AndAlso _ModeSaisieChamp = eModeSaisie.Creation Then
+            ProfilChamp_Data_Annuler()
             DialogResult = DialogResult.Cancel
             Exit Sub
         End If

@@ -391,6 +391,32 @@ Public Class UsersTests
         f_Verrou_Libre()
     End Sub
 
+    ' Un droit ajouté, puis un second ajout annulé ou fermé sans OK : le premier droit va seul au serveur.
+    <Fact>
+    Public Sub Droit_Garde_Apres_Des_Ajouts_Abandonnes()
+        Dim l_Cache As New claAppCache(1, 1, True)
+        l_Cache.Fill_Listes_frontales()
+        GetType(ReflexClient.frmAdminProfil).Assembly.GetType("ReflexClient.Global").GetField("g_AppCache").SetValue(Nothing, l_Cache)
+        Dim l_Fenetre As New ReflexClient.frmAdminProfil
+        Dim l_Ouvrir() As Func(Of Form, Boolean) = f_Profil_Cree_Rouvert("Achats")
+        Dim l_Messages As List(Of String) = f_Administrer(l_Fenetre, Function() l_Fenetre.Formulaire_Configurer(F.Bag),
+            l_Ouvrir(0), l_Ouvrir(1), l_Ouvrir(2),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_ts_AdminChamp_Nouveau")),
+            f_Saisie_Droit(),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_ts_AdminChamp_Nouveau")),
+            Sur(Of ReflexClient.frmAdminProfilChampSaisie)(Sub(p) Cliquer(p, "btn_Annuler")),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p) Cliquer(p, "btn_ts_AdminChamp_Nouveau")),
+            Sur(Of ReflexClient.frmAdminProfilChampSaisie)(Sub(p) p.Close()),
+            Sur(Of ReflexClient.frmAdminProfilSaisie)(Sub(p)
+                                                           Cliquer(p, "btn_Valider")
+                                                           If p.Visible Then Cliquer(p, "btn_Annuler") ' enregistrement refusé
+                                                       End Sub),
+            Sur(Of ReflexClient.frmAdminProfil)(Sub(p) Cliquer(p, "btn_Terminer")))
+        Assert.Empty(l_Messages)
+        Assert.Equal("1:1", f_Droits("Achats"))
+        f_Verrou_Libre()
+    End Sub
+
     ' Un profil sans nom est refusé par le seul message du contrôle, sans tentative d'enregistrement ; nommé, il est créé.
     <Fact>
     Public Sub Profil_Sans_Nom_Refuse_Avant_L_Enregistrement()
